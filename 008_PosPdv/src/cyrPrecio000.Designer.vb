@@ -1,0 +1,224 @@
+'''<summary>
+'''The report class.
+'''</summary>
+Public Class cyrPrecio000
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    
+    Public Sub New()
+        MyBase.New
+    End Sub
+    
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrPrecio000.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "PosPdv.cyrPrecio000.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the Section1 section of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Section1() As CrystalDecisions.CrystalReports.Engine.Section
+        Get
+            Return Me.ReportDefinition.Sections(0)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the Section2 section of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Section2() As CrystalDecisions.CrystalReports.Engine.Section
+        Get
+            Return Me.ReportDefinition.Sections(1)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the Section3 section of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Section3() As CrystalDecisions.CrystalReports.Engine.Section
+        Get
+            Return Me.ReportDefinition.Sections(2)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the Section4 section of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Section4() As CrystalDecisions.CrystalReports.Engine.Section
+        Get
+            Return Me.ReportDefinition.Sections(3)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the Section5 section of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Section5() As CrystalDecisions.CrystalReports.Engine.Section
+        Get
+            Return Me.ReportDefinition.Sections(4)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_NombreEmpresa() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(0)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Sku() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(1)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_NombreM() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(2)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Pos() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(3)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Nombre() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(4)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Certificado() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(5)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Tarjeta() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(6)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Terminal() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(7)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_FecSal() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(8)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Precio() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(9)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_Sucursal() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(10)
+        End Get
+    End Property
+    
+    '''<summary>
+    '''Gets a reference to the ParameterFields collection of the report.
+    '''</summary>
+    <System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden),  _
+     System.ComponentModel.Browsable(false)>  _
+    Public ReadOnly Property Parameter_FechaVenta() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(11)
+        End Get
+    End Property
+End Class

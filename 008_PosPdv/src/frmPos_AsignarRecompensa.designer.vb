@@ -1,0 +1,1074 @@
+Partial Class frmPos_AsignarRecompensa
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPos_AsignarRecompensa))
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.btnAro = New System.Windows.Forms.Button
+        Me.btnCancelar = New System.Windows.Forms.Button
+        Me.btnPunto = New System.Windows.Forms.Button
+        Me.btnX = New System.Windows.Forms.Button
+        Me.btnZ = New System.Windows.Forms.Button
+        Me.btnC = New System.Windows.Forms.Button
+        Me.btnN = New System.Windows.Forms.Button
+        Me.btnB = New System.Windows.Forms.Button
+        Me.btnV = New System.Windows.Forms.Button
+        Me.btnBarra = New System.Windows.Forms.Button
+        Me.btnBack = New System.Windows.Forms.Button
+        Me.btnNN = New System.Windows.Forms.Button
+        Me.btnM = New System.Windows.Forms.Button
+        Me.btnD = New System.Windows.Forms.Button
+        Me.btnS = New System.Windows.Forms.Button
+        Me.btnA = New System.Windows.Forms.Button
+        Me.btnH = New System.Windows.Forms.Button
+        Me.btnG = New System.Windows.Forms.Button
+        Me.btnF = New System.Windows.Forms.Button
+        Me.btnL = New System.Windows.Forms.Button
+        Me.btnK = New System.Windows.Forms.Button
+        Me.btnJ = New System.Windows.Forms.Button
+        Me.btnP = New System.Windows.Forms.Button
+        Me.btnE = New System.Windows.Forms.Button
+        Me.btnW = New System.Windows.Forms.Button
+        Me.btnQ = New System.Windows.Forms.Button
+        Me.btnY = New System.Windows.Forms.Button
+        Me.btnT = New System.Windows.Forms.Button
+        Me.btnR = New System.Windows.Forms.Button
+        Me.btnO = New System.Windows.Forms.Button
+        Me.btnI = New System.Windows.Forms.Button
+        Me.btnU = New System.Windows.Forms.Button
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.lblTit = New System.Windows.Forms.Label
+        Me.txtTel = New System.Windows.Forms.TextBox
+        Me.btnTel = New System.Windows.Forms.Button
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox
+        Me.lblSaldo = New System.Windows.Forms.Label
+        Me.btnAct = New System.Windows.Forms.Button
+        Me.lblNumCert = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.btn9 = New System.Windows.Forms.Button
+        Me.btn7 = New System.Windows.Forms.Button
+        Me.btn0 = New System.Windows.Forms.Button
+        Me.btn8 = New System.Windows.Forms.Button
+        Me.btn3 = New System.Windows.Forms.Button
+        Me.btn2 = New System.Windows.Forms.Button
+        Me.btn6 = New System.Windows.Forms.Button
+        Me.btn1 = New System.Windows.Forms.Button
+        Me.btn4 = New System.Windows.Forms.Button
+        Me.btn5 = New System.Windows.Forms.Button
+        Me.txtCveTar = New System.Windows.Forms.TextBox
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.btnMail = New System.Windows.Forms.Button
+        Me.btnNom = New System.Windows.Forms.Button
+        Me.txtEma = New System.Windows.Forms.TextBox
+        Me.txtNom = New System.Windows.Forms.TextBox
+        Me.btnEnviar = New System.Windows.Forms.Button
+        Me.btnCanc = New System.Windows.Forms.Button
+        Me.btnSalir = New System.Windows.Forms.Button
+        Me.btnImp = New System.Windows.Forms.Button
+        Me.cmbWebColor = New System.Windows.Forms.ComboBox
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.GroupBox4.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.BackColor = System.Drawing.Color.LightGray
+        Me.GroupBox4.Controls.Add(Me.btnAro)
+        Me.GroupBox4.Controls.Add(Me.btnCancelar)
+        Me.GroupBox4.Controls.Add(Me.btnPunto)
+        Me.GroupBox4.Controls.Add(Me.btnX)
+        Me.GroupBox4.Controls.Add(Me.btnZ)
+        Me.GroupBox4.Controls.Add(Me.btnC)
+        Me.GroupBox4.Controls.Add(Me.btnN)
+        Me.GroupBox4.Controls.Add(Me.btnB)
+        Me.GroupBox4.Controls.Add(Me.btnV)
+        Me.GroupBox4.Controls.Add(Me.btnBarra)
+        Me.GroupBox4.Controls.Add(Me.btnBack)
+        Me.GroupBox4.Controls.Add(Me.btnNN)
+        Me.GroupBox4.Controls.Add(Me.btnM)
+        Me.GroupBox4.Controls.Add(Me.btnD)
+        Me.GroupBox4.Controls.Add(Me.btnS)
+        Me.GroupBox4.Controls.Add(Me.btnA)
+        Me.GroupBox4.Controls.Add(Me.btnH)
+        Me.GroupBox4.Controls.Add(Me.btnG)
+        Me.GroupBox4.Controls.Add(Me.btnF)
+        Me.GroupBox4.Controls.Add(Me.btnL)
+        Me.GroupBox4.Controls.Add(Me.btnK)
+        Me.GroupBox4.Controls.Add(Me.btnJ)
+        Me.GroupBox4.Controls.Add(Me.btnP)
+        Me.GroupBox4.Controls.Add(Me.btnE)
+        Me.GroupBox4.Controls.Add(Me.btnW)
+        Me.GroupBox4.Controls.Add(Me.btnQ)
+        Me.GroupBox4.Controls.Add(Me.btnY)
+        Me.GroupBox4.Controls.Add(Me.btnT)
+        Me.GroupBox4.Controls.Add(Me.btnR)
+        Me.GroupBox4.Controls.Add(Me.btnO)
+        Me.GroupBox4.Controls.Add(Me.btnI)
+        Me.GroupBox4.Controls.Add(Me.btnU)
+        Me.GroupBox4.Location = New System.Drawing.Point(21, 305)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(734, 280)
+        Me.GroupBox4.TabIndex = 56
+        Me.GroupBox4.TabStop = False
+        '
+        'btnAro
+        '
+        Me.btnAro.BackColor = System.Drawing.SystemColors.Control
+        Me.btnAro.BackgroundImage = CType(resources.GetObject("btnAro.BackgroundImage"), System.Drawing.Image)
+        Me.btnAro.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnAro.FlatAppearance.BorderSize = 0
+        Me.btnAro.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnAro.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAro.Location = New System.Drawing.Point(10, 143)
+        Me.btnAro.Name = "btnAro"
+        Me.btnAro.Size = New System.Drawing.Size(70, 60)
+        Me.btnAro.TabIndex = 58
+        Me.btnAro.Text = "@"
+        Me.btnAro.UseVisualStyleBackColor = False
+        '
+        'btnCancelar
+        '
+        Me.btnCancelar.BackColor = System.Drawing.SystemColors.Control
+        Me.btnCancelar.BackgroundImage = CType(resources.GetObject("btnCancelar.BackgroundImage"), System.Drawing.Image)
+        Me.btnCancelar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnCancelar.FlatAppearance.BorderSize = 0
+        Me.btnCancelar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnCancelar.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCancelar.ForeColor = System.Drawing.Color.Black
+        Me.btnCancelar.Location = New System.Drawing.Point(10, 205)
+        Me.btnCancelar.Name = "btnCancelar"
+        Me.btnCancelar.Size = New System.Drawing.Size(137, 60)
+        Me.btnCancelar.TabIndex = 57
+        Me.btnCancelar.Text = "Cancelar"
+        Me.btnCancelar.UseVisualStyleBackColor = False
+        '
+        'btnPunto
+        '
+        Me.btnPunto.BackColor = System.Drawing.SystemColors.Control
+        Me.btnPunto.BackgroundImage = CType(resources.GetObject("btnPunto.BackgroundImage"), System.Drawing.Image)
+        Me.btnPunto.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnPunto.FlatAppearance.BorderSize = 0
+        Me.btnPunto.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnPunto.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPunto.Location = New System.Drawing.Point(657, 143)
+        Me.btnPunto.Name = "btnPunto"
+        Me.btnPunto.Size = New System.Drawing.Size(70, 60)
+        Me.btnPunto.TabIndex = 45
+        Me.btnPunto.Text = "."
+        Me.btnPunto.UseVisualStyleBackColor = False
+        '
+        'btnX
+        '
+        Me.btnX.BackColor = System.Drawing.SystemColors.Control
+        Me.btnX.BackgroundImage = CType(resources.GetObject("btnX.BackgroundImage"), System.Drawing.Image)
+        Me.btnX.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnX.FlatAppearance.BorderSize = 0
+        Me.btnX.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnX.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnX.Location = New System.Drawing.Point(153, 143)
+        Me.btnX.Name = "btnX"
+        Me.btnX.Size = New System.Drawing.Size(70, 60)
+        Me.btnX.TabIndex = 32
+        Me.btnX.Text = "X"
+        Me.btnX.UseVisualStyleBackColor = False
+        '
+        'btnZ
+        '
+        Me.btnZ.BackColor = System.Drawing.SystemColors.Control
+        Me.btnZ.BackgroundImage = CType(resources.GetObject("btnZ.BackgroundImage"), System.Drawing.Image)
+        Me.btnZ.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnZ.FlatAppearance.BorderSize = 0
+        Me.btnZ.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnZ.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnZ.Location = New System.Drawing.Point(81, 143)
+        Me.btnZ.Name = "btnZ"
+        Me.btnZ.Size = New System.Drawing.Size(70, 60)
+        Me.btnZ.TabIndex = 31
+        Me.btnZ.Text = "Z"
+        Me.btnZ.UseVisualStyleBackColor = False
+        '
+        'btnC
+        '
+        Me.btnC.BackColor = System.Drawing.SystemColors.Control
+        Me.btnC.BackgroundImage = CType(resources.GetObject("btnC.BackgroundImage"), System.Drawing.Image)
+        Me.btnC.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnC.FlatAppearance.BorderSize = 0
+        Me.btnC.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnC.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnC.Location = New System.Drawing.Point(225, 143)
+        Me.btnC.Name = "btnC"
+        Me.btnC.Size = New System.Drawing.Size(70, 60)
+        Me.btnC.TabIndex = 33
+        Me.btnC.Text = "C"
+        Me.btnC.UseVisualStyleBackColor = False
+        '
+        'btnN
+        '
+        Me.btnN.BackColor = System.Drawing.SystemColors.Control
+        Me.btnN.BackgroundImage = CType(resources.GetObject("btnN.BackgroundImage"), System.Drawing.Image)
+        Me.btnN.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnN.FlatAppearance.BorderSize = 0
+        Me.btnN.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnN.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnN.Location = New System.Drawing.Point(441, 143)
+        Me.btnN.Name = "btnN"
+        Me.btnN.Size = New System.Drawing.Size(70, 60)
+        Me.btnN.TabIndex = 30
+        Me.btnN.Text = "N"
+        Me.btnN.UseVisualStyleBackColor = False
+        '
+        'btnB
+        '
+        Me.btnB.BackColor = System.Drawing.SystemColors.Control
+        Me.btnB.BackgroundImage = CType(resources.GetObject("btnB.BackgroundImage"), System.Drawing.Image)
+        Me.btnB.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnB.FlatAppearance.BorderSize = 0
+        Me.btnB.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnB.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnB.Location = New System.Drawing.Point(369, 143)
+        Me.btnB.Name = "btnB"
+        Me.btnB.Size = New System.Drawing.Size(70, 60)
+        Me.btnB.TabIndex = 29
+        Me.btnB.Text = "B"
+        Me.btnB.UseVisualStyleBackColor = False
+        '
+        'btnV
+        '
+        Me.btnV.BackColor = System.Drawing.SystemColors.Control
+        Me.btnV.BackgroundImage = CType(resources.GetObject("btnV.BackgroundImage"), System.Drawing.Image)
+        Me.btnV.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnV.FlatAppearance.BorderSize = 0
+        Me.btnV.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnV.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnV.Location = New System.Drawing.Point(297, 143)
+        Me.btnV.Name = "btnV"
+        Me.btnV.Size = New System.Drawing.Size(70, 60)
+        Me.btnV.TabIndex = 28
+        Me.btnV.Text = "V"
+        Me.btnV.UseVisualStyleBackColor = False
+        '
+        'btnBarra
+        '
+        Me.btnBarra.BackColor = System.Drawing.SystemColors.Control
+        Me.btnBarra.BackgroundImage = CType(resources.GetObject("btnBarra.BackgroundImage"), System.Drawing.Image)
+        Me.btnBarra.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnBarra.FlatAppearance.BorderSize = 0
+        Me.btnBarra.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnBarra.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBarra.Location = New System.Drawing.Point(189, 205)
+        Me.btnBarra.Name = "btnBarra"
+        Me.btnBarra.Size = New System.Drawing.Size(359, 60)
+        Me.btnBarra.TabIndex = 27
+        Me.btnBarra.UseVisualStyleBackColor = False
+        '
+        'btnBack
+        '
+        Me.btnBack.BackColor = System.Drawing.SystemColors.Control
+        Me.btnBack.BackgroundImage = CType(resources.GetObject("btnBack.BackgroundImage"), System.Drawing.Image)
+        Me.btnBack.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnBack.FlatAppearance.BorderSize = 0
+        Me.btnBack.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnBack.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBack.Location = New System.Drawing.Point(585, 204)
+        Me.btnBack.Name = "btnBack"
+        Me.btnBack.Size = New System.Drawing.Size(140, 60)
+        Me.btnBack.TabIndex = 10
+        Me.btnBack.UseVisualStyleBackColor = False
+        '
+        'btnNN
+        '
+        Me.btnNN.BackColor = System.Drawing.SystemColors.Control
+        Me.btnNN.BackgroundImage = CType(resources.GetObject("btnNN.BackgroundImage"), System.Drawing.Image)
+        Me.btnNN.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnNN.FlatAppearance.BorderSize = 0
+        Me.btnNN.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnNN.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnNN.Location = New System.Drawing.Point(513, 143)
+        Me.btnNN.Name = "btnNN"
+        Me.btnNN.Size = New System.Drawing.Size(70, 60)
+        Me.btnNN.TabIndex = 26
+        Me.btnNN.Text = "Ñ"
+        Me.btnNN.UseVisualStyleBackColor = False
+        '
+        'btnM
+        '
+        Me.btnM.BackColor = System.Drawing.SystemColors.Control
+        Me.btnM.BackgroundImage = CType(resources.GetObject("btnM.BackgroundImage"), System.Drawing.Image)
+        Me.btnM.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnM.FlatAppearance.BorderSize = 0
+        Me.btnM.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnM.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnM.Location = New System.Drawing.Point(585, 143)
+        Me.btnM.Name = "btnM"
+        Me.btnM.Size = New System.Drawing.Size(70, 60)
+        Me.btnM.TabIndex = 25
+        Me.btnM.Text = "M"
+        Me.btnM.UseVisualStyleBackColor = False
+        '
+        'btnD
+        '
+        Me.btnD.BackColor = System.Drawing.SystemColors.Control
+        Me.btnD.BackgroundImage = CType(resources.GetObject("btnD.BackgroundImage"), System.Drawing.Image)
+        Me.btnD.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnD.FlatAppearance.BorderSize = 0
+        Me.btnD.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnD.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnD.Location = New System.Drawing.Point(189, 81)
+        Me.btnD.Name = "btnD"
+        Me.btnD.Size = New System.Drawing.Size(70, 60)
+        Me.btnD.TabIndex = 23
+        Me.btnD.Text = "D"
+        Me.btnD.UseVisualStyleBackColor = False
+        '
+        'btnS
+        '
+        Me.btnS.BackColor = System.Drawing.SystemColors.Control
+        Me.btnS.BackgroundImage = CType(resources.GetObject("btnS.BackgroundImage"), System.Drawing.Image)
+        Me.btnS.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnS.FlatAppearance.BorderSize = 0
+        Me.btnS.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnS.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnS.Location = New System.Drawing.Point(117, 81)
+        Me.btnS.Name = "btnS"
+        Me.btnS.Size = New System.Drawing.Size(70, 60)
+        Me.btnS.TabIndex = 22
+        Me.btnS.Text = "S"
+        Me.btnS.UseVisualStyleBackColor = False
+        '
+        'btnA
+        '
+        Me.btnA.BackColor = System.Drawing.SystemColors.Control
+        Me.btnA.BackgroundImage = CType(resources.GetObject("btnA.BackgroundImage"), System.Drawing.Image)
+        Me.btnA.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnA.FlatAppearance.BorderSize = 0
+        Me.btnA.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnA.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnA.Location = New System.Drawing.Point(45, 81)
+        Me.btnA.Name = "btnA"
+        Me.btnA.Size = New System.Drawing.Size(70, 60)
+        Me.btnA.TabIndex = 21
+        Me.btnA.Text = "A"
+        Me.btnA.UseVisualStyleBackColor = False
+        '
+        'btnH
+        '
+        Me.btnH.BackColor = System.Drawing.SystemColors.Control
+        Me.btnH.BackgroundImage = CType(resources.GetObject("btnH.BackgroundImage"), System.Drawing.Image)
+        Me.btnH.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnH.FlatAppearance.BorderSize = 0
+        Me.btnH.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnH.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnH.Location = New System.Drawing.Point(405, 81)
+        Me.btnH.Name = "btnH"
+        Me.btnH.Size = New System.Drawing.Size(70, 60)
+        Me.btnH.TabIndex = 20
+        Me.btnH.Text = "H"
+        Me.btnH.UseVisualStyleBackColor = False
+        '
+        'btnG
+        '
+        Me.btnG.BackColor = System.Drawing.SystemColors.Control
+        Me.btnG.BackgroundImage = CType(resources.GetObject("btnG.BackgroundImage"), System.Drawing.Image)
+        Me.btnG.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnG.FlatAppearance.BorderSize = 0
+        Me.btnG.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnG.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnG.Location = New System.Drawing.Point(333, 81)
+        Me.btnG.Name = "btnG"
+        Me.btnG.Size = New System.Drawing.Size(70, 60)
+        Me.btnG.TabIndex = 19
+        Me.btnG.Text = "G"
+        Me.btnG.UseVisualStyleBackColor = False
+        '
+        'btnF
+        '
+        Me.btnF.BackColor = System.Drawing.SystemColors.Control
+        Me.btnF.BackgroundImage = CType(resources.GetObject("btnF.BackgroundImage"), System.Drawing.Image)
+        Me.btnF.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnF.FlatAppearance.BorderSize = 0
+        Me.btnF.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnF.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnF.Location = New System.Drawing.Point(261, 81)
+        Me.btnF.Name = "btnF"
+        Me.btnF.Size = New System.Drawing.Size(70, 60)
+        Me.btnF.TabIndex = 18
+        Me.btnF.Text = "F"
+        Me.btnF.UseVisualStyleBackColor = False
+        '
+        'btnL
+        '
+        Me.btnL.BackColor = System.Drawing.SystemColors.Control
+        Me.btnL.BackgroundImage = CType(resources.GetObject("btnL.BackgroundImage"), System.Drawing.Image)
+        Me.btnL.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnL.FlatAppearance.BorderSize = 0
+        Me.btnL.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnL.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnL.Location = New System.Drawing.Point(622, 81)
+        Me.btnL.Name = "btnL"
+        Me.btnL.Size = New System.Drawing.Size(70, 60)
+        Me.btnL.TabIndex = 17
+        Me.btnL.Text = "L"
+        Me.btnL.UseVisualStyleBackColor = False
+        '
+        'btnK
+        '
+        Me.btnK.BackColor = System.Drawing.SystemColors.Control
+        Me.btnK.BackgroundImage = CType(resources.GetObject("btnK.BackgroundImage"), System.Drawing.Image)
+        Me.btnK.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnK.FlatAppearance.BorderSize = 0
+        Me.btnK.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnK.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnK.Location = New System.Drawing.Point(550, 81)
+        Me.btnK.Name = "btnK"
+        Me.btnK.Size = New System.Drawing.Size(70, 60)
+        Me.btnK.TabIndex = 16
+        Me.btnK.Text = "K"
+        Me.btnK.UseVisualStyleBackColor = False
+        '
+        'btnJ
+        '
+        Me.btnJ.BackColor = System.Drawing.SystemColors.Control
+        Me.btnJ.BackgroundImage = CType(resources.GetObject("btnJ.BackgroundImage"), System.Drawing.Image)
+        Me.btnJ.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnJ.FlatAppearance.BorderSize = 0
+        Me.btnJ.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnJ.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnJ.Location = New System.Drawing.Point(478, 81)
+        Me.btnJ.Name = "btnJ"
+        Me.btnJ.Size = New System.Drawing.Size(70, 60)
+        Me.btnJ.TabIndex = 15
+        Me.btnJ.Text = "J"
+        Me.btnJ.UseVisualStyleBackColor = False
+        '
+        'btnP
+        '
+        Me.btnP.BackColor = System.Drawing.SystemColors.Control
+        Me.btnP.BackgroundImage = CType(resources.GetObject("btnP.BackgroundImage"), System.Drawing.Image)
+        Me.btnP.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnP.FlatAppearance.BorderSize = 0
+        Me.btnP.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnP.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnP.Location = New System.Drawing.Point(657, 19)
+        Me.btnP.Name = "btnP"
+        Me.btnP.Size = New System.Drawing.Size(70, 60)
+        Me.btnP.TabIndex = 10
+        Me.btnP.Text = "P"
+        Me.btnP.UseVisualStyleBackColor = False
+        '
+        'btnE
+        '
+        Me.btnE.BackColor = System.Drawing.SystemColors.Control
+        Me.btnE.BackgroundImage = CType(resources.GetObject("btnE.BackgroundImage"), System.Drawing.Image)
+        Me.btnE.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnE.FlatAppearance.BorderSize = 0
+        Me.btnE.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnE.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnE.Location = New System.Drawing.Point(153, 19)
+        Me.btnE.Name = "btnE"
+        Me.btnE.Size = New System.Drawing.Size(70, 60)
+        Me.btnE.TabIndex = 9
+        Me.btnE.Text = "E"
+        Me.btnE.UseVisualStyleBackColor = False
+        '
+        'btnW
+        '
+        Me.btnW.BackColor = System.Drawing.SystemColors.Control
+        Me.btnW.BackgroundImage = CType(resources.GetObject("btnW.BackgroundImage"), System.Drawing.Image)
+        Me.btnW.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnW.FlatAppearance.BorderSize = 0
+        Me.btnW.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnW.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnW.Location = New System.Drawing.Point(81, 19)
+        Me.btnW.Name = "btnW"
+        Me.btnW.Size = New System.Drawing.Size(70, 60)
+        Me.btnW.TabIndex = 8
+        Me.btnW.Text = "W"
+        Me.btnW.UseVisualStyleBackColor = False
+        '
+        'btnQ
+        '
+        Me.btnQ.BackColor = System.Drawing.SystemColors.Control
+        Me.btnQ.BackgroundImage = CType(resources.GetObject("btnQ.BackgroundImage"), System.Drawing.Image)
+        Me.btnQ.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnQ.FlatAppearance.BorderSize = 0
+        Me.btnQ.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnQ.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnQ.Location = New System.Drawing.Point(10, 19)
+        Me.btnQ.Name = "btnQ"
+        Me.btnQ.Size = New System.Drawing.Size(70, 60)
+        Me.btnQ.TabIndex = 7
+        Me.btnQ.Text = "Q"
+        Me.btnQ.UseVisualStyleBackColor = False
+        '
+        'btnY
+        '
+        Me.btnY.BackColor = System.Drawing.SystemColors.Control
+        Me.btnY.BackgroundImage = CType(resources.GetObject("btnY.BackgroundImage"), System.Drawing.Image)
+        Me.btnY.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnY.FlatAppearance.BorderSize = 0
+        Me.btnY.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnY.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnY.Location = New System.Drawing.Point(369, 19)
+        Me.btnY.Name = "btnY"
+        Me.btnY.Size = New System.Drawing.Size(70, 60)
+        Me.btnY.TabIndex = 6
+        Me.btnY.Text = "Y"
+        Me.btnY.UseVisualStyleBackColor = False
+        '
+        'btnT
+        '
+        Me.btnT.BackColor = System.Drawing.SystemColors.Control
+        Me.btnT.BackgroundImage = CType(resources.GetObject("btnT.BackgroundImage"), System.Drawing.Image)
+        Me.btnT.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnT.FlatAppearance.BorderSize = 0
+        Me.btnT.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnT.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnT.Location = New System.Drawing.Point(297, 19)
+        Me.btnT.Name = "btnT"
+        Me.btnT.Size = New System.Drawing.Size(70, 60)
+        Me.btnT.TabIndex = 5
+        Me.btnT.Text = "T"
+        Me.btnT.UseVisualStyleBackColor = False
+        '
+        'btnR
+        '
+        Me.btnR.BackColor = System.Drawing.SystemColors.Control
+        Me.btnR.BackgroundImage = CType(resources.GetObject("btnR.BackgroundImage"), System.Drawing.Image)
+        Me.btnR.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnR.FlatAppearance.BorderSize = 0
+        Me.btnR.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnR.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnR.Location = New System.Drawing.Point(225, 19)
+        Me.btnR.Name = "btnR"
+        Me.btnR.Size = New System.Drawing.Size(70, 60)
+        Me.btnR.TabIndex = 4
+        Me.btnR.Text = "R"
+        Me.btnR.UseVisualStyleBackColor = False
+        '
+        'btnO
+        '
+        Me.btnO.BackColor = System.Drawing.SystemColors.Control
+        Me.btnO.BackgroundImage = CType(resources.GetObject("btnO.BackgroundImage"), System.Drawing.Image)
+        Me.btnO.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnO.FlatAppearance.BorderSize = 0
+        Me.btnO.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnO.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnO.Location = New System.Drawing.Point(585, 19)
+        Me.btnO.Name = "btnO"
+        Me.btnO.Size = New System.Drawing.Size(70, 60)
+        Me.btnO.TabIndex = 3
+        Me.btnO.Text = "O"
+        Me.btnO.UseVisualStyleBackColor = False
+        '
+        'btnI
+        '
+        Me.btnI.BackColor = System.Drawing.SystemColors.Control
+        Me.btnI.BackgroundImage = CType(resources.GetObject("btnI.BackgroundImage"), System.Drawing.Image)
+        Me.btnI.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnI.FlatAppearance.BorderSize = 0
+        Me.btnI.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnI.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnI.Location = New System.Drawing.Point(513, 19)
+        Me.btnI.Name = "btnI"
+        Me.btnI.Size = New System.Drawing.Size(70, 60)
+        Me.btnI.TabIndex = 2
+        Me.btnI.Text = "I"
+        Me.btnI.UseVisualStyleBackColor = False
+        '
+        'btnU
+        '
+        Me.btnU.BackColor = System.Drawing.SystemColors.Control
+        Me.btnU.BackgroundImage = CType(resources.GetObject("btnU.BackgroundImage"), System.Drawing.Image)
+        Me.btnU.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnU.FlatAppearance.BorderSize = 0
+        Me.btnU.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnU.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnU.Location = New System.Drawing.Point(441, 19)
+        Me.btnU.Name = "btnU"
+        Me.btnU.Size = New System.Drawing.Size(70, 60)
+        Me.btnU.TabIndex = 1
+        Me.btnU.Text = "U"
+        Me.btnU.UseVisualStyleBackColor = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.Color.LightYellow
+        Me.GroupBox1.Controls.Add(Me.lblTit)
+        Me.GroupBox1.Controls.Add(Me.txtTel)
+        Me.GroupBox1.Controls.Add(Me.btnTel)
+        Me.GroupBox1.Controls.Add(Me.PictureBox2)
+        Me.GroupBox1.Controls.Add(Me.lblSaldo)
+        Me.GroupBox1.Controls.Add(Me.btnAct)
+        Me.GroupBox1.Controls.Add(Me.lblNumCert)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.GroupBox2)
+        Me.GroupBox1.Controls.Add(Me.txtCveTar)
+        Me.GroupBox1.Controls.Add(Me.PictureBox1)
+        Me.GroupBox1.Controls.Add(Me.GroupBox4)
+        Me.GroupBox1.Controls.Add(Me.btnMail)
+        Me.GroupBox1.Controls.Add(Me.btnNom)
+        Me.GroupBox1.Controls.Add(Me.txtEma)
+        Me.GroupBox1.Controls.Add(Me.txtNom)
+        Me.GroupBox1.Location = New System.Drawing.Point(9, 12)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(773, 603)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'lblTit
+        '
+        Me.lblTit.AutoSize = True
+        Me.lblTit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTit.ForeColor = System.Drawing.Color.Blue
+        Me.lblTit.Location = New System.Drawing.Point(366, 86)
+        Me.lblTit.Name = "lblTit"
+        Me.lblTit.Size = New System.Drawing.Size(58, 13)
+        Me.lblTit.TabIndex = 120
+        Me.lblTit.Text = "PUNTOS"
+        '
+        'txtTel
+        '
+        Me.txtTel.CharacterCasing = System.Windows.Forms.CharacterCasing.Lower
+        Me.txtTel.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTel.Location = New System.Drawing.Point(138, 183)
+        Me.txtTel.MaxLength = 40
+        Me.txtTel.Name = "txtTel"
+        Me.txtTel.Size = New System.Drawing.Size(214, 26)
+        Me.txtTel.TabIndex = 2
+        Me.txtTel.Text = "5550100000"
+        '
+        'btnTel
+        '
+        Me.btnTel.BackColor = System.Drawing.SystemColors.Control
+        Me.btnTel.BackgroundImage = CType(resources.GetObject("btnTel.BackgroundImage"), System.Drawing.Image)
+        Me.btnTel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnTel.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btnTel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnTel.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnTel.Location = New System.Drawing.Point(44, 183)
+        Me.btnTel.Name = "btnTel"
+        Me.btnTel.Size = New System.Drawing.Size(94, 26)
+        Me.btnTel.TabIndex = 119
+        Me.btnTel.Text = "Teléfono"
+        Me.btnTel.UseVisualStyleBackColor = False
+        '
+        'PictureBox2
+        '
+        Me.PictureBox2.Image = CType(resources.GetObject("PictureBox2.Image"), System.Drawing.Image)
+        Me.PictureBox2.Location = New System.Drawing.Point(589, 68)
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Size = New System.Drawing.Size(166, 87)
+        Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox2.TabIndex = 118
+        Me.PictureBox2.TabStop = False
+        '
+        'lblSaldo
+        '
+        Me.lblSaldo.BackColor = System.Drawing.Color.Red
+        Me.lblSaldo.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblSaldo.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSaldo.ForeColor = System.Drawing.Color.White
+        Me.lblSaldo.Location = New System.Drawing.Point(331, 102)
+        Me.lblSaldo.Name = "lblSaldo"
+        Me.lblSaldo.Size = New System.Drawing.Size(123, 35)
+        Me.lblSaldo.TabIndex = 117
+        Me.lblSaldo.Text = "9999999"
+        Me.lblSaldo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'btnAct
+        '
+        Me.btnAct.BackgroundImage = CType(resources.GetObject("btnAct.BackgroundImage"), System.Drawing.Image)
+        Me.btnAct.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnAct.FlatAppearance.BorderSize = 0
+        Me.btnAct.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnAct.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAct.Location = New System.Drawing.Point(645, 182)
+        Me.btnAct.Name = "btnAct"
+        Me.btnAct.Size = New System.Drawing.Size(110, 54)
+        Me.btnAct.TabIndex = 116
+        Me.btnAct.Text = "Actualizar"
+        Me.btnAct.UseVisualStyleBackColor = True
+        '
+        'lblNumCert
+        '
+        Me.lblNumCert.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNumCert.ForeColor = System.Drawing.Color.Blue
+        Me.lblNumCert.Location = New System.Drawing.Point(44, 139)
+        Me.lblNumCert.Name = "lblNumCert"
+        Me.lblNumCert.Size = New System.Drawing.Size(236, 16)
+        Me.lblNumCert.TabIndex = 115
+        Me.lblNumCert.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.Red
+        Me.Label1.Location = New System.Drawing.Point(351, 54)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(95, 16)
+        Me.Label1.TabIndex = 113
+        Me.Label1.Text = "Personalizar"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Blue
+        Me.Label2.Location = New System.Drawing.Point(41, 86)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(139, 13)
+        Me.Label2.TabIndex = 112
+        Me.Label2.Text = "DESLIZAR TARJETA..."
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.BackColor = System.Drawing.Color.LightGray
+        Me.GroupBox2.Controls.Add(Me.btn9)
+        Me.GroupBox2.Controls.Add(Me.btn7)
+        Me.GroupBox2.Controls.Add(Me.btn0)
+        Me.GroupBox2.Controls.Add(Me.btn8)
+        Me.GroupBox2.Controls.Add(Me.btn3)
+        Me.GroupBox2.Controls.Add(Me.btn2)
+        Me.GroupBox2.Controls.Add(Me.btn6)
+        Me.GroupBox2.Controls.Add(Me.btn1)
+        Me.GroupBox2.Controls.Add(Me.btn4)
+        Me.GroupBox2.Controls.Add(Me.btn5)
+        Me.GroupBox2.Location = New System.Drawing.Point(21, 246)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(734, 72)
+        Me.GroupBox2.TabIndex = 58
+        Me.GroupBox2.TabStop = False
+        '
+        'btn9
+        '
+        Me.btn9.BackColor = System.Drawing.SystemColors.Control
+        Me.btn9.BackgroundImage = CType(resources.GetObject("btn9.BackgroundImage"), System.Drawing.Image)
+        Me.btn9.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn9.FlatAppearance.BorderSize = 0
+        Me.btn9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn9.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn9.Location = New System.Drawing.Point(583, 9)
+        Me.btn9.Name = "btn9"
+        Me.btn9.Size = New System.Drawing.Size(70, 60)
+        Me.btn9.TabIndex = 37
+        Me.btn9.UseVisualStyleBackColor = False
+        '
+        'btn7
+        '
+        Me.btn7.BackColor = System.Drawing.SystemColors.Control
+        Me.btn7.BackgroundImage = CType(resources.GetObject("btn7.BackgroundImage"), System.Drawing.Image)
+        Me.btn7.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn7.FlatAppearance.BorderSize = 0
+        Me.btn7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn7.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn7.Location = New System.Drawing.Point(439, 9)
+        Me.btn7.Name = "btn7"
+        Me.btn7.Size = New System.Drawing.Size(70, 60)
+        Me.btn7.TabIndex = 35
+        Me.btn7.UseVisualStyleBackColor = False
+        '
+        'btn0
+        '
+        Me.btn0.BackColor = System.Drawing.SystemColors.Control
+        Me.btn0.BackgroundImage = CType(resources.GetObject("btn0.BackgroundImage"), System.Drawing.Image)
+        Me.btn0.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn0.FlatAppearance.BorderSize = 0
+        Me.btn0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn0.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn0.Location = New System.Drawing.Point(659, 9)
+        Me.btn0.Name = "btn0"
+        Me.btn0.Size = New System.Drawing.Size(70, 60)
+        Me.btn0.TabIndex = 44
+        Me.btn0.UseVisualStyleBackColor = False
+        '
+        'btn8
+        '
+        Me.btn8.BackColor = System.Drawing.SystemColors.Control
+        Me.btn8.BackgroundImage = CType(resources.GetObject("btn8.BackgroundImage"), System.Drawing.Image)
+        Me.btn8.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn8.FlatAppearance.BorderSize = 0
+        Me.btn8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn8.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn8.Location = New System.Drawing.Point(511, 9)
+        Me.btn8.Name = "btn8"
+        Me.btn8.Size = New System.Drawing.Size(70, 60)
+        Me.btn8.TabIndex = 36
+        Me.btn8.UseVisualStyleBackColor = False
+        '
+        'btn3
+        '
+        Me.btn3.BackColor = System.Drawing.SystemColors.Control
+        Me.btn3.BackgroundImage = CType(resources.GetObject("btn3.BackgroundImage"), System.Drawing.Image)
+        Me.btn3.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn3.FlatAppearance.BorderSize = 0
+        Me.btn3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn3.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn3.Location = New System.Drawing.Point(150, 9)
+        Me.btn3.Name = "btn3"
+        Me.btn3.Size = New System.Drawing.Size(70, 60)
+        Me.btn3.TabIndex = 43
+        Me.btn3.UseVisualStyleBackColor = False
+        '
+        'btn2
+        '
+        Me.btn2.BackColor = System.Drawing.SystemColors.Control
+        Me.btn2.BackgroundImage = CType(resources.GetObject("btn2.BackgroundImage"), System.Drawing.Image)
+        Me.btn2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn2.FlatAppearance.BorderSize = 0
+        Me.btn2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn2.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn2.Location = New System.Drawing.Point(78, 9)
+        Me.btn2.Name = "btn2"
+        Me.btn2.Size = New System.Drawing.Size(70, 60)
+        Me.btn2.TabIndex = 42
+        Me.btn2.UseVisualStyleBackColor = False
+        '
+        'btn6
+        '
+        Me.btn6.BackColor = System.Drawing.SystemColors.Control
+        Me.btn6.BackgroundImage = CType(resources.GetObject("btn6.BackgroundImage"), System.Drawing.Image)
+        Me.btn6.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn6.FlatAppearance.BorderSize = 0
+        Me.btn6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn6.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn6.Location = New System.Drawing.Point(366, 9)
+        Me.btn6.Name = "btn6"
+        Me.btn6.Size = New System.Drawing.Size(70, 60)
+        Me.btn6.TabIndex = 40
+        Me.btn6.UseVisualStyleBackColor = False
+        '
+        'btn1
+        '
+        Me.btn1.BackColor = System.Drawing.SystemColors.Control
+        Me.btn1.BackgroundImage = CType(resources.GetObject("btn1.BackgroundImage"), System.Drawing.Image)
+        Me.btn1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn1.FlatAppearance.BorderSize = 0
+        Me.btn1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn1.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn1.Location = New System.Drawing.Point(6, 9)
+        Me.btn1.Name = "btn1"
+        Me.btn1.Size = New System.Drawing.Size(70, 60)
+        Me.btn1.TabIndex = 41
+        Me.btn1.UseVisualStyleBackColor = False
+        '
+        'btn4
+        '
+        Me.btn4.BackColor = System.Drawing.SystemColors.Control
+        Me.btn4.BackgroundImage = CType(resources.GetObject("btn4.BackgroundImage"), System.Drawing.Image)
+        Me.btn4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn4.FlatAppearance.BorderSize = 0
+        Me.btn4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn4.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn4.Location = New System.Drawing.Point(222, 9)
+        Me.btn4.Name = "btn4"
+        Me.btn4.Size = New System.Drawing.Size(70, 60)
+        Me.btn4.TabIndex = 38
+        Me.btn4.UseVisualStyleBackColor = False
+        '
+        'btn5
+        '
+        Me.btn5.BackColor = System.Drawing.SystemColors.Control
+        Me.btn5.BackgroundImage = CType(resources.GetObject("btn5.BackgroundImage"), System.Drawing.Image)
+        Me.btn5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btn5.FlatAppearance.BorderSize = 0
+        Me.btn5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn5.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn5.Location = New System.Drawing.Point(294, 9)
+        Me.btn5.Name = "btn5"
+        Me.btn5.Size = New System.Drawing.Size(70, 60)
+        Me.btn5.TabIndex = 39
+        Me.btn5.UseVisualStyleBackColor = False
+        '
+        'txtCveTar
+        '
+        Me.txtCveTar.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCveTar.Location = New System.Drawing.Point(44, 102)
+        Me.txtCveTar.Name = "txtCveTar"
+        Me.txtCveTar.Size = New System.Drawing.Size(236, 35)
+        Me.txtCveTar.TabIndex = 0
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
+        Me.PictureBox1.Location = New System.Drawing.Point(264, 19)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(280, 32)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox1.TabIndex = 103
+        Me.PictureBox1.TabStop = False
+        '
+        'btnMail
+        '
+        Me.btnMail.BackColor = System.Drawing.SystemColors.Control
+        Me.btnMail.BackgroundImage = CType(resources.GetObject("btnMail.BackgroundImage"), System.Drawing.Image)
+        Me.btnMail.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnMail.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btnMail.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMail.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnMail.Location = New System.Drawing.Point(44, 210)
+        Me.btnMail.Name = "btnMail"
+        Me.btnMail.Size = New System.Drawing.Size(94, 26)
+        Me.btnMail.TabIndex = 80
+        Me.btnMail.Text = "e-mail"
+        Me.btnMail.UseVisualStyleBackColor = False
+        '
+        'btnNom
+        '
+        Me.btnNom.BackColor = System.Drawing.SystemColors.Control
+        Me.btnNom.BackgroundImage = CType(resources.GetObject("btnNom.BackgroundImage"), System.Drawing.Image)
+        Me.btnNom.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnNom.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btnNom.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnNom.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnNom.Location = New System.Drawing.Point(44, 157)
+        Me.btnNom.Name = "btnNom"
+        Me.btnNom.Size = New System.Drawing.Size(94, 26)
+        Me.btnNom.TabIndex = 73
+        Me.btnNom.Text = "Nombre"
+        Me.btnNom.UseVisualStyleBackColor = False
+        '
+        'txtEma
+        '
+        Me.txtEma.CharacterCasing = System.Windows.Forms.CharacterCasing.Lower
+        Me.txtEma.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEma.Location = New System.Drawing.Point(139, 210)
+        Me.txtEma.MaxLength = 40
+        Me.txtEma.Name = "txtEma"
+        Me.txtEma.Size = New System.Drawing.Size(444, 26)
+        Me.txtEma.TabIndex = 3
+        Me.txtEma.Text = "contacto@tienda.example"
+        '
+        'txtNom
+        '
+        Me.txtNom.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtNom.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNom.Location = New System.Drawing.Point(139, 157)
+        Me.txtNom.MaxLength = 40
+        Me.txtNom.Name = "txtNom"
+        Me.txtNom.Size = New System.Drawing.Size(444, 26)
+        Me.txtNom.TabIndex = 1
+        Me.txtNom.Text = "JUAN PEREZ"
+        '
+        'btnEnviar
+        '
+        Me.btnEnviar.BackColor = System.Drawing.SystemColors.Control
+        Me.btnEnviar.BackgroundImage = CType(resources.GetObject("btnEnviar.BackgroundImage"), System.Drawing.Image)
+        Me.btnEnviar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnEnviar.FlatAppearance.BorderSize = 0
+        Me.btnEnviar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnEnviar.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnEnviar.ForeColor = System.Drawing.Color.White
+        Me.btnEnviar.Location = New System.Drawing.Point(392, 635)
+        Me.btnEnviar.Name = "btnEnviar"
+        Me.btnEnviar.Size = New System.Drawing.Size(120, 50)
+        Me.btnEnviar.TabIndex = 101
+        Me.btnEnviar.UseVisualStyleBackColor = False
+        '
+        'btnCanc
+        '
+        Me.btnCanc.BackColor = System.Drawing.SystemColors.Control
+        Me.btnCanc.BackgroundImage = CType(resources.GetObject("btnCanc.BackgroundImage"), System.Drawing.Image)
+        Me.btnCanc.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnCanc.FlatAppearance.BorderSize = 0
+        Me.btnCanc.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnCanc.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCanc.ForeColor = System.Drawing.Color.White
+        Me.btnCanc.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnCanc.Location = New System.Drawing.Point(518, 635)
+        Me.btnCanc.Name = "btnCanc"
+        Me.btnCanc.Size = New System.Drawing.Size(120, 50)
+        Me.btnCanc.TabIndex = 100
+        Me.btnCanc.UseVisualStyleBackColor = False
+        '
+        'btnSalir
+        '
+        Me.btnSalir.BackColor = System.Drawing.SystemColors.Control
+        Me.btnSalir.BackgroundImage = CType(resources.GetObject("btnSalir.BackgroundImage"), System.Drawing.Image)
+        Me.btnSalir.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnSalir.FlatAppearance.BorderSize = 0
+        Me.btnSalir.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnSalir.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSalir.ForeColor = System.Drawing.Color.Black
+        Me.btnSalir.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnSalir.Location = New System.Drawing.Point(644, 635)
+        Me.btnSalir.Name = "btnSalir"
+        Me.btnSalir.Size = New System.Drawing.Size(120, 50)
+        Me.btnSalir.TabIndex = 98
+        Me.btnSalir.UseVisualStyleBackColor = False
+        '
+        'btnImp
+        '
+        Me.btnImp.BackColor = System.Drawing.SystemColors.Control
+        Me.btnImp.BackgroundImage = CType(resources.GetObject("btnImp.BackgroundImage"), System.Drawing.Image)
+        Me.btnImp.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnImp.FlatAppearance.BorderSize = 0
+        Me.btnImp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnImp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnImp.ForeColor = System.Drawing.Color.White
+        Me.btnImp.Location = New System.Drawing.Point(266, 635)
+        Me.btnImp.Name = "btnImp"
+        Me.btnImp.Size = New System.Drawing.Size(120, 50)
+        Me.btnImp.TabIndex = 102
+        Me.btnImp.UseVisualStyleBackColor = False
+        '
+        'cmbWebColor
+        '
+        Me.cmbWebColor.FormattingEnabled = True
+        Me.cmbWebColor.Location = New System.Drawing.Point(142, 664)
+        Me.cmbWebColor.Name = "cmbWebColor"
+        Me.cmbWebColor.Size = New System.Drawing.Size(25, 21)
+        Me.cmbWebColor.TabIndex = 133
+        Me.cmbWebColor.Visible = False
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(30, 664)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 134
+        Me.PicLogo.TabStop = False
+        '
+        'frmPos_AsignarRecompensa
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.LightYellow
+        Me.ClientSize = New System.Drawing.Size(795, 701)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.cmbWebColor)
+        Me.Controls.Add(Me.btnImp)
+        Me.Controls.Add(Me.btnEnviar)
+        Me.Controls.Add(Me.btnCanc)
+        Me.Controls.Add(Me.btnSalir)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.KeyPreview = True
+        Me.Name = "frmPos_AsignarRecompensa"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,400 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPdv_AltaCmbMacPaq
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPdv_AltaCmbMacPaq))
+        Me.cmsConTab = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ConsultarTablerosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.txtPlu = New System.Windows.Forms.TextBox()
+        Me.cmsConPlu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ConsultarPlusToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnTab2 = New System.Windows.Forms.Button()
+        Me.lblPlu = New System.Windows.Forms.Label()
+        Me.txtPtr = New System.Windows.Forms.TextBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.lblNegBco = New System.Windows.Forms.Label()
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.lblReg = New System.Windows.Forms.Label()
+        Me.cmsTab1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ErrorProv = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.grdTab = New System.Windows.Forms.DataGrid()
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle()
+        Me.Ptr = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell()
+        Me.Clave = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell()
+        Me.Nombre = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell()
+        Me.PicLogo = New System.Windows.Forms.PictureBox()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.NuevoToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.GuardarToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.CortarToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.cmsConTab.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.cmsConPlu.SuspendLayout()
+        Me.cmsTab1.SuspendLayout()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.grdTab, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'cmsConTab
+        '
+        Me.cmsConTab.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConsultarTablerosToolStripMenuItem})
+        Me.cmsConTab.Name = "cmsConTab"
+        Me.cmsConTab.Size = New System.Drawing.Size(173, 26)
+        '
+        'ConsultarTablerosToolStripMenuItem
+        '
+        Me.ConsultarTablerosToolStripMenuItem.Name = "ConsultarTablerosToolStripMenuItem"
+        Me.ConsultarTablerosToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
+        Me.ConsultarTablerosToolStripMenuItem.Text = "&Consultar Tableros"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.txtPlu)
+        Me.GroupBox1.Controls.Add(Me.btnTab2)
+        Me.GroupBox1.Controls.Add(Me.lblPlu)
+        Me.GroupBox1.Controls.Add(Me.txtPtr)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.lblNegBco)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 54)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(488, 96)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'txtPlu
+        '
+        Me.txtPlu.ContextMenuStrip = Me.cmsConPlu
+        Me.txtPlu.Location = New System.Drawing.Point(97, 62)
+        Me.txtPlu.MaxLength = 5
+        Me.txtPlu.Name = "txtPlu"
+        Me.txtPlu.Size = New System.Drawing.Size(39, 20)
+        Me.txtPlu.TabIndex = 57
+        Me.txtPlu.Text = "31105"
+        Me.ToolTip1.SetToolTip(Me.txtPlu, "número de plu.  Clic derecho para consultar.")
+        '
+        'cmsConPlu
+        '
+        Me.cmsConPlu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConsultarPlusToolStripMenuItem})
+        Me.cmsConPlu.Name = "cmsConPlu"
+        Me.cmsConPlu.Size = New System.Drawing.Size(151, 26)
+        '
+        'ConsultarPlusToolStripMenuItem
+        '
+        Me.ConsultarPlusToolStripMenuItem.Name = "ConsultarPlusToolStripMenuItem"
+        Me.ConsultarPlusToolStripMenuItem.Size = New System.Drawing.Size(150, 22)
+        Me.ConsultarPlusToolStripMenuItem.Text = "&Consultar Plus"
+        '
+        'btnTab2
+        '
+        Me.btnTab2.BackgroundImage = CType(resources.GetObject("btnTab2.BackgroundImage"), System.Drawing.Image)
+        Me.btnTab2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnTab2.Location = New System.Drawing.Point(459, 62)
+        Me.btnTab2.Name = "btnTab2"
+        Me.btnTab2.Size = New System.Drawing.Size(21, 23)
+        Me.btnTab2.TabIndex = 54
+        Me.ToolTip1.SetToolTip(Me.btnTab2, "Cambiar de tablero")
+        Me.btnTab2.UseVisualStyleBackColor = True
+        '
+        'lblPlu
+        '
+        Me.lblPlu.Location = New System.Drawing.Point(136, 62)
+        Me.lblPlu.Name = "lblPlu"
+        Me.lblPlu.Size = New System.Drawing.Size(317, 20)
+        Me.lblPlu.TabIndex = 53
+        Me.lblPlu.Text = "Plu"
+        Me.lblPlu.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtPtr
+        '
+        Me.txtPtr.ContextMenuStrip = Me.cmsConTab
+        Me.txtPtr.Location = New System.Drawing.Point(97, 42)
+        Me.txtPtr.MaxLength = 2
+        Me.txtPtr.Name = "txtPtr"
+        Me.txtPtr.Size = New System.Drawing.Size(22, 20)
+        Me.txtPtr.TabIndex = 49
+        Me.txtPtr.Text = "10"
+        Me.ToolTip1.SetToolTip(Me.txtPtr, "Posición.  Máximo 25 plus.")
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(15, 42)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(81, 20)
+        Me.Label2.TabIndex = 48
+        Me.Label2.Text = "Posición"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ToolTip1.SetToolTip(Me.Label2, "Posición en combo")
+        '
+        'Label5
+        '
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.ForeColor = System.Drawing.Color.Blue
+        Me.Label5.Location = New System.Drawing.Point(12, 12)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(441, 23)
+        Me.Label5.TabIndex = 47
+        Me.Label5.Text = "31101  Combo macro paquete"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblNegBco
+        '
+        Me.lblNegBco.Location = New System.Drawing.Point(15, 62)
+        Me.lblNegBco.Name = "lblNegBco"
+        Me.lblNegBco.Size = New System.Drawing.Size(81, 20)
+        Me.lblNegBco.TabIndex = 42
+        Me.lblNegBco.Text = "Plu"
+        Me.lblNegBco.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "")
+        Me.imlToolBar.Images.SetKeyName(5, "")
+        Me.imlToolBar.Images.SetKeyName(6, "")
+        Me.imlToolBar.Images.SetKeyName(7, "")
+        Me.imlToolBar.Images.SetKeyName(8, "")
+        Me.imlToolBar.Images.SetKeyName(9, "")
+        Me.imlToolBar.Images.SetKeyName(10, "")
+        Me.imlToolBar.Images.SetKeyName(11, "")
+        Me.imlToolBar.Images.SetKeyName(12, "Sat.gif")
+        Me.imlToolBar.Images.SetKeyName(13, "Sat.ico")
+        Me.imlToolBar.Images.SetKeyName(14, "pdf_review.gif")
+        Me.imlToolBar.Images.SetKeyName(15, "APPTL.ICO")
+        Me.imlToolBar.Images.SetKeyName(16, "Access_022.ico")
+        Me.imlToolBar.Images.SetKeyName(17, "MOVE.ICO")
+        Me.imlToolBar.Images.SetKeyName(18, "Excel.ico")
+        Me.imlToolBar.Images.SetKeyName(19, "Borrar2.png")
+        Me.imlToolBar.Images.SetKeyName(20, "Guardar.png")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblReg.Location = New System.Drawing.Point(454, 365)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(38, 16)
+        Me.lblReg.TabIndex = 108
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Número de registros")
+        '
+        'cmsTab1
+        '
+        Me.cmsTab1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1})
+        Me.cmsTab1.Name = "cmsConTab"
+        Me.cmsTab1.Size = New System.Drawing.Size(173, 26)
+        '
+        'ToolStripMenuItem1
+        '
+        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(172, 22)
+        Me.ToolStripMenuItem1.Text = "&Consultar Tableros"
+        '
+        'ErrorProv
+        '
+        Me.ErrorProv.ContainerControl = Me
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.grdTab)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 156)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(488, 206)
+        Me.GroupBox2.TabIndex = 67
+        Me.GroupBox2.TabStop = False
+        '
+        'grdTab
+        '
+        Me.grdTab.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grdTab.CaptionForeColor = System.Drawing.Color.White
+        Me.grdTab.CaptionVisible = False
+        Me.grdTab.DataMember = ""
+        Me.grdTab.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdTab.Location = New System.Drawing.Point(8, 8)
+        Me.grdTab.Name = "grdTab"
+        Me.grdTab.ReadOnly = True
+        Me.grdTab.Size = New System.Drawing.Size(472, 190)
+        Me.grdTab.TabIndex = 57
+        Me.grdTab.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.BackColor = System.Drawing.SystemColors.InactiveBorder
+        Me.DataGridTableStyle1.DataGrid = Me.grdTab
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.Ptr, Me.Clave, Me.Nombre})
+        Me.DataGridTableStyle1.HeaderBackColor = System.Drawing.Color.DodgerBlue
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.MappingName = "tabTab"
+        Me.DataGridTableStyle1.ReadOnly = True
+        Me.DataGridTableStyle1.RowHeadersVisible = False
+        '
+        'Ptr
+        '
+        Me.Ptr.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Ptr.Format = ""
+        Me.Ptr.FormatInfo = Nothing
+        Me.Ptr.HeaderText = "Pos"
+        Me.Ptr.MappingName = "aPtr"
+        Me.Ptr.NullText = ""
+        Me.Ptr.Width = 30
+        '
+        'Clave
+        '
+        Me.Clave.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Clave.Format = ""
+        Me.Clave.FormatInfo = Nothing
+        Me.Clave.HeaderText = "Plu"
+        Me.Clave.MappingName = "aCve"
+        Me.Clave.NullText = ""
+        Me.Clave.Width = 65
+        '
+        'Nombre
+        '
+        Me.Nombre.Format = ""
+        Me.Nombre.FormatInfo = Nothing
+        Me.Nombre.HeaderText = "Descripción del plu"
+        Me.Nombre.MappingName = "aDes"
+        Me.Nombre.NullText = ""
+        Me.Nombre.Width = 350
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(12, 376)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 112
+        Me.PicLogo.TabStop = False
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NuevoToolStripButton, Me.GuardarToolStripButton, Me.CortarToolStripButton})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(510, 44)
+        Me.ToolStrip1.TabIndex = 125
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'NuevoToolStripButton
+        '
+        Me.NuevoToolStripButton.Image = CType(resources.GetObject("NuevoToolStripButton.Image"), System.Drawing.Image)
+        Me.NuevoToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NuevoToolStripButton.Name = "NuevoToolStripButton"
+        Me.NuevoToolStripButton.Size = New System.Drawing.Size(46, 41)
+        Me.NuevoToolStripButton.Text = "&Nuevo"
+        Me.NuevoToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'GuardarToolStripButton
+        '
+        Me.GuardarToolStripButton.Image = CType(resources.GetObject("GuardarToolStripButton.Image"), System.Drawing.Image)
+        Me.GuardarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.GuardarToolStripButton.Name = "GuardarToolStripButton"
+        Me.GuardarToolStripButton.Size = New System.Drawing.Size(53, 41)
+        Me.GuardarToolStripButton.Text = "&Guardar"
+        Me.GuardarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'CortarToolStripButton
+        '
+        Me.CortarToolStripButton.Image = CType(resources.GetObject("CortarToolStripButton.Image"), System.Drawing.Image)
+        Me.CortarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CortarToolStripButton.Name = "CortarToolStripButton"
+        Me.CortarToolStripButton.Size = New System.Drawing.Size(43, 41)
+        Me.CortarToolStripButton.Text = "&Borrar"
+        Me.CortarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'frmPdv_AltaCmbMacPaq
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(510, 409)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmPdv_AltaCmbMacPaq"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema Punto de Venta Sierra  -  Alta combo macro paquete"
+        Me.cmsConTab.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.cmsConPlu.ResumeLayout(False)
+        Me.cmsTab1.ResumeLayout(False)
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.grdTab, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblNegBco As System.Windows.Forms.Label
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents cmsConTab As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarTablerosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdTab As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents cmsTab1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtPtr As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblPlu As System.Windows.Forms.Label
+    Friend WithEvents Ptr As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents btnTab2 As System.Windows.Forms.Button
+    Friend WithEvents txtPlu As System.Windows.Forms.TextBox
+    Friend WithEvents cmsConPlu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarPlusToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GuardarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CortarToolStripButton As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,317 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPdv_AltaMotivosCanc
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPdv_AltaMotivosCanc))
+        Me.txtCve = New System.Windows.Forms.TextBox
+        Me.cmsConMotCan = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ConsultarMotivosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.txtDes = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblNegBco = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.lblReg = New System.Windows.Forms.Label
+        Me.ErrorProv = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.grdMot = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.Clave = New GallaDex.DataGridTextBoxColumnNoActiveCell
+        Me.Desc = New GallaDex.DataGridTextBoxColumnNoActiveCell
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+        Me.NuevoToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.GuardarToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.CortarToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.cmsConMotCan.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.grdMot, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'txtCve
+        '
+        Me.txtCve.ContextMenuStrip = Me.cmsConMotCan
+        Me.txtCve.Location = New System.Drawing.Point(96, 22)
+        Me.txtCve.MaxLength = 2
+        Me.txtCve.Name = "txtCve"
+        Me.txtCve.Size = New System.Drawing.Size(20, 20)
+        Me.txtCve.TabIndex = 0
+        Me.txtCve.Text = "01"
+        Me.ToolTip1.SetToolTip(Me.txtCve, "Tablero.  Clic derecho para consultar.")
+        '
+        'cmsConMotCan
+        '
+        Me.cmsConMotCan.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConsultarMotivosToolStripMenuItem})
+        Me.cmsConMotCan.Name = "cmsConTab"
+        Me.cmsConMotCan.Size = New System.Drawing.Size(256, 26)
+        '
+        'ConsultarMotivosToolStripMenuItem
+        '
+        Me.ConsultarMotivosToolStripMenuItem.Name = "ConsultarMotivosToolStripMenuItem"
+        Me.ConsultarMotivosToolStripMenuItem.Size = New System.Drawing.Size(255, 22)
+        Me.ConsultarMotivosToolStripMenuItem.Text = "&Consultar Motivos de Cancelación"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.txtDes)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.lblNegBco)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txtCve)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 47)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(488, 92)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'txtDes
+        '
+        Me.txtDes.Location = New System.Drawing.Point(96, 43)
+        Me.txtDes.MaxLength = 40
+        Me.txtDes.Name = "txtDes"
+        Me.txtDes.Size = New System.Drawing.Size(245, 20)
+        Me.txtDes.TabIndex = 1
+        Me.txtDes.Text = "COMIDA FRIA"
+        Me.ToolTip1.SetToolTip(Me.txtDes, "Descripción del tablero")
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(15, 42)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(81, 21)
+        Me.Label1.TabIndex = 43
+        Me.Label1.Text = "Descripción"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lblNegBco
+        '
+        Me.lblNegBco.Location = New System.Drawing.Point(15, 21)
+        Me.lblNegBco.Name = "lblNegBco"
+        Me.lblNegBco.Size = New System.Drawing.Size(81, 21)
+        Me.lblNegBco.TabIndex = 42
+        Me.lblNegBco.Text = "Motivo"
+        Me.lblNegBco.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.ForeColor = System.Drawing.Color.Red
+        Me.Label2.Location = New System.Drawing.Point(93, 66)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(329, 13)
+        Me.Label2.TabIndex = 41
+        Me.Label2.Text = "Nota:  Una vez registradas ventas, no debe modificar la descripción."
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "")
+        Me.imlToolBar.Images.SetKeyName(5, "")
+        Me.imlToolBar.Images.SetKeyName(6, "")
+        Me.imlToolBar.Images.SetKeyName(7, "")
+        Me.imlToolBar.Images.SetKeyName(8, "")
+        Me.imlToolBar.Images.SetKeyName(9, "")
+        Me.imlToolBar.Images.SetKeyName(10, "")
+        Me.imlToolBar.Images.SetKeyName(11, "")
+        Me.imlToolBar.Images.SetKeyName(12, "Sat.gif")
+        Me.imlToolBar.Images.SetKeyName(13, "Sat.ico")
+        Me.imlToolBar.Images.SetKeyName(14, "pdf_review.gif")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblReg.Location = New System.Drawing.Point(454, 442)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(38, 16)
+        Me.lblReg.TabIndex = 108
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Número de registros")
+        '
+        'ErrorProv
+        '
+        Me.ErrorProv.ContainerControl = Me
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.grdMot)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 145)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(488, 291)
+        Me.GroupBox2.TabIndex = 67
+        Me.GroupBox2.TabStop = False
+        '
+        'grdMot
+        '
+        Me.grdMot.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grdMot.CaptionForeColor = System.Drawing.Color.White
+        Me.grdMot.CaptionVisible = False
+        Me.grdMot.DataMember = ""
+        Me.grdMot.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdMot.Location = New System.Drawing.Point(8, 8)
+        Me.grdMot.Name = "grdMot"
+        Me.grdMot.ReadOnly = True
+        Me.grdMot.Size = New System.Drawing.Size(472, 277)
+        Me.grdMot.TabIndex = 57
+        Me.grdMot.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.BackColor = System.Drawing.SystemColors.InactiveBorder
+        Me.DataGridTableStyle1.DataGrid = Me.grdMot
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.Clave, Me.Desc})
+        Me.DataGridTableStyle1.HeaderBackColor = System.Drawing.Color.DodgerBlue
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.MappingName = "tabMca"
+        Me.DataGridTableStyle1.ReadOnly = True
+        Me.DataGridTableStyle1.RowHeadersVisible = False
+        '
+        'Clave
+        '
+        Me.Clave.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Clave.Format = ""
+        Me.Clave.FormatInfo = Nothing
+        Me.Clave.HeaderText = "Mot"
+        Me.Clave.MappingName = "aCve"
+        Me.Clave.NullText = ""
+        Me.Clave.Width = 45
+        '
+        'Desc
+        '
+        Me.Desc.Format = ""
+        Me.Desc.FormatInfo = Nothing
+        Me.Desc.HeaderText = "Descripción de motivo de cancelación"
+        Me.Desc.MappingName = "aDes"
+        Me.Desc.NullText = ""
+        Me.Desc.Width = 368
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(12, 454)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 112
+        Me.PicLogo.TabStop = False
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NuevoToolStripButton, Me.GuardarToolStripButton, Me.CortarToolStripButton})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(508, 44)
+        Me.ToolStrip1.TabIndex = 125
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'NuevoToolStripButton
+        '
+        Me.NuevoToolStripButton.Image = CType(resources.GetObject("NuevoToolStripButton.Image"), System.Drawing.Image)
+        Me.NuevoToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NuevoToolStripButton.Name = "NuevoToolStripButton"
+        Me.NuevoToolStripButton.Size = New System.Drawing.Size(46, 41)
+        Me.NuevoToolStripButton.Text = "&Nuevo"
+        Me.NuevoToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'GuardarToolStripButton
+        '
+        Me.GuardarToolStripButton.Image = CType(resources.GetObject("GuardarToolStripButton.Image"), System.Drawing.Image)
+        Me.GuardarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.GuardarToolStripButton.Name = "GuardarToolStripButton"
+        Me.GuardarToolStripButton.Size = New System.Drawing.Size(53, 41)
+        Me.GuardarToolStripButton.Text = "&Guardar"
+        Me.GuardarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'CortarToolStripButton
+        '
+        Me.CortarToolStripButton.Image = CType(resources.GetObject("CortarToolStripButton.Image"), System.Drawing.Image)
+        Me.CortarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CortarToolStripButton.Name = "CortarToolStripButton"
+        Me.CortarToolStripButton.Size = New System.Drawing.Size(43, 41)
+        Me.CortarToolStripButton.Text = "&Borrar"
+        Me.CortarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'frmPdv_AltaMotivosCanc
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(508, 486)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmPdv_AltaMotivosCanc"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema Punto de Venta Sierra  -  Alta Motivos de Cancelación"
+        Me.cmsConMotCan.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.grdMot, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents txtCve As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblNegBco As System.Windows.Forms.Label
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents txtDes As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents cmsConMotCan As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarMotivosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdMot As System.Windows.Forms.DataGrid
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As GallaDex.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc As GallaDex.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GuardarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CortarToolStripButton As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class frmPdv_AltaPos
+    Inherits System.Windows.Forms.Form
+End Class

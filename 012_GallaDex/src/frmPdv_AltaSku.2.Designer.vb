@@ -1,0 +1,60 @@
+Partial Class frmPdv_AltaSku
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtCve As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblNegBco As System.Windows.Forms.Label
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents txtNomL As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNomC As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtCanEp1 As System.Windows.Forms.TextBox
+    Friend WithEvents fraPrecios As System.Windows.Forms.GroupBox
+    Friend WithEvents txtPreEp3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCanEp2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCanEp3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPreEp2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPreEp1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmsConPlu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarPlusToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkSolPerAut As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSolPesBas As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSolIde As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdSku As System.Windows.Forms.DataGrid
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As GallaDex.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As GallaDex.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents chkAut As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPlu As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents txtCveAlt As System.Windows.Forms.TextBox
+    Friend WithEvents txtTabIva As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtPre As System.Windows.Forms.TextBox
+    Friend WithEvents lblTabMod As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents cmsConSku As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuConSku As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cmsConSkuAlt As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txtInv As System.Windows.Forms.TextBox
+    Friend WithEvents cmsIva As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarTablsDeIvaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class

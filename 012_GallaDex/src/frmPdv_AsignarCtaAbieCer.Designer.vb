@@ -1,0 +1,166 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPdv_AsignarCtaAbieCer
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPdv_AsignarCtaAbieCer))
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.btnRei = New System.Windows.Forms.Button
+        Me.btnMap = New System.Windows.Forms.Button
+        Me.btnAudCtaCer = New System.Windows.Forms.Button
+        Me.btnAudCtaAbi = New System.Windows.Forms.Button
+        Me.btnCtaAbi = New System.Windows.Forms.Button
+        Me.btnSalir = New System.Windows.Forms.Button
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.btnRei)
+        Me.GroupBox1.Controls.Add(Me.btnMap)
+        Me.GroupBox1.Controls.Add(Me.btnAudCtaCer)
+        Me.GroupBox1.Controls.Add(Me.btnAudCtaAbi)
+        Me.GroupBox1.Controls.Add(Me.btnCtaAbi)
+        Me.GroupBox1.Controls.Add(Me.btnSalir)
+        Me.GroupBox1.Location = New System.Drawing.Point(11, 64)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(399, 192)
+        Me.GroupBox1.TabIndex = 107
+        Me.GroupBox1.TabStop = False
+        '
+        'btnRei
+        '
+        Me.btnRei.BackgroundImage = CType(resources.GetObject("btnRei.BackgroundImage"), System.Drawing.Image)
+        Me.btnRei.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnRei.Location = New System.Drawing.Point(141, 100)
+        Me.btnRei.Name = "btnRei"
+        Me.btnRei.Size = New System.Drawing.Size(120, 80)
+        Me.btnRei.TabIndex = 148
+        Me.btnRei.Text = "Re-imprimir notas de días anteriores"
+        '
+        'btnMap
+        '
+        Me.btnMap.BackgroundImage = CType(resources.GetObject("btnMap.BackgroundImage"), System.Drawing.Image)
+        Me.btnMap.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnMap.Location = New System.Drawing.Point(15, 100)
+        Me.btnMap.Name = "btnMap"
+        Me.btnMap.Size = New System.Drawing.Size(120, 80)
+        Me.btnMap.TabIndex = 147
+        Me.btnMap.Text = "Mapa de mesas"
+        '
+        'btnAudCtaCer
+        '
+        Me.btnAudCtaCer.BackgroundImage = CType(resources.GetObject("btnAudCtaCer.BackgroundImage"), System.Drawing.Image)
+        Me.btnAudCtaCer.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnAudCtaCer.Location = New System.Drawing.Point(267, 14)
+        Me.btnAudCtaCer.Name = "btnAudCtaCer"
+        Me.btnAudCtaCer.Size = New System.Drawing.Size(120, 80)
+        Me.btnAudCtaCer.TabIndex = 146
+        Me.btnAudCtaCer.Text = "Auditar cuentas cerradas"
+        '
+        'btnAudCtaAbi
+        '
+        Me.btnAudCtaAbi.BackgroundImage = CType(resources.GetObject("btnAudCtaAbi.BackgroundImage"), System.Drawing.Image)
+        Me.btnAudCtaAbi.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnAudCtaAbi.Location = New System.Drawing.Point(141, 14)
+        Me.btnAudCtaAbi.Name = "btnAudCtaAbi"
+        Me.btnAudCtaAbi.Size = New System.Drawing.Size(120, 80)
+        Me.btnAudCtaAbi.TabIndex = 145
+        Me.btnAudCtaAbi.Text = "Auditar cuentas abiertas"
+        '
+        'btnCtaAbi
+        '
+        Me.btnCtaAbi.BackgroundImage = CType(resources.GetObject("btnCtaAbi.BackgroundImage"), System.Drawing.Image)
+        Me.btnCtaAbi.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnCtaAbi.Location = New System.Drawing.Point(15, 14)
+        Me.btnCtaAbi.Name = "btnCtaAbi"
+        Me.btnCtaAbi.Size = New System.Drawing.Size(120, 80)
+        Me.btnCtaAbi.TabIndex = 144
+        Me.btnCtaAbi.Text = "25  Cuentas abiertas reporte"
+        '
+        'btnSalir
+        '
+        Me.btnSalir.BackColor = System.Drawing.SystemColors.Control
+        Me.btnSalir.BackgroundImage = CType(resources.GetObject("btnSalir.BackgroundImage"), System.Drawing.Image)
+        Me.btnSalir.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnSalir.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btnSalir.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSalir.ForeColor = System.Drawing.Color.Black
+        Me.btnSalir.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnSalir.Location = New System.Drawing.Point(267, 111)
+        Me.btnSalir.Name = "btnSalir"
+        Me.btnSalir.Size = New System.Drawing.Size(120, 59)
+        Me.btnSalir.TabIndex = 109
+        Me.btnSalir.UseVisualStyleBackColor = False
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
+        Me.PictureBox1.Location = New System.Drawing.Point(152, 23)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(120, 35)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox1.TabIndex = 110
+        Me.PictureBox1.TabStop = False
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(26, 290)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 113
+        Me.PicLogo.TabStop = False
+        '
+        'frmPdv_AsignarCtaAbieCer
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(421, 324)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.Name = "frmPdv_AsignarCtaAbieCer"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+  Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+  Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+  Friend WithEvents btnSalir As System.Windows.Forms.Button
+  Friend WithEvents btnCtaAbi As System.Windows.Forms.Button
+  Friend WithEvents btnAudCtaCer As System.Windows.Forms.Button
+  Friend WithEvents btnAudCtaAbi As System.Windows.Forms.Button
+  Friend WithEvents btnMap As System.Windows.Forms.Button
+  Friend WithEvents btnRei As System.Windows.Forms.Button
+  Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+End Class

@@ -36,10 +36,10 @@ Partial Class Form1
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.chkRep = New System.Windows.Forms.CheckBox
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.Clave = New AdmPdv.DataGridTextBoxColumnNoActiveCell
-        Me.Licencia = New AdmPdv.DataGridTextBoxColumnNoActiveCell
-        Me.Desc = New AdmPdv.DataGridTextBoxColumnNoActiveCell
-        Me.Instancia = New AdmPdv.DataGridTextBoxColumnNoActiveCell
+        Me.Clave = New CmdPdv.DataGridTextBoxColumnNoActiveCell
+        Me.Licencia = New CmdPdv.DataGridTextBoxColumnNoActiveCell
+        Me.Desc = New CmdPdv.DataGridTextBoxColumnNoActiveCell
+        Me.Instancia = New CmdPdv.DataGridTextBoxColumnNoActiveCell
         CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Servidor, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -226,10 +226,10 @@ Partial Class Form1
     Friend WithEvents grdLoc As System.Windows.Forms.DataGrid
     Friend WithEvents lblReg As System.Windows.Forms.Label
     Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Clave As AdmPdv.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Desc As AdmPdv.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Instancia As AdmPdv.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Licencia As AdmPdv.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Clave As CmdPdv.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc As CmdPdv.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Instancia As CmdPdv.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Licencia As CmdPdv.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents chkRep As System.Windows.Forms.CheckBox

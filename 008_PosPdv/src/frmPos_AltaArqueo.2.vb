@@ -1647,4 +1647,8 @@ Partial Public Class frmPos_AltaArqueo
 
 #End Region
 
+    ' Controls this designer creates and no piece declared (issue 16/18).
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents grdPes As System.Windows.Forms.DataGridView
 End Class

@@ -156,7 +156,7 @@ Public Class frmPos_AsignarFolio
     End Sub
 
     Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
-        If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Or e.KeyChar = ControlChars.Escape Then
+        If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
         Else
             ' Char.IsNumber also accepts non-ASCII digit characters, not only 0 to 9.

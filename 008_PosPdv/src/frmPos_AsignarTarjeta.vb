@@ -292,12 +292,12 @@ Public Class frmPos_AsignarTarjeta
                         bolImpDet = True
                         strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC9.png"
                         Try
-                            btnImpDet.BackgroundImage = Image.FromFile(strAdj2)
+                            btnImpDet.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
                         Catch ex As Exception
                         End Try
                         btnImpDet.Text = "Detalle"
                         btnImpDet.ForeColor = Color.White
-                        btnImpDet.Font = New Font("Roboto", 9, FontStyle.Regular)
+                        btnImpDet.Font = New System.Drawing.Font("Roboto", 9, FontStyle.Regular)
                     Else
                         mMsg1 = "Opción no autorizada"
                         mMsg1Aut = "NO  AUTORIZADO"
@@ -308,12 +308,12 @@ Public Class frmPos_AsignarTarjeta
                     bolImpDet = False
                     strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC5.png"
                     Try
-                        btnImpDet.BackgroundImage = Image.FromFile(strAdj2)
+                        btnImpDet.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
                     Catch ex As Exception
                     End Try
                     btnImpDet.Text = "Detalle"
                     btnImpDet.ForeColor = Color.White
-                    btnImpDet.Font = New Font("Roboto", 9, FontStyle.Regular)
+                    btnImpDet.Font = New System.Drawing.Font("Roboto", 9, FontStyle.Regular)
             End Select
         Else
             Select Case bolImpDet
@@ -321,7 +321,7 @@ Public Class frmPos_AsignarTarjeta
                     If Mid(mVecEmp, 77, 1) = "1" Then
                         bolImpDet = True
                         Try
-                            btnImpDet.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\Detalle2.png")
+                            btnImpDet.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\Detalle2.png")
                         Catch ex As Exception
                             Me.btnImpDet.BackgroundImage = Nothing
                         End Try
@@ -334,7 +334,7 @@ Public Class frmPos_AsignarTarjeta
                 Case True
                     bolImpDet = False
                     Try
-                        btnImpDet.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\Detalle.png")
+                        btnImpDet.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\Detalle.png")
                     Catch ex As Exception
                         Me.btnImpDet.BackgroundImage = Nothing
                     End Try
@@ -645,7 +645,7 @@ Public Class frmPos_AsignarTarjeta
             End Try
         Else
             Try
-                intB7(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                intB7(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             Catch ex As Exception
             End Try
         End If

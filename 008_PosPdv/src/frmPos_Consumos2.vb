@@ -438,7 +438,7 @@ Public Class frmPos_Consumos2
             End Try
         Else
             Try
-                intB7(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                intB7(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             Catch ex As Exception
             End Try
         End If
@@ -457,9 +457,9 @@ Public Class frmPos_Consumos2
         Try
             Select Case intNorNeg
                 Case 0
-                    intB7(intBtn).Font = New Font(mFuente, intTam, FontStyle.Regular)
+                    intB7(intBtn).Font = New System.Drawing.Font(mFuente, intTam, FontStyle.Regular)
                 Case 1
-                    intB7(intBtn).Font = New Font(mFuente, intTam, FontStyle.Bold)
+                    intB7(intBtn).Font = New System.Drawing.Font(mFuente, intTam, FontStyle.Bold)
             End Select
         Catch ex As Exception
         End Try

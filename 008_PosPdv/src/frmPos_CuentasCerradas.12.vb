@@ -363,7 +363,7 @@ FinCre:
         Try
 
 
-            Dim bmBarCode As New Bitmap(cbTest.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+            Dim bmBarCode As New Bitmap(New MemoryStream(cbTest.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             Dim bmBarCodeClone As Image = New Bitmap(bmBarCode.Width, bmBarCode.Height)
 
             ' Painting white first makes any area not covered by the barcode image white in the

@@ -4,15 +4,9 @@ Imports System.Data.SqlClient
 Partial Public Class frmPos_CuentasCerradas
     Inherits System.Windows.Forms.Form
 
-    Dim intI,
-        intK As Integer
+    Dim intI As Integer
     ' * * * Botones Dinamicos ' * * *
-    Dim intTamLet,
-        intNorNeg,
-        intTam,
-        intBtn,
-        intExhTxt,
-        intLet As Integer
+    Dim intTamLet As Integer
 
 
     ' * * * Consulta de Cuentas Cerradas * * *

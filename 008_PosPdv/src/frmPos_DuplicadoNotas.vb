@@ -1569,7 +1569,7 @@ Public Class frmPos_DuplicadoNotas
         codigo.CodeType = 9
 
         Try
-            Dim bmp As New System.Drawing.Bitmap(codigo.CreateDrawingImage(System.Drawing.Color.Black, Color.WhiteSmoke))
+            Dim bmp As New System.Drawing.Bitmap(New MemoryStream(codigo.CreateDrawingImage(System.Drawing.Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             ' The barcode is drawn onto a white bitmap before it is saved as JPEG, and any earlier
             ' CodBar.jpg is removed first.
             Dim final As Image = New Bitmap(bmp.Width, bmp.Height)

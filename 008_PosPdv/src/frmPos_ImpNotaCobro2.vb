@@ -862,7 +862,7 @@ Public Class frmPos_ImpNotaCobro2
 
             Try
 
-                Dim bm As Bitmap = New Bitmap(objbarcode.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke))
+                Dim bm As Bitmap = New Bitmap(New MemoryStream(objbarcode.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
                 Dim out As Graphics          'Create a new graphic variable
                 Dim bitMapOut As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)         'Create a bitmap variable
                 out = Graphics.FromImage(bitMapOut)   'Save the codebar to the new bitmap variable

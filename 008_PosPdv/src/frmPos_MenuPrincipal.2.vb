@@ -314,9 +314,9 @@ Partial Public Class frmPos_MenuPrincipal
         End If
 
         Try
-            PicJalsanix.BackgroundImage = Image.FromFile(VB.Left(CurDir(), 2) + "\JalsanixDocs\Pdv\Logo\Logo.jpg")
+            PicSierra.BackgroundImage = Image.FromFile(VB.Left(CurDir(), 2) + "\JalsanixDocs\Pdv\Logo\Logo.jpg")
         Catch ex As Exception
-            PicJalsanix.BackgroundImage = Nothing
+            PicSierra.BackgroundImage = Nothing
         End Try
 
         strMiPc = System.Environment.MachineName
@@ -436,7 +436,7 @@ Partial Public Class frmPos_MenuPrincipal
                 Catch ex As Exception
 
                 End Try
-                PicJalsanix.BorderStyle = BorderStyle.None
+                PicSierra.BorderStyle = BorderStyle.None
 
             End If
         End If

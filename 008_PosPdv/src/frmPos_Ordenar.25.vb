@@ -375,7 +375,7 @@ Partial Public Class frmPos_Ordenar
             codigo.GenerateChecksum = True
             codigo.CodeType = Barcode.CODE128
             Try
-                Dim Bitmap As New Bitmap(codigo.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+                Dim Bitmap As New Bitmap(New MemoryStream(codigo.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
                 Dim gr As Graphics
                 ' The barcode is copied onto a new bitmap filled with white before it is saved as
                 ' JPEG.

@@ -10,8 +10,7 @@ Partial Public Class frmPos_Ordenar
     Inherits System.Windows.Forms.Form
 
     'Decimales
-    Dim decUniX, decTotPag, decPag, decTotCta, decTotDeb, _
-    decPre1, decPorDsc, decTotDsc, decDsc, decTotPro, decPro929 As Decimal
+    Dim decUniX As Decimal
 
     Private Sub Calcular_decPro()
         Dim bolNotSepX As Boolean = True

@@ -98,9 +98,6 @@ Partial Public Class frmPos_Ordenar_K
     Friend WithEvents Label13 As System.Windows.Forms.Label
 
     'variables generales
-    Dim cnnBDPdv, cnnBDCxc, cnnBDTbt, cnnBDCon, cnnBDSku, cnnBDIva2, cnnBDInv, cnnBDFol, cnnBDPlu, cnnBDTab, cnnBDCdx, _
-    cnnBDCdx2, cnnBDCdx3, cnnBDCdxT, cnnBDNot, cnnBDDsc, cnnBDCli, cnnBDFir, cnnBDCta, cnnBDTkn, cnnBDUno, cnnBDTip, cnnBDSum, cnnBDCdxN, _
-    cnnBDPro, cnnBDEmp6, cnnBDCer, cnnBDPun, cnnBDTpo, cnnBDCtaV As SqlConnection
     Dim strCve, strPan As String
     Dim intI As Integer
     Dim int2 As Integer
@@ -371,8 +368,7 @@ Partial Public Class frmPos_Ordenar_K
     Private bolEmail As Boolean
     Private strVecSku, strTabIva, strCveAlt, strCveSku, strImp2 As String
     Dim decCanEp1, decCanEp2, decCanEp3, decPreEp1, decPreEp2, decPreEp3, decPun, decImpP, decPre, decPre912 As Decimal 'variables para casustica de kits ep
-    Dim strNomCli, strDomCli, strColCli, strCiuCli, strCpCli, strVodImp, strCveEp, strHorEp, strNomTip, strLin1Cli, _
-        strLin2Cli, strLin3Cli, strLin4Cli, strDesCli, strDesFir, strVecImp, strDiaEp As String
+    Dim strNomCli, strCpCli, strCveEp, strNomTip As String
     ''' <summary>
     ''' A Date field starts at Date.MinValue and is never Nothing. Passed unassigned to a SQL Server
     ''' datetime parameter, it falls below that type's range and fails with a SqlDateTime overflow.

@@ -140,7 +140,7 @@ Partial Public Class frmPos_ReimprimirComandas
 
             'Crear el imagen codigo de Barra
 
-            Dim bit As New Bitmap(newCodBar128.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke))
+            Dim bit As New Bitmap(New MemoryStream(newCodBar128.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             Dim Graf As Graphics
 
             Dim add As Image

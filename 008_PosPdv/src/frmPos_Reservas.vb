@@ -107,7 +107,7 @@ Public Class frmPos_Reservas
     Private Sub Exhibe_Grid()
         Const conDatos As Boolean = True
         Try
-            cnnBDRsv.ConnectionString = modstrcnnBDPdv()
+            cnnBDRsv.ConnectionString = modstrcnnBDPdv
             cnnBDRsv.Open()
             strFechag = Format(Now(), "yyyyMMdd").ToString
             Select Case bolTod
@@ -398,7 +398,7 @@ Public Class frmPos_Reservas
     End Sub
     Private Sub Leer_BtnBas7()
         Try
-            cnnBDBas7.ConnectionString = modstrcnnBDPdv()
+            cnnBDBas7.ConnectionString = modstrcnnBDPdv
             cnnBDBas7.Open()
             ' The integer 7 is converted to the string "7", so the query compares aTab with '7'.
             strBas7 = "SELECT * FROM vwBas WHERE aTab = " & PreparaStr(7) & " ORDER BY aBtn"

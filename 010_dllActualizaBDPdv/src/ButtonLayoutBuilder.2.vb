@@ -1,7 +1,7 @@
 Option Explicit On
 Imports System.Data.SqlClient
 
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
 
 #Region "Versiones"
     ''' <summary>

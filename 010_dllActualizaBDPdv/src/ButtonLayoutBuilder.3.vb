@@ -2,12 +2,11 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Data.SqlClient
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
 
 #Region "Declaracion de Variables"
 
-    Private _connectionString, strCve, strTxt, strImg, strAlfa, strSec, _
-        strMesa, strVec, strCta As String
+    Private _connectionString As String
 
 #End Region
 

@@ -1,4 +1,4 @@
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
     ''' <summary>
     ''' Rewrites the existing buttons on boards 0, 1 and 2, which have 5, 17 and 25 positions.
     ''' _buttonSize is never assigned in this routine, so it keeps whatever value an earlier Alta_

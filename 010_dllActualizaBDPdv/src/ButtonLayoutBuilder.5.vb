@@ -1,4 +1,4 @@
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
     'Botones
 
     ''' <summary>

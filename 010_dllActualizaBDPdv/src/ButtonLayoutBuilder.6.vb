@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
 
     ''' <summary>
     ''' Fills tab 7 with system buttons in consecutive slots 1 to 65, all size 6. Each block sets

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
 
     Private Sub Actualizar_Tamaño()
         ' Integer arguments are converted to text before quoting, so this gives SET PdvTpo_Let =

@@ -1,4 +1,4 @@
-Partial Public Class ButtonLayoutBuilder
+Partial Public Class claActBDPdv
 
     Dim _pdvConnection As New SqlClient.SqlConnection                       'Conexión BD PDV
     Dim _importConnection As New SqlClient.SqlConnection                    'Conexión BD Impuestos

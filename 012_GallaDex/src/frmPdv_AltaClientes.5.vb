@@ -8,8 +8,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmPdv_AltaClientes
     Inherits System.Windows.Forms.Form
 
-    Dim intUsoCfdi As Integer
-    Dim intTabIva As Integer
 
     Private Sub Grabar_ClienteCxc()
 

@@ -7,8 +7,6 @@ Partial Public Class frmPdv_AltaClientes
     'Dasets
     'Vistas
     'Tablas
-    Dim intRegFisSeg As Integer
-    Dim intUsoCfdiSeg As Integer
 
     Private Sub Leer_Cli_EnOpe()
         'Nos traemos los datos básicos de la operadora en caso de que exista

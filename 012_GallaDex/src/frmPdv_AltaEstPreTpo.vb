@@ -177,9 +177,9 @@ Public Class frmPdv_AltaEstPreTpo
             Dim clase_resize As New claseResizeForm
             clase_resize.ResizeForm(Me, mWidht, mHeight)
             mGrdView = dgvPos
-            clase_resize.ResizeGridView()
+            clase_resize.ResizeGridView(mGrdView)
             mGrdView = dgvHor
-            clase_resize.ResizeGridView()
+            clase_resize.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

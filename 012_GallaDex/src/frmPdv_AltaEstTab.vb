@@ -152,13 +152,13 @@ Public Class frmPdv_AltaEstTab
             mGrdView = dgvPlu
             ' ResizeGridView works on whatever mGrdView holds, so it is assigned just before each
             ' call.
-            mFrm.ResizeGridView()
+            mFrm.ResizeGridView(mGrdView)
 
             '--------------------------------------------------
             '   Redimensiona gridview
             '--------------------------------------------------
             mGrdView = dgvHor
-            mFrm.ResizeGridView()
+            mFrm.ResizeGridView(mGrdView)
 
             CenterToScreen()
         End If

@@ -35,7 +35,7 @@ Public Class frmPdv_AltaHuellas
             fmr.ResizeForm(Me, mWidht, mHeight)
             '
             mGrdView = grdPlu
-            fmr.ResizeGridView()
+            fmr.ResizeGridView(mGrdView)
             '
             Me.CenterToScreen()
         End If

@@ -4,7 +4,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmPdv_AltaMulPlu
     Inherits System.Windows.Forms.Form
 
-    Dim strDirUti As String
 
 
     Private Sub frmPdv_AltaTableros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

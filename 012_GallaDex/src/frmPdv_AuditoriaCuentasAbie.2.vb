@@ -22,9 +22,9 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
             Dim objResizeForm As New claseResizeForm
             objResizeForm.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdCta
-            objResizeForm.ResizeGridView()
+            objResizeForm.ResizeGridView(mGrdView)
             mGrdView = grdCdx
-            objResizeForm.ResizeGridView()
+            objResizeForm.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
         Dim objLogo As New claseLogoSierra

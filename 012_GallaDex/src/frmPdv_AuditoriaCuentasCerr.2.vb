@@ -27,13 +27,13 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             mGrdView = grdCta
             ' ResizeGridView works on whatever grid mGrdView points to, so each assignment must
             ' come right before its own call.
-            ObjResizeForm.ResizeGridView()
+            ObjResizeForm.ResizeGridView(mGrdView)
 
             mGrdView = grdCdx
-            ObjResizeForm.ResizeGridView()
+            ObjResizeForm.ResizeGridView(mGrdView)
 
             mGrdView = grdPag
-            ObjResizeForm.ResizeGridView()
+            ObjResizeForm.ResizeGridView(mGrdView)
 
             Me.CenterToScreen()
 

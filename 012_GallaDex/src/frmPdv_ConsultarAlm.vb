@@ -81,7 +81,7 @@ Public Class frmPdv_ConsultarAlm
             Dim oResizeForm As New claseResizeForm()
             oResizeForm.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdPlu
-            oResizeForm.ResizeGridView()
+            oResizeForm.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
         '------------------------

@@ -56,7 +56,7 @@ Public Class frmPdv_ConsultarGpo
             Dim mResizeForm As New claseResizeForm
             mResizeForm.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdPlu
-            mResizeForm.ResizeGridView()
+            mResizeForm.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

@@ -39,11 +39,11 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             ' ResizeGridView takes no argument, so each grid is put in mGrdView just before its
             ' own call.
             mGrdView = grdCta
-            mObjResize.ResizeGridView()
+            mObjResize.ResizeGridView(mGrdView)
             mGrdView = grdCdx
-            mObjResize.ResizeGridView()
+            mObjResize.ResizeGridView(mGrdView)
             mGrdView = grdPag
-            mObjResize.ResizeGridView()
+            mObjResize.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

@@ -55,6 +55,42 @@ Public Class claseResizeForm
   End Sub
 
   ''' <summary>
+  ''' The inverse of ResizeForm: brings a form scaled to the screen back to its designer size (bounds and
+  ''' fonts by designer size over screen size), so controls built next use designer coordinates and the
+  ''' ResizeForm that follows scales them all together.
+  ''' </summary>
+  Public Sub ReduceForm(ByVal ObjForm As Form, ByVal DesignerWidth As Integer, ByVal DesignerHeight As Integer)
+    Dim ScreenWidth As Integer
+    Dim ScreenHeight As Integer
+    Dim ObjCtrl As Control
+
+    If mPantalla = 2 Then
+      Dim primaryScreen As Screen = Screen.AllScreens.FirstOrDefault(Function(x) Not x.Primary)
+      ScreenWidth = primaryScreen.Bounds.Width
+      ScreenHeight = primaryScreen.Bounds.Height
+    Else
+      ScreenWidth = Screen.PrimaryScreen.Bounds.Width
+      ScreenHeight = Screen.PrimaryScreen.Bounds.Height
+    End If
+
+    f_WidthRatio = CSng(DesignerWidth) / CSng(ScreenWidth)
+    f_HeightRatio = CSng(DesignerHeight) / CSng(ScreenHeight)
+
+    ObjForm.AutoScaleMode = Windows.Forms.AutoScaleMode.None
+    ObjForm.Scale(New SizeF(f_WidthRatio, f_HeightRatio))
+
+    For Each ObjCtrl In ObjForm.Controls
+      If ObjCtrl.HasChildren Then
+        Call ResizeControlStore(ObjCtrl)
+      Else
+        ObjCtrl.Font = New Font(ObjCtrl.Font.FontFamily, ObjCtrl.Font.Size * f_HeightRatio, ObjCtrl.Font.Style, ObjCtrl.Font.Unit, 0)
+      End If
+    Next
+
+    ObjForm.Font = New Font(ObjForm.Font.FontFamily, ObjForm.Font.Size * f_HeightRatio, ObjForm.Font.Style, ObjForm.Font.Unit, 0)
+  End Sub
+
+  ''' <summary>
   ''' Leaf fonts are set before their container's font, so they are not scaled twice.
   ''' </summary>
   Private Sub ResizeControlStore(ByVal objCtl As Control)

@@ -348,12 +348,12 @@ Partial Public Class frmCmd_F05
                 strNomC = ""
                 If dt.Rows.Count > 0 Then
                     Try
-                        strEmp = dt(0).Item("aEmp")
+                        strEmp = dt.Rows(0).Item("aEmp")
                     Catch ex As Exception
                         strEmp = ""
                     End Try
                     Try
-                        strNomC = dt(0).Item("aNomC").Trim
+                        strNomC = dt.Rows(0).Item("aNomC").Trim
                     Catch ex As Exception
                         strNomC = ""
                     End Try

@@ -583,12 +583,12 @@ Partial Public Class frmCmd_F06
                 strNomC = ""
                 If dtx.Rows.Count > 0 Then
                     Try
-                        strEmp = dtx(0).Item("aEmp")
+                        strEmp = dtx.Rows(0).Item("aEmp")
                     Catch ex As Exception
                         strEmp = ""
                     End Try
                     Try
-                        strNomC = dtx(0).Item("aNomC").Trim
+                        strNomC = dtx.Rows(0).Item("aNomC").Trim
                     Catch ex As Exception
                         strNomC = ""
                     End Try

@@ -116,6 +116,8 @@ Partial Public Class frmCmd_F06
     ''' declared to match this count.
     ''' </summary>
     Private Const numCtas As Integer = 6
+    ' Orders shown at once; FormatDataGridView sizes the description column by it (declared nowhere: it is this form's count).
+    Private mNumRenCmd As Integer = numCtas
 
 #End Region
 #Region "Colores for DataGrid"

@@ -545,12 +545,12 @@ Partial Public Class frmCmd_F08
                 strNomC = ""
                 If datCdxX1.Rows.Count > 0 Then
                     Try
-                        strEmp = CStr(datCdxX1(0)("aEmp"))
+                        strEmp = CStr(datCdxX1.Rows(0)("aEmp"))
                     Catch ex As Exception
                         strEmp = ""
                     End Try
                     Try
-                        strNomC = (datCdxX1(0)("aNomC")).Trim
+                        strNomC = (datCdxX1.Rows(0)("aNomC")).Trim
                     Catch ex As Exception
                         strNomC = ""
                     End Try

@@ -576,7 +576,6 @@ Partial Public Class frmCmd_F08
 
     End Sub
 
-    Private Property DataGridViewList As List(Of DataGridView)
 
     Sub FormatDataGridView(dgView As DataGridView, Optional initial As Boolean = False)
 

@@ -28,107 +28,107 @@ Partial Public Class frmCmd_F10
     Dim cnnBDCdx10 As SqlClient.SqlConnection = New SqlClient.SqlConnection
     Dim dapPdv As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdPdv As SqlClient.SqlCommand = New SqlClient.SqlCommand
-    Dim dasPdv = New DataSet()
-    Dim davPdv = New DataView()
+    Dim dasPdv As New DataSet()
+    Dim davPdv As New DataView()
     Dim datPdv As DataTable = New DataTable()
 
     Dim dapImp As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdImp As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasImp = New DataSet()
-    Dim davImp = New DataView()
+    Dim dasImp As New DataSet()
+    Dim davImp As New DataView()
     Dim datImp As DataTable = New DataTable()
     Dim dapCon As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
 
     Dim dapCtas As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCtas As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCtas = New DataSet()
-    Dim davCtas = New DataView()
+    Dim dasCtas As New DataSet()
+    Dim davCtas As New DataView()
     Dim datCtas As DataTable = New DataTable()
 
     Dim dapNot As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdNot As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasNot = New DataSet()
-    Dim davNot = New DataView()
+    Dim dasNot As New DataSet()
+    Dim davNot As New DataView()
     Dim datNot As DataTable = New DataTable()
 
     Dim dapCdx As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx = New DataSet()
-    Dim davCdx = New DataView()
+    Dim dasCdx As New DataSet()
+    Dim davCdx As New DataView()
     Dim datCdx As DataTable = New DataTable()
 
     Dim dapCdx1 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx1 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx1 = New DataSet()
-    Dim davCdx1 = New DataView()
+    Dim dasCdx1 As New DataSet()
+    Dim davCdx1 As New DataView()
     Dim datCdx1 As DataTable = New DataTable()
 
     Dim dapCdx2 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx2 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx2 = New DataSet()
-    Dim davCdx2 = New DataView()
+    Dim dasCdx2 As New DataSet()
+    Dim davCdx2 As New DataView()
     Dim datCdx2 As DataTable = New DataTable()
 
     Dim dapCdx3 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx3 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx3 = New DataSet()
-    Dim davCdx3 = New DataView()
+    Dim dasCdx3 As New DataSet()
+    Dim davCdx3 As New DataView()
     Dim datCdx3 As DataTable = New DataTable()
 
     Dim dapCdx4 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx4 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx4 = New DataSet()
-    Dim davCdx4 = New DataView()
+    Dim dasCdx4 As New DataSet()
+    Dim davCdx4 As New DataView()
     Dim datCdx4 As DataTable = New DataTable()
 
     Dim dapCdx5 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx5 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx5 = New DataSet()
-    Dim davCdx5 = New DataView()
+    Dim dasCdx5 As New DataSet()
+    Dim davCdx5 As New DataView()
     Dim datCdx5 As DataTable = New DataTable()
 
     Dim dapCdx6 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx6 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx6 = New DataSet()
-    Dim davCdx6 = New DataView()
+    Dim dasCdx6 As New DataSet()
+    Dim davCdx6 As New DataView()
     Dim datCdx6 As DataTable = New DataTable()
 
     Dim dapCdx7 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx7 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx7 = New DataSet()
-    Dim davCdx7 = New DataView()
+    Dim dasCdx7 As New DataSet()
+    Dim davCdx7 As New DataView()
     Dim datCdx7 As DataTable = New DataTable()
 
     Dim dapCdx8 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx8 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx8 = New DataSet()
-    Dim davCdx8 = New DataView()
+    Dim dasCdx8 As New DataSet()
+    Dim davCdx8 As New DataView()
     Dim datCdx8 As DataTable = New DataTable()
 
     Dim dapCdx9 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx9 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx9 = New DataSet()
-    Dim davCdx9 = New DataView()
+    Dim dasCdx9 As New DataSet()
+    Dim davCdx9 As New DataView()
     Dim datCdx9 As DataTable = New DataTable()
 
     Dim dapCdx10 As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
     Dim cmdCdx10 As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
-    Dim dasCdx10 = New DataSet()
-    Dim davCdx10 = New DataView()
+    Dim dasCdx10 As New DataSet()
+    Dim davCdx10 As New DataView()
     Dim datCdx10 As DataTable = New DataTable()
 
     Dim cmdDatos As SqlClient.SqlCommand = New SqlClient.SqlCommand

@@ -5,8 +5,6 @@ Partial Public Class frmCmd_F10
 
 #Region "Variables de la base de datos principal"
 
-    Dim dasCdx As DataSet
-    Dim davCdx As DataView
 
 #End Region
 

@@ -4,8 +4,6 @@ Imports System.IO
 Partial Public Class frmCmd_F10
     Inherits System.Windows.Forms.Form
 
-    Dim davCtas As DataView
-    Dim davCdx As DataView
 
     'Paginador
 
@@ -60,13 +58,13 @@ Partial Public Class frmCmd_F10
                 strNomC = ""
                 If dt.Rows.Count > 0 Then
                     Try
-                        strEmp = dt(0)("aEmp")
+                        strEmp = dt.Rows(0)("aEmp")
                     Catch ex As Exception
                         strEmp = ""
                     End Try
 
                     Try
-                        strNomC = dt(0)("aNomC").TrimEnd
+                        strNomC = dt.Rows(0)("aNomC").TrimEnd
                     Catch ex As Exception
                         strNomC = ""
                     End Try

@@ -6,7 +6,6 @@ Partial Public Class frmCmd_F10
 
     '**Variables publicas y privadas ***********************************************
     '********************************************************************************
-    Dim davCdx As DataView 'Vector auxiliar de manejo de captura
 
 
     Public Sub FormatDataGridView(ByVal dgView As DataGridView, Optional ByVal initial As Boolean = False)

@@ -121,69 +121,39 @@ Partial Public Class frmCmd_F10
     ''' before its connection runs another command.
     ''' </summary>
     Private darPdv As System.Data.SqlClient.SqlDataReader
-    Private dasPdv As System.Data.DataSet
-    Private davPdv As System.Data.DataView
     ''' <summary>
     ''' String fields start as Nothing, not as an empty string. Concatenation treats Nothing as
     ''' empty, but calling a method on it throws NullReferenceException.
     ''' </summary>
     Private strPdv As String
     Private darImp As System.Data.SqlClient.SqlDataReader
-    Private dasImp As System.Data.DataSet
-    Private davImp As System.Data.DataView
     Private strImp As String
     Private strCon As String
     Private darCtas As System.Data.SqlClient.SqlDataReader
-    Private dasCtas As System.Data.DataSet
-    Private davCtas As System.Data.DataView
     Private strCtas As String
     Private darNot As System.Data.SqlClient.SqlDataReader
-    Private dasNot As System.Data.DataSet
-    Private davNot As System.Data.DataView
     Private strNot As String
     Private darCdx As System.Data.SqlClient.SqlDataReader
-    Private dasCdx As System.Data.DataSet
-    Private davCdx As System.Data.DataView
     Private strCdx As String
     Private darCdx1 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx1 As System.Data.DataSet
-    Private davCdx1 As System.Data.DataView
     Private strCdx1 As String
     Private darCdx2 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx2 As System.Data.DataSet
-    Private davCdx2 As System.Data.DataView
     Private strCdx2 As String
     Private darCdx3 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx3 As System.Data.DataSet
-    Private davCdx3 As System.Data.DataView
     Private strCdx3 As String
     Private darCdx4 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx4 As System.Data.DataSet
-    Private davCdx4 As System.Data.DataView
     Private strCdx4 As String
     Private darCdx5 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx5 As System.Data.DataSet
-    Private davCdx5 As System.Data.DataView
     Private strCdx5 As String
     Private darCdx6 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx6 As System.Data.DataSet
-    Private davCdx6 As System.Data.DataView
     Private strCdx6 As String
     Private darCdx7 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx7 As System.Data.DataSet
-    Private davCdx7 As System.Data.DataView
     Private strCdx7 As String
     Private darCdx8 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx8 As System.Data.DataSet
-    Private davCdx8 As System.Data.DataView
     Private strCdx8 As String
     Private darCdx9 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx9 As System.Data.DataSet
-    Private davCdx9 As System.Data.DataView
     Private strCdx9 As String
     Private darCdx10 As System.Data.SqlClient.SqlDataReader
-    Private dasCdx10 As System.Data.DataSet
-    Private davCdx10 As System.Data.DataView
     Private strCdx10 As String
     Private strDatos As String
     Private strPath As String

@@ -2,7 +2,7 @@ Imports System.ServiceModel
 
 Namespace dll_m3rcurio
 Public Class tiempoAire_m3rcurio
-    Private sqlM3rcurio As New SqlTiempoAireM3rcurio
+    Private sqlM3rcurio As New SqlTiempoAireSelnetra
     Public Sub New()
 
     End Sub

@@ -3,7 +3,7 @@ Namespace dll_selnetra
     ''' Process-wide shared values with no locking, so every caller sees the same settings. Strings
     ''' stay Nothing until they are assigned.
     ''' </summary>
-    Public NotInheritable Class GlobalCfg
+    Public Class GlobalCfg
         Public Shared Property modStrCnnBDPdv As String
         Public Shared Property modSvrSQL As String
         Public Shared Property mPos As String

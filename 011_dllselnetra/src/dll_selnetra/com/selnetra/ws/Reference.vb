@@ -76,4 +76,23 @@ Namespace dll_selnetra.com.selnetra.ws
             Me.Body = Body
         End Sub
     End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute(Namespace:="http://tempuri.org/"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute()>  _
+    Partial Public Class wsTransactionResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public wsTransactionResult As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal wsTransactionResult As String)
+            MyBase.New
+            Me.wsTransactionResult = wsTransactionResult
+        End Sub
+    End Class
 End Namespace

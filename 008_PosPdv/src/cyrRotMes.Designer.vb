@@ -23,7 +23,7 @@ Public Class cyrRotMes
 
     Public Overrides Property FullResourceName() As String
         Get
-            Return "GallaDex.cyrRotMes.rpt"
+            Return "PosPdv.cyrRotMes.rpt"
         End Get
         Set
             'Do nothing

@@ -36,7 +36,7 @@ Public Class cyrVtaPlu
     ''' </summary>
     Public Overrides Property FullResourceName() As String
         Get
-            Return "GallaDex.cyrVtaPlu.rpt"
+            Return "PosPdv.cyrVtaPlu.rpt"
         End Get
         Set(ByVal value As String)
             ' Do nothing

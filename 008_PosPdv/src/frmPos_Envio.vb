@@ -1,0 +1,25 @@
+' Written for 008 (issue 16): the "sending" box frmPos_ReimprimirComandas shows with Show("text") while it re-sends
+' kitchen orders, and Hide() afterwards (as frmPos_MsgConec.Show(text) does).
+Public Class frmPos_Envio
+    Inherits Form
+
+    Friend WithEvents lblStatus As New Label
+
+    Public Sub New()
+        Text = "Status"
+        StartPosition = FormStartPosition.CenterScreen
+        FormBorderStyle = FormBorderStyle.Fixed3D
+        ControlBox = False
+        ClientSize = New Size(320, 100)
+        lblStatus.SetBounds(10, 30, 300, 40)
+        lblStatus.TextAlign = ContentAlignment.MiddleCenter
+        Controls.Add(lblStatus)
+    End Sub
+
+    Public Overloads Sub Show(ByVal Message As String)
+        lblStatus.Text = Message
+        MyBase.Show()
+        Application.DoEvents()
+    End Sub
+
+End Class

@@ -38,7 +38,6 @@ Partial Class Form1
             lblMesa.Text = strMesa
             lblMesa.AutoSize = True
             lblMesa.Font = lstMesas.Font
-            lblMesa.BorderStyle = BorderStyle.FixedSingle
             lblMesa.Location = New Point(intPx, intPy)
             AddHandler lblMesa.Click, AddressOf removeLbl
             PictureBox1.Controls.Add(lblMesa)

@@ -145,7 +145,7 @@ Public Class Form1
         End Try
 
         Try
-            Kill(strRuta & "BDPdv_Log.Ldf")
+            Kill(strRuta & "BDPdv_Log.LDF")
         Catch exc As Exception
 
         End Try

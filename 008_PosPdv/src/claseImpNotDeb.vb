@@ -38,6 +38,17 @@ Public Class claseImpNotDeb
     Dim strMsgDlls As String
     Dim strTipCam As String
 
+    ' The callers name the pre-bill print b(), ImprimeReposteria() and, for the audit ticket (mNotAud = 1),
+    ' Ini_Class() (pieces of two versions, issue 17).
+    Public Sub b()
+        Reporte()
+    End Sub
+    Public Sub ImprimeReposteria()
+        Reporte()
+    End Sub
+    Public Sub Ini_Class()
+        Reporte()
+    End Sub
     Public Sub Reporte()
         '-EXHIBIR REPORTE CORRESPONDIENTE-
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

@@ -15,7 +15,7 @@ Public Class claseRegistraSeguridad
         Try
             Using cnn As New SqlConnection(Module1.modstrcnnBDPdv)
                 cnn.Open()
-                Using cmd As New SqlCommand("INSERT INTO PdvSeguridad VALUES (@Num, @Nom, @Fec, @Hor, @Tip, @Act)", cnn)
+                Using cmd As New SqlCommand("INSERT INTO PdvSeguridad (PdvSeguridad_Num, PdvSeguridad_Nom, PdvSeguridad_Fecha, PdvSeguridad_Hor, PdvSeguridad_Tip, PdvSeguridad_Act) VALUES (@Num, @Nom, @Fec, @Hor, @Tip, @Act)", cnn)
                     cmd.Parameters.AddWithValue("@Num", If(NumeroUsuario, ""))
                     cmd.Parameters.AddWithValue("@Nom", If(NombreUsuario, ""))
                     cmd.Parameters.AddWithValue("@Fec", Format(Today, "yyyyMMdd"))

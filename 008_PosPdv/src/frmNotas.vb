@@ -138,7 +138,7 @@ Public Class frmNotas
             Dim objResizeForm As New claseResizeForm
             objResizeForm.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdCdx
-            objResizeForm.ResizeGridView()
+            objResizeForm.ResizeGridView(mGrdView)
             Me.CenterToScreen()
 
         End If

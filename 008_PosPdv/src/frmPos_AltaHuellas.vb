@@ -59,7 +59,7 @@ Public Class frmPos_AltaHuellas
             CambiaRes.ResizeForm(Me, mWidht, mHeight)
             ' ResizeGridView takes no argument, so the grid is handed over through mGrdView first.
             mGrdView = Me.grdPlu
-            CambiaRes.ResizeGridView()
+            CambiaRes.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
     End Sub

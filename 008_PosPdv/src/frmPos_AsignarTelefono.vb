@@ -76,13 +76,13 @@ Partial Public Class frmPos_AsignarTelefono
         End Try
     End Sub
 
-    Private Sub btnDeshacer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeshacer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeshacer.Click
         Call Inicializar_Campos()
         txtCve.Text = ""
         txtCve.Focus()
     End Sub
 
-    Private Sub btnMasPedido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMasPedido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMasPedido.Click
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Dim frmMasPedido As New frmPos_ConsultarMasPedido

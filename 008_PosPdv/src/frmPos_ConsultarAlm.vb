@@ -98,7 +98,7 @@ Public Class frmPos_ConsultarAlm
                 Dim obj As New claseResizeForm
                 obj.ResizeForm(Me, mWidht, mHeight)
                 mGrdView = grdPlu
-                obj.ResizeGridView()
+                obj.ResizeGridView(mGrdView)
                 Me.CenterToScreen()
             End If
 

@@ -99,7 +99,7 @@ Public Class frmPos_ConsultarDocCxc
             cntform.ResizeForm(Me, mWidht, mHeight)
             ' mGrdView is set just before ResizeGridView, which takes no grid argument.
             mGrdView = grdDoc
-            cntform.ResizeGridView()
+            cntform.ResizeGridView(mGrdView)
             CenterToScreen()
         End If
         Me.ActiveControl = txtCve

@@ -172,7 +172,7 @@ Public Class frmPos_ConsultarEmp
                 objResize.ResizeForm(Me, mWidht, mHeight)
                 ' mGrdView is set just before ResizeGridView, which is called with no argument.
                 mGrdView = Me.grdPlu
-                objResize.ResizeGridView()
+                objResize.ResizeGridView(mGrdView)
                 Me.CenterToScreen()
             End If
             Me.ActiveControl = txtCve

@@ -84,7 +84,7 @@ Public Class frmPos_ConsultarGpo
             obj.ResizeForm(Me, mWidht, mHeight)
             ' ResizeGridView works on mGrdView, so it must point at grdPlu before the call.
             mGrdView = grdPlu
-            obj.ResizeGridView()
+            obj.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
         ' This runs after Exhibe_grid and overrides the header image chosen there.

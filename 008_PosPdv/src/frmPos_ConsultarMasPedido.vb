@@ -112,7 +112,7 @@ Public Class frmPos_ConsultarMasPedido
             Dim clsRes As New claseResizeForm
             clsRes.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdCli
-            clsRes.ResizeGridView()
+            clsRes.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
         Me.ActiveControl = txtCve

@@ -102,7 +102,7 @@ Public Class frmPos_Consumos
             clase.ResizeForm(Me, mWidht, mHeight)
             ' ResizeGridView works on mGrdView, so it is set before the call.
             mGrdView = grdTkt
-            clase.ResizeGridView()
+            clase.ResizeGridView(mGrdView)
             Call Me.CenterToScreen()
         End If
     End Sub

@@ -90,7 +90,7 @@ Public Class frmPos_Consumos2
             Dim res As New claseResizeForm
             res.ResizeForm(Me, mWidht, mHeight)
             mGrdView = Me.grdTkt   ' Determina el grd a redimensionar
-            res.ResizeGridView()
+            res.ResizeGridView(mGrdView)
             CenterToScreen()
         End If
     End Sub

@@ -116,7 +116,7 @@ Partial Public Class frmPos_Cuenta
             Dim claseResize As New claseResizeForm()
             claseResize.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdCdx
-            claseResize.ResizeGridView()
+            claseResize.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

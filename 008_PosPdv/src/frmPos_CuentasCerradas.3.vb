@@ -47,11 +47,11 @@ Partial Public Class frmPos_CuentasCerradas
                 ' ResizeGridView works on whichever grid mGrdView points to, so mGrdView must be
                 ' set before each call.
                 mGrdView = grdCta
-                .ResizeGridView()
+                .ResizeGridView(mGrdView)
                 mGrdView = grdCdx
-                .ResizeGridView()
+                .ResizeGridView(mGrdView)
                 mGrdView = grdPag
-                .ResizeGridView()
+                .ResizeGridView(mGrdView)
             End With
             'Para centrar el formulario en la pantalla
             CenterToScreen()

@@ -513,7 +513,7 @@ Partial Public Class frmPos_Ordenar
 
     'INICIO DECLARAR VARIABLES
     Dim davCdxOri As DataView
-    Dim claImpTxt As claseImporteAtexto
+    Dim claImpTxt As New claseImporteAtexto
     Dim intCdxOri, intCdxMod As Integer
     Dim strCve, strPan As String
     Dim intSeg, intI, int2 As Integer

@@ -120,7 +120,7 @@ Partial Public Class frmPos_Ordenar_K
 
             With Code128
                 Try
-                    Dim bm As New Bitmap(.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+                    Dim bm As New Bitmap(New MemoryStream(.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
                     Dim Output As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)
                     Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Output)
 

@@ -257,7 +257,7 @@ Partial Public Class frmPos_Ordenar_K
             ' The resize calls take no grid argument. The grid is passed through mGrdView and
             ' mGrd, so each assignment must come right before its call.
             mGrdView = grdCdx
-            claResize.ResizeGridView()
+            claResize.ResizeGridView(mGrdView)
             mGrd = grdCdx2
             claResize.ResizeGrid()
             Me.CenterToScreen()

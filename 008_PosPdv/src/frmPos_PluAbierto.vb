@@ -169,7 +169,7 @@ Public Class frmPos_PluAbierto
             Dim resize As New claseResizeForm
             resize.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdImp
-            resize.ResizeGridView()
+            resize.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

@@ -125,7 +125,7 @@ Public Class frmPos_PluAgotado
 
             objResize.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdPlu
-            objResize.ResizeGridView()
+            objResize.ResizeGridView(mGrdView)
             CenterToScreen()
         End If
         Me.ActiveControl = txtCve

@@ -86,7 +86,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             br.GenerateChecksum = True
             br.CodeType = iTextSharp.text.pdf.Barcode.CODE128
             Try
-                Dim cb As Bitmap = New Bitmap(br.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+                Dim cb As Bitmap = New Bitmap(New MemoryStream(br.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
                 Dim oImagen As Image
                 Dim oGraphic As Graphics
                 ' The drawing is copied onto a white-filled bitmap so no transparent pixel is

@@ -36,11 +36,11 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             ' ResizeGridView works on the global mGrdView, so it must be pointed at each grid
             ' before each call.
             mGrdView = grdCta
-            res.ResizeGridView()
+            res.ResizeGridView(mGrdView)
             mGrdView = grdCdx
-            res.ResizeGridView()
+            res.ResizeGridView(mGrdView)
             mGrdView = grdPag
-            res.ResizeGridView()
+            res.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
         ' This snapshot of mPos, mEmp and mVecPos is taken at the end of Load, after the

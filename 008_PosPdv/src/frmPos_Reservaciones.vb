@@ -129,7 +129,7 @@ Partial Public Class frmPos_Reservaciones
             clsFrm.ResizeForm(Me, mWidht, mHeight)
             ' mGrdView is assigned before ResizeGridView, which takes no argument.
             mGrdView = grdPlu
-            clsFrm.ResizeGridView()
+            clsFrm.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
 

@@ -87,7 +87,7 @@ Public Class frmPos_Reservas
             Dim res As New claseResizeForm
             res.ResizeForm(Me, mWidht, mHeight)
             mGrdView = grdRsv
-            res.ResizeGridView()
+            res.ResizeGridView(mGrdView)
             Me.CenterToScreen()
         End If
     End Sub

@@ -44,13 +44,13 @@ Partial Public Class frmPos_Transferencias
 
             ' ResizeGridView is called once per grid, with mGrdView pointed at that grid first.
             mGrdView = grdCta
-            objResolucion.ResizeGridView()
+            objResolucion.ResizeGridView(mGrdView)
 
             mGrdView = grdCdxF
-            objResolucion.ResizeGridView()
+            objResolucion.ResizeGridView(mGrdView)
 
             mGrdView = grdCdxD
-            objResolucion.ResizeGridView()
+            objResolucion.ResizeGridView(mGrdView)
 
             Me.CenterToScreen()
 

@@ -10,7 +10,7 @@ Partial Public Class Form1
     Dim strRef As String, strTpo As String, strTip As String, strPos As String, strMsg As String, strEmp6 As String
     Dim strDesCli As String, strNomCli As String, strDomCli As String, strColCli As String, strCiuCli As String, strCpCli As String
     Dim strLin1Cli As String, strLin2Cli As String, strLin3Cli As String, strLin4Cli As String
-    Dim strPF As String, strPath As String, strSft As String, strVerNum As String, strVecCmd As String, strNomComPos As String
+    Dim strPF As String, strPath As String, strSft As String, strVerNum As String, strVecCmd As String
     Dim strImpX As String, strImp2 As String, strPluT As String, strModT As String, strHorNow As String, strStaEnvX As String
     Dim intEnv As Integer, intPlu As Integer, intMax As Integer, intNumEnv As Integer, intDia As Integer, intI As Integer
     Dim intFolioCmd As Integer
@@ -410,9 +410,8 @@ Partial Public Class Form1
     '* Carga los Tipos de Empleado
     Private Sub Cargar_Tipos()
         Try
+            ' On the bill printers' open cnnBDTip.
             dasTip.Clear()
-            cnnBDTip.ConnectionString = modstrcnnBDPdv
-            cnnBDTip.Open()
             strTip = "SELECT * FROM vwTip "
             dapTip.SelectCommand = New SqlClient.SqlCommand(strTip, cnnBDTip)
             dapTip.Fill(dasTip, "tabTip")
@@ -452,7 +451,6 @@ Partial Public Class Form1
             cnnBDTpo.Close()
             cnnBDTpo.Dispose()
         End Try
-        mDavTpo = davTpo
         mdavTpo = davTpo
     End Sub
 
@@ -480,23 +478,16 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The client-data view (one column aDes) the tickets print under the header; empty here, filled
-    ''' per order by Cargar_DatosCliente.
+    ''' per order by Cargar_DatosCliente. Built as frmPos_Ordenar_K builds mdatCli: the till's
+    ''' vwCliGrl query for aDes 'xxx' gives the same empty one-column table.
     ''' </summary>
     Private Sub Leer_CliGrl()
         Try
-            dasCli.Clear()
-            cnnBDCli.ConnectionString = modstrcnnBDPdv
-            cnnBDCli.Open()
-            strCli = "SELECT * FROM vwCliGrl WHERE aDes = " & PreparaStr("xxx")
-            dapCli.SelectCommand = New System.Data.SqlClient.SqlCommand(strCli, cnnBDCli)
-            dapCli.Fill(dasCli, "tabCli")
-            davCli = New DataView
-            davCli = dasCli.Tables("tabCli").DefaultView
-        Catch Ex As Exception
-        Finally
-            dapCli.Dispose()
-            cnnBDCli.Close()
-            cnnBDCli.Dispose()
+            Dim dtbCli As New DataTable("TabCli")
+            Dim dcConcepto As New DataColumn("aDes", Type.GetType("System.String"))
+            dtbCli.Columns.Add(dcConcepto)
+            davCli = dtbCli.DefaultView
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -762,13 +753,11 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The lines of the bill (strNot, on vwCdx) into davNot, and mdecPlus, the sum of their
-    ''' quantities.
+    ''' quantities. The bill printers open cnnBDNot for their whole loop.
     ''' </summary>
     Private Sub Leer_Nota2()
         Try
             dasNot.Clear()
-            cnnBDNot.ConnectionString = modstrcnnBDPdv
-            cnnBDNot.Open()
             dapNot.SelectCommand = New SqlCommand(strNot, cnnBDNot)
             dapNot.Fill(dasNot, "tabNot")
             davNot = New DataView
@@ -778,8 +767,6 @@ Partial Public Class Form1
             Grabar_ErrLog()
         Finally
             dapNot.Dispose()
-            cnnBDNot.Close()
-            cnnBDNot.Dispose()
         End Try
         mdecPlus = 0
         For intI = 0 To davNot.Count - 1
@@ -791,13 +778,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The empty bill view (strCdx, on vwNot) that Cargar_Nota fills.
+    ''' The empty bill view (strCdx, on vwNot) that Cargar_Nota fills, on the bill printers' open
+    ''' cnnBDCdx.
     ''' </summary>
     Private Sub Exhibir_Nota()
         Try
             dasCdx.Clear()
-            cnnBDCdx.ConnectionString = modstrcnnBDPdv
-            cnnBDCdx.Open()
             dapCdx.SelectCommand = New SqlCommand(strCdx, cnnBDCdx)
             dapCdx.Fill(dasCdx, "tabCdx")
             davCdx = New DataView()
@@ -805,8 +791,6 @@ Partial Public Class Form1
         Catch ex As Exception
         Finally
             dapCdx.Dispose()
-            cnnBDCdx.Close()
-            cnnBDCdx.Dispose()
         End Try
     End Sub
 
@@ -816,9 +800,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Moves the lines read (davNot) into the bill view davCdx, column by column where both have
-    ''' it, with aExt = quantity x unit price, and totals the bill: subtotal, tax (aIva2 %), total,
-    ''' the amount in words and the dollar amount.
+    ''' Moves the lines read (davNot, vwCdx) into the bill view davCdx (vwNot), column by column
+    ''' where both have it, with the names and amounts the bill shows (aNomL/aNomC from the PLU,
+    ''' aExt = quantity x unit price, aCan2/aUni2/aExt2 as text), and totals the bill: subtotal,
+    ''' tax (aIvaCalc), total, the amount in words and the dollar amount.
     ''' </summary>
     Private Sub Cargar_Nota()
         Dim datTab As DataTable = davCdx.Table
@@ -833,7 +818,7 @@ Partial Public Class Form1
                     End Try
                 End If
             Next
-            Dim decCan As Decimal = 0, decUni As Decimal = 0, decPorIva As Decimal = 0
+            Dim decCan As Decimal = 0, decUni As Decimal = 0
             Try
                 decCan = davNot(intI)("aCan")
             Catch ex As Exception
@@ -843,19 +828,27 @@ Partial Public Class Form1
             Catch ex As Exception
             End Try
             Try
-                decPorIva = davNot(intI)("aIva2")
+                decIva += CDec(davNot(intI)("aIvaCalc"))
             Catch ex As Exception
             End Try
-            If datTab.Columns.Contains("aExt") Then drw("aExt") = decCan * decUni
+            For Each par In New String()() {New String() {"aNomL", "aNomPluL"}, New String() {"aNomC", "aNomPluC"}}
+                Try
+                    drw(par(0)) = davNot(intI)(par(1)).ToString.Trim
+                Catch ex As Exception
+                End Try
+            Next
+            Try
+                drw("aExt") = decCan * decUni
+                drw("aCan2") = Format(decCan, "##0")
+                drw("aUni2") = Format(decUni, "##0.00")
+                drw("aExt2") = Format(decCan * decUni, "##0.00")
+            Catch ex As Exception
+            End Try
             decSub += decCan * decUni
-            decIva += Math.Round(decCan * decUni * decPorIva / 100, 2)
             datTab.Rows.Add(drw)
         Next
-        If decIva <> 0 Then
-            mdecSub = decSub : mdecIva = decIva
-        Else
-            mdecIva = 0 : mdecSub = decSub
-        End If
+        mdecSub = decSub
+        mdecIva = decIva
         decTotTot = mdecSub + mdecIva
         Convertir_ImporteAtexto()
         mdecTot = decTotTot + mdecPro

@@ -338,7 +338,8 @@ Partial Public Class Form1
         Try
             ' Code 128 with a checksum and 40-unit bars is drawn, then copied onto a white-filled
             ' bitmap of the same size.
-            Dim bm As New System.Drawing.Bitmap(cdbB.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke))
+            ' CreateDrawingImage gives a SkiaSharp bitmap here: its PNG bytes load as the System.Drawing one.
+            Dim bm As New System.Drawing.Bitmap(New MemoryStream(cdbB.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             Dim gph As Graphics
             Dim img As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)
             gph = Graphics.FromImage(img)

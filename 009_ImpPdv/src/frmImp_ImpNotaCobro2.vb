@@ -862,7 +862,8 @@ Public Class frmImp_ImpNotaCobro2
 
             Try
 
-                Dim bm As Bitmap = New Bitmap(objbarcode.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke))
+                ' CreateDrawingImage gives a SkiaSharp bitmap here: its PNG bytes load as the System.Drawing one.
+                Dim bm As Bitmap = New Bitmap(New MemoryStream(objbarcode.CreateDrawingImage(System.Drawing.Color.Black, System.Drawing.Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
                 Dim out As Graphics          'Create a new graphic variable
                 Dim bitMapOut As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)         'Create a bitmap variable
                 out = Graphics.FromImage(bitMapOut)   'Save the codebar to the new bitmap variable
@@ -990,82 +991,5 @@ Public Class frmImp_ImpNotaCobro2
         End If
     End Sub
 
-    Private Sub Proceso_Imprimir()
-        Try
-            ' Each folio's duplicate is stamped once into the Duplicado folder and reused on later
-            ' calls.
-            strPdf1 = mPathPdf + "Notas\" + mdatFecVta.Year.ToString + "\" + mstrFolio + ".pdf"
-            strPdf2 = mPathPdf + "Notas\" + mdatFecVta.Year.ToString + "\Duplicado\" + mstrFolio + "D.pdf"
-            mRep = mPathPdf + "Notas\" + mdatFecVta.Year.ToString + "\" + mstrFolio + ".pdf"
-
-            If File.Exists(strPdf1) Then
-                If Not File.Exists(strPdf2) Then
-                    Try
-                        Kill(strPdf2)
-                    Catch ex As Exception
-                    End Try
-                    strMarcaAgua = strPF + strDirZalvirio + "\Punto De Venta\Imagenes\MsgDup.png"
-                    Try
-                        AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
-                    Catch ex As Exception
-
-                    End Try
-                End If
-
-
-                ' Position 1 of mVecPdv "1" opens the duplicate in the default viewer; otherwise
-                ' it goes to mNomImpNot through the shell's printto verb.
-                If Mid(mVecPdv, 1, 1) = "1" Then
-                    Try
-                        System.Diagnostics.Process.Start(strPdf2)
-
-                    Catch ex As Exception
-                    End Try
-                Else
-                    Try
-                        Dim myProcess As New Process
-
-                        With myProcess
-                            .StartInfo.Verb = "printto"
-                            ' The printer name is quoted so a name with spaces reaches the handler
-                            ' as one argument.
-                            .StartInfo.Arguments = """" & mNomImpNot & """"
-                            .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-                            .StartInfo.CreateNoWindow = False
-                            .StartInfo.FileName = strPdf2
-
-                            .Start()
-                            ' Waits at most five seconds for the print handler before asking it to
-                            ' close.
-                            .WaitForExit(5000)
-                            .CloseMainWindow()
-                            .Close()
-                        End With
-
-                    Catch ex As Exception
-                    End Try
-                End If
-            Else
-                ' Reached when no PDF exists yet for the folio.
-                mMsg1 = "Seleccione un folio"
-                mMsg1Aut = "NO  AUTORIZADO"
-                mintMsgAut = 0
-                Exhibir_Mensaje()
-            End If
-        Catch ex As Exception
-        End Try
-
-    End Sub
-
-    Private Sub Exhibir_Mensaje()
-        Cursor.Current = Cursors.WaitCursor
-
-        'Desplegar pantalla de mensajes
-        Dim frmPos_Mensajes As New frmPos_Mensaje()
-        frmPos_Mensajes.ShowDialog()
-        ' ShowDialog does not dispose the form when it closes, so it is disposed here.
-        frmPos_Mensajes.Dispose()
-
-        Cursor.Current = Cursors.Default
-    End Sub
+    ' 008's Proceso_Imprimir and Exhibir_Mensaje (reprint of a folio's PDF) are not used by 009.
 End Class

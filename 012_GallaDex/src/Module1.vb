@@ -101,6 +101,28 @@ Module Module1
     Public mGrdView As DataGridView
     Public claRegSeg As New claseRegistraSeguridad
     Public mTimeOut As Integer = 160
+    Public mNumPos, mServerPos, mCajSel, mNomPos, mNomLoc As String
+    Public mdecTotCta, mdecIeps, mdecPro929 As Decimal
+
+    Public mAbo As String
+    Public mCar As String
+    Public mCveSmtp As String
+    Public mExhRep As Integer
+    Public mLicZalvirio As String
+    Public mMinImp As Integer
+    Public mPac As String
+    Public mPswUsuario As String
+    Public mStaFecVta As String
+    Public mSvrCnt As String
+    Public mSvrCxp As String
+    Public mTabIvaG As String
+    Public mUsuario As String
+    Public mdecCob As Decimal
+    Public mdecCobExc As Decimal
+    Public mintKio As Integer
+    Public mintTieAir As Integer
+
+    Public mTktCli As Integer
 
     ' ---- 012's own: the keys a lookup hands back to its caller (as frmPdv_ConsultarTab/ConsultarCli do).
     Public mCveTab, mNomTab, mCvePlu, mCveLoc, mCvePos, mCveImp, mCveEmp, mCveMot, mCveSku, mTabIva As String
@@ -130,4 +152,23 @@ Module Module1
     Public mVec1, mVec2 As String
     ' ---- The PDF manual Proc_ManualUsuario opens.
     Public modManualSis, modPathMan As String
+
+    ''' <summary>
+    ''' A value for given SQL: blank becomes NULL, else quoted with its quotes doubled (O'Neil -> 'O''Neil').
+    ''' The forms that hold their own PreparaStr use theirs; this serves those whose copy is in no part.
+    ''' </summary>
+    Friend Function PreparaStr(ByVal strValor As String) As String
+        If strValor.Trim = "" Then Return "NULL"
+        strValor = Replace(strValor, "'", "''")
+        Return "'" & strValor.Trim & "'"
+    End Function
+
+    ''' <summary>Writes one PdvSeguridad entry for the current user, as each form's own Registra_seguridad does.</summary>
+    Friend Sub Registra_seguridad()
+        claRegSeg.NumeroUsuario = modClaveUsuarioAcceso
+        claRegSeg.NombreUsuario = modNombreUsuarioAcceso.Trim
+        claRegSeg.Tipo = strTipo
+        claRegSeg.Actividad = strActividad.Trim
+        claRegSeg.Registra_Seguridad()
+    End Sub
 End Module

@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class frmPdv_AltaEnrutamiento
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtImpA3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtImpA3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImpA3.KeyPress
         ' Enter, Tab and Escape are swallowed so they never reach the text; moving between fields
         ' is done in KeyDown.
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True : Exit Sub
@@ -14,7 +14,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         e.Handled = True
     End Sub
 
-    Private Sub txtImpA3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtImpA3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImpA3.TextChanged
         ' Skipped while bLoad is set, so filling fields with stored values doesn't start lookups
         ' or move focus.
         If bLoad Then Exit Sub
@@ -45,7 +45,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
     End Sub
 
-    Private Sub txtImpA4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtImpA4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImpA4.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' An empty field keeps focus instead of moving on.
             If Len(txtImpA4.Text) = 0 Then txtImpA4.Focus() : Exit Sub
@@ -57,13 +57,13 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
     End Sub
 
-    Private Sub txtImpA4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtImpA4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImpA4.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True : Exit Sub
         If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then Exit Sub
         e.Handled = True
     End Sub
 
-    Private Sub txtImpA4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtImpA4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImpA4.TextChanged
         If bLoad Then Exit Sub
         If Len(txtImpA4.Text) = txtImpA4.MaxLength Then
             strImpX = txtImpA4.Text : strImpSel = strImpX
@@ -87,7 +87,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
     End Sub
 
-    Private Sub txtImpA5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtImpA5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImpA5.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtImpA5.Text) = 0 Then txtImpA5.Focus() : Exit Sub
             txtImpA5.Text = StrDup(3 - Len(txtImpA5.Text), "0") & txtImpA5.Text
@@ -95,13 +95,13 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
     End Sub
 
-    Private Sub txtImpA5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtImpA5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImpA5.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True : Exit Sub
         If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then Exit Sub
         e.Handled = True
     End Sub
 
-    Private Sub txtImpA5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtImpA5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImpA5.TextChanged
         If bLoad Then Exit Sub
         If Len(txtImpA5.Text) = txtImpA5.MaxLength Then
             strImpX = txtImpA5.Text : strImpSel = strImpX
@@ -149,7 +149,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End Try
     End Sub
 
-    Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.Click
         ' Clears only the five extra printer fields; txtImp and txtImp2 keep their values.
         txtImpA1.Text = "" : txtImpA2.Text = ""
         txtImpA3.Text = "" : txtImpA4.Text = ""
@@ -204,7 +204,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         For intI = 0 To 7 : strVec(intI) = "" : Next
     End Sub
 
-    Private Sub chkTodPos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkTodPos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTodPos.CheckedChanged
         If Me.chkTodPos.Checked Then
             ' Reloads the terminal list and clears the single-terminal code, since routing then
             ' goes to every listed terminal.
@@ -234,12 +234,12 @@ Partial Public Class frmPdv_AltaEnrutamiento
         lblPos2.Text = davPos2.Count.ToString
     End Sub
 
-    Private Sub grdPos_Click(sender As Object, e As EventArgs)
+    Private Sub grdPos_Click(sender As Object, e As EventArgs) Handles grdPos.Click
         If grdPos.CurrentRowIndex = -1 Then Exit Sub
         grdPos.Select(grdPos.CurrentRowIndex)
     End Sub
 
-    Private Sub grdPos_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub grdPos_DoubleClick(sender As Object, e As EventArgs) Handles grdPos.DoubleClick
         If grdPos.CurrentRowIndex = -1 Then Exit Sub
         Try
             ' Removes the terminal from the local list only; nothing here writes that back to the
@@ -250,11 +250,11 @@ Partial Public Class frmPdv_AltaEnrutamiento
         lblPos2.Text = davPos2.Count.ToString
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Exhibe_Pos()
     End Sub
 
-    Private Sub txtPos1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPos1_TextChanged(sender As Object, e As EventArgs) Handles txtPos1.TextChanged
         If Len(txtPos1.Text) = txtPos1.MaxLength Then
             ' bolPos is held False while Leer_Pos runs and set True afterwards, whether or not the
             ' terminal exists.
@@ -273,7 +273,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         Verificar_Duplicar()
     End Sub
 
-    Private Sub txtPos1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPos1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPos1.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' With no text, Enter or Down just moves to the other terminal field.
             If Len(txtPos1.Text) = 0 Then txtPos2.Focus() : Exit Sub
@@ -282,13 +282,13 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
     End Sub
 
-    Private Sub txtPos1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPos1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPos1.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True : Exit Sub
         If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then Exit Sub
         e.Handled = True
     End Sub
 
-    Private Sub txtPos2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPos2_TextChanged(sender As Object, e As EventArgs) Handles txtPos2.TextChanged
         If Len(txtPos2.Text) = txtPos2.MaxLength Then
             strCvePos = txtPos2.Text : bolPos = False : Leer_Pos()
             If bolExistePos Then
@@ -303,20 +303,20 @@ Partial Public Class frmPdv_AltaEnrutamiento
         Verificar_Duplicar()
     End Sub
 
-    Private Sub txtPos2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPos2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPos2.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtPos2.Text) = 0 Then txtPos1.Focus() : Exit Sub
             txtPos2.Text = StrDup(2 - Len(txtPos2.Text), "0") & txtPos2.Text
         End If
     End Sub
 
-    Private Sub txtPos2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPos2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPos2.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True : Exit Sub
         If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then Exit Sub
         e.Handled = True
     End Sub
 
-    Private Sub btnDuplicar_Click(sender As Object, e As EventArgs)
+    Private Sub btnDuplicar_Click(sender As Object, e As EventArgs) Handles btnDuplicar.Click
         Try
             ' The padding count uses the trimmed length but is prepended to the untrimmed text.
             ' The Try absorbs the StrDup error when the text is already longer than two
@@ -522,7 +522,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End Select
     End Sub
 
-    Private Sub NuevoToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub NuevoToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
         Try
             Proceso_cancelar() : txtPos.Focus()
         Catch ex As Exception

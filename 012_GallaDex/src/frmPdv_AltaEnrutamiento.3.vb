@@ -5,7 +5,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' Saves routes. The product length decides the scope: a prefix of 1 to 4 characters covers
     ''' every matching product, and a full key covers one terminal or the selected terminals.
     ''' </summary>
-    Private Sub GuardarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GuardarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripButton.Click
         '-- Guardar
         If chkTodPos.Checked = True Then
             ' Clearing the terminal when all terminals are checked sends a five-character product
@@ -277,7 +277,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' Deletes routes. The scope is chosen by the delete-all check, then by whether a terminal and
     ''' a product are entered.
     ''' </summary>
-    Private Sub CortarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CortarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CortarToolStripButton.Click
         '-- Borrar 
         Dim bTodoPlu As Boolean
         ' bTodoPlu is always True, so the later comparison passes whenever the all-terminals box
@@ -402,7 +402,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' <summary>
     ''' Prints the rows currently in davCdx, with the active filters listed in the report title.
     ''' </summary>
-    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton.Click
         '-- Imprime lo que este el en DataView
         Cursor.Current = Cursors.WaitCursor
         modRep = 36
@@ -418,7 +418,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         Cursor.Current = Cursors.Default
         Verificar_Borrar()
     End Sub
-    Private Sub ExhibirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExhibirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExhibirToolStripButton.Click
         Exhibe_Cdx()
         Proceso_cancelar()
         txtPos.Focus()
@@ -426,7 +426,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' <summary>
     ''' The grid is reloaded after the modal dialog closes so it shows changes made there.
     ''' </summary>
-    Private Sub SustituirToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SustituirToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SustituirToolStripButton1.Click
         Cursor.Current = Cursors.WaitCursor
         Dim frm As New frmPdv_ModImp
         frm.ShowDialog()
@@ -441,22 +441,22 @@ Partial Public Class frmPdv_AltaEnrutamiento
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtIa2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIa2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIa2.TextChanged
         If Not bLoad Then
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtIa3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIa3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIa3.TextChanged
         If Not bLoad Then
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtIa4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIa4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIa4.TextChanged
         If Not bLoad Then
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtIa5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIa5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIa5.TextChanged
         If Not bLoad Then
             Procesa_grid()
         End If

@@ -413,7 +413,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' Both this handler and Verificar_Borrar set the delete button, so whichever runs last decides
     ''' its state.
     ''' </summary>
-    Private Sub chkBorTabRef_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkBorTabRef_CheckedChanged(sender As Object, e As EventArgs) Handles chkBorTabRef.CheckedChanged
         If chkBorTabRef.Checked = True Then
             CortarToolStripButton.Enabled = True
             CortarToolStripButton.ToolTipText = "Borrar toda la tabla de referencia"
@@ -422,24 +422,24 @@ Partial Public Class frmPdv_AltaEnrutamiento
             CortarToolStripButton.ToolTipText = "Borrar"
         End If
     End Sub
-    Private Sub txtPosF_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPosF_TextChanged(sender As Object, e As EventArgs) Handles txtPosF.TextChanged
         ' bLoad keeps the grid from being filtered while the form is loading and filling these
         ' boxes.
         If bLoad = False Then  'no se está cargando el formulario
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtPluF_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPluF_TextChanged(sender As Object, e As EventArgs) Handles txtPluF.TextChanged
         If bLoad = False Then  'no se está cargando el formulario
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtImpF_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtImpF_TextChanged(sender As Object, e As EventArgs) Handles txtImpF.TextChanged
         If bLoad = False Then  'no se está cargando el formulario
             Procesa_grid()
         End If
     End Sub
-    Private Sub txtImpF2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtImpF2_TextChanged(sender As Object, e As EventArgs) Handles txtImpF2.TextChanged
         If bLoad = False Then  'no se está cargando el formulario
             Procesa_grid()
         End If
@@ -567,7 +567,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' means nothing was picked and focus stays on the filter box. Setting txtPosF.Text raises its
     ''' TextChanged, which refilters the grid.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         'buscar una pos
         Dim CdxPos As New frmPdv_ConsultarPos
         mStaRep = 0
@@ -584,7 +584,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
 
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         'buscar un plu
         Dim CdxPlu As New frmPdv_ConsultarPlu
         mStaRep = 0
@@ -605,7 +605,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
 
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
         'imp2
         Dim CdxImp = New frmPdv_ConsultarImp
         mStaRep = 0
@@ -622,7 +622,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
 
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         'imp
         Dim CdxImp = New frmPdv_ConsultarImp
         mStaRep = 0
@@ -714,7 +714,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
             SustituirToolStripButton1.Enabled = False
         End If
     End Sub
-    Private Sub txtImpA1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtImpA1_KeyDown(sender As Object, e As KeyEventArgs) Handles txtImpA1.KeyDown
         'oprima enter o bajar para pasar al siguiente control
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             ' Enter or Down pads a filled code to three digits before moving on; an empty box
@@ -731,7 +731,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' Enter is acted on in KeyDown; here Return, Tab and Escape are swallowed, and only digits and
     ''' control keys such as Backspace reach the box.
     ''' </summary>
-    Private Sub txtImpA1_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtImpA1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImpA1.KeyPress
         'impidir enter y tab
         If e.KeyChar = Chr(Keys.Return) _
             Or e.KeyChar = Chr(Keys.Tab) _
@@ -755,7 +755,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
     ''' Validation runs only once the text reaches MaxLength. When KeyDown pads a short code, the
     ''' new text raises this event again, so the padded code is checked the same way.
     ''' </summary>
-    Private Sub txtImpA1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtImpA1_TextChanged(sender As Object, e As EventArgs) Handles txtImpA1.TextChanged
         If bLoad = False Then
             'ver si esta iniciando el formulario
             'oprimir enter o bajo
@@ -792,7 +792,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
 
         End If
     End Sub
-    Private Sub txtImpA2_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtImpA2_KeyDown(sender As Object, e As KeyEventArgs) Handles txtImpA2.KeyDown
         'oprima enter o bajar para pasar al siguiente control
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             If Len(txtImpA2.Text) <> Nothing Then
@@ -803,7 +803,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
             End If
         End If
     End Sub
-    Private Sub txtImpA2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtImpA2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImpA2.KeyPress
         'impidir enter y tab
         If e.KeyChar = Chr(Keys.Return) _
             Or e.KeyChar = Chr(Keys.Tab) _
@@ -823,7 +823,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
             End If
         End If
     End Sub
-    Private Sub txtImpA2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtImpA2_TextChanged(sender As Object, e As EventArgs) Handles txtImpA2.TextChanged
         If bLoad = False Then
             'ver si esta iniciando el formulario
             'oprimir enter o bajo
@@ -856,7 +856,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End If
 
     End Sub
-    Private Sub txtImpA3_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtImpA3_KeyDown(sender As Object, e As KeyEventArgs) Handles txtImpA3.KeyDown
         'oprima enter o bajar para pasar al siguiente control
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             If Len(txtImpA3.Text) <> Nothing Then

@@ -410,7 +410,7 @@ Public Class frmPdv_ConsPrueba
         c128.CodeType = Barcode.CODE128
 
         Try
-            Dim bm As New System.Drawing.Bitmap(c128.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+            Dim bm As New System.Drawing.Bitmap(New IO.MemoryStream(c128.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             Dim bmTotal As System.Drawing.Image = New System.Drawing.Bitmap(bm.Width, bm.Height)
 
             Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmTotal)

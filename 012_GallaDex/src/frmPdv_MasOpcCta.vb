@@ -101,7 +101,7 @@ Public Class frmPdv_MasOpcCta
             Me.CenterToScreen()
         End If
 
-        Dim clsLogo As New ralleZo
+        Dim clsLogo As New claseLogoSierra
         clsLogo.clase_ExhibeLogo()
 
         ' Logo and icon failures are ignored so the form still opens.

@@ -95,7 +95,7 @@ Partial Public Class frmPdv_MenuPrincipal
                 strCdx2 = "SELECT * FROM vwCdx" & _
                            " WHERE aPtr = " & PreparaStr(CStr(intCon)) & _
                            " AND NOT aVod = " & PreparaStr("V")
-                Exhibe_Cdx()
+                Exhibe_Ctas2()
                 '-------------------------------------------------------------------------------------------------------
                 'Exhibe platillos:
                 If davCdx2.Count > 0 Then

@@ -602,6 +602,9 @@ Partial Public Class frmPdv_MenuPrincipal
     End Sub
 
     Private Sub Verifica_Version()
+        ' The database upgrade runs through 010 (dllActualizaBDPdv): "False" when it went through.
+        ActualizaBDPdv = New dllActualizaBDPdv.claActBDPdv
+        strErr = ActualizaBDPdv.AutVerPdv(modstrcnnBDPdv)
     End Sub
 
     ''' <summary>

@@ -129,7 +129,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         ' Any error from here on is swallowed without a message.
         Try
 
-            Dim bm As New Bitmap(barcode128.CreateDrawingImage(Color.Black, Color.WhiteSmoke))
+            Dim bm As New Bitmap(New IO.MemoryStream(barcode128.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
 
             '-------- Salva codigo de barras en jpg -----------
             Dim blackAndWhiteImage As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)

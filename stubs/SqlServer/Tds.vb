@@ -10,6 +10,7 @@ Namespace SqlServerStandIn
 
     Public Class TdsWriter
         Public ReadOnly Buf As New MemoryStream()
+        Public LastError As String
 
         Public Sub U8(b As Integer)
             Buf.WriteByte(CByte(b And &HFF))

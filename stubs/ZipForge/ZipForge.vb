@@ -61,7 +61,7 @@ Namespace ComponentAce.Compression.ZipForge
             Dim folder = ResolveFolder(Path.GetDirectoryName(mask))
             If folder Is Nothing Then Return
             Dim pattern = WildcardRegex(Path.GetFileName(mask))
-            For Each f In Directory.GetFiles(folder, "*", SearchOption.AllDirectories)
+            For Each f In FilesUnder(folder)
                 If Not pattern.IsMatch(Path.GetFileName(f)) Then Continue For
                 If String.Equals(Path.GetFullPath(f), _path, StringComparison.OrdinalIgnoreCase) Then Continue For
                 Dim entryName = StoredName(f, baseFolder)
@@ -128,6 +128,16 @@ Namespace ComponentAce.Compression.ZipForge
             If String.IsNullOrEmpty(BaseDir) Then Return Directory.GetCurrentDirectory()
             Dim folder = Path.GetFullPath(Native(BaseDir))
             Return If(ResolveFolder(folder), folder)
+        End Function
+
+        ' Every file in the folder and its subfolders; linked folders (junctions, symbolic links) are
+        ' not entered, so a link back up the tree can't loop.
+        Private Shared Function FilesUnder(ByVal folder As String) As List(Of String)
+            Dim found As New List(Of String)(Directory.GetFiles(folder))
+            For Each d In Directory.GetDirectories(folder)
+                If (File.GetAttributes(d) And FileAttributes.ReparsePoint) = 0 Then found.AddRange(FilesUnder(d))
+            Next
+            Return found
         End Function
 
         ' Entry name relative to BaseDir when the file lies under it, else the file name alone.

@@ -1,0 +1,89 @@
+Imports CrystalDecisions.CrystalReports.Engine
+''' <summary>
+''' 012's report viewer (in no part; 008's frmPos_ImpReportes reads 008's own globals, so 012 holds
+''' its own with only what 012 uses): the report is chosen by modRep (and mtipRep where one code has
+''' several layouts), its rows are the view the caller left in modDataView, and it is shown in the
+''' report viewer, from which it prints or exports.
+''' </summary>
+Public Class frmPdv_ImpReportes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CrystalReportViewer1 As New CrystalDecisions.Windows.Forms.CrystalReportViewer
+    Private cyrReporte As ReportDocument
+
+    ''' <summary>A listing with no typed class of its own in 012: known by its name.</summary>
+    Private Class cyrListado
+        Inherits ReportClass
+        Private ReadOnly strNombre As String
+        Public Sub New(ByVal strNom As String)
+            strNombre = strNom
+        End Sub
+        Public Overrides Property ResourceName As String
+            Get
+                Return strNombre & ".rpt"
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+    End Class
+
+    Public Sub New()
+        Text = "Reportes"
+        StartPosition = FormStartPosition.CenterScreen
+        WindowState = FormWindowState.Maximized
+        ClientSize = New Size(1000, 700)
+        CrystalReportViewer1.Dock = DockStyle.Fill
+        Controls.Add(CrystalReportViewer1)
+    End Sub
+
+    ''' <summary>The report for the current modRep / mtipRep.</summary>
+    Friend Shared Function Crear_Reporte() As ReportDocument
+        Select Case CInt(Val(modRep))
+            Case 3 : Return New cyrVtaPlu
+            Case 30
+                Select Case mtipRep
+                    Case 0 : Return New cyrSaldoCert
+                    Case 1 : Return New cyrSaldoCertDet
+                    Case 2 : Return New cyrSaldoPunt
+                    Case Else : Return New cyrSaldoPuntDet
+                End Select
+            Case 49 : Return New cyrAudCtaCer
+            Case 68 : Return New cyrReserva
+            Case 2 : Return New cyrListado("cyrTableros")
+            Case 5 : Return New cyrListado("cyrMensajes")
+            Case 31 : Return New cyrListado("cyrClientes")
+            Case 32 : Return New cyrListado("cyrEmpleados")
+            Case 35 : Return New cyrListado("cyrSkus")
+            Case 36 : Return New cyrListado("cyrEnrutamiento")
+            Case 37 : Return New cyrListado("cyrCorreosEnviados")
+            Case 38 : Return New cyrListado("cyrSucursales")
+            Case Else : Return New cyrListado("cyrReporte" & CStr(modRep))
+        End Select
+    End Function
+
+    Private Sub frmPdv_ImpReportes_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Cursor.Current = Cursors.WaitCursor
+        Try
+            cyrReporte = Crear_Reporte()
+            If modDataView IsNot Nothing AndAlso modDataView.Table IsNot Nothing Then
+                cyrReporte.SetDataSource(modDataView.ToTable)
+            End If
+            Try
+                cyrReporte.SetParameterValue("Empresa", modNombreEmpresa)
+            Catch ex As Exception
+            End Try
+            CrystalReportViewer1.ReportSource = cyrReporte
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        Try : Dim claLogo As New claseLogoSierra : claLogo.clase_ExhibeLogo() : Me.Icon = claLogo.clase_icon : Catch ex As Exception : End Try
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub frmPdv_ImpReportes_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Try
+            If cyrReporte IsNot Nothing Then cyrReporte.Close() : cyrReporte.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class

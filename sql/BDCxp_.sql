@@ -1,0 +1,5 @@
+-- BDCxp_<licence>_<year>: accounts payable. The database name is the prefix BDCxp_ followed by
+-- the licence key, "_" and the year, as the code builds it ("BDCxp_" & licence & "_" & year).
+-- Batches are separated by GO.
+-- The programs only open a connection to this database (008 and 012 test that it can be reached);
+-- they read and write no table here.

@@ -1,0 +1,5 @@
+-- BDNom_<licence>_<year>: payroll. The database name is the prefix BDNom_ followed by
+-- the licence key, "_" and the year, as the code builds it ("BDNom_" & licence & "_" & year).
+-- Batches are separated by GO.
+-- The programs only open a connection to this database (012 tests that it can be reached);
+-- they read and write no table here.

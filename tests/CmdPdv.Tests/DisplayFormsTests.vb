@@ -1,0 +1,147 @@
+' 013 CmdPdv: each display form shows the station's queued orders; the cook bumps an order and recalls the
+' bumped ones. Each test begins behind Form1's licence check (Behind.SetStation) and opens the form itself.
+Imports System.Windows.Forms
+
+<Collection("CmdPdv")>
+Public Class DisplayFormsTests
+
+    Private ReadOnly fx As StandInFixture
+    Private Shared _nextCve As Integer = 5000
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    ''' <summary>Queues an order the way the till (009) writes it: a PdvCmc header with status 0 and its PdvCmx lines.</summary>
+    Private Function Queue(station As String, cta As String, pos As String, ParamArray items As String()) As Integer
+        Dim cve = Interlocked.Increment(_nextCve)
+        Dim fec = DateTime.Now.AddMinutes(-3)
+        Exec(fx.Db, "INSERT INTO PdvCmc (PdvCmc_Cve, PdvCmc_Cta, PdvCmc_Pos, PdvCmc_Imp, PdvCmc_Fec, PdvCmc_FecBor, PdvCmc_Sta, PdvCmc_Hor, PdvCmc_Tip, PdvCmc_Son1) " &
+             "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
+             cve, cta, pos, station, fec, fec, "0", fec.ToString("HH:mm:ss"), 1, 0)
+        Dim plu = 100
+        For Each item In items
+            plu += 1
+            Exec(fx.Db, "INSERT INTO PdvCmx (PdvCmx_Cve, PdvCmx_Plu, PdvCmx_Can, PdvCmx_NomL) VALUES (@p0, @p1, @p2, @p3)",
+                 cve, plu.ToString(), 1, item)
+        Next
+        Return cve
+    End Function
+
+    Private Function Status(cve As Integer) As String
+        Return CStr(fx.Db.Scalar("BDPdv", "SELECT PdvCmc_Sta FROM PdvCmc WHERE PdvCmc_Cve = " & cve)).Trim()
+    End Function
+
+    Private Shared Function Open(format As Integer) As Form
+        ' As Form1 does by PdvImp_Fmt: 0 F05, 1 F06, 2 F08, 3 F10, 4 F20.
+        Select Case format
+            Case 0 : Return New CmdPdv.frmCmd_F05
+            Case 1 : Return New CmdPdv.frmCmd_F06
+            Case 2 : Return New CmdPdv.frmCmd_F08
+            Case 3 : Return New CmdPdv.frmCmd_F10
+            Case Else : Return New CmdPdv.frmCmd_F20
+        End Select
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
+        Return DirectCast(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    <Theory>
+    <InlineData(0, "20")>
+    <InlineData(1, "21")>
+    <InlineData(2, "22")>
+    <InlineData(3, "23")>
+    <InlineData(4, "24")>
+    Public Sub Display_form_shows_the_station_queued_orders(format As Integer, station As String)
+        Queue(station, "101", "3", "TACOS AL PASTOR", "AGUA DE JAMAICA")
+        Queue(station, "102", "1", "ENCHILADAS VERDES")
+        Queue("99", "999", "1", "OTRA ESTACION")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           f.Show()
+                           Pump()
+                           Dim shown = GridText(Ctl(Of DataGridView)(f, "DataGridView1")).Concat(GridText(Ctl(Of DataGridView)(f, "DataGridView2"))).ToList()
+                           Assert.Contains(shown, Function(r) r.Contains("TACOS AL PASTOR"))
+                           Assert.Contains(shown, Function(r) r.Contains("AGUA DE JAMAICA"))
+                           Assert.Contains(shown, Function(r) r.Contains("ENCHILADAS VERDES"))
+                           Assert.DoesNotContain(shown, Function(r) r.Contains("OTRA ESTACION"))
+                           Dim heads = Ctl(Of Button)(f, "Button1").Text & " / " & Ctl(Of Button)(f, "Button2").Text
+                           Assert.Contains("101", heads)
+                           Assert.Contains("102", heads)
+                           Assert.Equal("2", Ctl(Of Label)(f, "Label2").Text)
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Bump_marks_the_selected_order_served_and_takes_it_off_the_screen()
+        Dim station = "30"
+        Dim a = Queue(station, "201", "2", "SOPA AZTECA")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(2)
+                           f.Show()
+                           Pump()
+                           Assert.Contains(GridText(Ctl(Of DataGridView)(f, "DataGridView1")), Function(r) r.Contains("SOPA AZTECA"))
+                           Ctl(Of Button)(f, "btn1").PerformClick()
+                           Pump(100)
+                           Ctl(Of Button)(f, "btnBorrar").PerformClick()
+                           Pump()
+                           Assert.DoesNotContain(GridText(Ctl(Of DataGridView)(f, "DataGridView1")), Function(r) r.Contains("SOPA AZTECA"))
+                           Assert.Equal("0", Ctl(Of Label)(f, "Label2").Text)
+                           f.Close()
+                       End Using
+                   End Sub)
+
+        Assert.Equal("1", Status(a))
+        Assert.NotNull(fx.Db.Scalar("BDPdv", "SELECT PdvCmc_FecBor FROM PdvCmc WHERE PdvCmc_Cve = " & a))
+    End Sub
+
+    <Fact>
+    Public Sub Recall_lists_bumped_orders_with_their_lines()
+        Dim station = "31"
+        Dim a = Queue(station, "301", "4", "CAFE DE OLLA", "PAN DULCE")
+        Dim b = Queue(station, "302", "1", "CHILAQUILES")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(2)
+                           f.Show()
+                           Pump()
+                           ' Bump the order in the first slot, then open the recall (Consulta).
+                           Dim first = If(GridText(Ctl(Of DataGridView)(f, "DataGridView1")).Any(Function(r) r.Contains("CAFE DE OLLA")), a, b)
+                           Ctl(Of Button)(f, "btn1").PerformClick()
+                           Pump(100)
+                           Ctl(Of Button)(f, "btnBorrar").PerformClick()
+                           Pump()
+                           Dim consultar = Ctl(Of Button)(f, "btnConsultar")
+                           consultar.PerformClick()
+                           Pump()
+                           Assert.Equal("Regresa", consultar.Text)
+                           Dim ctas = DirectCast(Ctl(Of DataGrid)(f, "DataGrid11").DataSource, DataView)
+                           Assert.Equal(1, ctas.Count)
+                           Assert.Equal(first, CInt(ctas(0)("aCve")))
+                           Dim lines = DirectCast(Ctl(Of DataGrid)(f, "DataGrid12").DataSource, DataView)
+                           Dim names = lines.Cast(Of DataRowView).Select(Function(r) r("aNomL").ToString().Trim()).ToList()
+                           If first = a Then
+                               Assert.Contains("CAFE DE OLLA", names)
+                               Assert.Contains("PAN DULCE", names)
+                           Else
+                               Assert.Contains("CHILAQUILES", names)
+                           End If
+                           Assert.True(Ctl(Of DataGrid)(f, "DataGrid11").Visible)
+                           ' Regresa closes the recall.
+                           consultar.PerformClick()
+                           Pump()
+                           Assert.Equal("Consulta", consultar.Text)
+                           Assert.False(Ctl(Of DataGrid)(f, "DataGrid11").Visible)
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+End Class

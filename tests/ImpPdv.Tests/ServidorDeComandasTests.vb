@@ -1,0 +1,170 @@
+' 009's print server as its timer runs it: Form1 is created, the state Form1_Load leaves after its start-up
+' checks is set (connection, parameters, printers, routes, sale types), then Timer1_Tick runs its pass
+' (every sixth tick): orders queued in vwCtaTab, bills queued in vwImpTab and vwImpTabC.
+' Printing goes to the printer stand-in: one folder per printer under POS_SPOOL_DIR.
+Imports System.Reflection
+
+Public Class ImpPdvFixture
+    Implements IDisposable
+
+    Public ReadOnly Db As TestSupport.SqlStandIn
+    Public ReadOnly Spool As String
+
+    Public Sub New()
+        Db = TestSupport.SqlStandIn.Start("BDPdv")
+        ' A BDPdv as an installation has it: the base script brought forward by 010, as 012 does at start.
+        Assert.Equal("False", New dllActualizaBDPdv.claActBDPdv().AutVerPdv(Db.ConnectionString("BDPdv")))
+        Spool = Path.Combine(Path.GetTempPath(), "imppdv-spool-" & Guid.NewGuid().ToString("N").Substring(0, 10))
+        Directory.CreateDirectory(Spool)
+        Environment.SetEnvironmentVariable("POS_SPOOL_DIR", Spool)
+        ' Two kitchen printers: 01 prints (COCINA), 02 is an electronic display (type 1) for 013.
+        Exec("INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Vec, PdvImp_TipImp, PdvImp_Alt) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "01", "COCINA", "COCINA", StrDup(50, "0"), 0, "01")
+        Exec("INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Vec, PdvImp_TipImp, PdvImp_Alt) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "02", "PANTALLA", "PANTALLA", StrDup(50, "0"), 1, "02")
+        Exec("INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3, @p4)", "10001", "TACOS AL PASTOR", "TACOS", "0", 50D)
+        Exec("INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3, @p4)", "10002", "SOPA DE TORTILLA", "SOPA", "0", 40D)
+        Exec("INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Imp2, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", 1, "01", "10001", "01", "", "1")
+        Exec("INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Imp2, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", 2, "01", "10002", "02", "", "1")
+        Exec("INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC) VALUES (@p0, @p1, @p2)", "0001", "JUAN PEREZ", "JUAN")
+        If CInt(Db.Scalar("BDPdv", "SELECT COUNT(*) FROM PdvTpo WHERE PdvTpo_Cve = 1")) = 0 Then
+            Exec("INSERT INTO PdvTpo (PdvTpo_Cve, PdvTpo_Des) VALUES (@p0, @p1)", 1, "COMEDOR")
+        End If
+        If CInt(Db.Scalar("BDPdv", "SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = '01'")) = 0 Then
+            Exec("INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_Url) VALUES (@p0, @p1, @p2)", "01", "CAJA 1", "CAJA")
+        Else
+            Exec("UPDATE PdvPos SET PdvPos_Url = @p0 WHERE PdvPos_Cve = '01'", "CAJA")
+        End If
+    End Sub
+
+    Public Function Exec(sql As String, ParamArray values As Object()) As Integer
+        Using cn As New SqlConnection(Db.ConnectionString("BDPdv"))
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                Next
+                Return cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Every job printed so far on a printer of the stand-in.</summary>
+    Public Function Printed(printer As String) As List(Of String)
+        Dim d = Path.Combine(Spool, printer)
+        If Not Directory.Exists(d) Then Return New List(Of String)
+        Return Directory.GetFiles(d).OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToList()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Db.Dispose()
+        Try
+            Directory.Delete(Spool, True)
+        Catch
+        End Try
+    End Sub
+End Class
+
+<Collection("ImpPdv")>
+Public Class ServidorDeComandasTests
+    Implements IClassFixture(Of ImpPdvFixture)
+
+    Private ReadOnly fx As ImpPdvFixture
+
+    Public Sub New(fx As ImpPdvFixture)
+        Me.fx = fx
+    End Sub
+
+    Private Shared Sub Invoke(f As Object, name As String, ParamArray args As Object())
+        Dim m = f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            m.Invoke(f, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Sub
+
+    ''' <summary>Form1 after Form1_Load's start-up, then one pass of its timer; returns the counters shown.</summary>
+    Private Function UnaPasada() As String()
+        Dim shown As String() = Nothing
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    Using f As New ImpPdv.Form1()
+                                        ImpPdv.Module1.modSvrSql = fx.Db.Server
+                                        ImpPdv.Module1.modstrBDPdv = "BDPdv"
+                                        ImpPdv.Module1.modstrcnnBDPdv = fx.Db.ConnectionString("BDPdv")
+                                        For Each paso In {"Leer_Prm", "Leer_Suc", "Leer_DatGrl", "Exhibe_Comandas", "Cargar_Pos", "Cargar_VistaEnrutamientos",
+                                                          "Cargar_VistaImp", "Leer_CliGrl", "Exhibe_Tpo", "Exhibe_Emp"}
+                                            Invoke(f, paso)
+                                        Next
+                                        For i = 1 To 6
+                                            Invoke(f, "Timer1_Tick", f, EventArgs.Empty)
+                                        Next
+                                        shown = {f.lblEnv.Text, f.lblPlu.Text, f.lblCta.Text}
+                                    End Using
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("Form1's pass did not finish")
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+        Return shown
+    End Function
+
+    Private Sub QueueOrder(cve As Integer, cta As String, ParamArray lines As Object())
+        fx.Exec("INSERT INTO PdvCtaTab (PdvCtaTab_Cve, PdvCtaTab_Cta, PdvCtaTab_Emp, PdvCtaTab_Per, PdvCtaTab_Not, PdvCtaTab_Pos, PdvCtaTab_Tip, PdvCtaTab_Sta, PdvCtaTab_Cli, PdvCtaTab_Vta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
+                cve, cta, "0001", 2, 1, "01", 1, "0", "", 0)
+        fx.Exec("INSERT INTO PdvCtaTabX (PdvCtaTabX_PtrTab, PdvCtaTabX_PtrCta, PdvCtaTabX_NumImp) VALUES (@p0, @p1, @p2)", cve, cve, 0)
+        For i = 0 To lines.Length - 1 Step 3
+            fx.Exec("INSERT INTO PdvCdxTab (PdvCdxTab_Cve, PdvCdxTab_Plu, PdvCdxTab_Can, PdvCdxTab_NomL, PdvCdxTab_Vod, PdvCdxTab_Not) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                    cve, lines(i), lines(i + 1), lines(i + 2), ".", 1)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Queued_order_is_printed_in_the_kitchen_shown_on_the_display_and_marked()
+        QueueOrder(500, "A1", "10001", 2, "TACOS AL PASTOR", "10002", 1, "SOPA DE TORTILLA")
+
+        Dim shown = UnaPasada()
+
+        ' Marked sent and counted as printed once.
+        Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvCtaTab_Sta FROM PdvCtaTab WHERE PdvCtaTab_Cve = 500").ToString().Trim())
+        Assert.Equal(1, CInt(fx.Db.Scalar("BDPdv", "SELECT PdvCtaTabX_NumImp FROM PdvCtaTabX WHERE PdvCtaTabX_PtrTab = 500")))
+        ' The kitchen printer got the tacos (routed to 01), not the soup (routed to the display).
+        Dim cocina = fx.Printed("COCINA")
+        Assert.Single(cocina)
+        Assert.Contains("TACOS AL PASTOR", cocina(0))
+        Assert.Contains("A1", cocina(0))
+        Assert.DoesNotContain("SOPA DE TORTILLA", cocina(0))
+        ' The display printer (type 1) got the order in PdvCmc / PdvCmx for 013, and no paper.
+        Assert.Empty(fx.Printed("PANTALLA"))
+        Dim cmc = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmc")
+        Assert.Equal(1, cmc.Rows.Count)
+        Assert.Contains("A1", cmc.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
+        Assert.Contains("02", cmc.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
+        Dim cmx = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmx")
+        Assert.Equal(1, cmx.Rows.Count)
+        Assert.Contains("10002", cmx.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
+        ' Counters: one order sent, its two lines; the account last sent.
+        Assert.Equal({"1", "2", "A1"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub Queued_bill_is_printed_on_the_point_of_sale_printer_and_marked()
+        fx.Exec("INSERT INTO PdvCta (PdvCta_Con, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Cli, PdvCta_StaAbi, PdvCta_FolTxt, PdvCta_Tip) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
+                700, Today, "01", "B2", 2, 1, "0001", "", "0", "F-0700", 1)
+        fx.Exec("INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Abr, PdvCdx_StaEnv) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11)",
+                700, Today, "01", "B2", "1", 2, 50D, 100D, ".", "10001", "0001", "s")
+        fx.Exec("INSERT INTO PdvImpTabC (PdvImpTabC_Ptr, PdvImpTabC_Pos, PdvImpTabC_Emp, PdvImpTabC_Sta, PdvImpTabC_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", 700, "01", "0001", "0", "1")
+
+        UnaPasada()
+
+        Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvImpTabC_Sta FROM PdvImpTabC WHERE PdvImpTabC_Ptr = 700").ToString().Trim())
+        Dim caja = fx.Printed("CAJA")
+        Assert.Single(caja)
+        Assert.Contains("B2", caja(0))
+        Assert.Contains("TACOS AL PASTOR", caja(0))
+        Assert.Contains("(CIEN PESOS 00/100 M.N.)", caja(0))
+    End Sub
+End Class

@@ -114,7 +114,7 @@ Partial Public Class frmPos_ImpReportes
             strReporte = mPathPdf & "Reps\" & strRepPos & ".pdf"
         End If
         Try
-            Directory.CreateDirectory(Path.GetDirectoryName(strReporte))
+            Directory.CreateDirectory(Path.GetDirectoryName(strReporte.Replace("\"c, Path.DirectorySeparatorChar)))
             rpt.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, strReporte)
         Catch ex As Exception
         End Try

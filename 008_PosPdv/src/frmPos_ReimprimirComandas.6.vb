@@ -30,7 +30,7 @@ Partial Public Class frmPos_ReimprimirComandas
 
     End Sub
 
-    Private Sub btnEnviar_Click(sender As Object, e As EventArgs)
+    Private Sub btnEnviar_Click(sender As Object, e As EventArgs) Handles btnEnviar.Click
 
         frmPos_Envio.Show("Envío en proceso...")
 

@@ -35,7 +35,7 @@ Partial Public Class frmPos_SepararNotas
         datCdx = New DataTable
         Try
             Using dapCdx As New SqlDataAdapter("SELECT * FROM vwCdx WHERE aPtr = @Ptr AND NOT SUBSTRING(aPlu, 1, 1) = '9' ORDER BY aCve", modstrcnnBDPdv)
-                dapCdx.SelectCommand.Parameters.AddWithValue("@Ptr", CStr(mPtr))
+                dapCdx.SelectCommand.Parameters.AddWithValue("@Ptr", mPtr)
                 dapCdx.Fill(datCdx)
             End Using
         Catch ex As Exception
@@ -84,7 +84,7 @@ Partial Public Class frmPos_SepararNotas
                 cnnCdx.Open()
                 Using cmdCdx As New SqlCommand("UPDATE PdvCdx SET PdvCdx_Not = @Not WHERE PdvCdx_Cve = @Cve", cnnCdx)
                     cmdCdx.Parameters.AddWithValue("@Not", CStr(intNot))
-                    cmdCdx.Parameters.AddWithValue("@Cve", strCve)
+                    cmdCdx.Parameters.AddWithValue("@Cve", CInt(Val(strCve)))
                     cmdCdx.ExecuteNonQuery()
                 End Using
             End Using
@@ -111,7 +111,7 @@ Partial Public Class frmPos_SepararNotas
                 cnnCta.Open()
                 Using cmdCta As New SqlCommand("UPDATE PdvCta SET PdvCta_Not = @Not WHERE PdvCta_Con = @Con", cnnCta)
                     cmdCta.Parameters.AddWithValue("@Not", mNot)
-                    cmdCta.Parameters.AddWithValue("@Con", CStr(mPtr))
+                    cmdCta.Parameters.AddWithValue("@Con", mPtr)
                     cmdCta.ExecuteNonQuery()
                 End Using
             End Using

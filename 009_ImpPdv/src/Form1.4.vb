@@ -869,11 +869,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The account-level data of the bill; vwCta aStaAbi '1' closed accounts is what the till's
-    ''' screen lists, here only the current account's view is kept in davCta.
+    ''' The till's list of closed accounts (vwCta aStaAbi '1') feeds its grid; this server has no such
+    ''' grid, so, as the caller in Imprimir_NotaCobro notes, nothing is loaded here.
     ''' </summary>
     Private Sub Exhibe_CtasCerradas()
-        mdavCdx = davCta
     End Sub
 
     ''' <summary>

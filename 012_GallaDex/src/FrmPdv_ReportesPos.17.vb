@@ -110,7 +110,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub btnEnvRepCie_Click(sender As Object, e As EventArgs)
+    Private Sub btnEnvRepCie_Click(sender As Object, e As EventArgs) Handles btnEnvRepCie.Click
         Beep()
         Respuesta = MessageBox.Show("Desea generar y enviar corte de ventas a gerencia general?" & vbCr & "Este reporte debe enviarlo al final del dia." & vbCr & vbCr & "Confirmar...", "Enviar corte de ventas a gerencia general...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Respuesta = MsgBoxResult.Yes Then
@@ -118,7 +118,7 @@ Partial Public Class frmPdv_ReportesPos
             mOpc = 1
             mPdf = 1
             Cursor.Current = Cursors.WaitCursor
-            Rep_27()
+            Rep_27x()
             Cursor.Current = Cursors.Default
             Beep()
         End If

@@ -171,4 +171,17 @@ Module Module1
         claRegSeg.Actividad = strActividad.Trim
         claRegSeg.Registra_Seguridad()
     End Sub
+
+    ''' <summary>
+    ''' Creates the working objects a form declares without New (connections, adapters, commands,
+    ''' data sets, views, tables) that are still Nothing; for the forms whose creating piece is lost.
+    ''' </summary>
+    Friend Sub Crear_Objetos(ByVal frm As Object)
+        Dim tipos() As Type = {GetType(SqlConnection), GetType(SqlDataAdapter), GetType(SqlCommand), GetType(DataSet), GetType(DataView), GetType(DataTable)}
+        For Each fld As Reflection.FieldInfo In frm.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+            If Array.IndexOf(tipos, fld.FieldType) >= 0 AndAlso fld.GetValue(frm) Is Nothing Then
+                fld.SetValue(frm, Activator.CreateInstance(fld.FieldType))
+            End If
+        Next
+    End Sub
 End Module

@@ -613,7 +613,7 @@ Partial Public Class frmPdv_AltaEmpleados
     ''' This handler and the next have no Handles clause and run only when attached with AddHandler;
     ''' together they keep the two options mutually exclusive.
     ''' </summary>
-    Private Sub chkTarReqParEnt_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkTarReqParEnt_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTarReqParEnt.CheckedChanged
 
         If chkTarReqParEnt.Checked Then
             chkHueDigReq.Checked = False
@@ -621,7 +621,7 @@ Partial Public Class frmPdv_AltaEmpleados
 
     End Sub
     'chkHueDigReq
-    Private Sub chkHueDigReq_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkHueDigReq_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHueDigReq.CheckedChanged
 
         If chkHueDigReq.Checked Then
             chkTarReqParEnt.Checked = False
@@ -634,7 +634,7 @@ Partial Public Class frmPdv_AltaEmpleados
     ''' <summary>
     ''' Changes the label and the tooltip of chkAsigPro together so both name the same role.
     ''' </summary>
-    Private Sub chkProRep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkProRep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProRep.CheckedChanged
 
         Select Case chkProRep.Checked
             Case False
@@ -748,7 +748,7 @@ Partial Public Class frmPdv_AltaEmpleados
 
     End Sub
 
-    Private Sub chkAutCobCta_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkAutCobCta_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAutCobCta.CheckedChanged
         ' chkAbrCaj always follows this box and is always left disabled, so it cannot be set on
         ' its own.
         Select Case chkAutCobCta.Checked

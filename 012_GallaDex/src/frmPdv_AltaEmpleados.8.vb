@@ -306,7 +306,7 @@ Partial Public Class frmPdv_AltaEmpleados
             darEmp.Close()
         End Try
     End Sub
-    Private Sub chkNoTur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkNoTur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoTur.CheckedChanged
         If chkNoTur.Checked Then
             chkNoExhCta.Checked = True
             chkNoExhPluPag.Checked = True

@@ -534,7 +534,7 @@ Partial Public Class frmPdv_AltaMulPlu
     End If
   End Sub
 
-  Private Sub txtNomL_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+  Private Sub txtNomL_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNomL.KeyDown
     If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
       If ValidaDesc() = False Then
         txtNomL.Focus()

@@ -158,7 +158,7 @@ Partial Public Class frmPdv_AltaPlu
         End Select
     End Sub
 
-    Private Sub Label39_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label39_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label39.Click
 
         strPsw = InputBox("Para uso exclusivo de Fabrikam...", "Clave de acceso...")
         If strPsw <> (Now.Year + Now.Month + Now.Day + 1991).ToString Then

@@ -313,7 +313,7 @@ Partial Public Class frmPdv_AltaPos
         End If
     End Sub
 
-    Private Sub chkPropInc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPropInc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPropInc.CheckedChanged
         Verificar_PropInc()
     End Sub
 
@@ -360,7 +360,7 @@ Partial Public Class frmPdv_AltaPos
         End Try
     End Sub
 
-    Private Sub chkBakSvr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBakSvr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBakSvr.CheckedChanged
         ' Character 7 of mAutPdv is the licence flag for a backup-server terminal.
         If Mid(mAutPdv, 7, 1) = "1" Then
             If chkBakSvr.Checked = True Then
@@ -431,7 +431,7 @@ Partial Public Class frmPdv_AltaPos
     End Sub
 
 
-    Private Sub chkRetro_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkRetro_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRetro.CheckedChanged
         Select Case chkRetro.Checked
             Case False
                 ' chkLogo is only shown with chkRetro, and it is cleared when hidden.
@@ -443,7 +443,7 @@ Partial Public Class frmPdv_AltaPos
         End Select
     End Sub
 
-    Private Sub chkKio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkKio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkKio.CheckedChanged
         ' Character 9 of mAutPdv is the kiosk licence flag. Without it the box is forced back off.
         If Mid(mAutPdv, 9, 1) = "1" Then
             Select Case chkKio.Checked()
@@ -464,7 +464,7 @@ Partial Public Class frmPdv_AltaPos
         lblEmp.Focus()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -526,24 +526,24 @@ Partial Public Class frmPdv_AltaPos
 
     End Sub
 
-    Private Sub chkImpQRc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkImpQRc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkImpQRc.CheckedChanged
 
     End Sub
 
-    Private Sub chkQrcta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkQrcta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkQrcta.CheckedChanged
         ' chkQrcta and chkCbCta exclude each other.
         If chkQrcta.Checked = True Then
             chkCbCta.Checked = False
         End If
     End Sub
 
-    Private Sub chkCbCta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkCbCta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCbCta.CheckedChanged
         If chkCbCta.Checked = True Then
             chkQrcta.Checked = False
         End If
     End Sub
 
-    Private Sub chkPlat_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPlat_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPlat.CheckedChanged
         Select Case chkPlat.Checked()
             Case False
                 ' Unchecking chkPlat clears chkExhPlat. In both branches chkExhPlat ends up
@@ -665,7 +665,7 @@ Partial Public Class frmPdv_AltaPos
 
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         Cursor.Current = Cursors.WaitCursor
 
         Dim frmPdv_ConsultarPlu_ As New frmPdv_ConsultarPlu
@@ -688,11 +688,11 @@ Partial Public Class frmPdv_AltaPos
         End If
     End Sub
 
-    Private Sub lblEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblEmp.Click
         lblEmp.Text = ""
     End Sub
 
-    Private Sub lblPlu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblPlu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblPlu.Click
         lblPlu.Text = ""
     End Sub
 

@@ -74,7 +74,7 @@ Partial Public Class frmPdv_AltaSku
         End Try
 
         ' Verifica_BDPdvC sets ErrorProv on txtSvrPdvC, so the server name is shown first.
-        Verificar_Plu81101()
+        Validar_Plu81101()
         Me.txtSvrPdvC.Text = mSvrPdvC
         Me.Verifica_BDPdvC()
         ' With no usable head-office link, the three buttons that work against the head-office

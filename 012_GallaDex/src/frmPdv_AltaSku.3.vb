@@ -353,7 +353,7 @@ Partial Public Class frmPdv_AltaSku
 		End If
 		
 	End Sub
-	Private Sub txtInv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+	Private Sub txtInv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtInv.KeyDown
 		
 		If e.KeyCode = 13 Or e.KeyCode = System.Windows.Forms.Keys.Down Then
 			If chkAut.Checked = True Then
@@ -400,7 +400,7 @@ Partial Public Class frmPdv_AltaSku
 		
 	End Sub
 	
-	Private Sub txtInv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtInv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtInv.KeyPress
 		
 		If e.KeyChar = ChrW(13) Or e.KeyChar = ChrW(9) Or e.KeyChar = ChrW(27) Then
 			e.Handled = True

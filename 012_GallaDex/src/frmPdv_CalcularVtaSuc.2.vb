@@ -164,7 +164,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
     End Sub
 
-    Private Sub cmbTipo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbTipo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTipo.SelectedIndexChanged
         ' 0 hides every filter, 1 shows only the hour filter, 2 shows the product and order
         ' filters.
         Select Case cmbTipo.SelectedIndex
@@ -207,7 +207,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
     End Sub
 
-    Private Sub cmbPlu_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbPlu_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlu.SelectedIndexChanged
         Try
             ' Keeps the first five characters of the item text, e.g. "00123 ITEM" gives "00123".
             ' Shorter text is kept whole.
@@ -228,7 +228,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
     End Sub
 
-    Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
         Cursor.Current = Cursors.WaitCursor
 
         Exhibe_Suc()
@@ -249,7 +249,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton.Click
         Imprimir_Reporte()
     End Sub
 

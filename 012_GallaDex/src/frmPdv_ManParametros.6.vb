@@ -465,7 +465,7 @@ Partial Public Class frmPdv_ManParametros
     ''' chkSvrCmd needs chkIniSvrImp, so checking it also checks chkIniSvrImp. chkReEnv is available
     ''' only while chkSvrCmd is on, and it is cleared when disabled so no hidden value is kept.
     ''' </summary>
-    Private Sub chkSvrCmd_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSvrCmd_CheckedChanged(sender As Object, e As EventArgs) Handles chkSvrCmd.CheckedChanged
         If chkSvrCmd.Checked Then
             chkIniSvrImp.Checked = True
             chkReEnv.Enabled = True
@@ -475,7 +475,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub chkIniSvrImp_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkIniSvrImp_CheckedChanged(sender As Object, e As EventArgs) Handles chkIniSvrImp.CheckedChanged
         ' This is the reverse of the rule above: turning off chkIniSvrImp also turns off
         ' chkSvrCmd, so chkSvrCmd is never on alone.
         If Not chkIniSvrImp.Checked Then chkSvrCmd.Checked = False
@@ -485,14 +485,14 @@ Partial Public Class frmPdv_ManParametros
     ''' chkRepCmd and chkImpAdi exclude each other, but both may be off. Only the newly checked box
     ''' clears the other. Clearing a box never clears its partner, so the two handlers cannot loop.
     ''' </summary>
-    Private Sub chkRepCmd_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkRepCmd_CheckedChanged(sender As Object, e As EventArgs) Handles chkRepCmd.CheckedChanged
         Select Case chkRepCmd.Checked
             Case True
                 chkImpAdi.Checked = False
         End Select
     End Sub
 
-    Private Sub chkImpAdi_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkImpAdi_CheckedChanged(sender As Object, e As EventArgs) Handles chkImpAdi.CheckedChanged
         Select Case chkImpAdi.Checked
             Case True
                 chkRepCmd.Checked = False

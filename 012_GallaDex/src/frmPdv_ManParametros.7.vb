@@ -4,7 +4,7 @@ Partial Public Class frmPdv_ManParametros
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub btnPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPos.Click
         Beep()
         Try
             strRutImp = CStr(txtRutImp.Text.Trim)
@@ -77,7 +77,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub btnRem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRem.Click
         Beep()
         Try
             strRutImp = CStr(txtRutImp.Text.Trim)
@@ -141,7 +141,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub chkExhNotCom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkExhNotCom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkExhNotCom.CheckedChanged
         Asignar_ModImp()
     End Sub
 
@@ -154,7 +154,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub btnAct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAct.Click
         Beep()
         Respuesta = MessageBox.Show("Este proceso:" & Chr(13) & Chr(13) & _
                              "Modifica la fecha de la Base de Datos a " & dtpFec.Value.Date.ToShortDateString & Chr(13) & _
@@ -243,7 +243,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub chkIvaNo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkIvaNo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIvaNo.CheckedChanged
         If chkIvaNo.Checked = True Then
 
         Else
@@ -273,7 +273,7 @@ Partial Public Class frmPdv_ManParametros
         End Try
     End Sub
 
-    Private Sub picTmr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub picTmr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTmr.Click
         '▐Resp. hora entrada
         Cursor.Current = Cursors.WaitCursor
         ' The backup schedule dialog is disposed as soon as it closes.
@@ -283,7 +283,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub chkBakEsp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBakEsp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBakEsp.CheckedChanged
         '▐Borra posible error
         ErrorProv.SetError(chkBakEsp, "")
         '▐Variable a verificar
@@ -306,7 +306,7 @@ Partial Public Class frmPdv_ManParametros
         End Select
     End Sub
 
-    Private Sub txtSvrBak_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSvrBak_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSvrBak.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ErrorProv.SetError(txtSvrBak, "")
             If txtSvrBak.Text <> "" Then
@@ -323,7 +323,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub chkPrgImp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPrgImp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPrgImp.CheckedChanged
         Verificar_ProgImp()
     End Sub
 
@@ -338,7 +338,7 @@ Partial Public Class frmPdv_ManParametros
         End Select
     End Sub
 
-    Private Sub chkEnr2da_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkEnr2da_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEnr2da.CheckedChanged
         Select Case chkEnr2da.Checked
             Case False
                 lblImp1.Visible = False
@@ -393,7 +393,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub cmbPunImp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbPunImp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbPunImp.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 intPun3 = CInt(txtPun3.Text)
@@ -406,7 +406,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub cmbPunImp_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cmbPunImp_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbPunImp.KeyPress
         ' Enter, Tab and Esc are swallowed here so they never reach the control as characters.
         ' KeyDown does the move to the next field.
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
@@ -420,14 +420,14 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub txtPor3_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPor3_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPor3.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
 
             Grabar_PunPor()
         End If
     End Sub
 
-    Private Sub txtPor3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPor3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPor3.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -439,7 +439,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub grdPunPor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdPunPor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPunPor.Click
         Dim currentrow As Integer
         currentrow = grdPunPor.CurrentRowIndex
         If currentrow = -1 Then
@@ -458,7 +458,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub grdPunPor_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdPunPor_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPunPor.DoubleClick
         Dim currentrow As Integer
         Beep()
         currentrow = grdPunPor.CurrentRowIndex
@@ -500,7 +500,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub chkBdCxc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBdCxc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBdCxc.CheckedChanged
         Select Case chkBdCxc.Checked
             Case False
                 ' Turning chkBdCxc off also turns chkSalVen off and locks it, so chkSalVen can
@@ -512,7 +512,7 @@ Partial Public Class frmPdv_ManParametros
         End Select
     End Sub
 
-    Private Sub txtPun3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPun3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPun3.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 ' Text that does not convert becomes 0 and is written back as "0" by the "##0"
@@ -527,7 +527,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub txtPun3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPun3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPun3.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else

@@ -288,7 +288,7 @@ Partial Public Class frmPdv_ManParametros
         End If
     End Sub
 
-    Private Sub ProgramarHoraDeEnvíoDeReportesDeVentasYAuditoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProgramarHoraDeEnvíoDeReportesDeVentasYAuditoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProgramarHoraDeEnvíoDeReportesDeVentasYAuditoriaToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim HoraEnvio As New frmPdv_ProgAudVta
         HoraEnvio.ShowDialog()
@@ -296,7 +296,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ProgramaciónDeImpresorasDeComandasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProgramaciónDeImpresorasDeComandasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProgramaciónDeImpresorasDeComandasToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim ProgramFolioImp As New frmPdv_AltaPrgImp
         ProgramFolioImp.ShowDialog()
@@ -304,7 +304,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ProgramarHorarioParaNoAplicarPuntosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProgramarHorarioParaNoAplicarPuntosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProgramarHorarioParaNoAplicarPuntosToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim Horario As New frmPdv_AltaEstPun
         Horario.ShowDialog()
@@ -312,7 +312,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ReservacionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReservacionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReservacionesToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim Reserva As New frmPdv_VentasAnoAnt
         Reserva.ShowDialog()
@@ -320,7 +320,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub AsignarMesasAZonasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AsignarMesasAZonasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AsignarMesasAZonasToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim Asignar As New frmPdv_AsignarMesas
         Asignar.ShowDialog()
@@ -328,7 +328,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ReservacionesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReservacionesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReservacionesToolStripMenuItem1.Click
         Cursor.Current = Cursors.WaitCursor
         Dim Cal As New frmPdv_Calendario2
         Cal.ShowDialog()
@@ -336,7 +336,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub AltaDeReservaciones2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AltaDeReservaciones2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AltaDeReservaciones2ToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim altares As New frmPdv_AltaReservaciones
         altares.ShowDialog()
@@ -344,7 +344,7 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub GruposToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GruposToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GruposToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim grpPlu As New frmPdv_GruposPlu
         grpPlu.ShowDialog()
@@ -352,14 +352,14 @@ Partial Public Class frmPdv_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ResoluciónDePantallaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResoluciónDePantallaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResoluciónDePantallaToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         System.Diagnostics.Process.Start(strPf + "\Orvalis Soft\Punto de Venta\ActRes.exe")
         Leer_Parametros()
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub MensajesEnOperaciónToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MensajesEnOperaciónToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MensajesEnOperaciónToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim Err As New frmPdv_ConsultarMsgErr
         Err.ShowDialog()
@@ -385,7 +385,7 @@ Partial Public Class frmPdv_ManParametros
         Beep()
     End Sub
 
-    Private Sub AuditarCertificadosToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AuditarCertificadosToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AuditarCertificadosToolStripButton1.Click
         Cursor.Current = Cursors.WaitCursor
         Dim auc As New frmPdv_AudCer
         auc.ShowDialog()

@@ -12,6 +12,7 @@ Partial Public Class frmPdv_MenuPrincipal
 
     ''' <summary>The working objects the routines of this form reuse (declared without New).</summary>
     Private Sub Crear_Objetos()
+        If cnnBDPdv IsNot Nothing Then Exit Sub
         cnnBDPdv = New SqlConnection
         cnnBDMsg = New SqlConnection
         cnnBDPdvC = New SqlConnection
@@ -120,7 +121,48 @@ Partial Public Class frmPdv_MenuPrincipal
         Crear_Objetos()
         frmSplash = New frmPdv_Splash
         frmSplash.Show() : Application.DoEvents()
+        Leer_Argumentos()
+        Verifica_CarpetasPdv()
+        Verificar_CarpBakAno()
 
+        ' The licence file SS<key>.key: without it the back office does not start.
+        Leer_Licencia_SSkey()
+        If Not mExisteLicSS Then
+            frmSplash.Close()
+            Me.Close()
+            Exit Sub
+        End If
+
+        If Not Iniciar_Menu() Then
+            frmSplash.Close()
+            MessageBox.Show("No hay conexión a la base de datos " & modstrBDPdv & " en " & modSvrSql, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
+        End If
+
+        ' The user: the one of today in User.dat, else the login.
+        Verifica_Usr()
+        If intUsr = 0 Then
+            frmSplash.Hide()
+            frmAcceso = New frmPdv_Acceso
+            If frmAcceso.ShowDialog() <> DialogResult.OK Then
+                frmAcceso.Dispose()
+                Me.Close()
+                Exit Sub
+            End If
+            frmAcceso.Dispose()
+            modClaveUsuario = modClaveUsuarioAcceso
+            modNombreUsuario = modNombreUsuarioAcceso
+            Actualiza_Usr()
+        End If
+        Iniciar_Usuario()
+        frmSplash.Close()
+        Timer2.Enabled = True
+        Abrir_Modo()
+    End Sub
+
+    ''' <summary>Arguments into the globals: 1 licence key, 2 SQL server (3 mode and 4 user through Leer_mMet); paths and connection strings.</summary>
+    Private Sub Leer_Argumentos()
         ' Arguments: 1 licence key, 2 SQL server; 3 mode and 4 user are read by Leer_mMet.
         Dim strArgs() As String = Environment.GetCommandLineArgs
         If strArgs.Length > 1 Then strClaveLicencia = strArgs(1).Trim Else strClaveLicencia = ""
@@ -147,28 +189,18 @@ Partial Public Class frmPdv_MenuPrincipal
         modstrcnnBDPdvOri = modstrcnnBDPdv
         ' The user options (SegOpciones) and the audit log live beside the catalogue.
         modstrcnnBDSeg = modstrcnnBDPdv
+    End Sub
 
-        Verifica_CarpetasPdv()
-        Verificar_CarpBakAno()
-
-        ' The licence file SS<key>.key: without it the back office does not start.
-        Leer_Licencia_SSkey()
-        If Not mExisteLicSS Then
-            frmSplash.Close()
-            Me.Close()
-            Exit Sub
-        End If
+    ''' <summary>
+    ''' What the start runs once the licence is read (mExisteLicSS): the database and its version, the
+    ''' parameters, branch, printers, connections and disk. False when BDPdv does not answer.
+    ''' </summary>
+    Friend Function Iniciar_Menu() As Boolean
+        Crear_Objetos()
         sbpLicenciaPc.Text = "Lic. Pc: " & mLicPc
         sbpServidorAutorizado.Text = modSvrSql
-
-        If PruebaConexion_BDPdv() <> "" Then
-            frmSplash.Close()
-            MessageBox.Show("No hay conexión a la base de datos " & modstrBDPdv & " en " & modSvrSql, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Me.Close()
-            Exit Sub
-        End If
+        If PruebaConexion_BDPdv() <> "" Then Return False
         Conexion.Text = "Conectado"
-
         Leer_TablaVersion()
         Verifica_Version()
         Leer_Parametros()
@@ -181,38 +213,25 @@ Partial Public Class frmPdv_MenuPrincipal
         Exhibe_ConexionBD()
         Exhibir_EspacioEnDisco()
         Instancia_Local()
+        Return True
+    End Function
 
-        ' The user: the one of today in User.dat, else the login.
-        Verifica_Usr()
-        If intUsr = 0 Then
-            frmSplash.Hide()
-            frmAcceso = New frmPdv_Acceso
-            If frmAcceso.ShowDialog() <> DialogResult.OK Then
-                frmAcceso.Dispose()
-                Me.Close()
-                Exit Sub
-            End If
-            frmAcceso.Dispose()
-            modClaveUsuario = modClaveUsuarioAcceso
-            modNombreUsuario = modNombreUsuarioAcceso
-            Actualiza_Usr()
-        End If
+    ''' <summary>With the user known (modClaveUsuarioAcceso/modNombreUsuarioAcceso): the options it is allowed, the status bar and the entry in the audit log.</summary>
+    Friend Sub Iniciar_Usuario()
         strUsuarioSistema = modClaveUsuarioAcceso
         Leer_Opciones()
         Autoriza_Opciones()
-
         sbpNumeroEmpresa.Text = mSuc
         sbpNombreEmpresa.Text = modNombreEmpresa
         sbpNumeroUsuario.Text = modClaveUsuarioAcceso
         sbpNombreUsuario.Text = modNombreUsuarioAcceso
-
         strTipo = "E"
         strActividad = "Entrada a GallaDex"
         Registra_seguridad()
+    End Sub
 
-        frmSplash.Close()
-        Timer2.Enabled = True
-
+    ''' <summary>Modes 4, 5 and 6 (the till's "Alta de Upc/Sku", "Alta clientes", "Alta de plus") open their screen and end with it.</summary>
+    Friend Sub Abrir_Modo()
         Select Case mMet
             Case 4
                 Dim objFrm As New frmPdv_AltaSku

@@ -1,6 +1,16 @@
 Partial Public Class frmPdv_ReimprimirCtasCerr
     Inherits System.Windows.Forms.Form
 
+    ' Working fields of the twins below (012's screen has no customer label, so the twins' lines
+    ' that wrote 008's lblCli are left out).
+    Private bolOpc As Boolean
+    Private strNota, strPath As String
+
+    ''' <summary>The report codes this screen hands to modRep (the note reprint).</summary>
+    Private Enum enuInforme
+        ImpTickList = 50
+    End Enum
+
     ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
     ''' <summary>
     ''' Rows whose PLU starts with "94" get the computed discount. For example, decTotDscCalc = 50
@@ -152,10 +162,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             ' visible.
             davCta.RowFilter = "aCli = " & PreparaStr(mCli)
             lblTit.Text = "C  O  N  S  U  M  O  S"
-            lblCli.Text = mCli & "  " & mNomCli
             btnImpTod.Visible = False
-        Else
-            lblCli.Text = ""
         End If
 
         Ordenar_ColumnasCta()
@@ -435,6 +442,345 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             cnnBDProSug.Close()
             cnnBDProSug.Dispose()
         End Try
+    End Sub
+
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    Private Sub Asignar_PropSug()
+        Dim drvTem As DataRowView
+
+        Try
+
+            ' AddNew changes only the in-memory table; nothing in this method writes to the
+            ' database.
+            drvTem = davProSug.AddNew
+            drvTem.BeginEdit()
+            drvTem("aDes") = strDes
+            drvTem("aTot") = strTot
+            drvTem.EndEdit()
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Exhibe_Ctas()
+        Try
+            cnnBDCta.ConnectionString = modstrcnnBDPdv
+            cnnBDCta.Open()
+            dapCta.SelectCommand = New SqlCommand(strCta, cnnBDCta)
+            dasCta = New DataSet
+            dapCta.Fill(dasCta, "tabCta")
+            datCta = dasCta.Tables("tabCta")
+            If Not dasCta Is Nothing Then
+                davCta = New DataView
+                davCta = dasCta.Tables("tabCta").DefaultView
+                grdCta.DataSource = davCta
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            dapCta.Dispose()
+            dasCta.Dispose()
+            cnnBDCta.Close()
+            cnnBDCta.Dispose()
+        End Try
+        lblReg.Text = davCta.Count.ToString
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Ordenar_ColumnasCta()
+        'Declaración de la variable del control
+        Dim Grd As System.Windows.Forms.DataGridView
+
+        'A qué nombre del control va a redirigir
+        Grd = grdCta
+
+        'Abajo siguen definiciones de las columnas del grid
+        With Grd
+
+            'Primeras columnas
+            .Columns("FolTxt").DisplayIndex = 0
+            .Columns("Cta").DisplayIndex = 1
+            .Columns("Per").DisplayIndex = 2
+            .Columns("Fec").DisplayIndex = 3
+            .Columns("HorC").DisplayIndex = 4
+            .Columns("VtaTot").DisplayIndex = 5
+        End With
+
+        'Se libera de la memoria la variable
+        Grd = Nothing
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Asignar_PrmGrdCta()
+        'Asigna los colores alternos
+        Dim C As System.Windows.Forms.DataGridViewCellStyle
+        C = New System.Windows.Forms.DataGridViewCellStyle
+        C.BackColor = System.Drawing.Color.WhiteSmoke
+        grdCta.AlternatingRowsDefaultCellStyle = C
+
+        'Asigna Propiedades
+        grdCta.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        grdCta.RowHeadersVisible = False
+        grdCta.ColumnHeadersVisible = True
+        grdCta.BorderStyle = BorderStyle.Fixed3D
+        grdCta.AdvancedCellBorderStyle.Left = DataGridViewAdvancedCellBorderStyle.Single
+        grdCta.AdvancedCellBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.Single
+
+        'Encabezados del grid
+        grdCta.AllowUserToResizeColumns = False
+        grdCta.AllowUserToResizeRows = False
+
+        'Para que no inserte rengłones
+        grdCta.AllowUserToAddRows = False
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Exhibe_Cdx()
+
+        'Obtiene Y exhibe Orden
+        Try
+            cnnBDCdx.ConnectionString = modstrcnnBDPdv
+            cnnBDCdx.Open()
+            dapCdx.SelectCommand = New SqlCommand(strCdx, cnnBDCdx)
+            dasCdx = New DataSet
+            dapCdx.Fill(dasCdx, "tabCdx")
+            datCdx = dasCdx.Tables("tabCdx")
+            If Not dasCdx Is Nothing Then
+                davCdx = New DataView
+                davCdx = dasCdx.Tables("tabCdx").DefaultView
+                grdCdx.DataSource = davCdx
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            dapCdx.Dispose()
+            dasCdx.Dispose()
+            cnnBDCdx.Close()
+            cnnBDCdx.Dispose()
+        End Try
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Ordenar_ColumnasCdx()
+        'Declaración de la variable del control
+        Dim Grd As System.Windows.Forms.DataGridView
+
+        'A qué nombre del control va a redirigir
+        Grd = grdCdx
+
+        'Abajo siguen definiciones de las columnas del grid
+        With Grd
+            'Primeras columnas del grid
+            .Columns("Can").DisplayIndex = 0
+            .Columns("HorOrd").DisplayIndex = 1
+            .Columns("NomPluL").DisplayIndex = 2
+            .Columns("TotVta").DisplayIndex = 3
+        End With
+
+        'Se libera de la memoria la variable
+        Grd = Nothing
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Asignar_PrmGrdCdx()
+        'Asigna los colores alternos
+        Dim C As System.Windows.Forms.DataGridViewCellStyle
+        C = New System.Windows.Forms.DataGridViewCellStyle
+        C.BackColor = System.Drawing.Color.WhiteSmoke
+        grdCdx.AlternatingRowsDefaultCellStyle = C
+
+        'Asigna Propiedades
+        grdCdx.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        grdCdx.RowHeadersVisible = False
+        grdCdx.ColumnHeadersVisible = True
+        grdCdx.BorderStyle = BorderStyle.Fixed3D
+        grdCdx.AdvancedCellBorderStyle.Left = DataGridViewAdvancedCellBorderStyle.Single
+        grdCdx.AdvancedCellBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.Single
+
+        'Encabezados del grid
+        grdCdx.AllowUserToResizeColumns = False
+        grdCdx.AllowUserToResizeRows = False
+
+        'Para que no inserte rengłones
+        grdCdx.AllowUserToAddRows = False
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Calcular_Nota()
+        'GENERALIZADAS EN EL PROCEDIMIENTO
+        cnnBDSum.ConnectionString = modstrcnnBDPdv
+        cnnBDSum.Open()
+
+        'OBTENER SUBTOTAL DE CADA VENTA
+        strSum = "SELECT SUM(aSub) FROM vwCdx WHERE aPtr = " + PreparaStr(intPtr) + " AND NOT aVod = " + PreparaStr("V")
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decSub = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decSub = 0
+        End Try
+        lblSubTot.Text = Format(decSub, "#,##0.00").ToString
+
+        'Obtener DESCUENTO de cada venta
+        strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPtr = " + PreparaStr(intPtr) + " AND SUBSTRING(aPlu,1,4) = " + PreparaStr("9431")
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decDsc = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decDsc = 0
+        End Try
+        decDsc = -1 * decDsc
+        lblDsc.Text = Format(decDsc, "#,##0.00").ToString
+
+        'OBTENER IVA DE CADA VENTA
+        strSum = "SELECT SUM(aIva) FROM vwCdx WHERE aPtr = " + PreparaStr(intPtr) + " AND NOT aVod = " + PreparaStr("V")
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decIva = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decIva = 0
+        End Try
+        lblIva.Text = Format(decIva, "#,##0.00").ToString
+
+        'OBTENER PROPINA DE CADA VENTA
+        strSum = "SELECT SUM(aPro) FROM vwPag WHERE aPtr = " + PreparaStr(intPtr)
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decPro = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decPro = 0
+        End Try
+        lblProp.Text = Format(decPro, "#,##0.00").ToString
+
+        'Calcular Total
+        decTot = decSub + decDsc + decIva + decPro
+        lblTot.Text = Format(decTot, "#,##0.00").ToString
+
+        'Exhibir el total de líneas
+        lblLin.Text = davCdx.Count.ToString
+
+        'Exhibe la suma de la cuenta
+        lblCan.Text = Format(intTem, "#,##0.00").ToString
+        strSum = "SELECT SUM(aCan) FROM vwCdx WHERE aPtr = " + PreparaStr(intPtr)
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            intTem = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            intTem = 0
+        End Try
+        lblCan.Text = Format(intTem, "##0").ToString
+
+        'LIBERAR RECURSOS__________________________________________________
+        cnnBDSum.Close()
+        cnnBDSum.Dispose()
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Exhibe_Pag()
+        Try
+            cnnBDPag.ConnectionString = modstrcnnBDPdv
+            cnnBDPag.Open()
+            dapPag.SelectCommand = New SqlCommand(strPag, cnnBDPag)
+            dasPag = New DataSet
+            dapPag.Fill(dasPag, "tabPag")
+            datPag = dasPag.Tables("tabPag")
+            If Not dasPag Is Nothing Then
+                davPag = New DataView
+                davPag = dasPag.Tables("tabPag").DefaultView
+                grdPag.DataSource = davPag
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            dapPag.Dispose()
+            dasPag.Dispose()
+            cnnBDPag.Close()
+            cnnBDPag.Dispose()
+        End Try
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Ordenar_ColumnasPag()
+        'Declaración de la variable del control
+        Dim Grd As System.Windows.Forms.DataGridView
+
+        'A qué nombre del control va a redirigir
+        Grd = grdPag
+
+        'Abajo siguen definiciones de las columnas del grid
+        With Grd
+            'Primeras columnas del grid
+            .Columns("Hora").DisplayIndex = 0
+            .Columns("PluPag").DisplayIndex = 1
+            .Columns("Nom").DisplayIndex = 2
+            .Columns("Imp").DisplayIndex = 3
+        End With
+
+        'Se libera de la memoria la variable
+        Grd = Nothing
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    Private Sub Asignar_PrmGrdPag()
+        Dim style2 As New System.Windows.Forms.DataGridViewCellStyle()
+
+        '   TABLA
+        style2.BackColor = System.Drawing.Color.WhiteSmoke
+        grdPag.AlternatingRowsDefaultCellStyle = style2
+
+        grdPag.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+
+        grdPag.RowHeadersVisible = False
+        grdPag.ColumnHeadersVisible = True
+        grdPag.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        grdPag.AdvancedCellBorderStyle.Left = DataGridViewAdvancedCellBorderStyle.Single
+        grdPag.AdvancedCellBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.Single
+        grdPag.AllowUserToResizeColumns = False
+        grdPag.AllowUserToResizeRows = False
+        grdPag.AllowUserToAddRows = False
+
+    End Sub
+
+    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    Private Sub Calcular_Pagos()
+        'GENERALIZADAS AL PROCEDIMIENTO--------------------------------------------
+        cnnBDSum.ConnectionString = modstrcnnBDPdv
+        cnnBDSum.Open()
+
+        'OBTENER PAGOS DE CADA VENTA------------------------------------------
+        strSum = "SELECT SUM(aCre) FROM vwCta WHERE aCon = " + PreparaStr(intPtr)
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decPagos = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decPagos = 0
+        End Try
+        lblPagos.Text = Format(decPagos, "#,##0.00").ToString
+
+        'OBTENER EL CAMBIO DE CADA VENTA------------------------------------------
+        strSum = "SELECT SUM(aCam) FROM vwCta WHERE aCon = " + PreparaStr(intPtr)
+        cmdSum = New SqlCommand(strSum, cnnBDSum)
+        Try
+            decCambio = cmdSum.ExecuteScalar()
+        Catch ex As Exception
+            decCambio = 0
+        End Try
+        decCambio = decCambio
+        lblCambio.Text = Format(decCambio, "#,##0.00").ToString
+
+        'Mostrar Pagado -------------------------------------------------------
+        decPagado = decPagos + decCambio
+        lblPagado.Text = Format(decPagado, "#,##0.00").ToString
+
+        'Exhibir el total de pagos
+        lblPag.Text = davPag.Count.ToString
+
+        'LIBERAR RECURSOS________________________________________________________
+        cnnBDSum.Close()
+        cnnBDSum.Dispose()
     End Sub
 
 End Class

@@ -243,7 +243,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    Private Sub btnInsFec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnInsFec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInsFec.Click
         Cursor.Current = Cursors.WaitCursor
 
         ' With mintRed = 1 the backups come from the server share, but the database is attached to
@@ -432,7 +432,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    Private Sub dtpFec_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtpFec_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFec.ValueChanged
         Try
             datFecSel = dtpFec.Value.Date
         Catch ex As Exception

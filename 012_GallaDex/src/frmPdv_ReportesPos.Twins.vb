@@ -2353,4 +2353,80 @@ Partial Public Class frmPdv_ReportesPos
         decCobDoc = decCobDoc + decCobDocX
     End Sub
 
+
+    ' From its twin in frmPos_ReportesPos.11.vb.
+    ''' <summary>
+    ''' For each summary row, detail rows for that aAbr are re-queried. Only rows that
+    ''' Asignar_ComisionHorario marks in commission hours are summed.
+    ''' </summary>
+    Private Sub Cargar_Comision()
+        For intI = 0 To davCdx.Count - 1
+            Try
+                strAbr = davCdx(intI)("aAbr")
+            Catch ex As Exception
+                strAbr = ""
+            End Try
+            If Mid(mVecPdv, 23, 1) = "1" Then
+                strCdx2 = "SELECT aAbr, aNomEmpL, aNomEmpC, aCta, aHor, aCan, aNomPluL, aNomPluC, aSub, 0.00 AS aCms, aCan * aPre9 AS aBon, aStaCms, aStaCort, aPre9, aVod, aFwdCdx, aHor FROM vwCdx WHERE aAbr = " & PreparaStr(strAbr) & " AND aStaCms = " & PreparaStr("1") & " AND NOT aVod = " & PreparaStr("V") & " AND aStaCort = " & PreparaStr("0") & " AND NOT aFwdCdx = " & PreparaStr("f")
+            Else
+                strCdx2 = "SELECT aAbr, aNomEmpL, aNomEmpC, aCta, aHor, aCan, aNomPluL, aNomPluC, aSub, 0.00 AS aCms, aCan * aPre9 AS aBon, aStaCms, aStaCort, aPre9, aVod, aFwdCdx, aHor FROM vwCdx WHERE aAbr = " & PreparaStr(strAbr) & " AND aStaCms = " & PreparaStr("1") & " AND NOT aVod = " & PreparaStr("V") & " AND NOT aFwdCdx = " & PreparaStr("f")
+            End If
+            Exhibe_Ctas2()
+            decImp = 0
+            For intJ = 0 To davCdx2.Count - 1
+                Try
+                    strHor = davCdx2(intJ)("aHor")
+                Catch ex As Exception
+                    strHor = ""
+                End Try
+
+                ' Asignar_ComisionHorario reads strHor, so strHor must be set first. It leaves its
+                ' answer in bolStaHor.
+                Asignar_ComisionHorario()
+                If bolStaHor Then
+                    If Mid(mVecPdv, 31, 1) = "1" Then
+                        Try
+                            decImp = decImp + davCdx2(intJ)("aBon")
+                        Catch ex As Exception
+
+                        End Try
+                    Else
+                        Try
+                            decImp = decImp + davCdx2(intJ)("aSub")
+                        Catch ex As Exception
+
+                        End Try
+                    End If
+                End If
+            Next intJ
+
+            ' In rate mode the summed subtotal is scaled by the general rate, while bonus mode
+            ' uses the sum as is. Example: a subtotal of 2000 at mdecCmsGrl 5 gives 100.
+            If Mid(mVecPdv, 31, 1) <> "1" Then
+                decImp = (decImp * mdecCmsGrl) / 100
+            End If
+            davCdx(intI)("aCms") = decImp
+        Next intI
+    End Sub
+
+    ''' <summary>
+    ''' Whether the line's hour strHor (HH:mm) earns commission: inside the operating hours mHor1 to
+    ''' mHor2 of the parameters (all hours when they are not set). The answer is in bolStaHor.
+    ''' </summary>
+    Private Sub Asignar_ComisionHorario()
+        Dim strH As String = Strings.Left(If(strHor, "").Trim, 5)
+        If Len(If(mHor1, "").Trim) < 5 OrElse Len(If(mHor2, "").Trim) < 5 OrElse strH = "" Then
+            bolStaHor = True
+        ElseIf mHor1.Trim <= mHor2.Trim Then
+            bolStaHor = (strH >= mHor1.Trim AndAlso strH <= mHor2.Trim)
+        Else
+            bolStaHor = (strH >= mHor1.Trim OrElse strH <= mHor2.Trim)
+        End If
+    End Sub
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        Crear_Objetos(Me)
+        MyBase.OnLoad(e)
+    End Sub
+
 End Class

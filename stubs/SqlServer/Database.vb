@@ -180,6 +180,8 @@ Namespace SqlServerStandIn
             Return o Is Nothing OrElse TypeOf o Is DBNull
         End Function
 
+        <ThreadStatic> Public Shared LastFunctionError As SqlError
+
         Private Sub Register(c As SqliteConnection)
             c.CreateCollation("SQLCI", Function(x As String, y As String) String.Compare(x.TrimEnd(" "c), y.TrimEnd(" "c), StringComparison.OrdinalIgnoreCase))
             c.CreateCollation("SQLDT", Function(x As String, y As String)
@@ -189,8 +191,13 @@ Namespace SqlServerStandIn
                                        End Function)
             Dim F = Sub(name As String, fn As Func(Of Object(), Object))
                         c.CreateFunction(Of Object)(name, Function(a As Object()) As Object
-                                                              Dim r = fn(a)
-                                                              Return If(r, DBNull.Value)
+                                                              Try
+                                                                  Dim r = fn(a)
+                                                                  Return If(r, DBNull.Value)
+                                                              Catch ex As SqlError
+                                                                  LastFunctionError = ex
+                                                                  Throw
+                                                              End Try
                                                           End Function, False)
                     End Sub
             F("tlen", Function(a) If(Nz(a(0)), Nothing, CObj(CLng(SqlType.ToText(a(0)).TrimEnd(" "c).Length))))
@@ -319,6 +326,17 @@ Namespace SqlServerStandIn
                             If TypeOf a(0) Is Long Then Return CLng(r)
                             Return CDbl(r)
                         End Function)
+            F("tdatabaseproperty", Function(a)
+                                       If Nz(a(0)) OrElse Engine.FindDb(SqlType.ToText(a(0))) Is Nothing Then Return Nothing
+                                       Select Case SqlType.ToText(a(1)).ToLowerInvariant()
+                                           Case "status" : Return "ONLINE"
+                                           Case "recovery" : Return "SIMPLE"
+                                           Case "useraccess" : Return "MULTI_USER"
+                                           Case "updateability" : Return "READ_WRITE"
+                                           Case "collation" : Return "SQL_Latin1_General_CP1_CI_AS"
+                                           Case Else : Return 0L
+                                       End Select
+                                   End Function)
             F("tdb_name", Function(a) If(Nz(a(0)), Nothing, Engine.DbNameById(CInt(SqlType.ToLong(a(0))))))
             F("tdb_id", Function(a) If(Nz(a(0)), Nothing, CObj(CLng(Engine.DbId(SqlType.ToText(a(0)))))))
             F("tobjname", Function(a)

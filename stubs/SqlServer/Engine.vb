@@ -175,6 +175,13 @@ Namespace SqlServerStandIn
                 w.LastError = er.Number & " " & er.Message
                 If Program.Verbose OrElse Not TypeOf ex Is SqlError Then Program.Log("error " & er.Number & ": " & er.Message & " | " & Left1(sql) & If(TypeOf ex Is SqlError OrElse TypeOf ex Is SqliteException, "", vbLf & ex.ToString()))
                 w.ErrorToken(er.Number, er.Message, er.Severity, er.State)
+                ' a transaction the batch opened itself does not outlive its error (the client's own one does)
+                If session IsNot Nothing AndAlso Not session.InClientTransaction Then
+                    Dim d = FindDb(session.Database)
+                    If d IsNot Nothing AndAlso d.Conn IsNot Nothing AndAlso SQLitePCL.raw.sqlite3_get_autocommit(d.Conn.Handle) = 0 Then
+                        Try : d.Exec("ROLLBACK") : Catch : End Try
+                    End If
+                End If
                 If inRpc Then
                     w.ReturnStatus(-6)
                     w.Done(&HFE, 2, 0, 0)
@@ -186,6 +193,10 @@ Namespace SqlServerStandIn
 
         Private Shared Function ToSqlError(ex As Exception) As SqlError
             If TypeOf ex Is SqlError Then Return CType(ex, SqlError)
+            ' an error raised inside a function SQLite called comes back as its message only
+            Dim fe = Database.LastFunctionError
+            Database.LastFunctionError = Nothing
+            If fe IsNot Nothing AndAlso TypeOf ex Is SqliteException AndAlso ex.Message.Contains(fe.Message) Then Return fe
             Dim m = ex.Message
             If TypeOf ex Is SqliteException Then
                 Dim mm = Regex.Match(m, "no such table: (?:main\.)?([^\s'""]+)")
@@ -200,6 +211,7 @@ Namespace SqlServerStandIn
                 If mm.Success Then Return New SqlError(102, "Incorrect syntax near '" & mm.Groups(1).Value & "'.", 15)
                 mm = Regex.Match(m, "(table|view) (\S+) already exists")
                 If mm.Success Then Return New SqlError(2714, "There is already an object named '" & mm.Groups(2).Value.Trim(""""c) & "' in the database.")
+                If Regex.IsMatch(m, "values for \d+ columns|has \d+ columns but \d+ values") Then Return New SqlError(213, "Column name or number of supplied values does not match table definition.")
                 mm = Regex.Match(m, "no such function: ([^\s'""]+)")
                 If mm.Success Then Return New SqlError(195, "'" & mm.Groups(1).Value & "' is not a recognized built-in function name.", 15)
             End If
@@ -272,6 +284,8 @@ Namespace SqlServerStandIn
                         If first = "ALTER" OrElse prev.Is("ON") Then Continue For
                     Case "DROP", "ADD"
                         If first = "ALTER" Then Continue For
+                    Case "ALTER"
+                        If first = "ALTER" AndAlso j + 1 < b AndAlso toks(j + 1).Is("COLUMN") Then Continue For
                     Case "DELETE", "UPDATE", "INSERT"
                         If prev.Is("ON") OrElse prev.Is("FOR") OrElse prev.Is(",") Then Continue For
                     Case "EXEC", "EXECUTE"
@@ -465,14 +479,20 @@ Namespace SqlServerStandIn
                     Dim ct = tc.ColumnType(r.Names(k))
                     If ct IsNot Nothing AndAlso itemAt(k) < 0 Then c.Type = ct
                 End If
-                If c.Type Is Nothing Then c.Type = FromValues(r, k)
+                If c.Type Is Nothing Then
+                    c.Type = FromValues(r, k)
+                    If Program.Verbose Then Program.Log("typed from values: " & r.Names(k) & " -> " & c.Type.ToString())
+                End If
                 If c.Type.IsIdentity AndAlso isExpr Then c.Type = c.Type.Clone() : c.Type.IsIdentity = False
                 cols.Add(c)
             Next
-            ctx.W.ColMetadata(cols)
+            ' rows are encoded apart first: a value that does not convert becomes an error, not half a row
+            Dim rw As New TdsWriter()
             For Each row In r.Rows
-                ctx.W.Row(cols, row)
+                rw.Row(cols, row)
             Next
+            ctx.W.ColMetadata(cols)
+            rw.Buf.WriteTo(ctx.W.Buf)
             DoneStmt(ctx, &HC1, r.Rows.Count, True)
         End Sub
 
@@ -931,6 +951,7 @@ Namespace SqlServerStandIn
                     k += 1
                     If toks(k).Is("ON") Then k += 1
                     Dim tname = Translator.ReadObjectName(toks, k)
+                    If tc.Db.ObjectType(tname) <> "table" Then Throw New SqlError(1088, "Cannot find the object """ & tname & """ because it does not exist or you do not have permissions.")
                     Dim m = Translator.Matching(toks, k, b)
                     Dim cols = Translator.SplitCommas(toks, k + 1, m).Select(Function(s) Translator.Quote(toks(s.Item1).Val)).ToList()
                     Try

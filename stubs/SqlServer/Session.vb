@@ -17,6 +17,7 @@ Namespace SqlServerStandIn
         Public AppName As String = ""
         Public NoCount As Boolean
         Public DateFirst As Integer = 7
+        Public InClientTransaction As Boolean
         Public Client As TcpClient
         Private _stream As Stream
         Public ReadOnly Property Engine As Engine
@@ -45,7 +46,7 @@ Namespace SqlServerStandIn
                         Case &H1 : Batch(msg, w)
                         Case &H3 : Rpc(msg, w)
                         Case &H6 : w.Done(&HFD, &H20, 0, 0)
-                        Case &HE : w.Done(&HFD, 0, 0, 0) ' transaction manager requests: accepted, nothing kept
+                        Case &HE : TransactionManager(msg, w)
                         Case Else
                             w.ErrorToken(4002, "The incoming tabular data stream (TDS) protocol stream is incorrect.", 16)
                             w.Done(&HFD, 2, 0, 0)
@@ -179,7 +180,27 @@ Namespace SqlServerStandIn
             End If
         End Sub
 
+        ''' <summary>BeginTransaction / Commit / Rollback of SqlClient: a SQLite transaction on the current database.</summary>
+        Private Sub TransactionManager(msg As Byte(), w As TdsWriter)
+            Dim p = SkipAllHeaders(msg)
+            Dim req = If(p + 2 <= msg.Length, BitConverter.ToUInt16(msg, p), 0)
+            Dim sql = If(req = 5, "BEGIN TRANSACTION", If(req = 7, "COMMIT TRANSACTION", If(req = 8, "ROLLBACK TRANSACTION", "")))
+            If sql = "" Then w.Done(&HFD, 0, 0, 0) : Return
+            Dim inner As New TdsWriter()
+            Engine.ExecuteBatch(Me, sql, Nothing, inner, False)
+            If inner.LastError IsNot Nothing Then inner.Buf.WriteTo(w.Buf) : Return
+            InClientTransaction = req = 5
+            Dim id = BitConverter.GetBytes(CLng(Spid))
+            If req = 5 Then
+                w.U8(&HE3) : w.U16(1 + 1 + 8 + 1) : w.U8(8) : w.U8(8) : w.Bytes(id) : w.U8(0)
+            Else
+                w.U8(&HE3) : w.U16(1 + 1 + 1 + 8) : w.U8(If(req = 7, 9, 10)) : w.U8(0) : w.U8(8) : w.Bytes(id)
+            End If
+            w.Done(&HFD, 0, 0, 0)
+        End Sub
+
         Public Sub Kill()
+            SyncLock Sessions : Sessions.Remove(Me) : End SyncLock
             Try : Client.Close() : Catch : End Try
         End Sub
     End Class

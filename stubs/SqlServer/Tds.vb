@@ -156,8 +156,8 @@ Namespace SqlServerStandIn
                     Dim bits = Decimal.GetBits(unscaled)
                     Dim n = DecLen(t.Precision)
                     U8(n) : U8(If(d < 0, 0, 1))
-                    U32(CUInt(bits(0))) : If n > 5 Then U32(CUInt(bits(1)))
-                    If n > 9 Then U32(CUInt(bits(2)))
+                    U32(CLng(bits(0)) And &HFFFFFFFFL) : If n > 5 Then U32(CLng(bits(1)) And &HFFFFFFFFL)
+                    If n > 9 Then U32(CLng(bits(2)) And &HFFFFFFFFL)
                     If n > 13 Then U32(0)
                 Case "datetime", "smalldatetime"
                     If isNull Then U8(0) : Return

@@ -466,11 +466,12 @@ Namespace SqlServerStandIn
             Dim PartLit = Function(k As Integer) Lit(String.Join("", toks.Skip(args(k).Item1).Take(args(k).Item2 - args(k).Item1).Select(Function(x) If(x.Kind = TK.Str OrElse x.Kind = TK.QIdent, x.Val, x.Text))))
             Dim all = Function() String.Join(", ", Enumerable.Range(0, args.Count).Select(Function(k) A(k)))
             Select Case name
-                Case "SUBSTRING" : Return "substr(" & all() & ")"
+                Case "SUBSTRING" : Return "(substr(" & all() & ") COLLATE SQLCI)"
                 Case "LEN" : Return "CAST(tlen(" & all() & ") AS INTEGER)"
                 Case "DATALENGTH" : Return "CAST(length(" & all() & ") AS INTEGER)"
-                Case "LEFT" : Return "tleft(" & all() & ")"
-                Case "RIGHT" : Return "tright(" & all() & ")"
+                Case "LEFT" : Return "(tleft(" & all() & ") COLLATE SQLCI)"
+                Case "RIGHT" : Return "(tright(" & all() & ") COLLATE SQLCI)"
+                Case "UPPER", "LOWER", "LTRIM", "RTRIM", "REPLACE" : Return "(" & name.ToLowerInvariant() & "(" & all() & ") COLLATE SQLCI)"
                 Case "ISNULL" : Return "ifnull(" & all() & ")"
                 Case "YEAR", "MONTH", "DAY", "WEEK", "DAYOFWEEK", "DAYOFMONTH", "DAYOFYEAR", "QUARTER", "HOUR", "MINUTE", "SECOND"
                     Return "CAST(tdatepart(" & Lit(name) & ", " & all() & If(ctx.Session Is Nothing, ", 7", ", " & ctx.Session.DateFirst) & ") AS INTEGER)"
@@ -517,6 +518,9 @@ Namespace SqlServerStandIn
                 Case "SCOPE_IDENTITY", "IDENT_CURRENT" : Return "(SELECT v FROM __lastid)"
                 Case "SERVERPROPERTY" : Return "tserverproperty(" & all() & ")"
                 Case "IIF" : Return "(CASE WHEN " & A(0) & " THEN " & A(1) & " ELSE " & A(2) & " END)"
+                Case "FULLTEXTSERVICEPROPERTY", "FULLTEXTCATALOGPROPERTY" : Return "0"
+                Case "DATABASEPROPERTYEX" : Return "tdatabaseproperty(" & all() & ")"
+                Case "HAS_DBACCESS", "IS_SRVROLEMEMBER", "IS_MEMBER" : Return "1"
                 Case Else
                     Return toks(nameAt).Text & "(" & all() & ")"
             End Select
@@ -624,9 +628,134 @@ Namespace SqlServerStandIn
                 restFrom = k
             End If
             ' ORDER BY inside a subquery/view with TOP (100) PERCENT is kept; SQLite accepts it
-            sb.Append(" " & Emit(toks, restFrom, b, ctx))
+            Dim fromEnd = FromClauseEnd(toks, s.FromAt, b)
+            If s.FromAt >= 0 AndAlso restFrom <= s.FromAt AndAlso HasNestedJoin(toks, s.FromAt + 1, fromEnd) Then
+                ' T-SQL's "a RIGHT JOIN b LEFT JOIN c ON .. ON .." nests the second join; SQLite wants it in parentheses
+                Dim i = s.FromAt + 1
+                Dim fixedToks = toks.Take(s.FromAt + 1).ToList()
+                fixedToks.AddRange(ParseFromList(toks, i, fromEnd))
+                Dim cut = fixedToks.Count
+                fixedToks.AddRange(toks.Skip(fromEnd).Take(b - fromEnd))
+                sb.Append(" " & Emit(fixedToks, restFrom, fixedToks.Count, ctx))
+            Else
+                sb.Append(" " & Emit(toks, restFrom, b, ctx))
+            End If
             If s.Top IsNot Nothing Then sb.Append(" LIMIT " & s.Top)
             Return sb.ToString()
+        End Function
+
+        Private Function FromClauseEnd(toks As List(Of Tok), fromAt As Integer, b As Integer) As Integer
+            If fromAt < 0 Then Return b
+            Dim d = 0
+            For k = fromAt + 1 To b - 1
+                If toks(k).Is("(") Then d += 1
+                If toks(k).Is(")") Then d -= 1
+                If d = 0 AndAlso (toks(k).Is("WHERE") OrElse toks(k).Is("GROUP") OrElse toks(k).Is("ORDER") OrElse toks(k).Is("HAVING") OrElse toks(k).Is("UNION") OrElse toks(k).Is(";")) Then Return k
+            Next
+            Return b
+        End Function
+
+        Private Function HasNestedJoin(toks As List(Of Tok), a As Integer, b As Integer) As Boolean
+            Dim d = 0, pending = 0
+            For k = a To b - 1
+                If toks(k).Is("(") Then d += 1
+                If toks(k).Is(")") Then d -= 1
+                If d <> 0 Then Continue For
+                If toks(k).Is("JOIN") AndAlso Not (k > a AndAlso toks(k - 1).Is("CROSS")) Then pending += 1
+                If toks(k).Is("ON") Then pending -= 1
+                If pending >= 2 Then Return True
+            Next
+            Return False
+        End Function
+
+        Private Function IsJoinStart(toks As List(Of Tok), i As Integer, e As Integer) As Boolean
+            Dim t = toks(i)
+            Return t.Is("JOIN") OrElse t.Is("INNER") OrElse t.Is("LEFT") OrElse t.Is("RIGHT") OrElse t.Is("FULL") OrElse t.Is("CROSS") OrElse (t.Is("OUTER") AndAlso i + 1 < e AndAlso toks(i + 1).Is("JOIN"))
+        End Function
+
+        Private Function MakeOp(s As String) As Tok
+            Return New Tok With {.Kind = TK.Op, .Text = s, .Up = s, .Val = s}
+        End Function
+
+        Private Function ParseFromList(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim r = ParseJoined(toks, i, e)
+            While i < e AndAlso toks(i).Is(",")
+                r.Add(toks(i)) : i += 1
+                r.AddRange(ParseJoined(toks, i, e))
+            End While
+            While i < e : r.Add(toks(i)) : i += 1 : End While
+            Return r
+        End Function
+
+        Private Function ParsePrimary(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim r As New List(Of Tok)
+            If i >= e Then Return r
+            If toks(i).Is("(") Then
+                Dim m = Matching(toks, i, e)
+                r.AddRange(toks.Skip(i).Take(m - i + 1))
+                i = m + 1
+            Else
+                r.Add(toks(i)) : i += 1
+                While i + 1 < e AndAlso toks(i).Is(".")
+                    r.Add(toks(i)) : r.Add(toks(i + 1)) : i += 2
+                End While
+            End If
+            If i < e AndAlso toks(i).Is("AS") Then r.Add(toks(i)) : i += 1
+            If i < e AndAlso toks(i).IsName AndAlso Not IsJoinStart(toks, i, e) AndAlso Not toks(i).Is("ON") AndAlso Not toks(i).Is("WITH") Then r.Add(toks(i)) : i += 1
+            If i < e AndAlso toks(i).Is("WITH") AndAlso i + 1 < e AndAlso toks(i + 1).Is("(") Then
+                Dim m = Matching(toks, i + 1, e)
+                r.AddRange(toks.Skip(i).Take(m - i + 1))
+                i = m + 1
+            End If
+            Return r
+        End Function
+
+        Private Function ReadJoinType(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim r As New List(Of Tok)
+            While i < e AndAlso Not toks(i).Is("JOIN")
+                r.Add(toks(i)) : i += 1
+            End While
+            If i < e Then r.Add(toks(i)) : i += 1
+            Return r
+        End Function
+
+        Private Function ReadOn(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim r As New List(Of Tok) From {toks(i)}
+            i += 1
+            Dim d = 0
+            While i < e
+                If toks(i).Is("(") Then d += 1
+                If toks(i).Is(")") Then d -= 1
+                If d = 0 AndAlso (toks(i).Is("ON") OrElse toks(i).Is(",") OrElse IsJoinStart(toks, i, e)) Then Exit While
+                r.Add(toks(i)) : i += 1
+            End While
+            Return r
+        End Function
+
+        Private Function ParseJoined(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim left = ParsePrimary(toks, i, e)
+            While i < e AndAlso IsJoinStart(toks, i, e)
+                left.AddRange(ReadJoinType(toks, i, e))
+                left.AddRange(ParseRight(toks, i, e))
+                If i < e AndAlso toks(i).Is("ON") Then left.AddRange(ReadOn(toks, i, e))
+            End While
+            Return left
+        End Function
+
+        Private Function ParseRight(toks As List(Of Tok), ByRef i As Integer, e As Integer) As List(Of Tok)
+            Dim r = ParsePrimary(toks, i, e)
+            Dim nested = False
+            While i < e AndAlso IsJoinStart(toks, i, e)
+                r.AddRange(ReadJoinType(toks, i, e))
+                r.AddRange(ParseRight(toks, i, e))
+                If i < e AndAlso toks(i).Is("ON") Then r.AddRange(ReadOn(toks, i, e))
+                nested = True
+            End While
+            If nested Then
+                r.Insert(0, MakeOp("("))
+                r.Add(MakeOp(")"))
+            End If
+            Return r
         End Function
 
         ' ---------------- typing of select items ----------------
@@ -707,6 +836,7 @@ Namespace SqlServerStandIn
                     Case TK.Hex : Return New SqlType("varbinary", Math.Max(1, t0.Val.Length \ 2))
                     Case TK.Var
                         If t0.Up = "@@IDENTITY" Then Return New SqlType("decimal", -1, 38, 0)
+                        If t0.Up = "@@VERSION" OrElse t0.Up = "@@SERVERNAME" OrElse t0.Up = "@@SERVICENAME" Then Return New SqlType("nvarchar", 256)
                         If t0.Up.StartsWith("@@") Then Return New SqlType("int")
                         Return ctx.VarType(t0.Text)
                     Case TK.Ident, TK.QIdent

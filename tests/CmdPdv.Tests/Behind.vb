@@ -61,8 +61,6 @@ End Class
 
 Public Module Behind
 
-    Private _nextOrder As Integer = 1000
-
     ''' <summary>Runs a parameterised statement against BDPdv.</summary>
     Public Function Exec(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Integer
         Using cn As New SqlConnection(db.ConnectionString("BDPdv"))

@@ -77,14 +77,18 @@ Public Class DisplayFormsTests
                    End Sub)
     End Sub
 
-    <Fact>
-    Public Sub Bump_marks_the_selected_order_served_and_takes_it_off_the_screen()
-        Dim station = "30"
+    <Theory>
+    <InlineData(0, "40")>
+    <InlineData(1, "41")>
+    <InlineData(2, "42")>
+    <InlineData(3, "43")>
+    <InlineData(4, "44")>
+    Public Sub Bump_marks_the_selected_order_served_and_takes_it_off_the_screen(format As Integer, station As String)
         Dim a = Queue(station, "201", "2", "SOPA AZTECA")
         SetStation(fx, station)
 
         OnUiThread(Sub()
-                       Using f = Open(2)
+                       Using f = Open(format)
                            f.Show()
                            Pump()
                            Assert.Contains(GridText(Ctl(Of DataGridView)(f, "DataGridView1")), Function(r) r.Contains("SOPA AZTECA"))
@@ -102,15 +106,19 @@ Public Class DisplayFormsTests
         Assert.NotNull(fx.Db.Scalar("BDPdv", "SELECT PdvCmc_FecBor FROM PdvCmc WHERE PdvCmc_Cve = " & a))
     End Sub
 
-    <Fact>
-    Public Sub Recall_lists_bumped_orders_with_their_lines()
-        Dim station = "31"
+    <Theory>
+    <InlineData(0, "50")>
+    <InlineData(1, "51")>
+    <InlineData(2, "52")>
+    <InlineData(3, "53")>
+    <InlineData(4, "54")>
+    Public Sub Recall_lists_bumped_orders_with_their_lines(format As Integer, station As String)
         Dim a = Queue(station, "301", "4", "CAFE DE OLLA", "PAN DULCE")
         Dim b = Queue(station, "302", "1", "CHILAQUILES")
         SetStation(fx, station)
 
         OnUiThread(Sub()
-                       Using f = Open(2)
+                       Using f = Open(format)
                            f.Show()
                            Pump()
                            ' Bump the order in the first slot, then open the recall (Consulta).
@@ -143,5 +151,28 @@ Public Class DisplayFormsTests
                            f.Close()
                        End Using
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Bump_bar_frames_select_and_bump_an_order()
+        Dim station = "32"
+        Dim a = Queue(station, "401", "2", "TORTA CUBANA")
+        SetStation(fx, station)
+
+        ' The bump bar sends "{<station>;<action>}": "0" selects the first slot, "b" bumps the selection. A frame
+        ' for another station is ignored.
+        OnUiThread(Sub()
+                       Using f = Open(2)
+                           RunTyping(f, "{99;0}", "{99;b}")
+                       End Using
+                   End Sub)
+        Assert.Equal("0", Status(a))
+
+        OnUiThread(Sub()
+                       Using f = Open(2)
+                           RunTyping(f, "{32;0}", "{32;b}")
+                       End Using
+                   End Sub)
+        Assert.Equal("1", Status(a))
     End Sub
 End Class

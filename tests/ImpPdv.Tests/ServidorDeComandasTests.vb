@@ -9,6 +9,8 @@ Public Class ImpPdvFixture
 
     Public ReadOnly Db As TestSupport.SqlStandIn
     Public ReadOnly Spool As String
+    ''' <summary>A scratch folder standing for Program Files: the report files the forms load.</summary>
+    Public ReadOnly Work As String
 
     Public Sub New()
         Db = TestSupport.SqlStandIn.Start("BDPdv")
@@ -17,6 +19,17 @@ Public Class ImpPdvFixture
         Spool = Path.Combine(Path.GetTempPath(), "imppdv-spool-" & Guid.NewGuid().ToString("N").Substring(0, 10))
         Directory.CreateDirectory(Spool)
         Environment.SetEnvironmentVariable("POS_SPOOL_DIR", Spool)
+        ' The installed report files (the stand-in reads only their names); both spellings, so the code's
+        ' backslash paths resolve with or without MONO_IOMAP.
+        Work = Path.Combine(Path.GetTempPath(), "imppdv-pf-" & Guid.NewGuid().ToString("N").Substring(0, 10))
+        For Each rpt In {"\Soluciones Vega\Punto de Venta\Reps\cyrComanda000.rpt", "\Vendora Soft\Punto de Venta\Reps\cyrNotaC000.rpt"}
+            Dim f = Path.Combine(Work, rpt.TrimStart("\"c).Replace("\"c, Path.DirectorySeparatorChar))
+            Directory.CreateDirectory(Path.GetDirectoryName(f))
+            File.WriteAllText(f, "")
+            File.WriteAllText(Work & rpt, "")
+        Next
+        Environment.SetEnvironmentVariable("processor_architecture", Nothing)
+        Environment.SetEnvironmentVariable("programfiles", Work)
         ' Two kitchen printers: 01 prints (COCINA), 02 is an electronic display (type 1) for 013.
         Exec("INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Vec, PdvImp_TipImp, PdvImp_Alt) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "01", "COCINA", "COCINA", StrDup(50, "0"), 0, "01")
         Exec("INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Vec, PdvImp_TipImp, PdvImp_Alt) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "02", "PANTALLA", "PANTALLA", StrDup(50, "0"), 1, "02")
@@ -47,7 +60,7 @@ Public Class ImpPdvFixture
         End Using
     End Function
 
-    ''' <summary>Every job printed so far on a printer of the stand-in.</summary>
+    ''' <summary>Every job printed so far on a printer of the stand-in, oldest first.</summary>
     Public Function Printed(printer As String) As List(Of String)
         Dim d = Path.Combine(Spool, printer)
         If Not Directory.Exists(d) Then Return New List(Of String)
@@ -58,6 +71,7 @@ Public Class ImpPdvFixture
         Db.Dispose()
         Try
             Directory.Delete(Spool, True)
+            Directory.Delete(Work, True)
         Catch
         End Try
     End Sub
@@ -99,7 +113,7 @@ Public Class ServidorDeComandasTests
                                         For i = 1 To 6
                                             Invoke(f, "Timer1_Tick", f, EventArgs.Empty)
                                         Next
-                                        shown = {f.lblEnv.Text, f.lblPlu.Text, f.lblCta.Text}
+                                        shown = {f.lblEnv.Text, f.lblPlu.Text, f.lblCta.Text.Trim()}
                                     End Using
                                 Catch ex As Exception
                                     failure = ex
@@ -112,19 +126,33 @@ Public Class ServidorDeComandasTests
         Return shown
     End Function
 
+    ''' <summary>An order as the till's Registrar_Comanda queues it; each line is PLU, quantity, name, void mark.</summary>
     Private Sub QueueOrder(cve As Integer, cta As String, ParamArray lines As Object())
+        ' PdvCtaTab_Vta (not read by 009) takes the order number.
         fx.Exec("INSERT INTO PdvCtaTab (PdvCtaTab_Cve, PdvCtaTab_Cta, PdvCtaTab_Emp, PdvCtaTab_Per, PdvCtaTab_Not, PdvCtaTab_Pos, PdvCtaTab_Tip, PdvCtaTab_Sta, PdvCtaTab_Cli, PdvCtaTab_Vta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
-                cve, cta, "0001", 2, 1, "01", 1, "0", "", 0)
+                cve, cta, "0001", 2, 1, "01", 1, "0", "", cve)
         fx.Exec("INSERT INTO PdvCtaTabX (PdvCtaTabX_PtrTab, PdvCtaTabX_PtrCta, PdvCtaTabX_NumImp) VALUES (@p0, @p1, @p2)", cve, cve, 0)
-        For i = 0 To lines.Length - 1 Step 3
+        For i = 0 To lines.Length - 1 Step 4
             fx.Exec("INSERT INTO PdvCdxTab (PdvCdxTab_Cve, PdvCdxTab_Plu, PdvCdxTab_Can, PdvCdxTab_NomL, PdvCdxTab_Vod, PdvCdxTab_Not) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                    cve, lines(i), lines(i + 1), lines(i + 2), ".", 1)
+                    cve, lines(i), lines(i + 1), lines(i + 2), lines(i + 3), 1)
         Next
     End Sub
 
+    ''' <summary>An account of the till with one line of PLU 10001 (2 x 50.00); returns its pointer.</summary>
+    Private Function OpenAccount(cta As String) As Integer
+        fx.Exec("INSERT INTO PdvCta (PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Cli, PdvCta_StaAbi, PdvCta_FolTxt, PdvCta_Tip) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
+                Today, "01", cta, 2, 1, "0001", "", "0", "F-" & cta, 1)
+        Dim ptr = CInt(fx.Db.Scalar("BDPdv", "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = '" & cta & "'"))
+        fx.Exec("INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_Abr, PdvCdx_StaEnv) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)",
+                ptr, Today, "01", cta, "1", 2, 50D, 100D, ".", "10001", "TACOS AL PASTOR", "TACOS", "0001", "s")
+        Return ptr
+    End Function
+
     <Fact>
     Public Sub Queued_order_is_printed_in_the_kitchen_shown_on_the_display_and_marked()
-        QueueOrder(500, "A1", "10001", 2, "TACOS AL PASTOR", "10002", 1, "SOPA DE TORTILLA")
+        QueueOrder(500, "A1", "10001", 2, "TACOS AL PASTOR", ".", "10002", 1, "SOPA DE TORTILLA", ".")
+        Dim before = fx.Printed("COCINA").Count
+        Dim cmcBefore = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmc").Rows.Count
 
         Dim shown = UnaPasada()
 
@@ -132,7 +160,7 @@ Public Class ServidorDeComandasTests
         Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvCtaTab_Sta FROM PdvCtaTab WHERE PdvCtaTab_Cve = 500").ToString().Trim())
         Assert.Equal(1, CInt(fx.Db.Scalar("BDPdv", "SELECT PdvCtaTabX_NumImp FROM PdvCtaTabX WHERE PdvCtaTabX_PtrTab = 500")))
         ' The kitchen printer got the tacos (routed to 01), not the soup (routed to the display).
-        Dim cocina = fx.Printed("COCINA")
+        Dim cocina = fx.Printed("COCINA").Skip(before).ToList()
         Assert.Single(cocina)
         Assert.Contains("TACOS AL PASTOR", cocina(0))
         Assert.Contains("A1", cocina(0))
@@ -140,10 +168,12 @@ Public Class ServidorDeComandasTests
         ' The display printer (type 1) got the order in PdvCmc / PdvCmx for 013, and no paper.
         Assert.Empty(fx.Printed("PANTALLA"))
         Dim cmc = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmc")
-        Assert.Equal(1, cmc.Rows.Count)
-        Assert.Contains("A1", cmc.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
-        Assert.Contains("02", cmc.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
-        Dim cmx = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmx")
+        Assert.Equal(cmcBefore + 1, cmc.Rows.Count)
+        Dim cmcRow = cmc.Rows(cmc.Rows.Count - 1).ItemArray.Select(Function(v) v.ToString().Trim()).ToList()
+        Assert.Contains("A1", cmcRow)
+        Assert.Contains("02", cmcRow)
+        Dim folio = cmcRow(0)
+        Dim cmx = fx.Db.Table("BDPdv", "SELECT * FROM PdvCmx WHERE PdvCmx_Cve = " & folio)
         Assert.Equal(1, cmx.Rows.Count)
         Assert.Contains("10002", cmx.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()))
         ' Counters: one order sent, its two lines; the account last sent.
@@ -152,19 +182,50 @@ Public Class ServidorDeComandasTests
 
     <Fact>
     Public Sub Queued_bill_is_printed_on_the_point_of_sale_printer_and_marked()
-        fx.Exec("INSERT INTO PdvCta (PdvCta_Con, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Cli, PdvCta_StaAbi, PdvCta_FolTxt, PdvCta_Tip) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
-                700, Today, "01", "B2", 2, 1, "0001", "", "0", "F-0700", 1)
-        fx.Exec("INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Abr, PdvCdx_StaEnv) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11)",
-                700, Today, "01", "B2", "1", 2, 50D, 100D, ".", "10001", "0001", "s")
-        fx.Exec("INSERT INTO PdvImpTabC (PdvImpTabC_Ptr, PdvImpTabC_Pos, PdvImpTabC_Emp, PdvImpTabC_Sta, PdvImpTabC_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", 700, "01", "0001", "0", "1")
+        ' Queued by the till as a bill to collect.
+        Dim ptr = OpenAccount("B2")
+        fx.Exec("INSERT INTO PdvImpTabC (PdvImpTabC_Ptr, PdvImpTabC_Pos, PdvImpTabC_Emp, PdvImpTabC_Sta, PdvImpTabC_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", ptr, "01", "0001", "0", "1")
+        Dim before = fx.Printed("CAJA").Count
 
         UnaPasada()
 
-        Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvImpTabC_Sta FROM PdvImpTabC WHERE PdvImpTabC_Ptr = 700").ToString().Trim())
-        Dim caja = fx.Printed("CAJA")
+        Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvImpTabC_Sta FROM PdvImpTabC WHERE PdvImpTabC_Ptr = " & ptr).ToString().Trim())
+        Dim caja = fx.Printed("CAJA").Skip(before).ToList()
         Assert.Single(caja)
         Assert.Contains("B2", caja(0))
         Assert.Contains("TACOS AL PASTOR", caja(0))
+        Assert.Contains("(CIEN PESOS 00/100 M.N.)", caja(0))
+    End Sub
+
+    <Fact>
+    Public Sub Voided_lines_are_printed_as_cancelled_before_the_new_ones()
+        QueueOrder(510, "C3", "10001", 1, "TACOS AL PASTOR", "V", "10001", 3, "TACOS AL PASTOR", ".")
+        Dim before = fx.Printed("COCINA").Count
+
+        UnaPasada()
+
+        Dim cocina = fx.Printed("COCINA").Skip(before).ToList()
+        Assert.Equal(2, cocina.Count)
+        Assert.Contains("__ C A N C E L A D O __", cocina(0))
+        Assert.Contains("| V |", cocina(0))
+        Assert.DoesNotContain("C A N C E L A D O", cocina(1))
+        Assert.Contains("| 3 | 3", cocina(1))
+        Assert.Equal(1, CInt(fx.Db.Scalar("BDPdv", "SELECT PdvCtaTabX_NumImp FROM PdvCtaTabX WHERE PdvCtaTabX_PtrTab = 510")))
+    End Sub
+
+    <Fact>
+    Public Sub Bill_queued_after_payment_is_printed_and_marked()
+        ' Queued by the till's Grabar_ImpTab (PdvImpTab) instead of opening its print form.
+        Dim ptr = OpenAccount("D4")
+        fx.Exec("INSERT INTO PdvImpTab (PdvImpTab_Ptr, PdvImpTab_Pos, PdvImpTab_Emp, PdvImpTab_Sta, PdvImpTab_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", ptr, "01", "0001", "0", "1")
+        Dim before = fx.Printed("CAJA").Count
+
+        UnaPasada()
+
+        Assert.Equal("1", fx.Db.Scalar("BDPdv", "SELECT PdvImpTab_Sta FROM PdvImpTab WHERE PdvImpTab_Ptr = " & ptr).ToString().Trim())
+        Dim caja = fx.Printed("CAJA").Skip(before).ToList()
+        Assert.Single(caja)
+        Assert.Contains("Cuenta  D4", caja(0))
         Assert.Contains("(CIEN PESOS 00/100 M.N.)", caja(0))
     End Sub
 End Class

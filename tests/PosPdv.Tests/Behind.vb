@@ -14,11 +14,9 @@ Public Class StandInFixture
     Public Sub New()
         FixRepoRoot()
         Db = TestSupport.SqlStandIn.Start("BDPdv")
-        ' The till logs every message it shows in PdvMsgErr (date, terminal, employee, account, text).
         ' sql/BDPdv.sql is the database as 010 starts from it; the back office runs 010's updater, which adds the
         ' columns the till reads and writes (PdvEmp_EfeCaj, ...). Do the same here.
         Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(Db.ConnectionString("BDPdv"))
-        Db.Execute("BDPdv", "CREATE TABLE PdvMsgErr (PdvMsgErr_Fec varchar(20), PdvMsgErr_Pos varchar(2), PdvMsgErr_Emp varchar(4), PdvMsgErr_Cta varchar(10), PdvMsgErr_Msg varchar(250))")
         Work = Path.Combine(Path.GetTempPath(), "pospdv-" & Guid.NewGuid().ToString("N").Substring(0, 10))
         Directory.CreateDirectory(Work)
         ' What the start looks for under %programfiles%: the Crystal runtime marker and the installed program,
@@ -57,6 +55,12 @@ Public Class StandInFixture
         Catch
         End Try
     End Sub
+End Class
+
+''' <summary>One stand-in (and one database upgrade) for every test class of the till.</summary>
+<CollectionDefinition("till")>
+Public Class TillCollection
+    Implements ICollectionFixture(Of StandInFixture)
 End Class
 
 Public Module Behind

@@ -2,8 +2,8 @@
 ' (PdvEmp_Turno 0) the till asks to confirm the clock-in, writes the entry (PdvEys) and opens the shift.
 Imports System.Windows.Forms
 
+<Collection("till")>
 Public Class ClockInTests
-    Implements IClassFixture(Of StandInFixture)
 
     Private ReadOnly fx As StandInFixture
 

@@ -8,10 +8,11 @@ Public Class DriveFixture
     Public Const Drive As String = "/q"
     Public ReadOnly Db As TestSupport.SqlStandIn
 
-    Public Sub New()
+    ''' <summary>BDPdv and any other database named, from its sql/ script (or empty when there is none).</summary>
+    Public Sub New(ParamArray others As String())
         Run("rm", "-rf " & Drive)
         Directory.CreateDirectory(Drive & "/SierraDocs/Pdv")
-        Db = TestSupport.SqlStandIn.Start("BDPdv")
+        Db = TestSupport.SqlStandIn.Start({"BDPdv"}.Concat(others).ToArray())
     End Sub
 
     ''' <summary>Runs a statement with @p0, @p1, ... against BDPdv.</summary>

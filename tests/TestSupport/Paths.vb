@@ -1,4 +1,4 @@
-' Test helper: where the repository lies (the folder holding Directory.Build.props).
+' Test helper: where the repository lies (the folder holding Directory.Build.props and sql/).
 Public NotInheritable Class Paths
     Private Shared _repoRoot As String
 
@@ -8,7 +8,7 @@ Public NotInheritable Class Paths
                 For Each start In {AppDomain.CurrentDomain.BaseDirectory, Path.GetDirectoryName(GetType(Paths).Assembly.Location), Environment.CurrentDirectory}
                     Dim d = If(start Is Nothing, Nothing, New DirectoryInfo(start))
                     While d IsNot Nothing
-                        If File.Exists(Path.Combine(d.FullName, "Directory.Build.props")) Then
+                        If File.Exists(Path.Combine(d.FullName, "Directory.Build.props")) AndAlso Directory.Exists(Path.Combine(d.FullName, "sql")) Then
                             _repoRoot = d.FullName
                             Return _repoRoot
                         End If

@@ -1,0 +1,156 @@
+' Test helpers for 012 GallaDex. What lies behind the start's licence check is run as the start runs it once
+' the check has passed: the test sets the globals the start would have set (server, connection strings) and
+' calls the next step itself, on an STA thread of its own. Message boxes the code opens on the way are closed by
+' a timer, as a user would.
+Imports System.Windows.Forms
+
+Public Class StandInFixture
+    Implements IDisposable
+
+    Public ReadOnly Db As TestSupport.SqlStandIn
+
+    Public Sub New()
+        FixRepoRoot()
+        Db = TestSupport.SqlStandIn.Start("BDPdv")
+        ' The back office upgrades BDPdv through 010 at start (Verifica_Version): done once here too.
+        Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(Db.ConnectionString("BDPdv"))
+    End Sub
+
+    ''' <summary>TestSupport.Paths may stop at tests/ (it has its own Directory.Build.props): point it at the folder holding sql/.</summary>
+    Private Shared Sub FixRepoRoot()
+        Dim root = TestSupport.Paths.RepoRoot
+        If Directory.Exists(Path.Combine(root, "sql")) Then Exit Sub
+        Dim d = New DirectoryInfo(root)
+        While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "sql"))
+            d = d.Parent
+        End While
+        If d Is Nothing Then Exit Sub
+        Dim f = GetType(TestSupport.Paths).GetField("_repoRoot", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        If f IsNot Nothing Then f.SetValue(Nothing, d.FullName)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Db.Dispose()
+    End Sub
+End Class
+
+<CollectionDefinition("galladex")>
+Public Class GallaDexCollection
+    Implements ICollectionFixture(Of StandInFixture)
+End Class
+
+Public Module Behind
+
+    Public Function Exec(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Integer
+        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                Next
+                Return cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Function
+
+    Public Function Scalar(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>What the start (frmPdv_MenuPrincipal's Load, Leer_Argumentos) leaves once the licence file was read.</summary>
+    Public Sub SetStart(fx As StandInFixture)
+        SetGlobal("modSvrSql", fx.Db.Server)
+        SetGlobal("modstrBDPdv", "BDPdv")
+        SetGlobal("modstrcnnBDPdv", fx.Db.ConnectionString("BDPdv"))
+        SetGlobal("modstrcnnBDPdvOri", fx.Db.ConnectionString("BDPdv"))
+        SetGlobal("modstrcnnBDSeg", fx.Db.ConnectionString("BDPdv"))
+        SetGlobal("mRes", 0)
+        SetGlobal("mMet", 0)
+    End Sub
+
+    ''' <summary>Sets one of the back office's globals (its Module1 is Friend to the program).</summary>
+    Public Sub SetGlobal(name As String, value As Object)
+        Dim f = Module1Type().GetField(name, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+        If f Is Nothing Then Throw New MissingFieldException("Module1", name)
+        f.SetValue(Nothing, Convert.ChangeType(value, f.FieldType))
+    End Sub
+
+    Public Function GetGlobal(name As String) As Object
+        Return Module1Type().GetField(name, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+    End Function
+
+    Private Function Module1Type() As Type
+        Return GetType(GallaDex.frmPdv_MenuPrincipal).Assembly.GetType("GallaDex.Module1")
+    End Function
+
+    ''' <summary>Runs the action on a fresh STA thread and rethrows what it threw.</summary>
+    Public Sub OnUiThread(action As Action)
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim handler As ThreadExceptionEventHandler = Sub(o, e) If failure Is Nothing Then failure = e.Exception
+                                AddHandler Application.ThreadException, handler
+                                Try
+                                    action()
+                                Catch ex As Exception
+                                    If failure Is Nothing Then failure = ex
+                                Finally
+                                    RemoveHandler Application.ThreadException, handler
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI thread did not finish")
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    ''' <summary>
+    ''' Closes the modal forms that open on this UI thread: message boxes (their text noted in
+    ''' <paramref name="seen"/>) and every form whose type name is in <paramref name="close"/> (noted too).
+    ''' </summary>
+    Public Function CloseDialogs(seen As List(Of String), ParamArray close As String()) As System.Windows.Forms.Timer
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     Dim n = f.GetType().Name
+                                     If n.Contains("MessageBox") Then
+                                         seen.Add("MessageBox: " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                         f.Close()
+                                     ElseIf close.Contains(n) AndAlso f.Visible Then
+                                         seen.Add(n)
+                                         f.Close()
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
+
+    ''' <summary>Calls a private routine of a screen, as its own button or key would.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
+        Dim m = target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        If m Is Nothing Then Throw New MissingMethodException(target.GetType().Name, name)
+        Try
+            Return m.Invoke(target, If(args.Length = 0, Nothing, args))
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>A control or field of a screen (WithEvents controls are properties in VB).</summary>
+    Public Function Member(Of T)(target As Object, name As String) As T
+        Dim fl = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim p = target.GetType().GetProperty(name, fl)
+        If p IsNot Nothing Then Return CType(p.GetValue(target), T)
+        Dim f = target.GetType().GetField(name, fl)
+        If f Is Nothing Then Throw New MissingFieldException(target.GetType().Name, name)
+        Return CType(f.GetValue(target), T)
+    End Function
+End Module

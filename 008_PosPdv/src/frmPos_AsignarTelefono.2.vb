@@ -155,7 +155,7 @@ Partial Public Class frmPos_AsignarTelefono
         End Try
     End Function
 
-    ' ---- save: a new customer is inserted in PdvCli's column order (as frmPos_AsignarCredito does), a known one updated ----
+    ' ---- save: a new customer is inserted in PdvCli (no credit: PdvCli_StaCre '0'), a known one updated ----
     Private Sub btnGrabar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGrabar.Click
         If Len(txtCve.Text.Trim) <> 10 Then Proceso_Enter() : Exit Sub
         If txtNom.Text.Trim = "" Then
@@ -176,7 +176,7 @@ Partial Public Class frmPos_AsignarTelefono
                 If bolExiste Then
                     strCli = "UPDATE PdvCli SET PdvCli_Nom = @Nom, PdvCli_Dom = @Dom, PdvCli_Col = @Col, PdvCli_Ciu = @Ciu, PdvCli_Cp = @Cp, PdvCli_Email = @Ema, PdvCli_Tel = @Tel, PdvCli_Cel = @Cel, PdvCli_Lin1 = @Lin1, PdvCli_Lin2 = @Lin2, PdvCli_Lin3 = @Lin3, PdvCli_Lin4 = @Lin4 WHERE PdvCli_Cve = @Cve"
                 Else
-                    strCli = "INSERT INTO PdvCli VALUES (@Cve, @Nom, @Dom, @Col, @Ciu, @Cp, @Ema, @Tel, @Cel, @Vec, @Fec, @Lin1, @Lin2, @Lin3, @Lin4, '0', 0, 0, 0, '', 0, '', 0, '', 0, '', '')"
+                    strCli = "INSERT INTO PdvCli (PdvCli_Cve, PdvCli_Nom, PdvCli_Dom, PdvCli_Col, PdvCli_Ciu, PdvCli_Cp, PdvCli_Email, PdvCli_Tel, PdvCli_Cel, PdvCli_Vec, PdvCli_FecAlt, PdvCli_Lin1, PdvCli_Lin2, PdvCli_Lin3, PdvCli_Lin4, PdvCli_StaCre) VALUES (@Cve, @Nom, @Dom, @Col, @Ciu, @Cp, @Ema, @Tel, @Cel, @Vec, @Fec, @Lin1, @Lin2, @Lin3, @Lin4, '0')"
                 End If
                 Using cmdCli As New SqlCommand(strCli, cnnCli)
                     With cmdCli.Parameters

@@ -3793,4 +3793,599 @@ Salir:
         bolNvoCdx = True
     End Sub
 
+    ''' <summary>
+    ''' Each Mid(mVecPos, n, 1) test reads one character of a 1-based flag string, so "1" in
+    ''' position 81 is the 81st character. (The order screen's Load, from its kiosk twin's.)
+    ''' </summary>
+    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Crear_Objetos()
+
+        ' (the kiosk also frees its BackSpace lock here, intStatus; the order screen has none)
+        intK = 0 'Inicializa Variables de control
+
+        Verificar_AudTie() 'Grabar Auditoria
+
+        ' (the kiosk switches off flag 61 of mVecPos here, its custom keys; the order screen keeps the
+        ' terminal's setting)
+
+        stw1.Start()
+
+        intTab = 3 'Tablero Principal - Menu Principal
+
+        ' These copy the shared tables into the form's own variables before the board loads,
+        ' because Cargar_NuevoTablero and the totals read the form's copies.
+        davCat = mdavCat 'arreglo de categorias
+        davTbt = mdavTbt 'arreglo de almacenar los cuerpos de los tableros
+        davTab = mdavTab 'arreglo de tableros
+        davTip = mdavTip ' Indicador para tableros con tablas
+        davIva = mdavIva 'Relacion porcentaje de IVA 
+        davImp = mdavImp 'Relacion para impresoras
+        davPep = mdavPep 'Indicador de PepTien
+        davRef = mdavRef 'Almacena el numero de las referencias
+        davMsg = mdavMsg 'Almacena los mensajes del pdv
+        davTpo = mdavTpo 'Almacena los tipos de pago
+
+        lblHora.Text = TimeOfDay.ToLongTimeString  'Cargar la hora del Pdv
+        lblFecha.Text = Now.Date.ToShortDateString  'Cargar la fecha del Pdv
+
+        Cargar_VistaTipos() 'Cargar - Vista  Para Tipos
+        Cargar_Botones() 'Cargar Botones
+
+        lblTot.Text = "$0.00"
+        If Mid(mVecPos, 81, 1) = "1" Then
+            lblTotSinEnv.Text = "0.00"
+        Else
+            lblTotSinEnv.Text = ""
+        End If
+
+        'Verifica Estatus de la Cuenta
+        strCta = "UPDATE PdvCta SET PdvCta_Sta = " & _
+                    PreparaStr("1") & _
+                    " WHERE PdvCta_Con = " & _
+                    PreparaStr(mPtr)   'mPTR representa Sierra que ve la pantalla
+
+        'modifica la Cta
+        dapCta.UpdateCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
+
+        strDatos = strCta
+        Actualiza_datosCta()
+
+        grdCdx.Visible = True 'Exhibir gridview
+        grdCdx2.Visible = False
+
+        fraTotPagos.Visible = False
+
+        'Verifica si se exhibe el panel de cobro
+        If Mid(mVecPos, 68, 1) = "1" Then 'Inhabilitada
+            'Notas Inhabilitada se verifica si no es dos notas
+            'Si es dos notas el boton de notas presenta dos botones no presenta panel de cobro
+            If mNot > 1 Then
+
+                ' This size and width are used only when there is more than one note, leaving room
+                ' for the note buttons.
+                grdCdx.Size = New System.Drawing.Size(1003, 330)
+                grdCdx.Columns.Item(1).Width = 207
+                Cargar_BotonesN() 'Boton de Notas
+
+                InHabilitar_NotasSep()
+                btnConNotSep.Visible = True
+
+                fraNotas.Visible = True
+
+                mNota = "1"
+
+                strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\" + "1.png"
+
+                Try
+                    btnN1.BackgroundImage = System.Drawing.Image.FromFile(strImg)
+                Catch ex As Exception
+                    btnN1.BackgroundImage = Nothing
+                End Try
+
+            End If
+
+        Else
+
+            Try
+                If mNot > 1 Then
+                    ' If the grid has no column 1, the exception drops the form back to
+                    ' single-note mode by setting mNot to 1.
+                    grdCdx.Columns.Item(1).Width = 207
+                End If
+
+            Catch ex As Exception
+                mNot = 1
+            End Try
+
+
+        End If
+
+        fraTeclado.Visible = False 'Ocultar Teclado
+        bolPago = False
+
+        ActivarInactivar_Botones(True) 'funcion que activa todos los botones
+
+        strUltTab = mTabIni 'Ultima Tabla Exhibida
+        strCveTab = mTabIni 'Tabla Actual
+
+        bolRes = False  'No Reserva Insumos
+        ' The first board loads with bolRes False so it reserves no supplies. It is set back to
+        ' True straight after, so every later board load does reserve them.
+        Cargar_NuevoTablero() 'Proceso para Nuevo Tablero
+
+        bolRes = True  'Reserva Insumos
+
+        Inicializar_VistaNota()
+        Inicializar_VistaDsc()
+        Inicializar_Variables()
+
+        'Verificar si se imprime consultas
+        If Mid(mVecPos, 15, 1) = "1" Then
+            mImpCons = 1
+        Else
+            mImpCons = 0
+        End If
+        mFir = 0
+        mNumNota = "1"
+        bolTodCat = False
+
+        If mCli <> "" Then 'Verificar si existe cliente
+            lblCredito.Visible = True
+        Else
+            lblCredito.Visible = False
+        End If
+        Inicializar_Variables2()
+        If mCre = 1 Then 'Cliente Identificado el Titular
+            lblCredito.Text = "Crédito"
+            mdecSalAnt = 0
+            ' Calcular_SaldoAnt runs only when mCnxBdCxc is 1. Otherwise the previous balance
+            ' stays at the 0 set just above.
+            If mCnxBdCxc = 1 Then ' Identificador que indica que ya esta actualizada la cuenta
+                'Cargar datos de la cuenta
+                Calcular_SaldoAnt()
+            End If
+        Else
+            lblCredito.Text = ""
+        End If
+
+        'Exhibir Cuenta
+        bolExhCta = True 'bolean que indica que se esta exhibiendo pantalla principal de un tablero
+        ' bolExhCta is True only while Exhibe_Cuenta runs, so code it calls can tell it is drawing
+        ' the board's main screen.
+        Exhibe_Cuenta()
+        strPtrOri = mPtr
+        bolExhCta = False
+
+        intM = 0 'Inicalizar Variable
+
+        'Verifica si tiene mas de una nota para ordenar
+        If mNot > 1 Then
+            ' With several notes, lines are grouped by note number and then by key.
+            davCdx.Sort = "aNot, aCve"
+        End If
+
+        'Exhibir Panel Presupuesto
+        If mPanPre > 0 Then
+
+            strLinea1 = ""
+            ' The total is right-aligned in 9 characters, e.g. "$0.00" has length 5 and gets 4
+            ' leading spaces.
+            strLinea2 = "TOTAL Debe " & StrDup(9 - Len(lblTot.Text), " ") & lblTot.Text
+
+            If mBolPanPre = True Then
+
+                ExhibirPanPre(strLinea1, strLinea2)
+
+            End If
+
+        End If
+
+        'Inhabilitar lblPago
+        lblPago.Text = ""
+        lblPago.Visible = False
+
+        bolNvoReg = False 'No Incluye Nuevo Registro
+
+        bolTotal = False 'No es Total
+        'Almacena el total por clasificacion
+        For intI = 1 To 8
+            ' decTotCla is indexed 1 to 8, so the array must go up to at least 8.
+            decTotCla(intI) = 0
+        Next intI
+        Asignar_PrmGrdCdx()
+        bolImpCmd = True 'Imprimir Comandas
+        bolNotSep = False 'Notas Separadas
+        mdecImp = 0
+        strPeso = ""
+
+        '**********************************
+        'Verificar Inhabilitar Nombre
+        'Mid(mVecPos, 26, 1) indica si se asigna nombre o no
+        If Mid(mVecPos, 26, 1) = "1" Then
+            btnAsiNom.Visible = False
+        End If
+        '**********************************
+
+        '**********************************
+        'Verificar Inhabilitar Repartidor
+        'Mid(mVecPos, 38, 1) indica si se asigna repartidor o no
+        If Mid(mVecPos, 38, 1) = "1" Then
+            btnAsiRep.Visible = True
+        End If
+        '**********************************
+
+        'Cargar Botones de Cliente General
+        'ver si se tiene que llenar lista de precios
+        Leer_CliGrl()
+        'Verifica si tiene clasificación o No
+        Leer_Clasificacion()
+
+        Inicializar_VistaPagos() 'Cargar Vista Cantidad de Pagos
+        Leer_TarjetaDeCredito()
+        Leer_SaldoCert()
+        Leer_SaldoPuntos()
+
+        'Ocultar el boton efectivo, solo se va a cobrar digital
+        If Mid(mVecEmp, 96, 1) = "1" Then
+            btnEfectivo.Visible = False
+        End If
+
+        'Exhibir Teclado nummerico para Ordenar pdv_kiosco
+        If Mid(mVecPos, 61, 1) = "1" AndAlso mExisteBotPer Then
+
+            Combo_Colores()
+            Cargar_teclado()
+            Exhibe_Teclado()
+            Cargar_BotonesT()
+            Exhibir_Botones()
+
+        End If
+
+        'verificar si se tiene resolusion diferente 
+        If mRes = 1 Then
+            claResize.ResizeForm(Me, mWidht, mHeight)
+            ' The resize calls take no grid argument. The grid is passed through mGrdView and
+            ' mGrd, so each assignment must come right before its call.
+            mGrdView = grdCdx
+            claResize.ResizeGridView(mGrdView)
+            mGrd = grdCdx2
+            claResize.ResizeGrid()
+            Me.CenterToScreen()
+        End If
+
+        'Verificar_Botones
+        Verificar_Botones()
+
+        'Verifica Si se exhibe Repartidor
+        If Mid(mVecPdv, 1, 1) = "1" Then
+            mExhRep = "1"
+        Else
+            mExhRep = "0"
+        End If
+        'Asignar color amarillo a la celda del renglon 1 del gridview 
+        Asignar_colorAmarillo()
+
+        Select Case mbolCobNotSep
+            Case False
+                Me.ActiveControl = txtSku
+                txtSku.Focus()
+            Case True
+                'si no hay notas separadas que pagar, esta variable se queda visible todo el dia, mostrando que se selecciono la opcion que no toca,
+                'es necesario apagarla de forma manual.
+                If mNotSep = 0 Then
+                    mbolCobNotSep = False
+                Else
+                    Btn_Total()
+                End If
+                ActivarInactivar_BotonesOrd(False) 'Inhabilitar Botones durante la cobranza de notas separadas            
+
+        End Select
+
+        ' Cash is hidden whenever more than one note is open, even if mVecEmp allowed it above.
+        If Val(mNot) > 1 Then
+            btnEfectivo.Visible = False
+        End If
+
+        stw1.Stop()
+
+        ' intStw1 holds the load time in milliseconds from stw1.Start to here. Printing, banners
+        ' and images are not counted.
+        intStw1 = stw1.ElapsedMilliseconds
+
+        If mstaImp = 1 Then
+            Proceso_imprimir()
+        End If
+
+        strForma = "Ordenar  "
+
+        Verificar_AudTieB() 'Grabar Auditoria
+
+        For intI = 1 To 3
+            intNumAlerta(intI) = 0 'Inicializar Alertas Verificadas
+        Next intI
+
+        Verificar_ExhibeNumerico()
+
+        ' The kiosk goes on here with its promotion banner, its quantity label, its arrow, home and
+        ' cancel images and its pay/confirm buttons; the order screen has none of them.
+
+    End Sub
+    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    End Sub
+
+    ''' <summary>
+    ''' The objects the order screen's fields are declared for and never given (its twin creates them in
+    ''' its field initializers, frmPos_Ordenar_K.2): connections, adapters, data sets and views, commands,
+    ''' the button arrays. Load runs it first.
+    ''' </summary>
+    Private Sub Crear_Objetos()
+        Bascula = New dllBascula.PesoBascula
+        ReDim bolStaAcuPun(9)
+        ReDim btnNota(9)
+        claResize = New claseResizeForm
+        cmdBas = New System.Data.SqlClient.SqlCommand
+        cmdCdx = New System.Data.SqlClient.SqlCommand
+        cmdCdx2 = New System.Data.SqlClient.SqlCommand
+        cmdCdx3 = New System.Data.SqlClient.SqlCommand
+        cmdCdxC = New System.Data.SqlClient.SqlCommand
+        cmdCdxN = New System.Data.SqlClient.SqlCommand
+        cmdCdxO = New System.Data.SqlClient.SqlCommand
+        cmdCdxT = New System.Data.SqlClient.SqlCommand
+        cmdCdxT2 = New System.Data.SqlClient.SqlCommand
+        cmdCer = New System.Data.SqlClient.SqlCommand
+        cmdCli = New System.Data.SqlClient.SqlCommand
+        cmdCodBar = New System.Data.SqlClient.SqlCommand
+        cmdCon = New System.Data.SqlClient.SqlCommand
+        cmdCta = New System.Data.SqlClient.SqlCommand
+        cmdCtaV = New System.Data.SqlClient.SqlCommand
+        cmdDatos = New System.Data.SqlClient.SqlCommand
+        cmdDsc = New System.Data.SqlClient.SqlCommand
+        cmdEmp = New System.Data.SqlClient.SqlCommand
+        cmdEmp6 = New System.Data.SqlClient.SqlCommand
+        cmdFir = New System.Data.SqlClient.SqlCommand
+        cmdFol = New System.Data.SqlClient.SqlCommand
+        cmdImp = New System.Data.SqlClient.SqlCommand
+        cmdIns = New System.Data.SqlClient.SqlCommand
+        cmdInv = New System.Data.SqlClient.SqlCommand
+        cmdIva = New System.Data.SqlClient.SqlCommand
+        cmdIva2 = New System.Data.SqlClient.SqlCommand
+        cmdIvas = New System.Data.SqlClient.SqlCommand
+        cmdMpa = New System.Data.SqlClient.SqlCommand
+        cmdMsg = New System.Data.SqlClient.SqlCommand
+        cmdNot = New System.Data.SqlClient.SqlCommand
+        cmdPag = New System.Data.SqlClient.SqlCommand
+        cmdPep = New System.Data.SqlClient.SqlCommand
+        cmdPlu = New System.Data.SqlClient.SqlCommand
+        cmdPro = New System.Data.SqlClient.SqlCommand
+        cmdPun = New System.Data.SqlClient.SqlCommand
+        cmdRef = New System.Data.SqlClient.SqlCommand
+        cmdSku = New System.Data.SqlClient.SqlCommand
+        cmdSum = New System.Data.SqlClient.SqlCommand
+        cmdTab = New System.Data.SqlClient.SqlCommand
+        cmdTbt = New System.Data.SqlClient.SqlCommand
+        cmdTip = New System.Data.SqlClient.SqlCommand
+        cmdTkn = New System.Data.SqlClient.SqlCommand
+        cmdTpo = New System.Data.SqlClient.SqlCommand
+        cmdUno = New System.Data.SqlClient.SqlCommand
+        cnnBDBas = New System.Data.SqlClient.SqlConnection
+        cnnBDCdx = New System.Data.SqlClient.SqlConnection
+        cnnBDCdx2 = New System.Data.SqlClient.SqlConnection
+        cnnBDCdx3 = New System.Data.SqlClient.SqlConnection
+        cnnBDCdxC = New System.Data.SqlClient.SqlConnection
+        cnnBDCdxN = New System.Data.SqlClient.SqlConnection
+        cnnBDCdxO = New System.Data.SqlClient.SqlConnection
+        cnnBDCdxT = New System.Data.SqlClient.SqlConnection
+        cnnBDCer = New System.Data.SqlClient.SqlConnection
+        cnnBDCli = New System.Data.SqlClient.SqlConnection
+        cnnBDCon = New System.Data.SqlClient.SqlConnection
+        cnnBDCta = New System.Data.SqlClient.SqlConnection
+        cnnBDCtaV = New System.Data.SqlClient.SqlConnection
+        cnnBDCxc = New System.Data.SqlClient.SqlConnection
+        cnnBDDsc = New System.Data.SqlClient.SqlConnection
+        cnnBDEmp = New System.Data.SqlClient.SqlConnection
+        cnnBDEmp6 = New System.Data.SqlClient.SqlConnection
+        cnnBDFir = New System.Data.SqlClient.SqlConnection
+        cnnBDFol = New System.Data.SqlClient.SqlConnection
+        cnnBDInv = New System.Data.SqlClient.SqlConnection
+        cnnBDIva2 = New System.Data.SqlClient.SqlConnection
+        cnnBDMpa = New System.Data.SqlClient.SqlConnection
+        cnnBDNot = New System.Data.SqlClient.SqlConnection
+        cnnBDOpe = New System.Data.SqlClient.SqlConnection
+        cnnBDPag = New System.Data.SqlClient.SqlConnection
+        cnnBDPdv = New System.Data.SqlClient.SqlConnection
+        cnnBDPlu = New System.Data.SqlClient.SqlConnection
+        cnnBDPro = New System.Data.SqlClient.SqlConnection
+        cnnBDPun = New System.Data.SqlClient.SqlConnection
+        cnnBDSku = New System.Data.SqlClient.SqlConnection
+        cnnBDSum = New System.Data.SqlClient.SqlConnection
+        cnnBDTab = New System.Data.SqlClient.SqlConnection
+        cnnBDTbt = New System.Data.SqlClient.SqlConnection
+        cnnBDTip = New System.Data.SqlClient.SqlConnection
+        cnnBDTkn = New System.Data.SqlClient.SqlConnection
+        cnnBDTpo = New System.Data.SqlClient.SqlConnection
+        cnnBDUno = New System.Data.SqlClient.SqlConnection
+        cnnBDWeb = New System.Data.SqlClient.SqlConnection
+        cyrReporte2 = New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        dapBas = New System.Data.SqlClient.SqlDataAdapter
+        dapCdx = New System.Data.SqlClient.SqlDataAdapter
+        dapCdx2 = New System.Data.SqlClient.SqlDataAdapter
+        dapCdx3 = New System.Data.SqlClient.SqlDataAdapter
+        dapCdxC = New System.Data.SqlClient.SqlDataAdapter
+        dapCdxN = New System.Data.SqlClient.SqlDataAdapter
+        dapCdxO = New System.Data.SqlClient.SqlDataAdapter
+        dapCdxT = New System.Data.SqlClient.SqlDataAdapter
+        dapCdxT2 = New System.Data.SqlClient.SqlDataAdapter
+        dapCer = New System.Data.SqlClient.SqlDataAdapter
+        dapCli = New System.Data.SqlClient.SqlDataAdapter
+        dapCodBar = New System.Data.SqlClient.SqlDataAdapter
+        dapCon = New System.Data.SqlClient.SqlDataAdapter
+        dapCta = New System.Data.SqlClient.SqlDataAdapter
+        dapCtaV = New System.Data.SqlClient.SqlDataAdapter
+        dapDatos = New System.Data.SqlClient.SqlDataAdapter
+        dapDsc = New System.Data.SqlClient.SqlDataAdapter
+        dapEmp = New System.Data.SqlClient.SqlDataAdapter
+        dapEmp6 = New System.Data.SqlClient.SqlDataAdapter
+        dapFir = New System.Data.SqlClient.SqlDataAdapter
+        dapFol = New System.Data.SqlClient.SqlDataAdapter
+        dapImp = New System.Data.SqlClient.SqlDataAdapter
+        dapIns = New System.Data.SqlClient.SqlDataAdapter
+        dapIva = New System.Data.SqlClient.SqlDataAdapter
+        dapIva2 = New System.Data.SqlClient.SqlDataAdapter
+        dapIvas = New System.Data.SqlClient.SqlDataAdapter
+        dapMpa = New System.Data.SqlClient.SqlDataAdapter
+        dapMsg = New System.Data.SqlClient.SqlDataAdapter
+        dapNot = New System.Data.SqlClient.SqlDataAdapter
+        dapPag = New System.Data.SqlClient.SqlDataAdapter
+        dapPep = New System.Data.SqlClient.SqlDataAdapter
+        dapPlu = New System.Data.SqlClient.SqlDataAdapter
+        dapPro = New System.Data.SqlClient.SqlDataAdapter
+        dapPun = New System.Data.SqlClient.SqlDataAdapter
+        dapRef = New System.Data.SqlClient.SqlDataAdapter
+        dapSku = New System.Data.SqlClient.SqlDataAdapter
+        dapSum = New System.Data.SqlClient.SqlDataAdapter
+        dapTab = New System.Data.SqlClient.SqlDataAdapter
+        dapTbt = New System.Data.SqlClient.SqlDataAdapter
+        dapTip = New System.Data.SqlClient.SqlDataAdapter
+        dapTkn = New System.Data.SqlClient.SqlDataAdapter
+        dapTpo = New System.Data.SqlClient.SqlDataAdapter
+        dapUno = New System.Data.SqlClient.SqlDataAdapter
+        dasBas = New System.Data.DataSet
+        dasCdx = New System.Data.DataSet
+        dasCdx2 = New System.Data.DataSet
+        dasCdx3 = New System.Data.DataSet
+        dasCdxC = New System.Data.DataSet
+        dasCdxN = New System.Data.DataSet
+        dasCdxO = New System.Data.DataSet
+        dasCdxT = New System.Data.DataSet
+        dasCdxT2 = New System.Data.DataSet
+        dasCer = New System.Data.DataSet
+        dasCli = New System.Data.DataSet
+        dasCodBar = New System.Data.DataSet
+        dasCon = New System.Data.DataSet
+        dasCta = New System.Data.DataSet
+        dasCtaV = New System.Data.DataSet
+        dasDatos = New System.Data.DataSet
+        dasDsc = New System.Data.DataSet
+        dasEmp = New System.Data.DataSet
+        dasEmp6 = New System.Data.DataSet
+        dasFir = New System.Data.DataSet
+        dasImp = New System.Data.DataSet
+        dasIns = New System.Data.DataSet
+        dasIva = New System.Data.DataSet
+        dasIva2 = New System.Data.DataSet
+        dasIvas = New System.Data.DataSet
+        dasMpa = New System.Data.DataSet
+        dasMsg = New System.Data.DataSet
+        dasNot = New System.Data.DataSet
+        dasPag = New System.Data.DataSet
+        dasPep = New System.Data.DataSet
+        dasPlu = New System.Data.DataSet
+        dasPro = New System.Data.DataSet
+        dasPun = New System.Data.DataSet
+        dasRef = New System.Data.DataSet
+        dasSku = New System.Data.DataSet
+        dasSum = New System.Data.DataSet
+        dasTab = New System.Data.DataSet
+        dasTbt = New System.Data.DataSet
+        dasTip = New System.Data.DataSet
+        dasTkn = New System.Data.DataSet
+        dasTpo = New System.Data.DataSet
+        dasUno = New System.Data.DataSet
+        datBas = New System.Data.DataTable
+        datCdx = New System.Data.DataTable
+        datCdx2 = New System.Data.DataTable
+        datCdx3 = New System.Data.DataTable
+        datCdxC = New System.Data.DataTable
+        datCdxN = New System.Data.DataTable
+        datCdxO = New System.Data.DataTable
+        datCdxT = New System.Data.DataTable
+        datCdxT2 = New System.Data.DataTable
+        datCer = New System.Data.DataTable
+        datCli = New System.Data.DataTable
+        datCodBar = New System.Data.DataTable
+        datCon = New System.Data.DataTable
+        datCta = New System.Data.DataTable
+        datCtaV = New System.Data.DataTable
+        datDatos = New System.Data.DataTable
+        datDsc = New System.Data.DataTable
+        datEmp = New System.Data.DataTable
+        datEmp6 = New System.Data.DataTable
+        datFir = New System.Data.DataTable
+        datImp = New System.Data.DataTable
+        datIva = New System.Data.DataTable
+        datIva2 = New System.Data.DataTable
+        datIvas = New System.Data.DataTable
+        datMpa = New System.Data.DataTable
+        datMsg = New System.Data.DataTable
+        datNot = New System.Data.DataTable
+        datPag = New System.Data.DataTable
+        datPep = New System.Data.DataTable
+        datPlu = New System.Data.DataTable
+        datPro = New System.Data.DataTable
+        datPun = New System.Data.DataTable
+        datRef = New System.Data.DataTable
+        datSku = New System.Data.DataTable
+        datSum = New System.Data.DataTable
+        datTab = New System.Data.DataTable
+        datTabla = New DataTable
+        datTbt = New System.Data.DataTable
+        datTip = New System.Data.DataTable
+        datTkn = New System.Data.DataTable
+        datUno = New System.Data.DataTable
+        davBas = New System.Data.DataView
+        davCat = New System.Data.DataView
+        davCdx = New System.Data.DataView
+        davCdx2 = New System.Data.DataView
+        davCdx3 = New System.Data.DataView
+        davCdxC = New System.Data.DataView
+        davCdxN = New System.Data.DataView
+        davCdxO = New System.Data.DataView
+        davCdxT = New System.Data.DataView
+        davCdxT2 = New System.Data.DataView
+        davCer = New System.Data.DataView
+        davCli = New System.Data.DataView
+        davCodBar = New System.Data.DataView
+        davCon = New System.Data.DataView
+        davCta = New System.Data.DataView
+        davCtaV = New System.Data.DataView
+        davDatos = New System.Data.DataView
+        davDsc = New System.Data.DataView
+        davEmp = New System.Data.DataView
+        davEmp6 = New System.Data.DataView
+        davFir = New System.Data.DataView
+        davImp = New System.Data.DataView
+        davIva = New System.Data.DataView
+        davIva2 = New System.Data.DataView
+        davIvas = New System.Data.DataView
+        davMpa = New System.Data.DataView
+        davMsg = New System.Data.DataView
+        davNot = New System.Data.DataView
+        davPag = New System.Data.DataView
+        davPep = New System.Data.DataView
+        davPlu = New System.Data.DataView
+        davPro = New System.Data.DataView
+        davPun = New System.Data.DataView
+        davRef = New System.Data.DataView
+        davSku = New System.Data.DataView
+        davSum = New System.Data.DataView
+        davTab = New System.Data.DataView
+        davTbt = New System.Data.DataView
+        davTip = New System.Data.DataView
+        davTkn = New System.Data.DataView
+        davTpo = New System.Data.DataView
+        davUno = New System.Data.DataView
+        ReDim decTotCla(8)
+        ReDim decTotSup(8)
+        FuncCls = New EncDecMD5
+        grdDsc = New DataGrid
+        ReDim intB(50)
+        ReDim intB2(50)
+        ReDim intB3(14)
+        ReDim intNumAlerta(3)
+        lstImp = New List(Of String)
+        ReDim pluB(50)
+        ReDim strVecP(100)
+        stw = New Stopwatch
+    End Sub
+
 End Class

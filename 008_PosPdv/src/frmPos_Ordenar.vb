@@ -729,7 +729,7 @@ Partial Public Class frmPos_Ordenar
     ''' a Long, so converting it to an Integer throws OverflowException past 2,147,483,647
     ''' milliseconds, about 24.8 days.
     ''' </summary>
-    Dim stw1, stw2, stw3 As Stopwatch
+    Dim stw1 As New Stopwatch, stw2 As New Stopwatch, stw3 As New Stopwatch
     Dim cnnBDWeb As SqlConnection
     Dim decBru, decSub2, decDsc2, decUni, decUniNet, decUniSiv As Decimal
     Dim decDscUni, decPorcIva As Decimal

@@ -212,4 +212,36 @@ Partial Public Class frmPdv_ActualizarPrecios
         bolExistePlu = Existe_En(davCdxS, "OpeCdx_Cve", strCve, "OpeCdx_Ins", strCveIns)
     End Sub
 
+    ''' <summary>
+    ''' "Upc/Skus" (btnAltSku, not joined): the central Upc/Skus pushed to every branch in the list, as
+    ''' btnActCli pushes the clients: confirmation, log Bitacora_ActSku.log, then Inicia_ProcesoSku on its thread.
+    ''' </summary>
+    Private Sub btnAltSku_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAltSku.Click
+        Beep()
+        If davLoc.Count = 0 Then
+            MessageBox.Show("No hay sucursales asignadas", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+        Respuesta = MessageBox.Show("¿ Desea actualizar Upc/Skus en " & davLoc.Count.ToString & " sucursal(es) ? " & vbCr & "Recuerde que son bases de datos espejo." & vbCr & vbCr & "Confirmar...",
+                                    "Actualizar Upc/Skus...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+        If Respuesta = vbYes Then
+            intErr = 0
+            intAltas = 0
+            intModif = 0
+            lblMsg.Visible = True
+            lblMsg.Text = ""
+            Inhabilitar_Botones()
+            strArch = Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_ActSku.log"
+            Try
+                Kill(strArch)
+            Catch ex As Exception
+            End Try
+            Cargar_Sku()
+            intMax = davLoc.Count
+            Parametros_ProgressBar1()
+            Dim Tarea As New System.Threading.Thread(AddressOf Inicia_ProcesoSku)
+            Tarea.Start()
+        End If
+    End Sub
+
 End Class

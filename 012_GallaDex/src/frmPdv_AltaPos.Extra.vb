@@ -112,4 +112,83 @@ Partial Public Class frmPdv_AltaPos
         Return MessageBox.Show("¿ Desea dar de baja la terminal " & strPosX & " ?", "Baja...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes
     End Function
 
+    ' ---- The owner's events with no handler joined (issue 14), after the txtTabIni_* handlers.
+
+    Private Sub txtTabPag_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtTabPag.TextChanged
+        If bLoad = False AndAlso Len(txtTabPag.Text) = txtTabPag.MaxLength Then
+            strCveTab = txtTabPag.Text
+            Leer_Tablero()
+            If bolExisteTab = False Then
+                Beep()
+                ErrorProv.SetError(txtTabPag, "El tablero no existe")
+            Else
+                lblTabPag.Text = strNomTab
+                ErrorProv.SetError(txtTabPag, "")
+            End If
+        End If
+    End Sub
+
+    Private Sub txtTabPag_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtTabPag.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            If Len(txtTabPag.Text) > 0 Then
+                txtTabPag.Text = StrDup(3 - Len(txtTabPag.Text), "0") & txtTabPag.Text
+                txtLoc.Focus()
+            Else
+                txtTabPag.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub txtLoc_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtLoc.TextChanged
+        If bLoad = False AndAlso Len(txtLoc.Text) = txtLoc.MaxLength Then
+            Leer_Localizacion()
+            If bolExisteLoc = False Then
+                Beep()
+                ErrorProv.SetError(txtLoc, "La localización no existe")
+            Else
+                ErrorProv.SetError(txtLoc, "")
+            End If
+        End If
+    End Sub
+
+    Private Sub txtLoc_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtLoc.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then txtForNot.Focus()
+    End Sub
+
+    Private Sub txtForNot_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtForNot.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            If Len(txtForNot.Text) > 0 Then txtForNot.Text = StrDup(2 - Len(txtForNot.Text), "0") & txtForNot.Text
+            txtLimCta.Focus()
+        End If
+    End Sub
+
+    Private Sub txtLimCta_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtLimCta.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then txtNomCom.Focus()
+    End Sub
+
+    ''' <summary>The code boxes take digits only; Enter, Tab and Escape stay out of the text (as txtTabIni_KeyPress).</summary>
+    Private Sub txtDigitos_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtTabPag.KeyPress, txtLoc.KeyPress, txtForNot.KeyPress
+        If e.KeyChar = ChrW(13) Or e.KeyChar = ChrW(9) Or e.KeyChar = ChrW(27) Then
+            e.Handled = True
+        ElseIf Not (Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>The limit per account takes an amount: digits and one point.</summary>
+    Private Sub txtLimCta_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtLimCta.KeyPress
+        If e.KeyChar = ChrW(13) Or e.KeyChar = ChrW(9) Or e.KeyChar = ChrW(27) Then
+            e.Handled = True
+        ElseIf Not (Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = "."c AndAlso Not txtLimCta.Text.Contains("."))) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>A click on a terminal in the grid reads it into the form.</summary>
+    Private Sub grdPos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles grdPos.Click
+        If grdPos.CurrentRowIndex < 0 OrElse davPos Is Nothing OrElse grdPos.CurrentRowIndex >= davPos.Count Then Exit Sub
+        txtCve.Text = davPos(grdPos.CurrentRowIndex)("aCve").ToString.Trim
+        strCvePos = txtCve.Text
+        Leer_Pos()
+    End Sub
 End Class

@@ -683,8 +683,15 @@ Partial Public Class frmPdv_MenuPrincipal
 
     End Sub
 
-    Private Sub mnuCieDia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+    Private Sub mnuCieDia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CierreManualToolStripMenuItem.Click
+        ' Cierre manual: the day is confirmed on the calendar (Aceptar leaves mSta = 0), then the
+        ' daily close runs (detach, BKyyyymmdd.zip, attach, clear the day, date + 1).
+        Dim frmCal As New frmPdv_Calendario
+        frmCal.ShowDialog()
+        frmCal.Dispose()
+        If mSta <> 0 Then Exit Sub
+        bolCierreDia = True
+        Cierre_Diario()
     End Sub
 #End Region
 

@@ -2429,4 +2429,141 @@ Partial Public Class frmPdv_ReportesPos
         MyBase.OnLoad(e)
     End Sub
 
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_23()
+        ' 23 Bonos: each waiter's bonus (quantity x PLU bonus aPre9) over the day, as Rep_21 lists
+        ' commissions.
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 29
+        If Mid(mVecPdv, 23, 1) = "1" Then
+            strCdx = "SELECT aAbr, aNomEmpL, aNomEmpC, SUM(aCan) AS aCan, SUM(aSub) AS aSub, SUM(aCan * aPre9) AS aBon, aStaCort, aVod, aFwd FROM vwCdx GROUP BY aAbr, aNomEmpL, aNomEmpC, aStaCort, aVod, aFwd HAVING aStaCort = " & PreparaStr("0") & " AND NOT aVod = " & PreparaStr("V") & " AND (NOT aFwd = " & PreparaStr("f") & ")"
+        Else
+            strCdx = "SELECT aAbr, aNomEmpL, aNomEmpC, SUM(aCan) AS aCan, SUM(aSub) AS aSub, SUM(aCan * aPre9) AS aBon, aVod, aFwd FROM vwCdx GROUP BY aAbr, aNomEmpL, aNomEmpC, aVod, aFwd HAVING NOT aVod = " & PreparaStr("V") & " AND (NOT aFwd = " & PreparaStr("f") & ")"
+        End If
+        Exhibe_Ctas()
+        Try
+            davCdx.RowFilter = "aBon > 0"
+        Catch ex As Exception
+        End Try
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_24()
+        ' 24 Bonos por vendedor: one waiter's lines with their bonus, as Rep_22 lists commissions.
+        Cursor.Current = Cursors.WaitCursor
+        mCaj = ""
+        mSta = 1
+        mTipAut = "8"
+        mSelProRep = 0
+        mSalir = 0
+        Dim fCaj As New frmPdv_AsignarCajero
+        fCaj.ShowDialog()
+        fCaj.Dispose()
+        Cursor.Current = Cursors.Default
+        If mCaj = "" Then
+            mMsg1 = "Debe asignar un número de mesero "
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
+            Exit Sub
+        End If
+        If mSalir = 1 Then Exit Sub
+        Leer_Caj()
+        If Not bolExiste Then
+            mMsg1 = "Número de mesero inválido."
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
+            strCve = ""
+            Exit Sub
+        End If
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 28
+        strCdx = "SELECT aAbr, aNomEmpL, aNomEmpC, aCta, aHor, aCan, aNomPluL, aNomPluC, aSub, aCan * aPre9 AS aBon, aPre9, aVod, aFwdCdx FROM vwCdx WHERE aAbr = " & PreparaStr(mCaj) & " AND aPre9 > " & PreparaStr(0) & " AND NOT aVod = " & PreparaStr("V") & " AND NOT aFwdCdx = " & PreparaStr("f")
+        Exhibe_Ctas()
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_25()
+        ' 25 Cuentas abiertas: the accounts still open.
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 7
+        strCdx = "SELECT * FROM vwCta WHERE aStaAbi = " & PreparaStr("0") & " ORDER BY aCta"
+        Exhibe_Ctas()
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_26()
+        ' 26 Ventas por Tipo: PLU sales by sale type (PdvCta_Tip, named in PdvTpo).
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 53
+        strCdx = "SELECT PdvCta.PdvCta_Tip AS aTip, PdvTpo.PdvTpo_Des AS aDesTip, PdvCdx.PdvCdx_Plu AS aPlu, PdvPlu.PdvPlu_NomL AS aNomL, " &
+                 "SUM(PdvCdx.PdvCdx_Can) AS aCan, SUM(PdvCdx.PdvCdx_Sub) AS aSub " &
+                 "FROM PdvCdx INNER JOIN PdvCta ON PdvCdx.PdvCdx_Ptr = PdvCta.PdvCta_Con " &
+                 "INNER JOIN PdvPlu ON PdvCdx.PdvCdx_Plu = PdvPlu.PdvPlu_Cve " &
+                 "LEFT JOIN PdvTpo ON PdvCta.PdvCta_Tip = PdvTpo.PdvTpo_Cve " &
+                 "WHERE NOT SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2) >= '88' AND NOT PdvCdx.PdvCdx_Vod = 'V' AND NOT PdvCdx.PdvCdx_Fwd = 'f' " &
+                 "GROUP BY PdvCta.PdvCta_Tip, PdvTpo.PdvTpo_Des, PdvCdx.PdvCdx_Plu, PdvPlu.PdvPlu_NomL ORDER BY aTip, aPlu"
+        Exhibe_Ctas()
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_28()
+        ' 28 Auditoría de Pagos: one cashier's payments (vwPag), asked with the card flag mbolTarj
+        ' the button sets.
+        Cursor.Current = Cursors.WaitCursor
+        mCaj = ""
+        mSta = 1
+        mSalir = 0
+        Dim fCaj As New frmPdv_AsignarCajero
+        fCaj.ShowDialog()
+        fCaj.Dispose()
+        Cursor.Current = Cursors.Default
+        If mCaj = "" OrElse mSalir = 1 Then Exit Sub
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 48
+        strCdx = "SELECT * FROM vwPag WHERE aCaj = " & PreparaStr(mCaj) & " ORDER BY aPlu"
+        Exhibe_Ctas()
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ' From its twin in frmPos_ReportesPos.23.vb.
+    Private Sub Rep_29()
+        ' 29 Auditoría Impresión cuentas solicitadas > 1: accounts whose bill was printed more than once.
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 17
+        strCdx = "SELECT * FROM vwCta WHERE aNumImp > " & PreparaStr(1) & " ORDER BY aCta"
+        Exhibe_Ctas()
+        modDataView = davCdx
+        Dim fImp As New frmPdv_ImpReportes
+        fImp.ShowDialog()
+        fImp.Dispose()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 End Class

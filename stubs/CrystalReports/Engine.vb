@@ -3,8 +3,6 @@
 ' What the code hands it (parameter values, data sources, subreport data) is kept and rendered as
 ' plain text: ExportToDisk/Export write that text as a PDF, PrintToPrinter writes it to the printer
 ' stand-in (PrinterStandIn.Spool), CrystalReportViewer shows it.
-Imports System.ComponentModel
-Imports CrystalDecisions.Shared
 
 Namespace CrystalDecisions.CrystalReports.Engine
 

@@ -1,7 +1,5 @@
 ' Part of the Crystal Reports stand-in: turns what a report was given into plain text (the stand-in
 ' reads no .rpt layout). Used for the PDF export, the printer spool and the viewer.
-Imports System.Globalization
-Imports CrystalDecisions.CrystalReports.Engine
 
 Friend Module ReportText
 

@@ -5,7 +5,6 @@
 ' Characters a file name can't hold (\ / : * ? " < > |) become "_" in the folder name; an empty
 ' printer name is the default printer, folder "_default".
 ' Used by ReportDocument.PrintToPrinter (text of the report) and by 008's RawPrinterHelper (raw bytes).
-Imports System.Threading
 
 Namespace PrinterStandIn
 

@@ -1,8 +1,6 @@
 ' Stand-in for CrystalDecisions.Windows.Forms (Crystal Reports viewer control): shows the report's
 ' text (name, parameter values, data rows) in a read-only text box. Its children are a PageView
 ' (holding a TabControl with one page, as the forms expect) and a StatusBar.
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.ReportSource
 
 Namespace CrystalDecisions.Windows.Forms
 

@@ -18,8 +18,6 @@
 ' A request without trn_usr_id/trn_password (sale, cancel, reprint, INIKEY) is refused (respcode 3).
 ' Transactions live in memory for the life of the process.
 ' Usage: dotnet Pinpad.dll --port N   (port 0 picks a free one; printed as "listening on 127.0.0.1:N").
-Imports System.Globalization
-Imports System.Threading
 
 Namespace PinpadStandIn
 

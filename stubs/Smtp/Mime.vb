@@ -1,7 +1,6 @@
 ' Part of the SMTP stand-in: a small MIME reader for what System.Net.Mail writes (headers with
 ' RFC 2047 encoded words, multipart bodies, base64 / quoted-printable parts), enough to save the
 ' subject, the first text part and each attachment of a message.
-Imports System.Text.RegularExpressions
 
 Namespace SmtpStandIn
 

@@ -8,7 +8,6 @@
 '                                   attachments/...  each attachment, decoded, under its file name
 ' Usage: dotnet Smtp.dll --port N --dir FOLDER   (port 0 picks a free one; the port is printed as
 ' "listening on 127.0.0.1:N"). Runs until the process is stopped.
-Imports System.Threading
 
 Namespace SmtpStandIn
 

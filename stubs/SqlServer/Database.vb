@@ -30,6 +30,7 @@ Namespace SqlServerStandIn
             Register(Conn)
             Exec("PRAGMA journal_mode=DELETE")
             Exec("PRAGMA busy_timeout=10000")
+            Exec("PRAGMA synchronous=OFF") ' a stand-in: speed over surviving a power cut
             Exec("CREATE TABLE IF NOT EXISTS __identity (tbl TEXT PRIMARY KEY COLLATE NOCASE, col TEXT, seed INTEGER, incr INTEGER, next INTEGER, last INTEGER, used INTEGER)")
             Exec("CREATE TABLE IF NOT EXISTS __lastid (v INTEGER)")
             Exec("INSERT INTO __lastid SELECT NULL WHERE NOT EXISTS (SELECT 1 FROM __lastid)")

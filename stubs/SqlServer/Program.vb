@@ -11,6 +11,7 @@
 '                   (T-SQL with GO separators)
 '   --db            creates database Name (from the script, or empty) when it does not exist yet
 '   --browser-port  UDP port of the SQL Browser answer (default 1434; 0 = none), so HOST\ANYNAME reaches --port
+'   --verbose       logs every SQLite statement;  --log FILE  writes the log to FILE instead of stderr
 Imports System.Threading
 
 Namespace SqlServerStandIn
@@ -18,8 +19,11 @@ Namespace SqlServerStandIn
         Public Verbose As Boolean
         Private ReadOnly LogLock As New Object()
 
+        Public LogFile As String
+
         Public Sub Log(msg As String)
             SyncLock LogLock
+                If LogFile IsNot Nothing Then File.AppendAllText(LogFile, DateTime.Now.ToString("HH:mm:ss.fff") & " " & msg & vbLf) : Return
                 Console.Error.WriteLine(DateTime.Now.ToString("HH:mm:ss.fff") & " " & msg)
             End SyncLock
         End Sub
@@ -37,8 +41,9 @@ Namespace SqlServerStandIn
                     Case "--db" : i += 1 : dbs.Add(args(i))
                     Case "--browser-port" : i += 1 : browserPort = Integer.Parse(args(i))
                     Case "--verbose" : Verbose = True
+                    Case "--log" : i += 1 : LogFile = args(i)
                     Case "-h", "--help", "/?"
-                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--verbose]")
+                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--verbose] [--log file]")
                         Return 0
                     Case Else
                         Console.Error.WriteLine("unknown argument: " & args(i)) : Return 2

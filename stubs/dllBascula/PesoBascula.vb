@@ -3,7 +3,6 @@
 ' invariant decimal point; optional unit after a space, e.g. "0.750 lb", default "kg").
 ' Status "00" is a good reading (Weight, Unit set); with no setting or a value that is not a number,
 ' Status is "01" and Msg says why, as a scale that gives no reading would.
-Imports System.Globalization
 
 Namespace dllBascula
 

@@ -74,6 +74,19 @@ Public Module Behind
         End Using
     End Function
 
+    ''' <summary>Reads one value with a parameterised query against BDPdv.</summary>
+    Public Function Value(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
     ''' <summary>The state Form1 leaves once PdvPrm's licence flag and the station's PdvImp row are read.</summary>
     Public Sub SetStation(fx As StandInFixture, station As String)
         CmdPdv.Module1.modstrBDPdv = "BDPdv"
@@ -129,4 +142,41 @@ Public Module Behind
         Next
         Return rows
     End Function
+
+    ''' <summary>Puts a blank image where the program loads one (Image.FromFile, outside any Try) on the test's
+    ''' drive, e.g. "SybeDex\Pdv\Botones\Base\Amarillo (1).png"; disposing removes what it put. Under Mono the
+    ''' managed check sees the path MONO_IOMAP maps (/t/SybeDex/...), while libgdiplus opens the path as written
+    ''' (a file named "t\SybeDex\...png" in /): the image goes to both.</summary>
+    Public Function StartImage(fx As StandInFixture, relative As String) As IDisposable
+        Dim mapped = Path.Combine(fx.Drive, relative.Replace("\"c, "/"c))
+        Dim asWritten = fx.Drive & "\" & relative
+        Dim madeMapped = Not File.Exists(mapped)
+        Using bmp As New System.Drawing.Bitmap(1, 1)
+            If madeMapped Then
+                Directory.CreateDirectory(Path.GetDirectoryName(mapped))
+                bmp.Save(mapped, System.Drawing.Imaging.ImageFormat.Png)
+            End If
+            ' Image.Save hands the name to libgdiplus as it is, so this writes the path as written.
+            bmp.Save(asWritten, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Return New Cleanup(Sub()
+                               If madeMapped Then File.Delete(mapped)
+                               unlink(asWritten)
+                           End Sub)
+    End Function
+
+    <System.Runtime.InteropServices.DllImport("libc", CharSet:=System.Runtime.InteropServices.CharSet.Ansi)>
+    Private Function unlink(path As String) As Integer
+    End Function
+
+    Private NotInheritable Class Cleanup
+        Implements IDisposable
+        Private ReadOnly _undo As Action
+        Public Sub New(undo As Action)
+            _undo = undo
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _undo()
+        End Sub
+    End Class
 End Module

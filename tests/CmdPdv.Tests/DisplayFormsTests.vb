@@ -14,11 +14,16 @@ Public Class DisplayFormsTests
 
     ''' <summary>Queues an order the way the till (009) writes it: a PdvCmc header with status 0 and its PdvCmx lines.</summary>
     Private Function Queue(station As String, cta As String, pos As String, ParamArray items As String()) As Integer
+        Return QueueOfType(1, station, cta, pos, items)
+    End Function
+
+    ''' <summary>As Queue, with the sale type (PdvCmc_Tip: 1 dining room; 6 to 9 the kinds the display shows green).</summary>
+    Private Function QueueOfType(tip As Integer, station As String, cta As String, pos As String, ParamArray items As String()) As Integer
         Dim cve = Interlocked.Increment(_nextCve)
         Dim fec = DateTime.Now.AddMinutes(-3)
         Exec(fx.Db, "INSERT INTO PdvCmc (PdvCmc_Cve, PdvCmc_Cta, PdvCmc_Pos, PdvCmc_Imp, PdvCmc_Fec, PdvCmc_FecBor, PdvCmc_Sta, PdvCmc_Hor, PdvCmc_Tip, PdvCmc_Son1) " &
              "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
-             cve, cta, pos, station, fec, fec, "0", fec.ToString("HH:mm:ss"), 1, 0)
+             cve, cta, pos, station, fec, fec, "0", fec.ToString("HH:mm:ss"), tip, 0)
         Dim plu = 100
         For Each item In items
             plu += 1
@@ -29,7 +34,7 @@ Public Class DisplayFormsTests
     End Function
 
     Private Function Status(cve As Integer) As String
-        Return CStr(fx.Db.Scalar("BDPdv", "SELECT PdvCmc_Sta FROM PdvCmc WHERE PdvCmc_Cve = " & cve)).Trim()
+        Return CStr(Value(fx.Db, "SELECT PdvCmc_Sta FROM PdvCmc WHERE PdvCmc_Cve = @p0", cve)).Trim()
     End Function
 
     Private Shared Function Open(format As Integer) As Form
@@ -86,6 +91,7 @@ Public Class DisplayFormsTests
     Public Sub Bump_marks_the_selected_order_served_and_takes_it_off_the_screen(format As Integer, station As String)
         Dim a = Queue(station, "201", "2", "SOPA AZTECA")
         SetStation(fx, station)
+        Dim started = DateTime.Now.AddSeconds(-2)
 
         OnUiThread(Sub()
                        Using f = Open(format)
@@ -103,7 +109,8 @@ Public Class DisplayFormsTests
                    End Sub)
 
         Assert.Equal("1", Status(a))
-        Assert.NotNull(fx.Db.Scalar("BDPdv", "SELECT PdvCmc_FecBor FROM PdvCmc WHERE PdvCmc_Cve = " & a))
+        ' The bump time is written with the status (the order was queued three minutes earlier).
+        Assert.InRange(CDate(Value(fx.Db, "SELECT PdvCmc_FecBor FROM PdvCmc WHERE PdvCmc_Cve = @p0", a)), started, DateTime.Now.AddSeconds(2))
     End Sub
 
     <Theory>
@@ -174,5 +181,115 @@ Public Class DisplayFormsTests
                        End Using
                    End Sub)
         Assert.Equal("1", Status(a))
+    End Sub
+
+    <Fact>
+    Public Sub Font_size_set_in_the_settings_panel_is_saved_and_used_at_the_next_start()
+        Dim station = "34"
+        Queue(station, "501", "1", "FLAUTAS")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f As New CmdPdv.frmCmd_F08
+                           f.Show()
+                           Pump()
+                           f.NudFont.Value = 16
+                           Pump(100)
+                           f.Close()
+                       End Using
+                   End Sub)
+        Assert.Equal({"16", "5", "30"}, File.ReadAllLines(CmdPdv.Module1.mCfgFilePath))
+
+        OnUiThread(Sub()
+                       Using f As New CmdPdv.frmCmd_F08
+                           f.Show()
+                           Pump()
+                           Assert.Equal(16.0F, f.DataGridView1.Font.Size)
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Order_buttons_are_coloured_by_sale_type()
+        Dim station = "35"
+        QueueOfType(7, station, "601", "1", "PARA LLEVAR")
+        QueueOfType(1, station, "602", "1", "EN MESA")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f As New CmdPdv.frmCmd_F08
+                           f.Show()
+                           Pump()
+                           Dim buttons = {f.Button1, f.Button2}
+                           Assert.Equal(Color.Green, buttons.Single(Function(b) b.Text.Contains("601")).BackColor)
+                           Assert.Equal(Color.Blue, buttons.Single(Function(b) b.Text.Contains("602")).BackColor)
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Pag_shows_the_orders_past_the_first_eight_then_returns_to_page_1()
+        Dim station = "36"
+        For n = 1 To 10
+            Queue(station, (700 + n).ToString(), "1", "ORDEN " & n)
+        Next
+        SetStation(fx, station)
+
+        ' Leaving page 1 and coming back load the page button's images (start files).
+        Using away = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"),
+              home = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            OnUiThread(Sub()
+                           Using f As New CmdPdv.frmCmd_F08
+                               f.Show()
+                               Pump()
+                               Dim grids = {f.DataGridView1, f.DataGridView2, f.DataGridView3, f.DataGridView4, f.DataGridView5, f.DataGridView6, f.DataGridView7, f.DataGridView8}
+                               Dim shown = Function() grids.SelectMany(Function(g) GridText(g)).Where(Function(r) r.Contains("ORDEN")).Select(Function(r) r.Substring(r.IndexOf("ORDEN"))).Distinct().ToList()
+                               Dim page1 = shown()
+                               Assert.Equal(8, page1.Count)
+                               f.btnPag.PerformClick()
+                               Pump()
+                               Assert.Equal("Pag 2", f.btnPag.Text)
+                               Dim page2 = shown()
+                               Assert.Equal(2, page2.Count)
+                               Assert.Empty(page2.Intersect(page1))
+                               f.btnPag.PerformClick()
+                               Pump()
+                               Assert.Equal("Pag 1", f.btnPag.Text)
+                               Assert.Equal(page1.OrderBy(Function(x) x), shown().OrderBy(Function(x) x))
+                               f.Close()
+                           End Using
+                       End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F20_set_buttons_page_through_twenty_orders_five_at_a_time()
+        Dim station = "37"
+        For n = 1 To 7
+            Queue(station, (800 + n).ToString(), "1", "PEDIDO " & n)
+        Next
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f As New CmdPdv.frmCmd_F20
+                           f.Show()
+                           Pump()
+                           Dim grids = {f.DataGridView1, f.DataGridView2, f.DataGridView3, f.DataGridView4, f.DataGridView5}
+                           Dim shown = Function() grids.SelectMany(Function(g) GridText(g)).Where(Function(r) r.Contains("PEDIDO")).Select(Function(r) r.Substring(r.IndexOf("PEDIDO"))).Distinct().ToList()
+                           Dim set1 = shown()
+                           Assert.Equal(5, set1.Count)
+                           ' The twenty order buttons list every order, five per set.
+                           Assert.Equal(7, {f.Button1, f.Button2, f.Button3, f.Button4, f.Button5, f.Button6, f.Button7, f.Button8}.Count(Function(b) b.Text.Trim() <> ""))
+                           f.set2.PerformClick()
+                           Pump()
+                           Dim set2 = shown()
+                           Assert.Equal(2, set2.Count)
+                           Assert.Empty(set2.Intersect(set1))
+                           Assert.True(f.ChkTab2.Checked)
+                           f.Close()
+                       End Using
+                   End Sub)
     End Sub
 End Class

@@ -23,20 +23,7 @@ Public Class LicenceTests
         psi.RedirectStandardOutput = True
         psi.RedirectStandardError = True
         ' The refusal dialog loads its button image from the drive's \SybeDex\Pdv\Botones\Base (a start file).
-        ' Under Mono the managed check sees the path MONO_IOMAP maps (/t/SybeDex/...), while libgdiplus opens the
-        ' path as written (a file "t\SybeDex\...\Amarillo (1).png" in /): the image is put at both.
-        Dim mapped = Path.Combine(fx.Drive, "SybeDex", "Pdv", "Botones", "Base", "Amarillo (1).png")
-        Dim asWritten = fx.Drive & "\SybeDex\Pdv\Botones\Base\Amarillo (1).png"
-        Dim madeMapped = Not File.Exists(mapped)
-        Using bmp As New System.Drawing.Bitmap(1, 1)
-            If madeMapped Then
-                Directory.CreateDirectory(Path.GetDirectoryName(mapped))
-                bmp.Save(mapped, System.Drawing.Imaging.ImageFormat.Png)
-            End If
-            ' Image.Save hands the name to libgdiplus as it is, so this writes the path as written.
-            bmp.Save(asWritten, System.Drawing.Imaging.ImageFormat.Png)
-        End Using
-        Using p = Process.Start(psi)
+        Using image = StartImage(fx, "SybeDex\Pdv\Botones\Base\Amarillo (1).png"), p = Process.Start(psi)
             Try
                 Dim titles As New List(Of String)
                 Dim until = DateTime.Now.AddSeconds(60)
@@ -50,14 +37,9 @@ Public Class LicenceTests
                 Assert.Contains("NO AUTORIZADO", titles)
             Finally
                 If Not p.HasExited Then p.Kill()
-                If madeMapped Then File.Delete(mapped)
-                unlink(asWritten)
             End Try
         End Using
     End Sub
-
-    <DllImport("libc", CharSet:=CharSet.Ansi)> Private Shared Function unlink(path As String) As Integer
-    End Function
 
     ''' <summary>Names of the X windows on $DISPLAY (libX11, as Mono's Windows Forms uses it).</summary>
     Private NotInheritable Class X11

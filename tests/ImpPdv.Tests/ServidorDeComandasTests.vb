@@ -2,7 +2,6 @@
 ' checks is set (connection, parameters, printers, routes, sale types), then Timer1_Tick runs its pass
 ' (every sixth tick): orders queued in vwCtaTab, bills queued in vwImpTab and vwImpTabC.
 ' Printing goes to the printer stand-in: one folder per printer under POS_SPOOL_DIR.
-Imports System.Reflection
 
 Public Class ImpPdvFixture
     Implements IDisposable

@@ -35,7 +35,7 @@ Public Class KitchenOrderTests
                        If lines <> 2 Then seen.Add("lines shown: " & lines)
                        Dim btn = CType(frm.Controls.Find("btnEnviar", True)(0), Button)
                        If Not btn.Enabled Then seen.Add("Enviar not enabled")
-                       frm.GetType().GetMethod("btnEnviar_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {btn, EventArgs.Empty})
+                       btn.PerformClick()
                        Application.DoEvents()
                        tmr.Stop()
                        If Not frm.IsDisposed Then frm.Dispose()

@@ -31,6 +31,9 @@ Public NotInheritable Class SqlStandIn
             Dim s As New SqlStandIn(port, data)
             Dim args As New System.Text.StringBuilder()
             args.Append("""" & dll & """ --port " & port & " --data """ & data & """ --browser-port 0")
+            ' SQLSTANDIN_LOG=/some/prefix: the stand-in logs every statement to /some/prefix-PORT.log (for looking into a test)
+            Dim logPrefix = Environment.GetEnvironmentVariable("SQLSTANDIN_LOG")
+            If Not String.IsNullOrEmpty(logPrefix) Then args.Append(" --verbose --log """ & logPrefix & "-" & port & ".log""")
             For Each db In If(databases, New String() {})
                 Dim script = Path.Combine(Paths.RepoRoot, "sql", db & ".sql")
                 If File.Exists(script) Then

@@ -2,7 +2,6 @@
 ' tiempoAire_m3rcurio.VentaTiempoAire(phone, PLU, payment PLU, cashier, pointer, account, folio, amount,
 ' production). BDTAire is created by the library itself on the SQL Server stand-in; the testing endpoint of
 ' its seed is pointed at the provider stand-in of this test and terminal 01 gets its provider account.
-Imports System.Data.SqlClient
 
 Public Class TiempoAireFixture
     Implements IDisposable

@@ -489,6 +489,20 @@ CREATE TABLE PdvSeguridad (
 )
 GO
 
+-- Opciones de menu por usuario y vector de anos (the code reads them through modstrcnnBDSeg, which 012
+-- points at BDPdv): key, name, options vector; key, years vector.
+CREATE TABLE SegOpciones (
+    SegOpciones_ClaveUsuarioSistema char(4) NOT NULL PRIMARY KEY,
+    SegOpciones_Nombre char(40),
+    SegOpciones_VectorOpciones char(100)
+)
+GO
+CREATE TABLE SegAnos (
+    SegAnos_Clave char(4) NOT NULL PRIMARY KEY,
+    SegAnos_Vector char(100)
+)
+GO
+
 -- Sucursales; 010 adds PdvSuc_Lic.
 CREATE TABLE PdvSuc (
     PdvSuc_Cve char(4) NOT NULL PRIMARY KEY,
@@ -808,7 +822,7 @@ GO
 INSERT INTO PdvVersion (PdvVersion_Vector) VALUES ('1' + REPLICATE('0', 99))
 GO
 INSERT INTO PdvPrm (PdvPrm_Cve, PdvPrm_Tca, PdvPrm_VecPdv, PdvPrm_Pac, PdvPrm_CtaAut, PdvPrm_VecSup, PdvPrm_CobExc, PdvPrm_FecVta, PdvPrm_StaFecVta, PdvPrm_Min1, PdvPrm_Min2, PdvPrm_CmsGrl, PdvPrm_CmsDsc, PdvPrm_PunReq)
-VALUES ('0001', 1, REPLICATE('0', 250), 0, 1000, REPLICATE('4', 8), 1000, CONVERT(date, GETDATE()), '0', 0, 0, 0, 0, 0)
+VALUES ('0001', 1, REPLICATE('0', 250), 0, 1000, REPLICATE('4', 8), 1000, CONVERT(date, GETDATE()), '0', 60, 120, 0, 0, 0)
 GO
 INSERT INTO PdvFol (PdvFol_Cve, PdvFol_FolCta, PdvFol_FolSat, PdvFol_FolCmd) VALUES ('0001', 0, 0, 0)
 GO

@@ -8,12 +8,14 @@ Public Class claseRegistraSeguridad
     Public Property NombreUsuario As String = ""
     Public Property Tipo As String = ""
     Public Property Actividad As String = ""
+    ' BDPdv's connection string: 008's own when not set; 012 sets its own at start.
+    Public Shared Property CadenaConexion As String
 
     Public Sub Registra_Seguridad()
         Dim strAct As String = If(Actividad, "")
         If Len(strAct) > 200 Then strAct = Mid(strAct, 1, 200)
         Try
-            Using cnn As New SqlConnection(Module1.modstrcnnBDPdv)
+            Using cnn As New SqlConnection(If(CadenaConexion, Module1.modstrcnnBDPdv))
                 cnn.Open()
                 Using cmd As New SqlCommand("INSERT INTO PdvSeguridad (PdvSeguridad_Num, PdvSeguridad_Nom, PdvSeguridad_Fecha, PdvSeguridad_Hor, PdvSeguridad_Tip, PdvSeguridad_Act) VALUES (@Num, @Nom, @Fec, @Hor, @Tip, @Act)", cnn)
                     cmd.Parameters.AddWithValue("@Num", If(NumeroUsuario, ""))

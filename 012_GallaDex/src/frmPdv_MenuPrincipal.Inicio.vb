@@ -189,6 +189,7 @@ Partial Public Class frmPdv_MenuPrincipal
         modstrcnnBDPdvOri = modstrcnnBDPdv
         ' The user options (SegOpciones) and the audit log live beside the catalogue.
         modstrcnnBDSeg = modstrcnnBDPdv
+        claseRegistraSeguridad.CadenaConexion = modstrcnnBDPdv
     End Sub
 
     ''' <summary>

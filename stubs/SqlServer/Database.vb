@@ -186,6 +186,8 @@ Namespace SqlServerStandIn
         Private Sub Register(c As SqliteConnection)
             c.CreateCollation("SQLCI", Function(x As String, y As String) String.Compare(x.TrimEnd(" "c), y.TrimEnd(" "c), StringComparison.OrdinalIgnoreCase))
             c.CreateCollation("SQLDT", Function(x As String, y As String)
+                                           ' both in the stored form yyyy-MM-dd HH:mm:ss.fff: their text order is their time order
+                                           If x.Length = 23 AndAlso y.Length = 23 AndAlso x(4) = "-"c AndAlso y(4) = "-"c Then Return String.CompareOrdinal(x, y)
                                            Dim dx, dy As DateTime
                                            If SqlType.TryParseDate(x, dx) AndAlso SqlType.TryParseDate(y, dy) Then Return dx.CompareTo(dy)
                                            Return String.Compare(x.TrimEnd(" "c), y.TrimEnd(" "c), StringComparison.OrdinalIgnoreCase)

@@ -7,7 +7,7 @@ CREATE TABLE AnvPrm (
     AnvPrm_Res01 char(80),
     AnvPrm_Res02 char(80),
     AnvPrm_Res03 char(80),
-    AnvPrm_NumLoc char(10)
+    AnvPrm_NumLoc char(3)
 )
 GO
 

@@ -10,7 +10,7 @@ CREATE TABLE AvtPrm (
     AvtPrm_Res05 char(80),
     AvtPrm_Res06 char(80),
     AvtPrm_Res07 char(80),
-    AvtPrm_NumLoc char(10)
+    AvtPrm_NumLoc char(3)
 )
 GO
 

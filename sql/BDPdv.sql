@@ -172,7 +172,7 @@ CREATE TABLE PdvEmp (
     PdvEmp_NomC char(15),
     PdvEmp_Sta char(1),
     PdvEmp_Aut char(10),
-    PdvEmp_Vec char(100),
+    PdvEmp_Vec char(200),
     PdvEmp_Psw char(10),
     PdvEmp_UltCta int,
     PdvEmp_Turno char(1),

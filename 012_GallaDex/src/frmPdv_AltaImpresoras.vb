@@ -139,7 +139,7 @@ Public Class frmPdv_AltaImpresoras
         intCRI = 0
         Exhibe_Grid()
         bLoad = False
-        lblAut.Text = "Aut  " + mRemAut
+        lblAut.Text = "Aut  " & mRemAut
 
         Carga_controles()
         Autoriza_Opciones()
@@ -1308,7 +1308,7 @@ Public Class frmPdv_AltaImpresoras
 
         If intRem > mRemAut Then
             Beep()
-            MessageBox.Show("Sólo tiene autorizado  " + mRemAut + "  licencias de remotos.", "No Autorizado...",
+            MessageBox.Show("Sólo tiene autorizado  " & mRemAut & "  licencias de remotos.", "No Autorizado...",
                             MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Inicializar_Campos()
             Cursor.Current = Cursors.Default

@@ -355,7 +355,7 @@ Partial Public Class frmPdv_AltaPos
     Dim intBascula As Integer
     Dim intSeccionSeg As Integer
     Dim intPosSvr As Integer
-    Dim bLoad As Boolean
+    Dim bLoad As Boolean = True
     Dim strCveTab As String
     Dim strNomTab As String
     Dim strCodSegSeg As String

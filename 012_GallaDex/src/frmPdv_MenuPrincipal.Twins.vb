@@ -609,21 +609,22 @@ Partial Public Class frmPdv_MenuPrincipal
     End Sub
 
 
-    ' From its twin in frmPdv_ActualizarTablas.vb.
+    ' From its twin in 001's claCierreDiario (the same daily close as Proceso_CierreDiario, its one caller).
     ''' <summary>
-    ''' Runs strDatos on the open cnnBDPdv. The caller must open the connection first. Errors are
-    ''' shown and not rethrown.
+    ''' Runs strDatos on a connection of its own (cnnBDPdv2), because cnnBDPdv was closed and disposed
+    ''' at the end of Borrar_InfoBD. Errors are swallowed, as in 001.
     ''' </summary>
-    Private Sub Actualiza_datos(Optional ByVal parametros() As SqlParameter = Nothing)
-        ' Propósito: Actualiza la base de datos
+    Private Sub Actualiza_datos()
         Try
-            cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
-            If parametros IsNot Nothing Then cmdDatos.Parameters.AddRange(parametros)
+            cnnBDPdv2.ConnectionString = modstrcnnBDPdv
+            cnnBDPdv2.Open()
+            cmdDatos = New SqlCommand(strDatos, cnnBDPdv2)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
+            cnnBDPdv2.Close()
+            cnnBDPdv2.Dispose()
         End Try
     End Sub
 

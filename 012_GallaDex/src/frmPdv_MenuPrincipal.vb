@@ -227,7 +227,8 @@ Partial Public Class frmPdv_MenuPrincipal
     ''' error.
     ''' </summary>
     Private datFecBK As DateTime
-    Private strPathBdBk As String
+    ' Where the daily close keeps its BKyyyymmdd.zip (\BkPdv\Bk), as 001's claCierreDiario, the same routine, sets it.
+    Private strPathBdBk As String = Mid(CurDir(), 1, 2) & "\BkPdv"
     Private strNum As String
     ''' <summary>
     ''' This field has the same name as the ZipForge type. Inside this class the bare name ZipForge

@@ -1254,11 +1254,8 @@ Namespace SqlServerStandIn
                     Dim dbName = SqlType.ToText(argAt(0))
                     Dim d = FindDb(dbName)
                     If d Is Nothing OrElse d.Name.Equals("master", StringComparison.OrdinalIgnoreCase) Then Throw New SqlError(15010, "The database '" & dbName & "' does not exist. Supply a valid database name.")
-                    Dim inUse As Boolean
-                    SyncLock Session.Sessions
-                        inUse = Session.Sessions.Any(Function(s) s IsNot ctx.Session AndAlso s.Database.Equals(d.Name, StringComparison.OrdinalIgnoreCase))
-                    End SyncLock
-                    If inUse OrElse ctx.Session.Database.Equals(d.Name, StringComparison.OrdinalIgnoreCase) Then Throw New SqlError(3703, "Cannot detach the database '" & d.Name & "' because it is currently in use.")
+                    Dim busy = InUse(d.Name, ctx.Session)
+                    If busy OrElse ctx.Session.Database.Equals(d.Name, StringComparison.OrdinalIgnoreCase) Then Throw New SqlError(3703, "Cannot detach the database '" & d.Name & "' because it is currently in use.")
                     d.Close()
                     _dbs.Remove(d)
                     SaveCatalog()
@@ -1343,6 +1340,15 @@ Namespace SqlServerStandIn
             ctx.W.Done(&HFE, 1, 0, 0)
         End Sub
 
+        ''' <summary>Whether another live session uses the database; a client that just closed gets a moment to be seen gone.</summary>
+        Private Function InUse(dbName As String, caller As Session) As Boolean
+            For attempt = 1 To 20
+                If Not Session.Others(caller).Any(Function(s) s.Database.Equals(dbName, StringComparison.OrdinalIgnoreCase)) Then Return False
+                Threading.Thread.Sleep(50)
+            Next
+            Return True
+        End Function
+
         ' ---------- BACKUP / RESTORE ----------
         Private Function DiskPath(toks As List(Of Tok), a As Integer, b As Integer, ctx As ExecCtx) As String
             For j = a To b - 3
@@ -1418,11 +1424,7 @@ Namespace SqlServerStandIn
                     Dim existing = FindDb(name)
                     If existing IsNot Nothing Then
                         If Not replace AndAlso Not existing.Name.Equals(logical, StringComparison.OrdinalIgnoreCase) Then Throw New SqlError(3154, "The backup set holds a backup of a database other than the existing '" & name & "' database.")
-                        Dim inUse As Boolean
-                        SyncLock Session.Sessions
-                            inUse = Session.Sessions.Any(Function(s) s IsNot ctx.Session AndAlso s.Database.Equals(existing.Name, StringComparison.OrdinalIgnoreCase))
-                        End SyncLock
-                        If inUse Then Throw New SqlError(3101, "Exclusive access could not be obtained because the database is in use.")
+                        If InUse(existing.Name, ctx.Session) Then Throw New SqlError(3101, "Exclusive access could not be obtained because the database is in use.")
                         existing.Close()
                         _dbs.Remove(existing)
                         If dataFile Is Nothing Then dataFile = existing.FilePath
@@ -1454,10 +1456,8 @@ Namespace SqlServerStandIn
                 Case "sys_sysprocesses"
                     db.Exec("CREATE TEMP TABLE IF NOT EXISTS sys_sysprocesses (spid smallint, kpid smallint, blocked smallint, waittype binary_2, dbid smallint, uid smallint, cpu int, physical_io bigint, memusage int, login_time datetime_text, last_batch datetime_text, ecid smallint, open_tran smallint, status nchar_30 COLLATE SQLCI, hostname nchar_128 COLLATE SQLCI, program_name nchar_128 COLLATE SQLCI, hostprocess nchar_10, cmd nchar_16 COLLATE SQLCI, nt_domain nchar_128, nt_username nchar_128, net_address nchar_12, net_library nchar_12, loginame nchar_128 COLLATE SQLCI)")
                     db.Exec("DELETE FROM temp.sys_sysprocesses")
-                    Dim list As List(Of Session)
-                    SyncLock Session.Sessions
-                        list = Session.Sessions.ToList()
-                    End SyncLock
+                    Dim list = Session.Others(ctx.Session)
+                    If ctx.Session IsNot Nothing AndAlso ctx.Session.Client IsNot Nothing Then list.Insert(0, ctx.Session)
                     For Each s In list
                         db.ScalarSql("INSERT INTO temp.sys_sysprocesses (spid, kpid, blocked, dbid, uid, cpu, physical_io, memusage, login_time, last_batch, ecid, open_tran, status, hostname, program_name, cmd, loginame) VALUES (@a0, 0, 0, @a1, 1, 0, 0, 0, @a2, @a2, 0, 0, @a3, @a4, @a5, @a6, @a7)",
                                      CLng(s.Spid), CLng(DbId(s.Database)), SqlType.FormatDate(DateTime.Now), If(s Is ctx.Session, "runnable", "sleeping"), s.HostName, s.AppName, If(s Is ctx.Session, "SELECT", "AWAITING COMMAND"), If(s.LoginName = "", "sa", s.LoginName))

@@ -12,6 +12,7 @@
 '   --db            creates database Name (from the script, or empty) when it does not exist yet
 '   --browser-port  UDP port of the SQL Browser answer (default 1434; 0 = none), so HOST\ANYNAME reaches --port
 '   --verbose       logs every SQLite statement;  --log FILE  writes the log to FILE instead of stderr
+'   --parent-pid N  ends the stand-in when process N ends (used by tests/TestSupport)
 Imports System.Threading
 
 Namespace SqlServerStandIn
@@ -41,6 +42,7 @@ Namespace SqlServerStandIn
                     Case "--db" : i += 1 : dbs.Add(args(i))
                     Case "--browser-port" : i += 1 : browserPort = Integer.Parse(args(i))
                     Case "--verbose" : Verbose = True
+                    Case "--parent-pid" : i += 1 : WatchParent(Integer.Parse(args(i)))
                     Case "--log" : i += 1 : LogFile = args(i)
                     Case "-h", "--help", "/?"
                         Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--verbose] [--log file]")
@@ -82,6 +84,24 @@ Namespace SqlServerStandIn
             AcceptLoop(listeners(0), engine)
             Return 0
         End Function
+
+        ''' <summary>Ends the stand-in when the program that started it (a test run) is gone.</summary>
+        Private Sub WatchParent(pid As Integer)
+            Dim th As New Thread(Sub()
+                                     While True
+                                         Try
+                                             Using p = Process.GetProcessById(pid)
+                                                 If p.HasExited Then Exit While
+                                             End Using
+                                         Catch ex As ArgumentException
+                                             Exit While
+                                         End Try
+                                         Thread.Sleep(1000)
+                                     End While
+                                     Environment.Exit(0)
+                                 End Sub) With {.IsBackground = True}
+            th.Start()
+        End Sub
 
         Private Sub AcceptLoop(l As TcpListener, engine As Engine)
             While True

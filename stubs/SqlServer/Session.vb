@@ -199,6 +199,23 @@ Namespace SqlServerStandIn
             w.Done(&HFD, 0, 0, 0)
         End Sub
 
+        ''' <summary>True once the client has closed its end (the session thread may not have noticed yet).</summary>
+        Public Function IsGone() As Boolean
+            Try
+                If Client Is Nothing Then Return False
+                Return Client.Client.Poll(0, SelectMode.SelectRead) AndAlso Client.Client.Available = 0
+            Catch
+                Return True
+            End Try
+        End Function
+
+        ''' <summary>Live sessions other than the caller, as sysprocesses and detach see them.</summary>
+        Public Shared Function Others(caller As Session) As List(Of Session)
+            SyncLock Sessions
+                Return Sessions.Where(Function(s) s IsNot caller AndAlso s.Client IsNot Nothing AndAlso Not s.IsGone()).ToList()
+            End SyncLock
+        End Function
+
         Public Sub Kill()
             SyncLock Sessions : Sessions.Remove(Me) : End SyncLock
             Try : Client.Close() : Catch : End Try

@@ -67,3 +67,91 @@ Public Class MaintenanceTests
         Assert.Equal("1", Mid(CStr(t.Rows(0)(1)), 5, 1))
     End Sub
 End Class
+
+''' <summary>
+''' Mantenimiento > Cierre manual (frmPdv_MenuPrincipal.mnuCieDia_Click), behind the start's licence check: the
+''' calendar is accepted and the daily close detaches BDPdv, zips its files into \BkPdv\Bk\BK&lt;sales date&gt;.zip,
+''' attaches it again, clears the closed accounts and moves the sales date on one day. It runs from the
+''' one-letter folder /i with BDPdv's files where the close finds them (\SierraBD\Pdv\BDPdv_Data.mdf), on a
+''' stand-in of its own; the test host needs MONO_IOMAP=all (test.runsettings) for the code's "\" paths.
+''' </summary>
+<Collection("galladex")>
+Public Class DailyCloseTests
+
+    Private Const Drive As String = "/i"
+
+    <Fact>
+    Public Sub The_manual_close_leaves_the_zip_of_the_day_and_the_next_sales_date()
+        Dim fecVta As New Date(2026, 3, 5)
+        Dim oldDir = Directory.GetCurrentDirectory()
+        If Directory.Exists(Drive & "/SierraBD") Then Directory.Delete(Drive & "/SierraBD", True)
+        If Directory.Exists(Drive & "/BkPdv") Then Directory.Delete(Drive & "/BkPdv", True)
+        For Each folder In {"/SierraBD/Pdv", "/BkPdv/Bk", "/SierraDocs/Pdv"}
+            Directory.CreateDirectory(Drive & folder)
+        Next
+        Using db = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(db.ConnectionString("BDPdv"))
+            ' BDPdv's files where an installation has them, the way a backup is put back.
+            db.Execute("master", "BACKUP DATABASE BDPdv TO DISK = '" & Drive & "/setup.bak' WITH COPY_ONLY")
+            db.Execute("master", "RESTORE DATABASE BDPdv FROM DISK = '" & Drive & "/setup.bak' WITH REPLACE, " &
+                       "MOVE 'BDPdv' TO '" & Drive & "/SierraBD/Pdv/BDPdv_Data.mdf', MOVE 'BDPdv_log' TO '" & Drive & "/SierraBD/Pdv/BDPdv_Log.ldf'")
+            File.Delete(Drive & "/setup.bak")
+            Exec(db, "UPDATE PdvPrm SET PdvPrm_FecVta = @p0, PdvPrm_CtaAut = 500 WHERE PdvPrm_Cve = '0001'", fecVta)
+            ' An account still open (goes on to the next day) and one closed (the day's sale).
+            For Each cta In {New With {.Cta = "000007", .Sta = "0"}, New With {.Cta = "000008", .Sta = "1"}}
+                Exec(db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Sub, PdvCta_Iva, PdvCta_StaAbi, PdvCta_Tip, PdvCta_Fwd) " &
+                     "VALUES ('13:00', @p0, '01', @p1, 100, 0, @p2, 1, 't')", fecVta, cta.Cta, cta.Sta)
+            Next
+
+            SetGlobal("modSvrSql", db.Server)
+            SetGlobal("modstrBDPdv", "BDPdv")
+            SetGlobal("modstrcnnBDPdv", db.ConnectionString("BDPdv"))
+            SetGlobal("modstrcnnBDPdvOri", db.ConnectionString("BDPdv"))
+            SetGlobal("modstrcnnBDSeg", db.ConnectionString("BDPdv"))
+            SetGlobal("mRes", 0)
+            SetGlobal("modPathBD", Drive & "\SierraBD")
+            SetGlobal("modClaveUsuarioAcceso", "0001")
+            SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+            Dim seen As New List(Of String)
+            Try
+                Directory.SetCurrentDirectory(Drive)
+                ' The calendar is accepted as the user would; the messages are closed.
+                OnUiThread(Sub()
+                               Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+                               AddHandler tmr.Tick, Sub()
+                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                            If f.GetType().Name = "frmPdv_Calendario" AndAlso f.Visible Then
+                                                                seen.Add("calendar")
+                                                                Member(Of Button)(f, "btnAceptar").PerformClick()
+                                                            ElseIf f.GetType().Name.Contains("MessageBox") Then
+                                                                seen.Add("MessageBox: " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                                                f.Close()
+                                                            End If
+                                                        Next
+                                                    End Sub)
+                               tmr.Start()
+                               Dim frm As New GallaDex.frmPdv_MenuPrincipal
+                               Assert.True(CBool(CallPrivate(frm, "Iniciar_Menu")), "BDPdv did not answer")
+                               Member(Of ToolStripMenuItem)(frm, "CierreManualToolStripMenuItem").PerformClick()
+                               tmr.Stop()
+                               frm.Dispose()
+                           End Sub)
+            Finally
+                Directory.SetCurrentDirectory(oldDir)
+            End Try
+
+            Dim zip = Drive & "/BkPdv/Bk/BK20260305.zip"
+            Assert.True(File.Exists(zip), "no " & zip & "; seen: " & String.Join(" | ", seen))
+            ' A zip (PK) naming the detached data and log files.
+            Dim bytes = File.ReadAllBytes(zip)
+            Dim text = Text.Encoding.ASCII.GetString(bytes).ToUpperInvariant()
+            Assert.True(bytes(0) = &H50 AndAlso bytes(1) = &H4B, "not a zip")
+            Assert.Contains("BDPDV_DATA.MDF", text)
+            Assert.Contains("BDPDV_LOG.LDF", text)
+            ' BDPdv is attached again, holds only the open account, and its sales date is the next day.
+            Assert.Equal(fecVta.AddDays(1), CDate(Scalar(db, "SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
+            Assert.Equal("000007", CStr(Scalar(db, "SELECT PdvCta_Cta FROM PdvCta")).Trim())
+            Assert.Contains(seen, Function(s) s.Contains("Cierre diario completado"))
+        End Using
+    End Sub
+End Class

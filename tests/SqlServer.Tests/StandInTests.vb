@@ -216,8 +216,10 @@ Public Class StandInTests
             Assert.Equal(1, procs.Rows.Count)
             Dim ex = Assert.Throws(Of SqlException)(Sub() S.Execute("master", "EXEC sp_detach_db 'Admin1', 'true'"))
             Assert.Equal(3703, ex.Number)
+            ' KILL ends that session (as the code does before detaching)
+            S.Execute("master", "KILL " & CInt(procs.Rows(0)("spid")))
+            S.Execute("master", "EXEC sp_detach_db 'Admin1', 'true'")
         End Using
-        S.Execute("master", "EXEC sp_detach_db 'Admin1', 'true'")
         Assert.Throws(Of SqlException)(Sub()
                                            Using cn As New SqlConnection(S.ConnectionString("Admin1") & ";ConnectRetryCount=0")
                                                cn.Open()

@@ -30,7 +30,7 @@ Public NotInheritable Class SqlStandIn
             Dim port = FreePort()
             Dim s As New SqlStandIn(port, data)
             Dim args As New System.Text.StringBuilder()
-            args.Append("""" & dll & """ --port " & port & " --data """ & data & """ --browser-port 0")
+            args.Append("""" & dll & """ --port " & port & " --data """ & data & """ --browser-port 0 --parent-pid " & Process.GetCurrentProcess().Id)
             ' SQLSTANDIN_LOG=/some/prefix: the stand-in logs every statement to /some/prefix-PORT.log (for looking into a test)
             Dim logPrefix = Environment.GetEnvironmentVariable("SQLSTANDIN_LOG")
             If Not String.IsNullOrEmpty(logPrefix) Then args.Append(" --verbose --log """ & logPrefix & "-" & port & ".log""")
@@ -56,10 +56,9 @@ Public NotInheritable Class SqlStandIn
 
     Private Shared Function FindServerDll() As String
         Dim dir = Path.Combine(Paths.RepoRoot, "stubs", "SqlServer")
-        For Each cfg In {"Debug", "Release"}
-            Dim p = Path.Combine(dir, "bin", cfg, "SqlServer.dll")
-            If File.Exists(p) Then Return p
-        Next
+        ' the freshest build (TestSupport's own build makes the one of its configuration)
+        Dim built = {"Debug", "Release"}.Select(Function(cfg) Path.Combine(dir, "bin", cfg, "SqlServer.dll")).Where(Function(p) File.Exists(p)).OrderByDescending(Function(p) File.GetLastWriteTimeUtc(p)).FirstOrDefault()
+        If built IsNot Nothing Then Return built
         ' Not built yet: build it once.
         Dim psi As New ProcessStartInfo("dotnet", "build """ & Path.Combine(dir, "SqlServer.vbproj") & """ -c Debug -nologo -v q")
         psi.UseShellExecute = False

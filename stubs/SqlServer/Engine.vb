@@ -15,6 +15,7 @@ Namespace SqlServerStandIn
 
     Public Class Engine
         Public ReadOnly DataDir As String
+        Public DriveRoot As String
         Private ReadOnly _dbs As New List(Of Database)
         Private ReadOnly _lock As New Object()
 
@@ -88,6 +89,8 @@ Namespace SqlServerStandIn
             If p.StartsWith("/") Then
                 Return ResolveCi(p.Replace("\"c, "/"c))
             ElseIf p.Length >= 2 AndAlso p(1) = ":"c Then
+                ' --drive-root DIR: X:\a\b is DIR/a/b (as MONO_IOMAP=all drops the drive for the programs themselves)
+                If DriveRoot IsNot Nothing Then Return ResolveCi(Path.Combine(DriveRoot, p.Substring(2).Replace("\"c, "/"c).TrimStart("/"c)))
                 rel = p.Substring(0, 1).ToUpperInvariant() & "/" & p.Substring(2).Replace("\"c, "/"c).TrimStart("/"c)
             Else
                 rel = p.Replace("\"c, "/"c).TrimStart("/"c)

@@ -2,7 +2,7 @@
 ' loopback that keeps each database in one SQLite file inside a data folder.
 '
 '   dotnet stubs/SqlServer/bin/Debug/SqlServer.dll [--port 1433] [--data <folder>] [--sql <folder>]
-'          [--db Name[=script.sql]]... [--browser-port 1434] [--verbose]
+'          [--db Name[=script.sql]]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file] [--parent-pid n]
 '
 '   --port          TCP port for TDS (default 1433), on 127.0.0.1 and ::1
 '   --data          data folder (default ./sqldata): catalog.txt, one SQLite file per database;
@@ -13,6 +13,7 @@
 '   --browser-port  UDP port of the SQL Browser answer (default 1434; 0 = none), so HOST\ANYNAME reaches --port
 '   --verbose       logs every SQLite statement;  --log FILE  writes the log to FILE instead of stderr
 '   --parent-pid N  ends the stand-in when process N ends (used by tests/TestSupport)
+'   --drive-root D  Windows paths X:\a\b named in SQL are D/a/b instead of <data>/X/a/b
 Imports System.Threading
 
 Namespace SqlServerStandIn
@@ -31,7 +32,7 @@ Namespace SqlServerStandIn
 
         Function Main(args As String()) As Integer
             Dim port = 1433, browserPort = 1434
-            Dim data = "sqldata", sqlDir As String = Nothing
+            Dim data = "sqldata", sqlDir As String = Nothing, driveRoot As String = Nothing
             Dim dbs As New List(Of String)
             Dim i = 0
             While i < args.Length
@@ -39,13 +40,14 @@ Namespace SqlServerStandIn
                     Case "--port" : i += 1 : port = Integer.Parse(args(i))
                     Case "--data" : i += 1 : data = args(i)
                     Case "--sql" : i += 1 : sqlDir = args(i)
+                    Case "--drive-root" : i += 1 : driveRoot = args(i)
                     Case "--db" : i += 1 : dbs.Add(args(i))
                     Case "--browser-port" : i += 1 : browserPort = Integer.Parse(args(i))
                     Case "--verbose" : Verbose = True
                     Case "--parent-pid" : i += 1 : WatchParent(Integer.Parse(args(i)))
                     Case "--log" : i += 1 : LogFile = args(i)
                     Case "-h", "--help", "/?"
-                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--verbose] [--log file]")
+                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file]")
                         Return 0
                     Case Else
                         Console.Error.WriteLine("unknown argument: " & args(i)) : Return 2
@@ -53,6 +55,7 @@ Namespace SqlServerStandIn
                 i += 1
             End While
             Dim engine As New Engine(data)
+            If driveRoot IsNot Nothing Then engine.DriveRoot = Path.GetFullPath(driveRoot)
             If sqlDir IsNot Nothing Then
                 For Each f In Directory.GetFiles(sqlDir, "*.sql").OrderBy(Function(x) x)
                     engine.CreateFromScript(Path.GetFileNameWithoutExtension(f), f)

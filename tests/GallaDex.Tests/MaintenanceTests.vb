@@ -117,19 +117,7 @@ Public Class DailyCloseTests
                 Directory.SetCurrentDirectory(Drive)
                 ' The calendar is accepted as the user would; the messages are closed.
                 OnUiThread(Sub()
-                               Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
-                               AddHandler tmr.Tick, Sub()
-                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                                            If f.GetType().Name = "frmPdv_Calendario" AndAlso f.Visible Then
-                                                                seen.Add("calendar")
-                                                                Member(Of Button)(f, "btnAceptar").PerformClick()
-                                                            ElseIf f.GetType().Name.Contains("MessageBox") Then
-                                                                seen.Add("MessageBox: " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                                                                f.Close()
-                                                            End If
-                                                        Next
-                                                    End Sub)
-                               tmr.Start()
+                               Dim tmr = AcceptCalendar(seen)
                                Dim frm As New GallaDex.frmPdv_MenuPrincipal
                                Assert.True(CBool(CallPrivate(frm, "Iniciar_Menu")), "BDPdv did not answer")
                                Member(Of ToolStripMenuItem)(frm, "CierreManualToolStripMenuItem").PerformClick()
@@ -144,14 +132,33 @@ Public Class DailyCloseTests
             Assert.True(File.Exists(zip), "no " & zip & "; seen: " & String.Join(" | ", seen))
             ' A zip (PK) naming the detached data and log files.
             Dim bytes = File.ReadAllBytes(zip)
-            Dim text = Text.Encoding.ASCII.GetString(bytes).ToUpperInvariant()
+            Dim names = System.Text.Encoding.ASCII.GetString(bytes).ToUpperInvariant()
             Assert.True(bytes(0) = &H50 AndAlso bytes(1) = &H4B, "not a zip")
-            Assert.Contains("BDPDV_DATA.MDF", text)
-            Assert.Contains("BDPDV_LOG.LDF", text)
+            Assert.Contains("BDPDV_DATA.MDF", names)
+            Assert.Contains("BDPDV_LOG.LDF", names)
             ' BDPdv is attached again, holds only the open account, and its sales date is the next day.
             Assert.Equal(fecVta.AddDays(1), CDate(Scalar(db, "SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
             Assert.Equal("000007", CStr(Scalar(db, "SELECT PdvCta_Cta FROM PdvCta")).Trim())
-            Assert.Contains(seen, Function(s) s.Contains("Cierre diario completado"))
+            Assert.Contains(seen, Function(s) s.StartsWith("MessageBox: Fin de proceso"))
         End Using
+    End Sub
+    ''' <summary>Accepts the calendar (btnAceptar) as the user would and closes the messages, noting them.</summary>
+    Private Shared Function AcceptCalendar(seen As List(Of String)) As System.Windows.Forms.Timer
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub(o, e) OnTick(seen)
+        tmr.Start()
+        Return tmr
+    End Function
+
+    Private Shared Sub OnTick(seen As List(Of String))
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "frmPdv_Calendario" AndAlso f.Visible Then
+                seen.Add("calendar")
+                Member(Of Button)(f, "btnAceptar").PerformClick()
+            ElseIf f.GetType().Name.Contains("MessageBox") Then
+                seen.Add("MessageBox: " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                f.Close()
+            End If
+        Next
     End Sub
 End Class

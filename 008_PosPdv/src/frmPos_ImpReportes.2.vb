@@ -1,6 +1,6 @@
 ' ExhibeReporte of frmPos_ImpReportes, called by its Load and defined in no piece (issue 18; the
 ' same-named Subs of the note and order forms print their own reports). It takes the typed report of
-' modRep (the cyrReporteNN fields; the typed reports the fields lack by their names: 9 cyrAudDsc,
+' modRep (the cyrReporteNN fields; the typed reports the fields lack by their names: 8 cyrFinTur, 9 cyrAudDsc,
 ' 10 cyrAudCan, 12 cyrVtaPos, 14 cyrAudProM2, 15 cyrVtaDiab, 21 cyrCatEmp2; any other modRep from the
 ' installed cyrRepNN.rpt), sets the rows the caller left in modDataView and the heading parameters,
 ' keeps a PDF under the reports folder and then shows it (flag 1 of mVecPdv) or prints it and closes.
@@ -10,6 +10,7 @@ Partial Public Class frmPos_ImpReportes
     Private Function Reporte_modRep() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Select Case modRep
             Case 7 : Return cyrReporte7
+            Case 8 : Return New cyrFinTur
             Case 9 : Return New cyrAudDsc
             Case 10 : Return New cyrAudCan
             Case 11 : Return cyrReporte11

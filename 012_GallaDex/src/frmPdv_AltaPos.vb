@@ -394,10 +394,9 @@ Partial Public Class frmPdv_AltaPos
     Dim intMaxOpc As Integer
 
     ''' <summary>
-    ''' The array has no bounds yet and stays Nothing until it is assigned or ReDim'd. Indexing it
-    ''' before then throws NullReferenceException.
+    ''' The four menu items Carga_controles puts in slots 1 to 4.
     ''' </summary>
-    Dim ctrlMenu() As System.Windows.Forms.ToolStripMenuItem
+    Dim ctrlMenu(4) As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' Decimal holds base-10 fractions exactly; for example 0.1 + 0.2 gives exactly 0.3, which
     ''' Double does not guarantee.

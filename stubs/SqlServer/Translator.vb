@@ -443,7 +443,10 @@ Namespace SqlServerStandIn
 
         ''' <summary>Type written in a CONVERT/CAST: tokens [a,b) → SqlType.</summary>
         Private Function TypeOf_(toks As List(Of Tok), a As Integer, b As Integer) As SqlType
-            Return SqlType.Parse(String.Join(" ", toks.Skip(a).Take(b - a).Select(Function(x) If(x.Kind = TK.QIdent, x.Val, x.Text))))
+            Dim t = SqlType.Parse(String.Join(" ", toks.Skip(a).Take(b - a).Select(Function(x) If(x.Kind = TK.QIdent, x.Val, x.Text))))
+            ' CAST/CONVERT to char types without a length take 30 characters
+            If t IsNot Nothing AndAlso (t.Name = "char" OrElse t.Name = "varchar" OrElse t.Name = "nchar" OrElse t.Name = "nvarchar" OrElse t.Name = "binary" OrElse t.Name = "varbinary") AndAlso Not toks.Skip(a).Take(b - a).Any(Function(x) x.Is("(")) Then t.Length = 30
+            Return t
         End Function
 
         Private Function WrapTyped(expr As String, t As SqlType) As String

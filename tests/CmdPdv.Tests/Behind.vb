@@ -1,8 +1,6 @@
 ' Test helpers for 013 CmdPdv. The display forms are opened the way Form1 opens them once the licence check
 ' has passed: the test sets the globals Form1 would have set (connection, station, PdvPrm/PdvImp vectors,
 ' sale types) and opens the form itself. Forms run on their own STA thread and are pumped with DoEvents.
-Imports System.Data.SqlClient
-Imports System.Windows.Forms
 
 ''' <summary>One stand-in for all of 013's tests; they share the process-wide globals and current folder, so they run one at a time.</summary>
 <CollectionDefinition("CmdPdv")>

@@ -1,6 +1,5 @@
 ' 013 CmdPdv: each display form shows the station's queued orders; the cook bumps an order and recalls the
 ' bumped ones. Each test begins behind Form1's licence check (Behind.SetStation) and opens the form itself.
-Imports System.Windows.Forms
 
 <Collection("CmdPdv")>
 Public Class DisplayFormsTests

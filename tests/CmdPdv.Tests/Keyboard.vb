@@ -1,7 +1,5 @@
 ' Test helper: types on the X display the tests run on (XTest, libXtst), as a keyboard or a bump bar that
 ' sends keystrokes would; the keys reach the program through Mono's message loop like a user's.
-Imports System.Runtime.InteropServices
-Imports System.Windows.Forms
 
 Public Module Keyboard
     <DllImport("libX11.so.6")> Private Function XOpenDisplay(name As IntPtr) As IntPtr
@@ -42,7 +40,7 @@ Public Module Keyboard
     ''' shows, then closes it.</summary>
     Public Sub RunTyping(f As Form, ParamArray frames As String())
         Dim tick = 0
-        Dim t As New Timer With {.Interval = 400}
+        Dim t As New Windows.Forms.Timer With {.Interval = 400}
         AddHandler t.Tick, Sub()
                                tick += 1
                                If tick = 1 Then f.Activate()

@@ -2,7 +2,6 @@
 ' not set. The program is run as a user runs it (station and server as arguments) against the stand-in,
 ' whose BDPdv carries no licence; the refusal dialog, titled "NO AUTORIZADO", is looked for among the
 ' X windows of the display the test runs on.
-Imports System.Runtime.InteropServices
 
 <Collection("CmdPdv")>
 Public Class LicenceTests

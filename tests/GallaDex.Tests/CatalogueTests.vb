@@ -141,6 +141,7 @@ Public Class CatalogueTests
                 CallPrivate(frm, "Proceso_Cliente")
                 Typed(frm, "txtNom", "JUAN GARCIA")
                 Typed(frm, "txtDom", "AV REFORMA 100")
+                Typed(frm, "txtRfc", "GAJU800101AB1")
                 CallPrivate(frm, "Proceso_Grabar")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT * FROM PdvCli WHERE PdvCli_Cve = '5512345678'")
@@ -169,8 +170,8 @@ Public Class CatalogueTests
             Sub(frm)
                 ' What Importar_Empleados does once the file is chosen and the import confirmed.
                 SetField(frm, "strTxt", file)
-                CallPrivate(frm, "Calcular_Registros")
-                CallPrivate(frm, "Registrar_Empleados")
+                Run(frm, "Calcular_Registros")
+                Run(frm, "Registrar_Empleados")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvEmp_Cve, PdvEmp_NomL, PdvEmp_Aut FROM PdvEmp WHERE PdvEmp_Cve IN ('0201','0202','203') ORDER BY PdvEmp_Cve")
         Assert.True(t.Rows.Count = 2, "employees imported: " & t.Rows.Count & "; messages: " & String.Join(" | ", seen))
@@ -189,11 +190,21 @@ Public Class CatalogueTests
         Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
             Sub(frm)
                 SetField(frm, "strTxt", file)
-                CallPrivate(frm, "Calcular_Registros")
-                CallPrivate(frm, "Registrar_Clientes")
+                Run(frm, "Calcular_Registros")
+                Run(frm, "Registrar_Clientes")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvCli_Cve FROM PdvCli WHERE PdvCli_Cve IN ('5598765431','5598765432','12345') ORDER BY PdvCli_Cve")
         Assert.True(t.Rows.Count = 2, "clients imported: " & t.Rows.Count & "; messages: " & String.Join(" | ", seen))
+    End Sub
+
+    ''' <summary>Calls a routine of a screen, keeping the stack of what it threw.</summary>
+    Private Shared Sub Run(target As Object, name As String)
+        Dim m = target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Try
+            m.Invoke(target, Nothing)
+        Catch ex As Reflection.TargetInvocationException
+            Throw New Exception(name & ": " & ex.InnerException.ToString(), ex.InnerException)
+        End Try
     End Sub
 
     Private Shared Sub SetField(target As Object, name As String, value As Object)

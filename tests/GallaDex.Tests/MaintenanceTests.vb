@@ -162,3 +162,95 @@ Public Class DailyCloseTests
         Next
     End Sub
 End Class
+
+''' <summary>
+''' Sucursales > Actualizar precios (frmPdv_ActualizarPrecios, "Actualizar"), behind the start's licence check:
+''' the head office's PLUs are pushed to each branch of vwSuc, whose aUrl names the branch's SQL server: a PLU
+''' the branch lacks is added, one it has gets the head office's prices. The branch is a second stand-in; the
+''' push runs on its own thread, as the program runs it, from the one-letter folder /i (its log file).
+''' </summary>
+<Collection("galladex")>
+Public Class BranchPushTests
+
+    Private ReadOnly fx As StandInFixture
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    <Fact>
+    Public Sub The_price_push_adds_and_updates_the_PLUs_of_a_branch_server()
+        SetStart(fx)
+        SetGlobal("mSvrPdv", fx.Db.Server)
+        SetGlobal("modOpciones", StrDup(100, "1"))
+        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
+        Using suc = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
+            Exec(fx.Db, "DELETE PdvSuc")
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0002', 'SUCURSAL NORTE', @p0, '')", suc.Server)
+            Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve IN ('90001', '90002')")
+            Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Pre2, PdvPlu_Tab, PdvPlu_Mod, PdvPlu_Vec, PdvPlu_Inv, PdvPlu_TabIva) VALUES ('90001', 'CAFE AMERICANO', 'CAFE', 35, 36, '001', '0', @p0, 0, '1')", StrDup(100, "0"))
+            Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Pre2, PdvPlu_Tab, PdvPlu_Mod, PdvPlu_Vec, PdvPlu_Inv, PdvPlu_TabIva) VALUES ('90002', 'JUGO DE NARANJA', 'JUGO', 42, 44, '001', '0', @p0, 0, '1')", StrDup(100, "0"))
+            ' The branch has the juice at last month's price.
+            Exec(suc, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Pre2, PdvPlu_Tab, PdvPlu_Mod, PdvPlu_Vec, PdvPlu_Inv, PdvPlu_TabIva) VALUES ('90002', 'JUGO', 'JUGO', 30, 30, '001', '0', @p0, 0, '1')", StrDup(100, "0"))
+
+            Dim seen As New List(Of String)
+            Dim oldDir = Directory.GetCurrentDirectory()
+            Try
+                Directory.SetCurrentDirectory("/i")
+                OnUiThread(Sub()
+                               Dim tmr = AnswerYes(seen)
+                               Dim frm As New GallaDex.frmPdv_ActualizarPrecios
+                               frm.Show()
+                               Application.DoEvents()
+                               Member(Of Button)(frm, "btnAct").PerformClick()
+                               ' The push runs on its own thread and ends with "Fin de proceso...".
+                               Dim until = DateTime.Now.AddSeconds(60)
+                               While Not seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")) AndAlso DateTime.Now < until
+                                   Application.DoEvents()
+                                   Thread.Sleep(50)
+                               End While
+                               Application.DoEvents()
+                               tmr.Stop()
+                               frm.Close()
+                               frm.Dispose()
+                           End Sub)
+            Finally
+                Directory.SetCurrentDirectory(oldDir)
+            End Try
+
+            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
+            Dim t = suc.Table("BDPdv", "SELECT PdvPlu_Cve, PdvPlu_NomL, PdvPlu_Pre1, PdvPlu_Pre2 FROM PdvPlu WHERE PdvPlu_Cve IN ('90001', '90002') ORDER BY PdvPlu_Cve")
+            Assert.Equal(2, t.Rows.Count)
+            Assert.Equal("CAFE AMERICANO", CStr(t.Rows(0)(1)).Trim())
+            Assert.Equal(35D, CDec(t.Rows(0)(2)))
+            Assert.Equal("JUGO DE NARANJA", CStr(t.Rows(1)(1)).Trim())
+            Assert.Equal(44D, CDec(t.Rows(1)(3)))
+        End Using
+    End Sub
+
+    ''' <summary>Answers Yes to the confirmation and closes the other messages (on whichever thread they show), noting them.</summary>
+    Private Shared Function AnswerYes(seen As List(Of String)) As System.Windows.Forms.Timer
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub(o, e) OnTick(seen)
+        tmr.Start()
+        Return tmr
+    End Function
+
+    Private Shared Sub OnTick(seen As List(Of String))
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.GetType().Name.Contains("MessageBox") OrElse Not f.Visible Then Continue For
+            Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
+            SyncLock seen
+                seen.Add("MessageBox: " & f.Text)
+            End SyncLock
+            If f.InvokeRequired Then
+                f.BeginInvoke(New Action(Sub() If yes IsNot Nothing Then yes.PerformClick() Else f.Close()))
+            ElseIf yes IsNot Nothing Then
+                yes.PerformClick()
+            Else
+                f.Close()
+            End If
+        Next
+    End Sub
+End Class

@@ -701,8 +701,21 @@ GO
 CREATE VIEW vwSku AS SELECT PdvSku.PdvSku_Cve AS aCve, PdvSku.PdvSku_NomL AS aNomL, PdvSku.PdvSku_NomC AS aNomC, PdvSku.PdvSku_Pre AS aPre, PdvSku.PdvSku_CanEp1 AS aCanEp1, PdvSku.PdvSku_CanEp2 AS aCanEp2, PdvSku.PdvSku_CanEp3 AS aCanEp3, PdvSku.PdvSku_PreEp1 AS aPreEp1, PdvSku.PdvSku_PreEp2 AS aPreEp2, PdvSku.PdvSku_PreEp3 AS aPreEp3, PdvSku.PdvSku_TabIva AS aTabIva, PdvSku.PdvSku_Vec AS aVec, PdvSku.PdvSku_Inv AS aInv, PdvSku.PdvSku_Plu AS aPlu, PdvSku.PdvSku_CveAlt AS aCveAlt, PdvPlu.PdvPlu_NomL AS aNomPlu FROM PdvSku LEFT OUTER JOIN PdvPlu ON PdvSku.PdvSku_Plu = PdvPlu.PdvPlu_Cve
 GO
 -- Views the programs read and 010 never creates.
--- Cash count by cashier (PdvPag_Ord) and payment kind (third digit of the payment PLU, 91101 = cash).
-CREATE VIEW vwArq AS SELECT PdvPag_Ord AS aCaj, SUBSTRING(PdvPag_Plu, 3, 1) AS aTip, PdvPag_Plu AS aPlu, PdvPag_NomL AS aDes, COUNT(PdvPag_Con) AS aCan, SUM(PdvPag_Imp) AS aImp, 0.00 AS aVal FROM PdvPag GROUP BY PdvPag_Ord, SUBSTRING(PdvPag_Plu, 3, 1), PdvPag_Plu, PdvPag_NomL
+-- Cash count (frmPos_AltaArqueo): one row per denomination or document a cashier (PdvArq_Caj) declares;
+-- aTip 1 pesos, 2 dollars, 3 documents, 4/5 cash in/out; aImp = aCan * aVal (or the amount keyed when aVal is 0).
+-- The rows of no cashier (PdvArq_Caj = '') are the denominations each cashier's count starts from.
+CREATE TABLE PdvArq (
+    PdvArq_Cve int IDENTITY(1, 1) NOT NULL PRIMARY KEY,
+    PdvArq_Plu char(5),
+    PdvArq_Tip char(1),
+    PdvArq_Caj char(4),
+    PdvArq_Can int,
+    PdvArq_Des varchar(40),
+    PdvArq_Val decimal(18, 2),
+    PdvArq_Imp decimal(18, 2)
+)
+GO
+CREATE VIEW vwArq AS SELECT PdvArq_Cve AS aCve, PdvArq_Plu AS aPlu, PdvArq_Tip AS aTip, PdvArq_Caj AS aCaj, PdvArq_Can AS aCan, PdvArq_Des AS aDes, PdvArq_Val AS aVal, PdvArq_Imp AS aImp FROM PdvArq
 GO
 CREATE VIEW vwCla AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
 GO
@@ -858,4 +871,32 @@ INSERT INTO PdvHor (PdvHor_Cve, PdvHor_Des) VALUES (20, '20-21')
 INSERT INTO PdvHor (PdvHor_Cve, PdvHor_Des) VALUES (21, '21-22')
 INSERT INTO PdvHor (PdvHor_Cve, PdvHor_Des) VALUES (22, '22-23')
 INSERT INTO PdvHor (PdvHor_Cve, PdvHor_Des) VALUES (23, '23-00')
+GO
+-- The denominations every cash count starts from (frmPos_AltaArqueo copies them for each cashier).
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 1000.00', 1000.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 500.00', 500.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 200.00', 200.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 100.00', 100.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 50.00', 50.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 20.00', 20.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 10.00', 10.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 5.00', 5.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 2.00', 2.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 1.00', 1.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '', 0, '$ 0.50', 0.50, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 100.00', 100.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 50.00', 50.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 20.00', 20.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 10.00', 10.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 5.00', 5.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91102', '2', '', 0, 'DLS 1.00', 1.00, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91103', '3', '', 0, 'CREDITOS', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('92000', '3', '', 0, 'VALES', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('93000', '3', '', 0, 'CANJES', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('94000', '3', '', 0, 'CARTAS', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('95000', '3', '', 0, 'BOUCHER', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('96000', '3', '', 0, 'TARJETAS REPOSICION', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('98000', '3', '', 0, 'OTROS DOCUMENTOS', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '4', '', 0, 'ENTRADAS EFECTIVO', 0, 0)
+INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '5', '', 0, 'SALIDAS EFECTIVO', 0, 0)
 GO

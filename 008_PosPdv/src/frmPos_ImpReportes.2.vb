@@ -94,6 +94,14 @@ Partial Public Class frmPos_ImpReportes
         Try
             datTabla = modDataView.ToTable
             rpt.SetDataSource(datTabla)
+            ' The cash count (Rep_41, ReportesPos.16) leaves its pesos in modDataView and its dollars, documents,
+            ' cash difference and cash in/out in views 2 to 5.
+            If modRep = 31 Then
+                rpt.Subreports("Dolares").SetDataSource(modDataView2.ToTable)
+                rpt.Subreports("Documentos").SetDataSource(modDataView3.ToTable)
+                rpt.Subreports("Diferencia").SetDataSource(modDataView4.ToTable)
+                rpt.Subreports("EntradasSalidas").SetDataSource(modDataView5.ToTable)
+            End If
         Catch ex As Exception
         End Try
         Dim prm As New Dictionary(Of String, Object) From {

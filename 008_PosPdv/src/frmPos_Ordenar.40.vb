@@ -4120,6 +4120,8 @@ Salir:
     ''' </summary>
     Private Sub Crear_Objetos()
         Bascula = New dllBascula.PesoBascula
+        ' The report folder the templates (cyrComanda, cyrComprobante) are read from, as the twin declares it.
+        strDirZalvirio = "\Zentrix Apps" : strDirPdv = "\Punto de Venta\Reps"
         ReDim bolStaAcuPun(9)
         ReDim btnNota(9)
         claResize = New claseResizeForm
@@ -4386,6 +4388,31 @@ Salir:
         ReDim pluB(50)
         ReDim strVecP(100)
         stw = New Stopwatch
+    End Sub
+
+    ' btnEnviar had no handler in any piece: the kiosk twin's send (Confirmar_Pedido, send mode) without its
+    ' kiosk-only parts (timer, customer confirmation, kiosk payment).
+    Private Sub btnEnviar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviar.Click
+        Cursor.Current = Cursors.WaitCursor
+        Leer_StaAbi()
+        If strStaAbi = "1" Then
+            Inactivar_Cuenta2()
+            Me.Close()
+            Exit Sub
+        End If
+        mbolCobNotSep = False
+        If (bolCmbCub Or bolCmbCubPro) AndAlso Not bolCmbCubFin Then
+            Exhibir_MsgCmbCub() : Me.ActiveControl = txtSku : txtSku.Focus() : Exit Sub
+        End If
+        If btn88910 Then Msg_DebeCobrar() : Exit Sub
+        Asignar_Imp2()
+        If bolCmb Or bolCmbMac Then Exhibir_MsgTerminarCmb() : Exit Sub
+        If intSta97 = 1 Then Exhibir_MsgEntEfeCobrar() : Exit Sub
+        Verificar_AudTie()
+        Boton_Enviar()
+        strForma = "Enviar   "
+        Verificar_AudTieB()
+        Borrar_Archivos_Temp()
     End Sub
 
 End Class

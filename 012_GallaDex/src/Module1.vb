@@ -184,4 +184,5 @@ Module Module1
             End If
         Next
     End Sub
+    Public modDataViewEys, modDataViewEsEfe, modDataViewCan As New DataView, mdecVtaTot As Decimal ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb), typed as 008's.
 End Module

@@ -40,6 +40,11 @@ Public Class frmPdv_ImpReportes
     Friend Shared Function Crear_Reporte() As ReportDocument
         Select Case CInt(Val(modRep))
             Case 3 : Return New cyrVtaPlu
+            ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb) by the till's typed layouts, as its viewer maps them.
+            Case 8 : Return New PosPdv.cyrFinTur
+            Case 9 : Return New PosPdv.cyrAudDsc
+            Case 10 : Return New PosPdv.cyrAudCan
+            Case 19 : Return New PosPdv.cyrTrfCta
             Case 30
                 Select Case mtipRep
                     Case 0 : Return New cyrSaldoCert
@@ -67,6 +72,10 @@ Public Class frmPdv_ImpReportes
             cyrReporte = Crear_Reporte()
             If modDataView IsNot Nothing AndAlso modDataView.Table IsNot Nothing Then
                 cyrReporte.SetDataSource(modDataView.ToTable)
+            End If
+            ' The cancellations (10) list the cancel reasons in their MotCan subreport, as the till's Crear_Pdf17 sets it.
+            If CInt(Val(modRep)) = 10 AndAlso modDataViewCan IsNot Nothing AndAlso modDataViewCan.Table IsNot Nothing Then
+                Try : cyrReporte.Subreports("MotCan").SetDataSource(modDataViewCan.ToTable) : Catch ex As Exception : End Try
             End If
             Try
                 cyrReporte.SetParameterValue("Empresa", modNombreEmpresa)

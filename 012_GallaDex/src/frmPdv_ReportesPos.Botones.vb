@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The report buttons of frmPdv_ReportesPos (none was joined): each runs its report routine, as the till's
-''' frmPos_ReportesPos buttons do. Button 27 runs Rep_27x (the day's partial cut, 012's own); 15 to 19 have no
-''' routine in any part yet (issue 15) and stay unjoined.
+''' frmPos_ReportesPos buttons do. Button 27 runs Rep_27x (the day's partial cut, 012's own); 15 to 19 run the
+''' routines of frmPdv_ReportesPos.Rep15.vb (from their twins in 008).
 ''' </summary>
 Partial Public Class frmPdv_ReportesPos
     Inherits System.Windows.Forms.Form
@@ -87,6 +87,36 @@ Partial Public Class frmPdv_ReportesPos
     Private Sub btn14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn14.Click
         Cursor.Current = Cursors.WaitCursor
         Rep_14()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btn15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn15.Click
+        Cursor.Current = Cursors.WaitCursor
+        Rep_15()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btn16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn16.Click
+        Cursor.Current = Cursors.WaitCursor
+        Rep_16()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btn17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn17.Click
+        Cursor.Current = Cursors.WaitCursor
+        Rep_17()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btn18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn18.Click
+        Cursor.Current = Cursors.WaitCursor
+        Rep_18()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btn19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn19.Click
+        Cursor.Current = Cursors.WaitCursor
+        Rep_19()
         Cursor.Current = Cursors.Default
     End Sub
 

@@ -259,6 +259,7 @@ Namespace SqlServerStandIn
                                End Select
                            End Function)
             F("tconvert", Function(a) ConvertTo(CStr(a(0)), a(1), a(2)))
+            F("tnorm", Function(a) Normalize(CStr(a(0)), a(1)))
             F("tcharindex", Function(a)
                                 If Nz(a(0)) OrElse Nz(a(1)) Then Return Nothing
                                 Dim st = If(a.Length > 2 AndAlso Not Nz(a(2)), Math.Max(1, CInt(SqlType.ToLong(a(2)))), 1)
@@ -403,6 +404,43 @@ Namespace SqlServerStandIn
                 Case "millisecond" : Return CLng(v.Millisecond)
             End Select
             Return Nothing
+        End Function
+
+        ''' <summary>A stored value in the form SQL Server keeps for the column's type (see Engine.NormalizeTriggers).</summary>
+        Public Shared Function Normalize(typeName As String, v As Object) As Object
+            If Nz(v) Then Return Nothing
+            Dim t = SqlType.Parse(typeName)
+            If t Is Nothing Then Return v
+            If t.IsDate Then
+                If TypeOf v Is String AndAlso CStr(v).Trim() = "" Then Return SqlType.FormatDate(New DateTime(1900, 1, 1))
+                Dim d = SqlType.ToDateTime(v)
+                If Not d.HasValue Then Throw New SqlError(241, "Conversion failed when converting date and/or time from character string.")
+                Dim r = d.Value
+                If t.Name = "date" Then r = r.Date
+                If t.Name = "smalldatetime" Then r = New DateTime(r.Ticks - r.Ticks Mod TimeSpan.TicksPerMinute).AddMinutes(If(r.Second >= 30, 1, 0))
+                If t.Name = "datetime" Then r = New DateTime(r.Ticks - r.Ticks Mod TimeSpan.TicksPerMillisecond)
+                Return SqlType.FormatDate(r)
+            End If
+            If t.Name = "bit" Then
+                If TypeOf v Is String Then
+                    Dim sv = CStr(v).Trim()
+                    If sv.Equals("true", StringComparison.OrdinalIgnoreCase) Then Return 1L
+                    If sv.Equals("false", StringComparison.OrdinalIgnoreCase) Then Return 0L
+                End If
+                Return If(SqlType.ToLong(v) <> 0, 1L, 0L)
+            End If
+            ' decimal / numeric / money
+            If TypeOf v Is Byte() Then Return v
+            If TypeOf v Is String Then
+                Dim dd As Decimal
+                If CStr(v).Trim() = "" OrElse Not Decimal.TryParse(CStr(v).Trim(), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, dd) Then
+                    Throw New SqlError(8114, "Error converting data type varchar to numeric.")
+                End If
+            End If
+            Dim sc = If(t.Name.EndsWith("money"), 4, t.Scale)
+            Dim rd = Math.Round(SqlType.ToDecimal(v), Math.Min(sc, 28), MidpointRounding.AwayFromZero)
+            If rd = Decimal.Truncate(rd) AndAlso Math.Abs(rd) < 9.0E+18D Then Return CLng(rd)
+            Return CDbl(rd)
         End Function
 
         ''' <summary>CONVERT(type, value, style) / CAST(value AS type).</summary>

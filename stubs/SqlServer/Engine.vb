@@ -16,6 +16,8 @@ Namespace SqlServerStandIn
     Public Class Engine
         Public ReadOnly DataDir As String
         Public DriveRoot As String
+        ''' <summary>--file Name=PATH: where a database made at start keeps its data file (else &lt;data&gt;/Name.mdf).</summary>
+        Public ReadOnly DataFiles As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly _dbs As New List(Of Database)
         Private ReadOnly _lock As New Object()
 
@@ -122,7 +124,7 @@ Namespace SqlServerStandIn
         Public Function CreateDatabase(name As String, Optional dataFile As String = Nothing, Optional logFile As String = Nothing) As Database
             If FindDb(name) IsNot Nothing Then Throw New SqlError(1801, "Database '" & name & "' already exists. Choose a different database name.")
             If dataFile Is Nothing Then dataFile = Path.Combine(DataDir, name & ".mdf")
-            If logFile Is Nothing Then logFile = Path.Combine(Path.GetDirectoryName(dataFile), Path.GetFileNameWithoutExtension(dataFile).Replace("_Data", "").Replace("_data", "") & "_log.ldf")
+            If logFile Is Nothing Then logFile = Path.Combine(Path.GetDirectoryName(dataFile), Path.GetFileNameWithoutExtension(dataFile).Replace("_Data", "").Replace("_data", "") & "_Log.ldf")
             Directory.CreateDirectory(Path.GetDirectoryName(dataFile))
             If File.Exists(dataFile) Then File.Delete(dataFile)
             Dim d As New Database With {.Name = name, .FilePath = dataFile, .LogPath = logFile, .Engine = Me}
@@ -137,7 +139,9 @@ Namespace SqlServerStandIn
         Public Sub CreateFromScript(name As String, script As String)
             SyncLock _lock
                 If FindDb(name) IsNot Nothing Then Return
-                CreateDatabase(name)
+                Dim dataFile As String = Nothing
+                If DataFiles.TryGetValue(name, dataFile) Then dataFile = Path.GetFullPath(dataFile)
+                CreateDatabase(name, dataFile)
                 If script Is Nothing Then Return
                 Dim text = File.ReadAllText(script)
                 Dim s As New Session(Nothing, Me) With {.Database = name}
@@ -204,6 +208,8 @@ Namespace SqlServerStandIn
             If TypeOf ex Is SqliteException Then
                 Dim mm = Regex.Match(m, "no such table: (?:main\.)?([^\s'""]+)")
                 If mm.Success Then Return New SqlError(208, "Invalid object name '" & mm.Groups(1).Value & "'.")
+                mm = Regex.Match(m, "has no column named ([^\s'""]+)")
+                If mm.Success Then Return New SqlError(207, "Invalid column name '" & mm.Groups(1).Value & "'.")
                 mm = Regex.Match(m, "no such column: ([^\s'""]+)")
                 If mm.Success Then Return New SqlError(207, "Invalid column name '" & mm.Groups(1).Value.Split("."c).Last() & "'.")
                 mm = Regex.Match(m, "(UNIQUE|PRIMARY KEY) constraint failed: ([^\s'""]+)")
@@ -671,6 +677,7 @@ Namespace SqlServerStandIn
                 AddIdentity(db, target, idCol, seed, incr)
             End If
             db.Invalidate()
+            NormalizeTriggers(db, target)
             Dim n = RunNonQuery(ctx, tc, "INSERT INTO " & Translator.Quote(target) & " SELECT * FROM (" & sql & ")")
             DoneStmt(ctx, &HC1, n, True)
         End Sub
@@ -797,6 +804,21 @@ Namespace SqlServerStandIn
                     "UPDATE __identity SET next = max(next, NEW." & qc & " + incr), used = 1 WHERE tbl = " & lt & "; END")
         End Sub
 
+        ''' <summary>Values are kept as SQL Server keeps them: decimal/money rounded to their scale, dates in one
+        ''' form (yyyy-MM-dd HH:mm:ss.fff), bits as 0/1. A trigger per table does it after INSERT and UPDATE.</summary>
+        Private Sub NormalizeTriggers(db As Database, table As String)
+            db.Exec("DROP TRIGGER IF EXISTS " & Translator.Quote("__norm_i_" & table))
+            db.Exec("DROP TRIGGER IF EXISTS " & Translator.Quote("__norm_u_" & table))
+            Dim cols = db.Columns(table)
+            If cols Is Nothing Then Return
+            Dim norm = cols.Where(Function(c) c.Type.Name = "decimal" OrElse c.Type.Name = "numeric" OrElse c.Type.Name = "money" OrElse c.Type.Name = "smallmoney" OrElse c.Type.IsDate OrElse c.Type.Name = "bit").ToList()
+            If norm.Count = 0 Then Return
+            Dim sets = String.Join(", ", norm.Select(Function(c) Translator.Quote(c.Name) & " = tnorm(" & Translator.Lit(c.Type.ToString()) & ", " & Translator.Quote(c.Name) & ")"))
+            Dim qt = Translator.Quote(table)
+            db.Exec("CREATE TRIGGER " & Translator.Quote("__norm_i_" & table) & " AFTER INSERT ON " & qt & " FOR EACH ROW BEGIN UPDATE " & qt & " SET " & sets & " WHERE rowid = NEW.rowid; END")
+            db.Exec("CREATE TRIGGER " & Translator.Quote("__norm_u_" & table) & " AFTER UPDATE OF " & String.Join(", ", norm.Select(Function(c) Translator.Quote(c.Name))) & " ON " & qt & " FOR EACH ROW BEGIN UPDATE " & qt & " SET " & sets & " WHERE rowid = NEW.rowid; END")
+        End Sub
+
         ''' <summary>One column definition of CREATE/ALTER TABLE → SQLite, noting IDENTITY.</summary>
         Private Function ColumnDef(toks As List(Of Tok), a As Integer, b As Integer, tc As TCtx, ByRef identity As (String, Long, Long), Optional forAdd As Boolean = False) As String
             Dim name = toks(a).Val
@@ -918,6 +940,7 @@ Namespace SqlServerStandIn
                     tc.Db.Exec("CREATE TABLE " & Translator.Quote(name) & " (" & String.Join(", ", defs) & ")")
                     If identity.Item1 IsNot Nothing Then AddIdentity(tc.Db, name, identity.Item1, identity.Item2, identity.Item3)
                     tc.Db.Invalidate()
+                    NormalizeTriggers(tc.Db, name)
                     DoneStmt(ctx, 0, 0, False)
                 Case "VIEW"
                     Dim tc = NewT(ctx)
@@ -1083,6 +1106,7 @@ Namespace SqlServerStandIn
                                 End If
                                 db.Invalidate()
                             Next
+                            NormalizeTriggers(db, name)
                         Case "ALTER"
                             If toks(k).Is("COLUMN") Then k += 1
                             Dim col = toks(k).Val
@@ -1090,13 +1114,17 @@ Namespace SqlServerStandIn
                             Dim def = ColumnDef(toks, k, b, tc, identity)
                             ReplaceColumnDef(db, name, col, def)
                             db.Invalidate()
+                            NormalizeTriggers(db, name)
                         Case "DROP"
                             If toks(k).Is("COLUMN") Then
+                                db.Exec("DROP TRIGGER IF EXISTS " & Translator.Quote("__norm_i_" & name))
+                                db.Exec("DROP TRIGGER IF EXISTS " & Translator.Quote("__norm_u_" & name))
                                 k += 1
                                 For Each seg In Translator.SplitCommas(toks, k, b)
                                     db.Exec("ALTER TABLE " & Translator.Quote(name) & " DROP COLUMN " & Translator.Quote(toks(seg.Item1).Val))
                                 Next
                                 db.Invalidate()
+                                NormalizeTriggers(db, name)
                             End If
                             ' DROP CONSTRAINT: constraints other than keys are not kept
                     End Select
@@ -1434,7 +1462,7 @@ Namespace SqlServerStandIn
                         If logFile Is Nothing Then logFile = existing.LogPath
                     End If
                     If dataFile Is Nothing Then dataFile = Path.Combine(DataDir, name & ".mdf")
-                    If String.IsNullOrEmpty(logFile) Then logFile = Path.Combine(Path.GetDirectoryName(dataFile), name & "_log.ldf")
+                    If String.IsNullOrEmpty(logFile) Then logFile = Path.Combine(Path.GetDirectoryName(dataFile), name & "_Log.ldf")
                     Directory.CreateDirectory(Path.GetDirectoryName(dataFile))
                     File.Copy(source, dataFile, True)
                     TouchLog(logFile)

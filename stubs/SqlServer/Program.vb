@@ -2,7 +2,7 @@
 ' loopback that keeps each database in one SQLite file inside a data folder.
 '
 '   dotnet stubs/SqlServer/bin/Debug/SqlServer.dll [--port 1433] [--data <folder>] [--sql <folder>]
-'          [--db Name[=script.sql]]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file] [--parent-pid n]
+'          [--db Name[=script.sql]]... [--file Name=path]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file] [--parent-pid n]
 '
 '   --port          TCP port for TDS (default 1433), on 127.0.0.1 and ::1
 '   --data          data folder (default ./sqldata): catalog.txt, one SQLite file per database;
@@ -10,6 +10,8 @@
 '   --sql           every <Name>.sql in that folder creates database <Name> when it does not exist yet
 '                   (T-SQL with GO separators)
 '   --db            creates database Name (from the script, or empty) when it does not exist yet
+'   --file Name=P   a database made at start keeps its data file at P (e.g. /x/SierraBD/Pdv/BDPdv_Data.mdf, where
+'                   the programs look for it when they detach and copy it) instead of <data>/Name.mdf
 '   --browser-port  UDP port of the SQL Browser answer (default 1434; 0 = none), so HOST\ANYNAME reaches --port
 '   --verbose       logs every SQLite statement;  --log FILE  writes the log to FILE instead of stderr
 '   --parent-pid N  ends the stand-in when process N ends (used by tests/TestSupport)
@@ -34,6 +36,7 @@ Namespace SqlServerStandIn
             Dim port = 1433, browserPort = 1434
             Dim data = "sqldata", sqlDir As String = Nothing, driveRoot As String = Nothing
             Dim dbs As New List(Of String)
+            Dim files As New List(Of String)
             Dim i = 0
             While i < args.Length
                 Select Case args(i).ToLowerInvariant()
@@ -42,12 +45,13 @@ Namespace SqlServerStandIn
                     Case "--sql" : i += 1 : sqlDir = args(i)
                     Case "--drive-root" : i += 1 : driveRoot = args(i)
                     Case "--db" : i += 1 : dbs.Add(args(i))
+                    Case "--file" : i += 1 : files.Add(args(i))
                     Case "--browser-port" : i += 1 : browserPort = Integer.Parse(args(i))
                     Case "--verbose" : Verbose = True
                     Case "--parent-pid" : i += 1 : WatchParent(Integer.Parse(args(i)))
                     Case "--log" : i += 1 : LogFile = args(i)
                     Case "-h", "--help", "/?"
-                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file]")
+                        Console.WriteLine("usage: dotnet SqlServer.dll [--port 1433] [--data folder] [--sql folder] [--db Name[=script.sql]]... [--file Name=path]... [--browser-port 1434] [--drive-root dir] [--verbose] [--log file]")
                         Return 0
                     Case Else
                         Console.Error.WriteLine("unknown argument: " & args(i)) : Return 2
@@ -56,6 +60,10 @@ Namespace SqlServerStandIn
             End While
             Dim engine As New Engine(data)
             If driveRoot IsNot Nothing Then engine.DriveRoot = Path.GetFullPath(driveRoot)
+            For Each f In files
+                Dim p = f.IndexOf("="c)
+                If p > 0 Then engine.DataFiles(f.Substring(0, p)) = f.Substring(p + 1)
+            Next
             If sqlDir IsNot Nothing Then
                 For Each f In Directory.GetFiles(sqlDir, "*.sql").OrderBy(Function(x) x)
                     engine.CreateFromScript(Path.GetFileNameWithoutExtension(f), f)

@@ -111,12 +111,13 @@ Namespace SqlServerStandIn
             "yyyy-MM-dd HH:mm:ss.fff", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss", "yyyy-MM-ddTHH:mm:ss.fff",
             "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm", "yyyyMMdd HH:mm:ss.fff", "yyyyMMdd H:mm:ss",
             "yyyy-MM-dd HH:mm:ss.fffffff", "yyyy-MM-dd HH:mm:ss.ff", "yyyy-MM-dd HH:mm:ss.f", "yyyy/MM/dd", "yyyy/MM/dd HH:mm:ss",
-            "MM/dd/yyyy", "MM/dd/yyyy HH:mm:ss", "M/d/yyyy", "M/d/yyyy H:mm:ss", "HH:mm:ss", "HH:mm"}
+            "MM/dd/yyyy", "MM/dd/yyyy HH:mm:ss", "M/d/yyyy", "M/d/yyyy H:mm:ss", "HH:mm:ss", "HH:mm",
+            "MMM d yyyy h:mmtt", "MMM d yyyy hh:mmtt", "MMM d yyyy", "MMM d yyyy h:mm:ss:ffftt", "yyyy-MM-ddTHH:mm:ss.fffZ"}
 
         Public Shared Function TryParseDate(s As String, ByRef d As DateTime) As Boolean
             If s Is Nothing Then Return False
             s = s.Trim()
-            If s.Length < 5 OrElse Not Char.IsDigit(s(0)) Then Return False
+            If s.Length < 5 Then Return False
             If DateTime.TryParseExact(s, DateFormats, Inv, DateTimeStyles.AllowWhiteSpaces, d) Then
                 If s.Length <= 8 AndAlso s.Contains(":") Then d = New DateTime(1900, 1, 1) + d.TimeOfDay
                 Return True

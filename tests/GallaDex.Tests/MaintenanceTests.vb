@@ -66,6 +66,40 @@ Public Class MaintenanceTests
         ' "Cierre automático" is position 5 of the options vector (Exhibe_parametros reads it from there).
         Assert.Equal("1", Mid(CStr(t.Rows(0)(1)), 5, 1))
     End Sub
+
+    <Fact>
+    Public Sub The_email_screen_saves_the_smtp_settings_and_reads_them_back()
+        ' Mantenimiento > Correo electrónico (frmPdv_ManEmail): PdvPrm's SMTP columns, the ones Leer_Parametros reads.
+        SetStart(fx)
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+        Exec(fx.Db, "UPDATE PdvPrm SET PdvPrm_SvrSmtp = @p0, PdvPrm_PtoSmtp = @p1 WHERE PdvPrm_Cve = '0001'", "smtp.viejo", "25")
+        Dim seen As New List(Of String)
+        Dim shown As String = Nothing, reread As String = Nothing
+        OnUiThread(Sub()
+                       Dim tmr = CloseDialogs(seen)
+                       Dim frm As New GallaDex.frmPdv_ManEmail
+                       frm.Show()
+                       Application.DoEvents()
+                       shown = frm.Controls.OfType(Of TextBox)().First(Function(t) t.Name = "txtPdvPrm_SvrSmtp").Text
+                       frm.Controls.OfType(Of TextBox)().First(Function(t) t.Name = "txtPdvPrm_SvrSmtp").Text = "127.0.0.1"
+                       frm.Controls.OfType(Of TextBox)().First(Function(t) t.Name = "txtPdvPrm_PtoSmtp").Text = "2525"
+                       Member(Of Button)(frm, "btnGrabar").PerformClick()
+                       frm.Dispose()
+                       Dim frm2 As New GallaDex.frmPdv_ManEmail
+                       frm2.Show()
+                       Application.DoEvents()
+                       reread = frm2.Controls.OfType(Of TextBox)().First(Function(t) t.Name = "txtPdvPrm_PtoSmtp").Text
+                       frm2.Close()
+                       frm2.Dispose()
+                       tmr.Stop()
+                   End Sub)
+        Assert.Equal("smtp.viejo", shown)
+        Assert.Equal("127.0.0.1", CStr(Scalar(fx.Db, "SELECT PdvPrm_SvrSmtp FROM PdvPrm WHERE PdvPrm_Cve = '0001'")).Trim())
+        Assert.Equal("2525", reread)
+        ' The program's own settings follow the save (the mail of the closing reports goes out with them).
+        Assert.Equal("127.0.0.1", CStr(GetGlobal("mSvrSmtp")))
+    End Sub
 End Class
 
 ''' <summary>
@@ -182,6 +216,8 @@ Public Class BranchPushTests
     Public Sub The_price_push_adds_and_updates_the_PLUs_of_a_branch_server()
         SetStart(fx)
         SetGlobal("mSvrPdv", fx.Db.Server)
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
         SetGlobal("modOpciones", StrDup(100, "1"))
         Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
         Using suc = TestSupport.SqlStandIn.Start("BDPdv")
@@ -219,8 +255,8 @@ Public Class BranchPushTests
                 Directory.SetCurrentDirectory(oldDir)
             End Try
 
-            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
             Dim t = suc.Table("BDPdv", "SELECT PdvPlu_Cve, PdvPlu_NomL, PdvPlu_Pre1, PdvPlu_Pre2 FROM PdvPlu WHERE PdvPlu_Cve IN ('90001', '90002') ORDER BY PdvPlu_Cve")
+            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen) & " rows " & String.Join(";", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray))))
             Assert.Equal(2, t.Rows.Count)
             Assert.Equal("CAFE AMERICANO", CStr(t.Rows(0)(1)).Trim())
             Assert.Equal(35D, CDec(t.Rows(0)(2)))

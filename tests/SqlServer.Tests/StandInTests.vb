@@ -110,6 +110,11 @@ Public Class StandInTests
         ' a DEFAULT getdate() column fills itself
         S.Execute("Shop", "INSERT INTO Prod (Prod_Cve, Prod_Des) VALUES ('D9', 'Hoy')")
         Assert.Equal(DateTime.Now.Date, CDate(S.Scalar("Shop", "SELECT Prod_Fec FROM Prod WHERE Prod_Cve = 'D9'")).Date)
+        ' stored values take the column's type: decimal(18,2) rounds, dates in any accepted form are dates, bad ones fail
+        S.Execute("Shop", "INSERT INTO Vta (Vta_Cve, Vta_Can, Vta_Imp, Vta_Fec) VALUES ('R1', 1, 2.345, 'Mar  5 2024 10:20AM')")
+        Assert.Equal(1, CInt(S.Scalar("Shop", "SELECT COUNT(*) FROM Vta WHERE Vta_Imp = 2.35 AND Vta_Fec = '20240305 10:20:00'")))
+        Dim bad = Assert.Throws(Of SqlException)(Sub() S.Execute("Shop", "INSERT INTO Vta (Vta_Cve, Vta_Fec) VALUES ('R2', '2024-13-45')"))
+        Assert.Equal(241, bad.Number)
         ' { fn WEEK() } counts weeks from Monday after SET DATEFIRST 1 (2024-01-07 is a Sunday)
         Dim t = S.Table("Shop", "SET DATEFIRST 1; SELECT { fn WEEK('20240107') } AS w1, { fn WEEK('20240108') } AS w2")
         Assert.Equal(CObj(1), t.Rows(0)("w1"))

@@ -20,7 +20,8 @@ Public NotInheritable Class SqlStandIn
         Me.DataFolder = dataFolder
     End Sub
 
-    ''' <summary>Starts the stand-in; each name is created from &lt;repo&gt;/sql/&lt;name&gt;.sql, or empty if there is no such script.</summary>
+    ''' <summary>Starts the stand-in; each name is created from &lt;repo&gt;/sql/&lt;name&gt;.sql (or the template
+    ''' sql/&lt;prefix&gt;_.sql of a name that starts with that prefix), or empty if there is no such script.</summary>
     Public Shared Function Start(ParamArray databases As String()) As SqlStandIn
         Dim dll = FindServerDll()
         Dim data = Path.Combine(Path.GetTempPath(), "sqlstandin-" & Guid.NewGuid().ToString("N").Substring(0, 12))
@@ -35,8 +36,8 @@ Public NotInheritable Class SqlStandIn
             Dim logPrefix = Environment.GetEnvironmentVariable("SQLSTANDIN_LOG")
             If Not String.IsNullOrEmpty(logPrefix) Then args.Append(" --verbose --log """ & logPrefix & "-" & port & ".log""")
             For Each db In If(databases, New String() {})
-                Dim script = Path.Combine(Paths.RepoRoot, "sql", db & ".sql")
-                If File.Exists(script) Then
+                Dim script = ScriptFor(db)
+                If script IsNot Nothing Then
                     args.Append(" --db """ & db & "=" & script & """")
                 Else
                     args.Append(" --db """ & db & """")
@@ -52,6 +53,17 @@ Public NotInheritable Class SqlStandIn
             End Try
         Next
         Throw New InvalidOperationException("SQL Server stand-in did not start: " & lastError.Message, lastError)
+    End Function
+
+    ''' <summary>sql/&lt;db&gt;.sql, or for a name like BDAnv_KEY_2024 the template script of its prefix (sql/BDAnv_.sql).</summary>
+    Private Shared Function ScriptFor(db As String) As String
+        Dim dir = Path.Combine(Paths.RepoRoot, "sql")
+        Dim exact = Path.Combine(dir, db & ".sql")
+        If File.Exists(exact) Then Return exact
+        If Not Directory.Exists(dir) Then Return Nothing
+        Return Directory.GetFiles(dir, "*_.sql").
+            Where(Function(f) db.StartsWith(Path.GetFileNameWithoutExtension(f), StringComparison.OrdinalIgnoreCase)).
+            OrderByDescending(Function(f) f.Length).FirstOrDefault()
     End Function
 
     Private Shared Function FindServerDll() As String

@@ -1,0 +1,76 @@
+' 008 PosPdv: closed accounts behind the licence check. The reprint screen (frmPos_ReimprimirCtasCerr, Cuenta →
+' Duplicado) lists today's closed accounts and prints the chosen one again on the note printer; the closed-accounts
+' screen (frmPos_CuentasCerradas) cancels a closed ticket: it prints the cancelled folio, moves the account into
+' the *Cer tables and, with the alert on (flag 54 of mVecPdv), mails the cancelled-folios PDF to the managers.
+Imports System.Windows.Forms
+
+<Collection("till")>
+Public Class ClosedAccountTests
+
+    Private ReadOnly fx As StandInFixture
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    ''' <summary>A closed, paid account of terminal 01: one line of two items and its cash payment.</summary>
+    Private Function ClosedAccount(cta As String, folio As Integer, plu As String, item As String) As Integer
+        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_Iva, PdvCta_Cam, PdvCta_Pro, PdvCta_Caj, PdvCta_Fol, PdvCta_FolTxt, PdvCta_StaAbi, PdvCta_Tip, PdvCta_NumImp, PdvCta_91, PdvCta_Loc) VALUES ('14:00', GETDATE(), '01', @p0, 2, 1, '1001', 100.00, 0, 0, 0, '1001', @p1, @p2, '1', 1, 1, 100.00, '1')", cta, folio, folio.ToString("00000000"))
+        Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", cta))
+        Exec(fx.Db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, 2, 50.00, 100.00, '0', @p2, 0, '1001', '1001', '1', @p3, @p3, '1')", ptr, cta, plu, item)
+        Exec(fx.Db, "INSERT INTO PdvPag (PdvPag_Ptr, PdvPag_Hor, PdvPag_Fec, PdvPag_Pos, PdvPag_Cta, PdvPag_Not, PdvPag_Abr, PdvPag_Ord, PdvPag_Loc, PdvPag_Plu, PdvPag_NomL, PdvPag_NomC, PdvPag_Imp, PdvPag_Pro, PdvPag_Ext) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, '1001', '1001', '1', '91101', 'EFECTIVO', 'EFECTIVO', 100.00, 0, '100.00')", ptr, cta)
+        Return ptr
+    End Function
+
+    Private Function Spooled(printer As String, since As DateTime) As List(Of String)
+        Dim dir = Path.Combine(fx.Work, "spool", printer)
+        If Not Directory.Exists(dir) Then Return New List(Of String)
+        Return Directory.GetFiles(dir).Where(Function(f) File.GetLastWriteTime(f) >= since).Select(Function(f) File.ReadAllText(f)).ToList()
+    End Function
+
+    ''' <summary>Answers the message boxes (MessageBox.Show) that open on this UI thread with Yes / OK, as the user would.</summary>
+    Private Shared Function AnswerMessageBoxes(seen As List(Of String)) As System.Windows.Forms.Timer
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     File.AppendAllText("/l/forms.txt", f.GetType().FullName & ":" & f.Text & ":" & String.Join("|", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))) & vbLf)
+                                     If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                     seen.Add(f.Text)
+                                     Dim btn = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK)
+                                     If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
+
+    <Fact>
+    Public Sub A_closed_account_is_reprinted_as_a_duplicate()
+        ClosedAccount("000611", 611, "10611", "ENCHILADAS REPRINT")
+        Dim since = DateTime.Now.AddSeconds(-1)
+        Dim listed As Integer
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTASDUP")
+                       SetGlobal("mOpc", 5)
+                       Dim seen As New List(Of String)
+                       Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                       Using frm As New PosPdv.frmPos_ReimprimirCtasCerr
+                           frm.Show()
+                           Application.DoEvents()
+                           Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                           listed = grd.Rows.Count
+                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000611")
+                           grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                           CType(frm.Controls.Find("btnImprimir", True)(0), Button).PerformClick()
+                           frm.Close()
+                       End Using
+                       t1.Stop() : t2.Stop()
+                   End Sub)
+        Assert.True(listed >= 1)
+        Dim jobs = Spooled("NOTASDUP", since)
+        Assert.Single(jobs)
+        Assert.Contains("ENCHILADAS REPRINT", jobs(0))
+        Assert.Contains("D  U  P  L  I  C  A  D  O", jobs(0))
+    End Sub
+End Class

@@ -305,6 +305,7 @@ GO
 
 -- Bitacora de envios de correo.
 CREATE TABLE PdvEnv (
+    PdvEnv_Con int IDENTITY(1, 1) NOT NULL PRIMARY KEY,
     PdvEnv_Fec datetime,
     PdvEnv_Sta char(1),
     PdvEnv_Emp char(4),

@@ -22,6 +22,14 @@ Public Class ClosedAccountTests
         Return ptr
     End Function
 
+    ''' <summary>An installed report file (its content is not read), under both spellings of the path.</summary>
+    Private Sub Template(folder As String, name As String)
+        File.WriteAllText(fx.Work & folder & "\" & name, "")
+        Dim d = Path.Combine(fx.Work, folder.Trim("\"c).Replace("\"c, "/"c))
+        Directory.CreateDirectory(d)
+        File.WriteAllText(Path.Combine(d, name), "")
+    End Sub
+
     Private Function Spooled(printer As String, since As DateTime) As List(Of String)
         Dim dir = Path.Combine(fx.Work, "spool", printer)
         If Not Directory.Exists(dir) Then Return New List(Of String)
@@ -36,7 +44,8 @@ Public Class ClosedAccountTests
                                      File.AppendAllText("/l/forms.txt", f.GetType().FullName & ":" & f.Text & ":" & String.Join("|", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))) & vbLf)
                                      If f.GetType().Name <> "MessageBoxForm" Then Continue For
                                      seen.Add(f.Text)
-                                     Dim btn = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK)
+                                     File.AppendAllText("/l/forms.txt", "buttons:" & String.Join(",", f.Controls.Cast(Of Control).Select(Function(c) c.GetType().Name & "=" & c.Text)) & vbLf)
+                                     Dim btn = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) {"Yes", "OK"}.Contains(b.Text.Replace("&", "")))
                                      If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
                                  Next
                              End Sub
@@ -47,6 +56,7 @@ Public Class ClosedAccountTests
     <Fact>
     Public Sub A_closed_account_is_reprinted_as_a_duplicate()
         ClosedAccount("000611", 611, "10611", "ENCHILADAS REPRINT")
+        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
         Dim since = DateTime.Now.AddSeconds(-1)
         Dim listed As Integer
         OnUiThread(Sub()
@@ -72,5 +82,70 @@ Public Class ClosedAccountTests
         Assert.Single(jobs)
         Assert.Contains("ENCHILADAS REPRINT", jobs(0))
         Assert.Contains("D  U  P  L  I  C  A  D  O", jobs(0))
+    End Sub
+
+    <Fact>
+    Public Sub A_closed_ticket_is_cancelled_into_the_Cer_tables_and_the_alert_is_mailed()
+        Dim ptr = ClosedAccount("000612", 612, "10612", "POZOLE CANCELADO")
+        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+        ' A manager (authorisation 7) whose report flags ask for the cancelled-folios PDF (flag 121 of his vector).
+        Dim vec = StrDup(200, "0").ToCharArray() : vec(120) = "1"c
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9612', 'GERENTE ALERTAS', 'GERENTE', '1', '7', @p0, 'gerente@example.com')", New String(vec))
+        Dim mailDir = Path.Combine(fx.Work, "mail")
+        Dim smtp As New Process()
+        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        smtp.Start()
+        Dim pdf As String = Nothing
+        Try
+            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            Dim since = DateTime.Now.AddSeconds(-1)
+            Dim seen As New List(Of String)
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("mNomImpNot", "NOTASCAN")
+                           Dim vecPdv = StrDup(250, "0").ToCharArray() : vecPdv(53) = "1"c
+                           SetGlobal("mVecPdv", New String(vecPdv))
+                           Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(98) = "1"c
+                           SetGlobal("mVecEmp", New String(vecEmp))
+                           SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
+                           SetGlobal("mSvrSmtp", "127.0.0.1") : SetGlobal("mPtoSmtp", port) : SetGlobal("mSegSmtp", "1")
+                           SetGlobal("mDeEmi", "till@example.com") : SetGlobal("mPswEmi", "x") : SetGlobal("mAsuEmi", "PRUEBA") : SetGlobal("mMsgEmi", "")
+                           pdf = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Pdf\Reps\49_FoliosCancelados.pdf"
+                           Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                           Using frm As New PosPdv.frmPos_CuentasCerradas
+                               frm.Show()
+                               Application.DoEvents()
+                               Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                               Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000612")
+                               grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                               grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
+                               CType(frm.Controls.Find("btnCanc", True)(0), Button).PerformClick()
+                               frm.Close()
+                           End Using
+                           t1.Stop() : t2.Stop()
+                       End Sub)
+            Dim dbg = fx.Db.Table("BDPdv", "SELECT * FROM PdvCdxCer")
+            File.WriteAllText("/l/cer.txt", String.Join(",", dbg.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)) & vbLf & String.Join(vbLf, dbg.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray))))
+            Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPagCer", ptr)))
+            Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)))
+            Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCtaCer WHERE PdvCta_Cta = '000612'")))
+            Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdxCer WHERE PdvCdx_Cta = '000612'")))
+            Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPagCer WHERE PdvPag_Cta = '000612'")))
+            Dim jobs = Spooled("NOTASCAN", since)
+            Assert.Contains(jobs, Function(j) j.Contains("POZOLE CANCELADO") AndAlso j.Contains("F O L I O   C A N C E L A D O"))
+            ' The alert: one message to the manager with the cancelled-folios PDF listing the folio.
+            Dim deadline = DateTime.Now.AddSeconds(10)
+            While DateTime.Now < deadline AndAlso (Not Directory.Exists(mailDir) OrElse Directory.GetFiles(mailDir, "*.pdf", SearchOption.AllDirectories).Length = 0)
+                Thread.Sleep(200)
+            End While
+            Dim envelope = File.ReadAllText(Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Single())
+            Assert.Contains("gerente@example.com", envelope)
+            Dim attached = Directory.GetFiles(mailDir, "*.pdf", SearchOption.AllDirectories).Single()
+            Assert.EndsWith("49_FoliosCancelados.pdf", attached)
+            Assert.Contains("00000612", File.ReadAllText(attached))
+        Finally
+            smtp.Kill()
+            If pdf IsNot Nothing Then File.Delete(pdf)
+        End Try
     End Sub
 End Class

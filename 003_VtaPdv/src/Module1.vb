@@ -1,8 +1,6 @@
 Module Module1
-    Public mResolucion As String
     Public mRes As Integer
 
-    Public mGrd As DataGrid
     Public mGrdView As DataGridView
     ''' <summary>
     ''' This is the size passed to ResizeForm when mRes is 1.

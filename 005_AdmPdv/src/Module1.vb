@@ -1,7 +1,6 @@
 ' The part's globals: Form1 and frmAdm_MsgConectSql use them and the part had no Module1 (issue 8),
 ' declared as the other parts' Module1 files declare the same names.
 Module Module1
-    Public mResolucion As String
     Public mRes As Integer
     Public mWidht As Integer = 1024
     Public mHeight As Integer = 768

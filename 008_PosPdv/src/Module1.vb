@@ -3,7 +3,6 @@
 ''' visible to every other screen until something overwrites it. Nothing here uses locking.
 ''' </summary>
 Module Module1
-    Public mResolucion As String
     Public mRes As Integer
     ''' <summary>
     ''' These defaults hold only until another screen assigns different values.
@@ -182,7 +181,6 @@ Module Module1
     ''' <summary>
     ''' Grid references start as Nothing and point at whichever grid was last assigned.
     ''' </summary>
-    Public mGrd As DataGrid
     Public mGrdView As DataGridView
 
     Public mbolTieAir, mbolCerTieAir, mPropEfe As Boolean

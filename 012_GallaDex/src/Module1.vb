@@ -97,7 +97,6 @@ Module Module1
     Public mdatFecSel As Date
     Public strTipo As String
     Public strActividad As String
-    Public mGrd As DataGrid
     Public mGrdView As DataGridView
     Public claRegSeg As New claseRegistraSeguridad
     Public mTimeOut As Integer = 160
@@ -185,4 +184,13 @@ Module Module1
         Next
     End Sub
     Public modDataViewEys, modDataViewEsEfe, modDataViewCan As New DataView, mdecVtaTot As Decimal ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb), typed as 008's.
+    ' The grid claseResizeForm.ResizeGrid resizes: 013's own module global, set here.
+    Public Property mGrd As DataGrid
+        Get
+            Return CmdPdv.Module1.mGrd
+        End Get
+        Set(value As DataGrid)
+            CmdPdv.Module1.mGrd = value
+        End Set
+    End Property
 End Module

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Module Module1
+Public Module Module1
     Public mResolucion As String
     Public mRes As Integer
     Public mImp As String

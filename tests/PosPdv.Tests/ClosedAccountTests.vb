@@ -17,6 +17,7 @@ Public Class ClosedAccountTests
     Private Function ClosedAccount(cta As String, folio As Integer, plu As String, item As String) As Integer
         Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_Iva, PdvCta_Cam, PdvCta_Pro, PdvCta_Caj, PdvCta_Fol, PdvCta_FolTxt, PdvCta_StaAbi, PdvCta_Tip, PdvCta_NumImp, PdvCta_91, PdvCta_Loc) VALUES ('14:00', GETDATE(), '01', @p0, 2, 1, '1001', 100.00, 0, 0, 0, '1001', @p1, @p2, '1', 1, 1, 100.00, '1')", cta, folio, folio.ToString("00000000"))
         Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", cta))
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p1, '0', 50.00)", plu, item)
         Exec(fx.Db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, 2, 50.00, 100.00, '0', @p2, 0, '1001', '1001', '1', @p3, @p3, '1')", ptr, cta, plu, item)
         Exec(fx.Db, "INSERT INTO PdvPag (PdvPag_Ptr, PdvPag_Hor, PdvPag_Fec, PdvPag_Pos, PdvPag_Cta, PdvPag_Not, PdvPag_Abr, PdvPag_Ord, PdvPag_Loc, PdvPag_Plu, PdvPag_NomL, PdvPag_NomC, PdvPag_Imp, PdvPag_Pro, PdvPag_Ext) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, '1001', '1001', '1', '91101', 'EFECTIVO', 'EFECTIVO', 100.00, 0, '100.00')", ptr, cta)
         Return ptr
@@ -41,10 +42,8 @@ Public Class ClosedAccountTests
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     File.AppendAllText("/l/forms.txt", f.GetType().FullName & ":" & f.Text & ":" & String.Join("|", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))) & vbLf)
                                      If f.GetType().Name <> "MessageBoxForm" Then Continue For
                                      seen.Add(f.Text)
-                                     File.AppendAllText("/l/forms.txt", "buttons:" & String.Join(",", f.Controls.Cast(Of Control).Select(Function(c) c.GetType().Name & "=" & c.Text)) & vbLf)
                                      Dim btn = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) {"Yes", "OK"}.Contains(b.Text.Replace("&", "")))
                                      If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
                                  Next
@@ -124,9 +123,7 @@ Public Class ClosedAccountTests
                            End Using
                            t1.Stop() : t2.Stop()
                        End Sub)
-            Dim dbg = fx.Db.Table("BDPdv", "SELECT * FROM PdvCdxCer")
-            File.WriteAllText("/l/cer.txt", String.Join(",", dbg.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)) & vbLf & String.Join(vbLf, dbg.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray))))
-            Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPagCer", ptr)))
+            Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Con = @p0", ptr)))
             Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)))
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCtaCer WHERE PdvCta_Cta = '000612'")))
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdxCer WHERE PdvCdx_Cta = '000612'")))

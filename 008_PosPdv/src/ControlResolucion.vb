@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 ' Written for 008: frmPos_MenuPrincipal restores the screen size on exit with
 ' ControlResolucion.SetResolution(width, height, bits) and nothing defined it. It asks Windows for the
 ' display mode (ChangeDisplaySettings); where the display can't be changed (no user32, as under Mono on

@@ -191,7 +191,7 @@ Partial Public Class frmPdv_AltaClientes
 
     'Prueba
     Dim bolExiCliPdv, bolExiCliOpe, bolExiCliOpePri, bolNvaCve, bolExiCliRfc, bolErr As Boolean
-    Dim strRfc, strRegFis, strUsoCfdi As String
+    Dim strRfc As String = "", strRegFis As String = "", strUsoCfdi As String = ""  ' blank until a client is read: the CSV import writes them as they stand
     Dim strRfcSeg, strRegFisSeg, strUsoCfdiSeg As String
 
     'Telefono

@@ -1,4 +1,3 @@
-Imports iTextSharp.text.pdf
 ''' <summary>
 ''' The barcode helper frmPdv_ConsPrueba's second button calls (in no part): the Code 128 image of a
 ''' text, drawn as the first button draws it (iTextSharp's Barcode128, black on white smoke).

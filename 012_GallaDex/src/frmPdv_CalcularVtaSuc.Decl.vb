@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The declarations piece of frmPdv_CalcularVtaSuc (in no part): the designer's controls nothing
 ''' declares, the branch list's working fields, the constructor that runs InitializeComponent, and

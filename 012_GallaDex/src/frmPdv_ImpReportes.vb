@@ -1,4 +1,3 @@
-Imports CrystalDecisions.CrystalReports.Engine
 ''' <summary>
 ''' 012's report viewer (in no part; 008's frmPos_ImpReportes reads 008's own globals, so 012 holds
 ''' its own with only what 012 uses): the report is chosen by modRep (and mtipRep where one code has

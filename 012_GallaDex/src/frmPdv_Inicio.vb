@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The start and exit screens the main menu declares and no part defines, each in its plainest
 ''' working form: the splash shown while the menu loads, the login asked when User.dat holds no

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.IO
 ''' <summary>
 ''' The start of the back office (its Load is in no part): it reads the arguments the till and 003
 ''' pass ("licence server [mode user]") into the globals, builds the connection strings as the other

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' Reports 15 to 19 of the POS reports (buttons "15  Corte de Cajero", "16  Cortesías y Descuentos",
 ''' "17  Cancelaciones", "18  Transferencias", "19  Propinas"), which no piece of 012 holds: from their twins in

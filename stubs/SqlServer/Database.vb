@@ -1,8 +1,6 @@
 ' SQL Server stand-in (stands in for Microsoft SQL Server): one database = one SQLite file, with the
 ' stand-in's own bookkeeping tables (__identity, __lastid, __viewcols, __procs, __meta) and the functions
 ' and collations the rewritten SQL calls.
-Imports System.Globalization
-Imports System.Text.RegularExpressions
 
 Namespace SqlServerStandIn
 

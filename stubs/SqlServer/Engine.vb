@@ -1,6 +1,5 @@
 ' SQL Server stand-in (stands in for Microsoft SQL Server): the databases (catalog in the data folder),
 ' and the execution of T-SQL batches: control flow (IF/BEGIN/END), DDL, DML, procedures and administration.
-Imports System.Text.RegularExpressions
 
 Namespace SqlServerStandIn
 

@@ -16,7 +16,6 @@
 '   --verbose       logs every SQLite statement;  --log FILE  writes the log to FILE instead of stderr
 '   --parent-pid N  ends the stand-in when process N ends (used by tests/TestSupport)
 '   --drive-root D  Windows paths X:\a\b named in SQL are D/a/b instead of <data>/X/a/b
-Imports System.Threading
 
 Namespace SqlServerStandIn
     Public Module Program

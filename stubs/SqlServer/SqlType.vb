@@ -1,7 +1,6 @@
 ' SQL Server stand-in (stands in for Microsoft SQL Server): the SQL Server data types the stand-in
 ' announces in its result sets, how each is written on the wire (TDS TYPE_INFO and values), and how
 ' the values SQLite keeps become those types.
-Imports System.Globalization
 
 Namespace SqlServerStandIn
 

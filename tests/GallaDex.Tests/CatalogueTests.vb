@@ -16,6 +16,9 @@ Public Class CatalogueTests
     Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), ParamArray close As String()) As List(Of String)
         SetStart(fx)
         SetGlobal("mVecPdv", StrDup(250, "0"))
+        ' The user the start's login leaves (each save writes its audit entry under it).
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
         Dim seen As New List(Of String)
         OnUiThread(Sub()
                        Dim tmr = CloseDialogs(seen, close)
@@ -41,11 +44,11 @@ Public Class CatalogueTests
             Sub(frm)
                 Typed(frm, "txtCve", cve)
                 ' Enter on the key reads it (txtCve_KeyDown): a new one opens the fields.
-                CallPrivate(frm, "Proceso_Cve")
+                Run(frm, "Proceso_Cve")
                 Typed(frm, "txtNomL", nomL)
                 Typed(frm, "txtNomC", Left(nomL, 10))
                 Typed(frm, "txtPre", "25.50")
-                CallPrivate(frm, "Proceso_grabar")
+                Run(frm, "Proceso_grabar")
             End Sub)
     End Function
 
@@ -76,7 +79,7 @@ Public Class CatalogueTests
                 Typed(frm, "txtNomL", "HAMBURGUESA SENCILLA")
                 Typed(frm, "txtNomC", "HAMB SENC")
                 Typed(frm, "txtPre1", "89.00")
-                CallPrivate(frm, "Proceso_grabar")
+                Run(frm, "Proceso_grabar")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvPlu_NomL, PdvPlu_Pre1 FROM PdvPlu WHERE PdvPlu_Cve = '10001'")
         Assert.True(t.Rows.Count = 1, "no PdvPlu row; messages: " & String.Join(" | ", seen))
@@ -93,7 +96,7 @@ Public Class CatalogueTests
                 Typed(frm, "txtNomL", "MARIA LOPEZ PEREZ")
                 Typed(frm, "txtNomC", "MARIA")
                 Typed(frm, "txtPsw", "4321")
-                CallPrivate(frm, "Proceso_grabar")
+                Run(frm, "Proceso_grabar")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvEmp_NomL, PdvEmp_Psw FROM PdvEmp WHERE PdvEmp_Cve = '0123'")
         Assert.True(t.Rows.Count = 1, "no PdvEmp row; messages: " & String.Join(" | ", seen))
@@ -101,18 +104,29 @@ Public Class CatalogueTests
         Assert.Equal("4321", CStr(t.Rows(0)(1)).Trim)
     End Sub
 
-    <Fact>
-    Public Sub A_new_pos_terminal_is_saved_in_PdvPos()
-        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve = @p0", "07")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPos)(
+    Private Function SavePos(cve As String, des As String, tabIni As String) As List(Of String)
+        Return OnScreen(Of GallaDex.frmPdv_AltaPos)(
             Sub(frm)
-                Typed(frm, "txtCve", "07")
-                Typed(frm, "txtDes", "CAJA TERRAZA")
-                CallPrivate(frm, "Proceso_grabar")
+                Typed(frm, "txtCve", cve)
+                Typed(frm, "txtDes", des)
+                Typed(frm, "txtTabIni", tabIni)
+                Run(frm, "Proceso_grabar")
             End Sub)
-        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPos_Des FROM PdvPos WHERE PdvPos_Cve = '07'")
+    End Function
+
+    <Fact>
+    Public Sub A_pos_terminal_is_saved_in_PdvPos_only_with_an_existing_start_board()
+        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve = @p0", "07")
+        Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = @p0", "071")
+        SavePos("07", "CAJA TERRAZA", "071")
+        Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = @p0", "07")))
+
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des) VALUES (@p0, @p1)", "071", "TABLERO TERRAZA")
+        Dim seen = SavePos("07", "CAJA TERRAZA", "071")
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPos_Des, PdvPos_TabIni FROM PdvPos WHERE PdvPos_Cve = '07'")
         Assert.True(t.Rows.Count = 1, "no PdvPos row; messages: " & String.Join(" | ", seen))
         Assert.Equal("CAJA TERRAZA", CStr(t.Rows(0)(0)).Trim)
+        Assert.Equal("071", CStr(t.Rows(0)(1)).Trim)
     End Sub
 
     <Fact>
@@ -123,7 +137,7 @@ Public Class CatalogueTests
                 Typed(frm, "txtCve", "005")
                 Typed(frm, "txtDes", "COCINA CALIENTE")
                 Typed(frm, "txtUrl", "COCINA1")
-                CallPrivate(frm, "Proceso_grabar")
+                Run(frm, "Proceso_grabar")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvImp_Des, PdvImp_Url FROM PdvImp WHERE PdvImp_Cve = '005'")
         Assert.True(t.Rows.Count = 1, "no PdvImp row; messages: " & String.Join(" | ", seen))
@@ -138,11 +152,11 @@ Public Class CatalogueTests
             Sub(frm)
                 Typed(frm, "txtCve", "5512345678")
                 ' Enter on the key (txtCve_KeyDown) reads it.
-                CallPrivate(frm, "Proceso_Cliente")
+                Run(frm, "Proceso_Cliente")
                 Typed(frm, "txtNom", "JUAN GARCIA")
                 Typed(frm, "txtDom", "AV REFORMA 100")
                 Typed(frm, "txtRfc", "GAJU800101AB1")
-                CallPrivate(frm, "Proceso_Grabar")
+                Run(frm, "Proceso_Grabar")
             End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT * FROM PdvCli WHERE PdvCli_Cve = '5512345678'")
         Assert.True(t.Rows.Count = 1, "no PdvCli row; messages: " & String.Join(" | ", seen))

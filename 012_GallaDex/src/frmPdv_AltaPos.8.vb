@@ -696,7 +696,7 @@ Partial Public Class frmPdv_AltaPos
         lblPlu.Text = ""
     End Sub
 
-    Private Sub chkDupTv_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkDupTv_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDupTv.CheckedChanged
         Select Case chkDupTv.Checked
             Case False
                 fraDupTv.Enabled = False

@@ -244,6 +244,14 @@ Partial Public Class frmPdv_AltaSku
         Alta_Insumo()
     End Sub
 
+    ''' <summary>Consultar tablas de Ieps: the key chosen goes to txtIeps, whose TextChanged reads the table.</summary>
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem2.Click
+        Dim frm As New frmPdv_ConsultarIeps
+        frm.ShowDialog()
+        If frm.Clave = "" Then txtIeps.Focus() Else txtIeps.Text = frm.Clave
+        frm.Dispose()
+    End Sub
+
     Private Sub AltaTablaDeIepsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AltaTablaDeIepsToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim frm As New frmPdv_AltaTablaIeps

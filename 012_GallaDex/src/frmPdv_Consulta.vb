@@ -147,3 +147,15 @@ Public Class frmPdv_ConsultarMot
         mCveMot = strCve
     End Sub
 End Class
+
+''' <summary>The IEPS tax tables (PdvIeps, which has no view); the chosen key stays in Clave for the caller.</summary>
+Public Class frmPdv_ConsultarIeps
+    Inherits frmPdv_Consulta
+    Public Property Clave As String = ""
+    Public Sub New()
+        MyBase.New("Consulta de tablas de Ieps", "(SELECT PdvIeps_Cve AS aCve, PdvIeps_Porc AS aPorc FROM PdvIeps) AS tabIeps", "aCve")
+    End Sub
+    Protected Overrides Sub Asignar(ByVal strCve As String, ByVal strDes As String)
+        Clave = strCve
+    End Sub
+End Class

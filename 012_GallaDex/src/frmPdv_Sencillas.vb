@@ -91,62 +91,6 @@ Public Class frmPdv_AsignarCertificado
     End Sub
 End Class
 
-''' <summary>Asignar plus en tableros: the PLUs of a board.</summary>
-Public Class frmPdv_AltaTablerosPlu
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Asignar plus en tableros", "Asignar plus en tableros")
-    End Sub
-End Class
-
-''' <summary>Baja múltiple de plus: the bulk PLU removal.</summary>
-Public Class frmPdv_BajaMultPlus
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Baja múltiple de plus", "Baja múltiple de plus")
-    End Sub
-End Class
-
-''' <summary>Duplicar tablero: a board copied to another.</summary>
-Public Class frmPdv_DupTab
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Duplicar tablero", "Duplicar tablero")
-    End Sub
-End Class
-
-''' <summary>Combo de cubetas: a bucket combo.</summary>
-Public Class frmPdv_AltaCmbCub
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Combo de cubetas", "Combo de cubetas")
-    End Sub
-End Class
-
-''' <summary>Combo de cubetas por producto: a bucket combo by product.</summary>
-Public Class frmPdv_AltaCmbCubPro
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Combo de cubetas por producto", "Combo de cubetas por producto")
-    End Sub
-End Class
-
-''' <summary>Combo de cubetas con descuento: a bucket combo with discount.</summary>
-Public Class frmPdv_AltaCmbCubProDsc
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Combo de cubetas con descuento", "Combo de cubetas con descuento")
-    End Sub
-End Class
-
-''' <summary>Horario: an employee's schedule.</summary>
-Public Class frmPdv_Horario
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Horario", "Horario")
-    End Sub
-End Class
-
 ''' <summary>Formas de pago: the payment forms of a closed account.</summary>
 Public Class frmPdv_ConsultarFormasPago
     Inherits frmPdv_Sencilla

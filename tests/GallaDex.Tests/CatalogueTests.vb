@@ -1,7 +1,6 @@
 ' 012 GallaDex, menu Altas (behind the start's licence check): each catalogue screen is opened as its menu item
 ' opens it, a key is typed (its TextChanged/Enter lookup runs), the fields are filled and the screen's own save
 ' routine writes its table in the SQL Server stand-in; the CSV imports read a small file of their own format.
-Imports System.Windows.Forms
 
 <Collection("galladex")>
 Public Class CatalogueTests
@@ -12,8 +11,11 @@ Public Class CatalogueTests
         fx = fixture
     End Sub
 
-    ''' <summary>Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns the messages seen.</summary>
-    Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), ParamArray close As String()) As List(Of String)
+    ''' <summary>
+    ''' Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns the messages
+    ''' seen. With <paramref name="confirm"/> the user answers Yes to the screen's questions (else they are closed).
+    ''' </summary>
+    Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), Optional confirm As Boolean = False) As List(Of String)
         SetStart(fx)
         SetGlobal("mVecPdv", StrDup(250, "0"))
         ' The user the start's login leaves (each save writes its audit entry under it).
@@ -21,7 +23,7 @@ Public Class CatalogueTests
         SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
         Dim seen As New List(Of String)
         OnUiThread(Sub()
-                       Dim tmr = CloseDialogs(seen, close)
+                       Dim tmr = If(confirm, Answering(seen), CloseDialogs(seen))
                        Dim frm As New T
                        frm.Show()
                        Application.DoEvents()
@@ -32,6 +34,21 @@ Public Class CatalogueTests
                        frm.Dispose()
                    End Sub)
         Return seen
+    End Function
+
+    ''' <summary>Answers Yes to each question box (closes any other box), noting its title.</summary>
+    Private Shared Function Answering(seen As List(Of String)) As System.Windows.Forms.Timer
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not f.GetType().Name.Contains("MessageBox") Then Continue For
+                                     seen.Add("MessageBox: " & f.Text)
+                                     Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
+                                     If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
     End Function
 
     Private Shared Sub Typed(frm As Form, box As String, text As String)
@@ -163,6 +180,118 @@ Public Class CatalogueTests
         Assert.Equal("JUAN GARCIA", CStr(t.Rows(0)(1)).Trim)
     End Sub
 
+    <Fact>
+    Public Sub A_five_digit_client_is_copied_to_RfcClientes_and_OpeCli_when_both_are_enabled()
+        ' Billing (BDRfc) and receivables (BDOpe) live in databases of their own.
+        Using other = TestSupport.SqlStandIn.Start("BDRfc_", "BDOpe_")
+            Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = @p0", "40001")
+            Dim vec = StrDup(250, "0")
+            Mid(vec, 26, 1) = "1" : Mid(vec, 41, 1) = "1"
+            Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
+                Sub(frm)
+                    SetGlobal("mVecPdv", vec)
+                    SetGlobal("modstrcnnBDRfc", other.ConnectionString("BDRfc_"))
+                    SetGlobal("modstrcnnBDOpe", other.ConnectionString("BDOpe_"))
+                    SetGlobal("mCnxBdRfc", 1)
+                    SetGlobal("mCnxBdOpe", 1)
+                    Typed(frm, "txtCve", "40001")
+                    ' Enter on the key: a new five-digit client is opened in both copies.
+                    Run(frm, "Proceso_Cliente")
+                    Typed(frm, "txtNom", "COMERCIAL DEL NORTE")
+                    Typed(frm, "txtDom", "BLVD NORTE 55")
+                    Typed(frm, "txtRfc", "CNO900101AA1")
+                    Run(frm, "Proceso_Grabar")
+                End Sub)
+            Dim msgs = "; messages: " & String.Join(" | ", seen)
+            Assert.True(CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCli WHERE PdvCli_Cve = @p0", "40001")) = 1, "no PdvCli row" & msgs)
+            Dim rfc = other.Table("BDRfc_", "SELECT RfcClientes_Nombre, RfcClientes_ClaveRfc FROM RfcClientes WHERE RfcClientes_Cli = '40001'")
+            Assert.True(rfc.Rows.Count = 1, "no RfcClientes row" & msgs)
+            Assert.Equal("COMERCIAL DEL NORTE", CStr(rfc.Rows(0)(0)).Trim)
+            Assert.Equal("CNO900101AA1", CStr(rfc.Rows(0)(1)).Trim)
+            Dim ope = other.Table("BDOpe_", "SELECT * FROM OpeCli WHERE OpeCli_Cve = '40001'")
+            Assert.True(ope.Rows.Count = 1, "no OpeCli row" & msgs)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_new_board_gets_its_buttons_a_plu_on_one_and_is_duplicated_with_them()
+        For Each strTab In {"081", "082"}
+            Exec(fx.Db, "DELETE PdvTbc WHERE PdvTbc_Tab = @p0", strTab)
+            Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = @p0", strTab)
+        Next
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10081")
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3)", "10081", "PAPAS A LA FRANCESA", "PAPAS", 30D)
+        ' Altas > Tableros: a new board with its 100 empty buttons.
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTableros)(
+            Sub(frm)
+                Typed(frm, "txtCve", "081")
+                Typed(frm, "txtDes", "BEBIDAS")
+                Run(frm, "Proceso_grabar")
+            End Sub)
+        Assert.True(CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbc WHERE PdvTbc_Tab = @p0", "081")) = 100, "board 081 buttons; messages: " & String.Join(" | ", seen))
+        ' Altas > Asignar plus en tableros: the PLU on button 5; a PLU that does not exist is refused.
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaTablerosPlu)(
+            Sub(frm)
+                Typed(frm, "txtTab", "081")
+                Typed(frm, "txtBtn", "6")
+                Typed(frm, "txtPlu", "19999")
+                Run(frm, "Asignar_Plu")
+                Typed(frm, "txtBtn", "5")
+                Typed(frm, "txtPlu", "10081")
+                Run(frm, "Asignar_Plu")
+            End Sub))
+        Assert.Equal(DBNull.Value, Scalar(fx.Db, "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = @p0", "081006"))
+        Assert.Equal("10081", CStr(Scalar(fx.Db, "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = @p0", "081005")).Trim)
+        ' Tableros > Duplicar: board 082 as a copy of 081, buttons and PLU included.
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_DupTab)(
+            Sub(frm)
+                Typed(frm, "txtOri", "081")
+                Typed(frm, "txtDes", "082")
+                Typed(frm, "txtNom", "BEBIDAS TERRAZA")
+                Run(frm, "Duplicar_Tablero")
+            End Sub))
+        Dim msgs = "; messages: " & String.Join(" | ", seen)
+        Assert.True(CStr(If(Scalar(fx.Db, "SELECT PdvTbt_Des FROM PdvTbt WHERE PdvTbt_Cve = @p0", "082"), "")).Trim = "BEBIDAS TERRAZA", "board 082" & msgs)
+        Assert.Equal(100, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbc WHERE PdvTbc_Tab = @p0", "082")))
+        Assert.Equal("10081", CStr(Scalar(fx.Db, "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = @p0", "082005")).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub The_bulk_plu_removal_deletes_the_plus_of_the_range_only()
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve IN ('50001','50002','50003')")
+        For Each cve In {"50001", "50002", "50003"}
+            Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p1, @p2)", cve, "PLU " & cve, 1D)
+        Next
+        Dim seen = OnScreen(Of GallaDex.frmPdv_BajaMultPlus)(
+            Sub(frm)
+                Typed(frm, "txtIni", "50001")
+                Typed(frm, "txtFin", "50002")
+                ' What "Borrar" runs once the removal is confirmed.
+                Run(frm, "Borrar_Plus")
+            End Sub)
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPlu_Cve FROM PdvPlu WHERE PdvPlu_Cve IN ('50001','50002','50003')")
+        Assert.True(t.Rows.Count = 1, "PLUs left: " & t.Rows.Count & "; messages: " & String.Join(" | ", seen))
+        Assert.Equal("50003", CStr(t.Rows(0)(0)).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub The_price_change_saves_the_edited_prices_as_the_plus_temporary_prices()
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "60001")
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Mod) VALUES (@p0, @p1, @p1, @p2, @p3)", "60001", "PLU 60001", 10D, "0")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ModifPrecios)(
+            Sub(frm)
+                ' The price typed in the grid, then Guardar (confirmed).
+                For Each drv As DataRowView In Member(Of DataView)(frm, "davPlu")
+                    If drv("aCve").ToString.Trim = "60001" Then drv("aPre1") = 12.5D
+                Next
+                CallPrivate(frm, "GuardarToolStripButton_Click", Nothing, EventArgs.Empty)
+            End Sub, confirm:=True)
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPlu_Prk1, PdvPlu_Pre1 FROM PdvPlu WHERE PdvPlu_Cve = '60001'")
+        Assert.True(Not IsDBNull(t.Rows(0)(0)), "no temporary price; messages: " & String.Join(" | ", seen))
+        Assert.Equal(12.5D, CDec(t.Rows(0)(0)))
+        Assert.Equal(10D, CDec(t.Rows(0)(1)))
+    End Sub
+
     ''' <summary>Writes a CSV of the import's own format in a fresh folder and returns its path.</summary>
     Private Shared Function Csv(name As String, ParamArray lines As String()) As String
         Dim dir = Path.Combine(Path.GetTempPath(), "galladex-csv-" & Guid.NewGuid().ToString("N").Substring(0, 8))
@@ -180,6 +309,7 @@ Public Class CatalogueTests
                        "0201,PEDRO RAMIREZ,PEDRO,1",
                        "0202,LUISA TORRES,LUISA,3",
                        "203,SIN CUATRO DIGITOS,X,1")
+        InstallationFolder("VortexDocs", "Pdv")
         Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
             Sub(frm)
                 ' What Importar_Empleados does once the file is chosen and the import confirmed.
@@ -201,6 +331,7 @@ Public Class CatalogueTests
                        "1,5598765431,ANA RUIZ,CALLE 1 NUM 2,ESQUINA",
                        "2,5598765432,JOSE DIAZ,CALLE 3 NUM 4,",
                        "3,12345,TELEFONO CORTO,CALLE 5,")
+        InstallationFolder("SierraDocs", "Pdv")
         Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
             Sub(frm)
                 SetField(frm, "strTxt", file)
@@ -211,6 +342,39 @@ Public Class CatalogueTests
         Assert.True(t.Rows.Count = 2, "clients imported: " & t.Rows.Count & "; messages: " & String.Join(" | ", seen))
     End Sub
 
+    <Fact>
+    Public Sub The_bulk_plu_import_registers_new_plus_with_prices_in_hundredths()
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve IN ('20001','20002','30001')")
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3)", "30001", "YA EXISTE", "YA EXISTE", 1D)
+        Dim file = Csv("CatalogoPlus.csv",
+                       "20001,REFRESCO DE COLA,REFRESCO,2500,2700,3000,1,,,0",
+                       "20002,CAFE AMERICANO,CAFE,3550,,,,,,0",
+                       "30001,OTRO NOMBRE,OTRO,100,,,,,,0",
+                       "20003,SIN NOMBRE CORTO,,100,,,,,,0")
+        ' The screen writes its error list to \SierraDocs\Pdv of the current drive: it runs from the one-letter folder /j.
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory("/j/SierraDocs/Pdv")
+        Dim seen As List(Of String)
+        Try
+            Directory.SetCurrentDirectory("/j")
+            seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(
+                Sub(frm)
+                    ' What ImportarPluToolStripButton1 runs once the file is chosen and the import confirmed.
+                    SetField(frm, "strTxt", file)
+                    Run(frm, "Calcular_registros")
+                    Run(frm, "Registrar_Plus")
+                End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPlu_Cve, PdvPlu_NomL, PdvPlu_Pre1, PdvPlu_Pre2 FROM PdvPlu WHERE PdvPlu_Cve IN ('20001','20002','20003','30001') ORDER BY PdvPlu_Cve")
+        Assert.True(t.Rows.Count = 3, "PLUs after the import: " & t.Rows.Count & "; messages: " & String.Join(" | ", seen))
+        Assert.Equal(25D, CDec(t.Rows(0)(2)))
+        Assert.Equal(27D, CDec(t.Rows(0)(3)))
+        Assert.Equal(35.5D, CDec(t.Rows(1)(2)))
+        Assert.Equal("YA EXISTE", CStr(t.Rows(2)(1)).Trim)
+    End Sub
+
     ''' <summary>Calls a routine of a screen, keeping the stack of what it threw.</summary>
     Private Shared Sub Run(target As Object, name As String)
         Dim m = target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
@@ -219,6 +383,14 @@ Public Class CatalogueTests
         Catch ex As Reflection.TargetInvocationException
             Throw New Exception(name & ": " & ex.InnerException.ToString(), ex.InnerException)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The installation folder an import writes its result file to (a fixed "C:\..." path; with MONO_IOMAP, as the
+    ''' test host runs, it lies under the current folder).
+    ''' </summary>
+    Private Shared Sub InstallationFolder(ParamArray parts As String())
+        Directory.CreateDirectory(Path.Combine({Directory.GetCurrentDirectory(), "C:"}.Concat(parts).ToArray()))
     End Sub
 
     Private Shared Sub SetField(target As Object, name As String, value As Object)

@@ -63,4 +63,90 @@ Public Class ReportTests
         Assert.Contains("000451", jobs(0))
         Assert.DoesNotContain("000452", jobs(0))
     End Sub
+
+    <Fact>
+    Public Sub Report_14_lists_the_cancelled_folios_chosen_in_its_dialog()
+        ' A ticket cancelled earlier (frmPos_CuentasCerradas moves it into PdvCtaCer).
+        Exec(fx.Db, "INSERT INTO PdvCtaCer (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Abr, PdvCta_Caj, PdvCta_Sub, PdvCta_Iva, PdvCta_FolTxt, PdvCta_Loc, PdvCta_NumPro) VALUES ('15:20', GETDATE(), '01', '000814', 2, '1001', '1001', 180.00, 0, '00000814', '1', '1001')")
+        Dim since = DateTime.Now.AddSeconds(-1)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTAS14")
+                       SetGlobal("mSuc", "000")
+                       SetGlobal("mCaj", "1001") : SetGlobal("mEmp", "1001")
+                       ' The option dialog (frmPos_AsignarAudFolCan): the cashier picks "folios cancelados".
+                       Dim tmr As New System.Windows.Forms.Timer With {.Interval = 250}
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    If f.GetType().Name = "frmPos_AsignarAudFolCan" Then CType(f.Controls.Find("btnFolCan", True)(0), Button).PerformClick()
+                                                Next
+                                            End Sub
+                       tmr.Start()
+                       Using frm As New PosPdv.frmPos_ReportesPos
+                           frm.Show()
+                           Application.DoEvents()
+                           CallPrivate(frm, "Rep_14")
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Dim jobs = Spooled("NOTAS14", since)
+        Assert.Single(jobs)
+        Assert.Contains("Report: cyrAudCtaCer", jobs(0))
+        Assert.Contains("00000814", jobs(0))
+    End Sub
+
+    <Fact>
+    Public Sub The_closing_reports_are_mailed_to_management()
+        ' Management (authorisation 9) with an address; report 14's account audit is an installed report file.
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9777', 'GERENTE GENERAL', 'GERENTE', '1', '9', @p0, 'general@example.com')", StrDup(200, "1"))
+        ' (Under a folder of its own: the screen deletes every .rpt of the temp folder, where the fixture's folder is.)
+        Dim pf = Directory.CreateDirectory(Path.Combine(fx.Work, "pf")).FullName
+        File.WriteAllText(pf & "\Orvalia Software\Punto de Venta\Reps\cyrRep06.rpt", "")
+        Directory.CreateDirectory(Path.Combine(pf, "Orvalia Software", "Punto de Venta", "Reps"))
+        File.WriteAllText(Path.Combine(pf, "Orvalia Software", "Punto de Venta", "Reps", "cyrRep06.rpt"), "")
+        Dim mailDir = Path.Combine(fx.Work, "mail-closing")
+        Dim smtp As New Process()
+        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        smtp.Start()
+        Try
+            Environment.SetEnvironmentVariable("programfiles", pf)
+            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("mSuc", "000") : SetGlobal("mCaj", "1001") : SetGlobal("mEmp", "1001") : SetGlobal("mdatFecVta", Today)
+                           SetGlobal("modNombreEmpresa", "EMPRESA") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO")
+                           SetGlobal("mSvrSmtp", "127.0.0.1") : SetGlobal("mPtoSmtp", port) : SetGlobal("mSegSmtp", "1")
+                           SetGlobal("mDeEmi", "till@example.com") : SetGlobal("mPswEmi", "x") : SetGlobal("mAsuEmi", "SUCURSAL") : SetGlobal("mMsgEmi", "")
+                           ' A terminal that sends the closing reports (flag 150), a manager (authorisation 9) logged in.
+                           Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(149) = "1"c
+                           SetGlobal("mVecPos", New String(vecPos)) : SetGlobal("mAut", "9")
+                           ' The confirmation ("Desea generar y enviar corte ...?") is answered Yes.
+                           Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+                           AddHandler tmr.Tick, Sub()
+                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                        If f.GetType().Name = "MessageBoxForm" Then f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                    Next
+                                                End Sub
+                           tmr.Start()
+                           Using frm As New PosPdv.frmPos_ReportesPos
+                               frm.Show()
+                               Application.DoEvents()
+                               CType(frm.Controls.Find("btnEnvRepCie", True)(0), Button).PerformClick()
+                           End Using
+                           tmr.Stop()
+                       End Sub)
+            Dim deadline = DateTime.Now.AddSeconds(10)
+            While DateTime.Now < deadline AndAlso (Not Directory.Exists(mailDir) OrElse Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Length = 0)
+                Thread.Sleep(200)
+            End While
+            Dim envelope = File.ReadAllText(Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Single())
+            Assert.Contains("general@example.com", envelope)
+            For Each name In {"02_VentasPorCategoria", "03_VentasPorSubCategoria", "04_VentasPorHora", "10_AltoMovPluPorImporte", "11_AltoMovPluPorCantidad", "14_AuditoriaDeCuentas", "27_VentasDelDia", "30_ReporteEjecutivo"}
+                Assert.Contains(name & ".pdf", envelope)
+            Next
+        Finally
+            smtp.Kill()
+            Environment.SetEnvironmentVariable("programfiles", fx.Work)
+        End Try
+    End Sub
 End Class

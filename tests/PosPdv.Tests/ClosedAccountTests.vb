@@ -132,12 +132,12 @@ Public Class ClosedAccountTests
             Assert.Contains(jobs, Function(j) j.Contains("POZOLE CANCELADO") AndAlso j.Contains("F O L I O   C A N C E L A D O"))
             ' The alert: one message to the manager with the cancelled-folios PDF listing the folio.
             Dim deadline = DateTime.Now.AddSeconds(10)
-            While DateTime.Now < deadline AndAlso (Not Directory.Exists(mailDir) OrElse Directory.GetFiles(mailDir, "*.pdf", SearchOption.AllDirectories).Length = 0)
+            While DateTime.Now < deadline AndAlso Not (Directory.Exists(mailDir) AndAlso Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Any(Function(f) File.ReadAllText(f).Contains("gerente@example.com")))
                 Thread.Sleep(200)
             End While
-            Dim envelope = File.ReadAllText(Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Single())
-            Assert.Contains("gerente@example.com", envelope)
-            Dim attached = Directory.GetFiles(mailDir, "*.pdf", SearchOption.AllDirectories).Single()
+            ' (Other managers with an address get their own message.)
+            Dim message = Path.GetDirectoryName(Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Single(Function(f) File.ReadAllText(f).Contains("gerente@example.com")))
+            Dim attached = Directory.GetFiles(message, "*.pdf", SearchOption.AllDirectories).Single()
             Assert.EndsWith("49_FoliosCancelados.pdf", attached)
             Assert.Contains("00000612", File.ReadAllText(attached))
         Finally

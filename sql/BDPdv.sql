@@ -718,7 +718,7 @@ CREATE TABLE PdvArq (
 GO
 CREATE VIEW vwArq AS SELECT PdvArq_Cve AS aCve, PdvArq_Plu AS aPlu, PdvArq_Tip AS aTip, PdvArq_Caj AS aCaj, PdvArq_Can AS aCan, PdvArq_Des AS aDes, PdvArq_Val AS aVal, PdvArq_Imp AS aImp FROM PdvArq
 GO
-CREATE VIEW vwCla AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
+CREATE VIEW vwCla AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva, '-' AS aTot, '-' AS aPor
 GO
 CREATE VIEW vwCliGrl AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
 GO

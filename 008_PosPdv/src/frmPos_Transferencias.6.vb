@@ -302,7 +302,8 @@ Partial Public Class frmPos_Transferencias
             .Columns.Item("Hora").DisplayIndex = 1
             .Columns.Item("MinEsp").DisplayIndex = 2
             .Columns.Item("NomCta").DisplayIndex = 3
-            .Columns.Item("PosC").DisplayIndex = 4
+            ' The designer names this column "Posc"; Mono looks column names up by case.
+            .Columns.Item("Posc").DisplayIndex = 4
             .Columns.Item("Per").DisplayIndex = 5
             .Columns.Item("NotC").DisplayIndex = 6
             .Columns.Item("LocC").DisplayIndex = 7

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The declarations piece of frmPdv_AltaEnrutamiento (in no part): the controls its designer creates,
 ''' the connections, adapters and working fields its code uses, and the constructor that runs

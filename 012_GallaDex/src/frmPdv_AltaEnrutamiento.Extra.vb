@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The routing routines frmPdv_AltaEnrutamiento calls and no piece holds: the terminal lookup, the
 ''' printers vector, the write of one PdvRef route and the save/delete loops over PLUs and

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The routines frmPdv_AltaPos calls and no piece holds: the grid of terminals, the read of one
 ''' terminal into the form (the columns its Proceso_grabar writes), the boards check before saving,

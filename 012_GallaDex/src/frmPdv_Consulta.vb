@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The lookups 012 opens and no part defines (ConsultarPlu, Sku, Loc, Pos, Imp, Mot, PluTemp), each in
 ''' its plainest working form, as frmPdv_ConsultarTab/ConsultarCli do: a grid over its view, narrowed

@@ -2,7 +2,6 @@
 ' the check has passed: the test sets the globals the start would have set (server, connection strings) and
 ' calls the next step itself, on an STA thread of its own. Message boxes the code opens on the way are closed by
 ' a timer, as a user would.
-Imports System.Windows.Forms
 
 Public Class StandInFixture
     Implements IDisposable

@@ -1,7 +1,6 @@
 ' 012 GallaDex behind the start's licence check: the routing screen (frmPdv_AltaEnrutamiento) writes a
 ' terminal/PLU route with its printers into PdvRef, and the parameters screen (frmPdv_ManParametros) reads PdvPrm
 ' on opening and writes the exchange rate and the options vector back.
-Imports System.Windows.Forms
 
 <Collection("galladex")>
 Public Class MaintenanceTests

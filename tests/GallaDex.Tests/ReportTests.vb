@@ -1,6 +1,5 @@
 ' 012 GallaDex, menu Reportes > Reportes POS (behind the start's licence check): a report button runs its
 ' report to the viewer with the rows of the database (button 34, "Catálogo de empleados").
-Imports System.Windows.Forms
 
 <Collection("galladex")>
 Public Class ReportTests

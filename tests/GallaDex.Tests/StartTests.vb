@@ -2,8 +2,6 @@
 ' licence file SS<key>.key first; no key ships, so the code's own refusal shows ("Acceso no autorizado...")
 ' and nothing else starts. Behind that check: the database, parameters and connections, then the user and
 ' the menu items its options allow, and modes 4, 5 and 6, which open their screen and end with it.
-Imports System.Runtime.InteropServices
-Imports System.Windows.Forms
 
 <Collection("galladex")>
 Public Class StartTests

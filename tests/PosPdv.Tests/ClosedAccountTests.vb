@@ -25,9 +25,9 @@ Public Class ClosedAccountTests
 
     ''' <summary>An installed report file (its content is not read), under both spellings of the path.</summary>
     Private Sub Template(folder As String, name As String)
-        File.WriteAllText(fx.Work & folder & "\" & name, "")
         Dim d = Path.Combine(fx.Work, folder.Trim("\"c).Replace("\"c, "/"c))
         Directory.CreateDirectory(d)
+        File.WriteAllText(fx.Work & folder & "\" & name, "")
         File.WriteAllText(Path.Combine(d, name), "")
     End Sub
 

@@ -101,8 +101,8 @@ Public Class ReportTests
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9777', 'GERENTE GENERAL', 'GERENTE', '1', '9', @p0, 'general@example.com')", StrDup(200, "1"))
         ' (Under a folder of its own: the screen deletes every .rpt of the temp folder, where the fixture's folder is.)
         Dim pf = Directory.CreateDirectory(Path.Combine(fx.Work, "pf")).FullName
-        File.WriteAllText(pf & "\Orvalia Software\Punto de Venta\Reps\cyrRep06.rpt", "")
         Directory.CreateDirectory(Path.Combine(pf, "Orvalia Software", "Punto de Venta", "Reps"))
+        File.WriteAllText(pf & "\Orvalia Software\Punto de Venta\Reps\cyrRep06.rpt", "")
         File.WriteAllText(Path.Combine(pf, "Orvalia Software", "Punto de Venta", "Reps", "cyrRep06.rpt"), "")
         Dim mailDir = Path.Combine(fx.Work, "mail-closing")
         Dim smtp As New Process()

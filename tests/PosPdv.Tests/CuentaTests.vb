@@ -1,0 +1,227 @@
+' 008 PosPdv: the open-accounts screen (frmPos_Cuenta) behind the licence check: the test sets what the start and
+' the login leave (terminal, employee) and opens the screen; its own routines open or resume an account (guests
+' asked by frmPos_Personas, the account row in PdvCta) and lead to the order screen (frmPos_Ordenar), which the
+' test notes and closes as the waiter would.
+Imports System.Windows.Forms
+
+<Collection("till")>
+Public Class CuentaTests
+
+    Private ReadOnly fx As StandInFixture
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    ''' <summary>An empty board T90 for the order screen to show (the order tests own T01/T02).</summary>
+    Private Sub Board()
+        If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbt WHERE PdvTbt_Cve = 'T90'")) > 0 Then Exit Sub
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des, PdvTbt_Exh, PdvTbt_Cua) VALUES ('T90', 'CUENTAS', @p0, @p0)", StrDup(100, "0"))
+        For b = 1 To 100
+            Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu, PdvTbc_Txt, PdvTbc_Img, PdvTbc_NegBla, PdvTbc_TamLet, PdvTbc_NorNeg, PdvTbc_Mod) VALUES (@p0, 'T90', @p1, '', '', '', 0, 4, 0, '0')",
+                 "T90" & b.ToString("000"), b.ToString())
+        Next
+    End Sub
+
+    ''' <summary>The terminal after the start: its catalogues read by the start's own routines.</summary>
+    Private Sub Terminal()
+        SetTerminal(fx)
+        Using mp As New PosPdv.frmPos_MenuPrincipal
+            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
+                CallPrivate(mp, r)
+            Next
+        End Using
+        SetTerminal(fx)
+        SetGlobal("mTabIni", "T90") : SetGlobal("mTabPag", "T90")
+    End Sub
+
+    Private Sub Waiter(cve As String, aut As String)
+        Exec(fx.Db, "DELETE FROM PdvEmp WHERE PdvEmp_Cve = @p0", cve)
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw, PdvEmp_UltCta, PdvEmp_Turno, PdvEmp_Email) VALUES (@p0, @p1, @p2, '0', @p3, @p4, '1234', 0, '1', '')",
+             cve, "MESERO " & cve, "MES" & cve, aut, StrDup(200, "0"))
+    End Sub
+
+    ''' <summary>The login to sell: the employee's globals as the main screen leaves them (flag 4: ask the guests).</summary>
+    Private Sub LogIn(cve As String, aut As String)
+        Dim vecEmp = StrDup(200, "0").ToCharArray()
+        vecEmp(3) = "1"c
+        SetGlobal("mVecEmp", New String(vecEmp))
+        SetGlobal("mEmp", cve) : SetGlobal("mAut", aut) : SetGlobal("mNomEmpL", "MESERO " & cve)
+        SetGlobal("mCli", "") : SetGlobal("mTip", 0) : SetGlobal("mTel", 0) : SetGlobal("mPan", 0) : SetGlobal("mCdx", 0)
+    End Sub
+
+    ''' <summary>Answers the dialogs on the way: the guests (keys <paramref name="guests"/> and Enter) and the order
+    ''' screen (noted with the account it opened on, then left).</summary>
+    Private Function Answer(seen As List(Of String), guests As String, orders As List(Of String), Optional onOrder As Action = Nothing) As System.Windows.Forms.Timer
+        Dim tmr = AnswerDialogs(seen)
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     Select Case f.GetType().Name
+                                         Case "frmPos_Personas"
+                                             For Each ch In guests
+                                                 CType(f.Controls.Find("btn" & ch, True)(0), Button).PerformClick()
+                                             Next
+                                             CType(f.Controls.Find("btnEnter", True)(0), Button).PerformClick()
+                                         Case "frmPos_Ordenar"
+                                             If f.Visible AndAlso Not orders.Contains(f.GetHashCode().ToString()) Then
+                                                 orders.Add(f.GetHashCode().ToString())
+                                                 orders.Add(CStr(GetGlobal("mCta")) & "/" & CStr(GetGlobal("mPer")))
+                                                 If onOrder IsNot Nothing Then onOrder()
+                                                 CType(f.Controls.Find("btnSalir", True)(0), Button).PerformClick()
+                                                 If f.Visible Then f.Close()
+                                             End If
+                                     End Select
+                                 Next
+                             End Sub
+        Return tmr
+    End Function
+
+    Private Sub Key(frm As Form, cta As String)
+        CType(frm.Controls.Find("txtCve", True)(0), TextBox).Text = cta
+        CallPrivate(frm, "Proceso_Enter")
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub A_new_account_asks_the_guests_and_leads_to_the_order_screen()
+        Board() : Waiter("1101", "1")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000042")
+        Dim seen As New List(Of String), orders As New List(Of String)
+        Dim rows As Integer = -1, guests As Integer = -1
+        OnUiThread(Sub()
+                       Terminal()
+                       LogIn("1101", "1")
+                       ' While the order screen is up, the account row is there, in use, with its guests.
+                       Dim tmr = Answer(seen, "3", orders, Sub()
+                                                                rows = CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = @p0 AND PdvCta_Abr = @p1 AND PdvCta_Sta = '1'", "000042", "1101"))
+                                                                guests = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Per) FROM PdvCta WHERE PdvCta_Cta = @p0", "000042"))
+                                                            End Sub)
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           Key(frm, "42")
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        Assert.Equal(2, orders.Count)
+        Assert.Equal("000042/3", orders(1))
+        Assert.Equal(1, rows)
+        Assert.Equal(3, guests)
+        ' Left with nothing ordered, the order screen drops the account.
+        Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = @p0", "000042")))
+    End Sub
+
+    <Fact>
+    Public Sub An_open_account_is_resumed_by_its_opener_and_refused_to_another_waiter()
+        Board() : Waiter("1102", "0") : Waiter("1103", "0")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000043")
+        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_NumImp, PdvCta_StaAbi, PdvCta_Sta, PdvCta_NomCta, PdvCta_Tip) VALUES ('14:10', GETDATE(), '01', @p0, 2, 1, '1102', 0, 0, '0', '0', @p1, 1)", "000043", "MESA 43")
+        Dim seen As New List(Of String), orders As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       Dim tmr = Answer(seen, "9", orders)
+                       LogIn("1103", "0")
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           Key(frm, "43")
+                       End Using
+                       LogIn("1102", "0")
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           Key(frm, "43")
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Equal({"Cuenta abierta por el número 1102"}, seen.ToArray())
+        ' The opener resumes it: no guests asked again (mPer stays the account's 2), straight to the order screen.
+        Assert.Equal(2, orders.Count)
+        Assert.Equal("000043/2", orders(1))
+    End Sub
+
+    <Fact>
+    Public Sub A_credit_account_takes_the_customer_chosen_in_AsignarCredito()
+        Board() : Waiter("1104", "1")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000044")
+        Exec(fx.Db, "DELETE FROM PdvCli WHERE PdvCli_Cve = @p0", "20001")
+        ' A customer with credit granted (StaCre 1) and no PIN (vector positions 97-100 "0000").
+        Exec(fx.Db, "INSERT INTO PdvCli (PdvCli_Cve, PdvCli_Nom, PdvCli_Dom, PdvCli_Col, PdvCli_Ciu, PdvCli_Cp, PdvCli_Email, PdvCli_Tel, PdvCli_Cel, PdvCli_Vec, PdvCli_FecAlt, PdvCli_Lin1, PdvCli_Lin2, PdvCli_Lin3, PdvCli_Lin4, PdvCli_StaCre) VALUES (@p0, 'CLIENTE CREDITO', 'CALLE 1', 'CENTRO', 'CIUDAD', '12345', '', '5550001111', '5550002222', @p1, GETDATE(), '', '', '', '', '1')",
+             "20001", StrDup(100, "0"))
+        Dim seen As New List(Of String), orders As New List(Of String)
+        Dim cli As String = Nothing
+        OnUiThread(Sub()
+                       Terminal()
+                       ' Terminal flag 146: every new account asks whether it is on credit.
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(145) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
+                       LogIn("1104", "1")
+                       Dim tmr = Answer(seen, "2", orders, Sub() cli = CStr(Scalar(fx.Db, "SELECT PdvCta_Cli FROM PdvCta WHERE PdvCta_Cta = @p0", "000044")).Trim())
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    If f.GetType().Name = "frmPos_AsignarCredito" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
+                                                        f.Tag = "answered"
+                                                        CType(f.Controls.Find("txtCve", True)(0), TextBox).Text = "20001"
+                                                        CallPrivate(f, "Proceso_Enter")
+                                                        CType(f.Controls.Find("btnCreSi", True)(0), Button).PerformClick()
+                                                    End If
+                                                Next
+                                            End Sub
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           Key(frm, "44")
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("20001", CStr(GetGlobal("mCli")).Trim())
+        Assert.Equal(2, orders.Count)
+        Assert.Equal("20001", cli)
+    End Sub
+
+    Private Sub Keys(f As Form, digits As String)
+        For Each ch In digits
+            CType(f.Controls.Find("btn" & ch, True)(0), Button).PerformClick()
+        Next
+        CType(f.Controls.Find("btnEnter", True)(0), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub A_manager_moves_an_account_to_another_waiter()
+        Waiter("1105", "0") : Waiter("1106", "0") : Waiter("1107", "9")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000045")
+        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_NumImp, PdvCta_StaAbi, PdvCta_Sta, PdvCta_NomCta, PdvCta_Tip) VALUES ('14:10', GETDATE(), '01', @p0, 2, 1, '1105', 50, 0, '0', '0', @p1, 1)", "000045", "MESA 45")
+        Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", "000045"))
+        Exec(fx.Db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_StaEnv, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_Reo, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi) VALUES (@p0, '14:12', GETDATE(), '01', @p1, 1, 's', 1, 50, 50, '0', '10101', 0, '1105', '0001', '1', '0', 'REFRESCO', 'REFRESCO', '0')",
+             ptr, "000045")
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       ' A manager (level 9) allowed to transfer (flag 3), as Cuenta's "Transferir" button opens the screen.
+                       LogIn("1107", "9")
+                       Dim v = CStr(GetGlobal("mVecEmp")).ToCharArray() : v(2) = "1"c
+                       SetGlobal("mVecEmp", New String(v))
+                       Dim tmr = AnswerDialogs(seen)
+                       Using frm As New PosPdv.frmPos_Transferencias
+                           frm.Show()
+                           Application.DoEvents()
+                           Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Cta").Value).Trim() = "000045")
+                           grd.CurrentCell = row.Cells("Cta")
+                           frm.GetType().GetMethod("grdCta_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {grd, New DataGridViewCellEventArgs(0, row.Index)})
+                           ' The same account, then the waiter it goes to; the arrow moves it.
+                           Keys(frm, "45")
+                           Keys(frm, "1106")
+                           CallPrivate(frm, "Flecha_Transferir")
+                           Application.DoEvents()
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("1106", CStr(Scalar(fx.Db, "SELECT PdvCta_Abr FROM PdvCta WHERE PdvCta_Con = @p0", ptr)).Trim())
+        Assert.Equal("1106", CStr(Scalar(fx.Db, "SELECT PdvCdx_Abr FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)).Trim())
+    End Sub
+End Class

@@ -2,7 +2,6 @@
 ' once the check has passed: the test sets the globals the start would have set (connection, terminal,
 ' parameter vectors) and opens the screen itself, on an STA thread of its own, pumped with DoEvents. Modal
 ' dialogs the code opens on the way (confirmations, messages) are answered by a timer, as a user would.
-Imports System.Windows.Forms
 
 Public Class StandInFixture
     Implements IDisposable

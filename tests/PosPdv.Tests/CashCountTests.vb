@@ -1,7 +1,6 @@
 ' 008 PosPdv: the cash count (frmPos_AltaArqueo, from the login screen and the shift end) behind the licence
 ' check. The count starts from the shipped denominations, a row is chosen in a grid, a quantity keyed on the
 ' keypad and entered; Imprimir prints the count (Rep_41, modRep 31 → cyrArqCaj) on the note printer.
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class CashCountTests

@@ -1,7 +1,6 @@
 ' 008 PosPdv: behind the licence check, an employee keys in a number on the main screen: with no shift open
 ' (PdvEmp_Turno 0) the till asks to confirm the clock-in, writes the entry (PdvEys) and opens the shift; on
 ' shift, a waiter's number ends it: the hours worked are written and the shift report printed.
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class ClockInTests

@@ -2,7 +2,6 @@
 ' Duplicado) lists today's closed accounts and prints the chosen one again on the note printer; the closed-accounts
 ' screen (frmPos_CuentasCerradas) cancels a closed ticket: it prints the cancelled folio, moves the account into
 ' the *Cer tables and, with the alert on (flag 54 of mVecPdv), mails the cancelled-folios PDF to the managers.
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class ClosedAccountTests

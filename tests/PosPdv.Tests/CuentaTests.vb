@@ -1,8 +1,9 @@
 ' 008 PosPdv: the open-accounts screen (frmPos_Cuenta) behind the licence check: the test sets what the start and
 ' the login leave (terminal, employee) and opens the screen; its own routines open or resume an account (guests
-' asked by frmPos_Personas, the account row in PdvCta) and lead to the order screen (frmPos_Ordenar), which the
-' test notes and closes as the waiter would.
-Imports System.Windows.Forms
+' asked by frmPos_Personas, sale type by frmPos_AsignarTipo, the account row in PdvCta) and lead to the order
+' screen (frmPos_Ordenar), which the test notes and leaves by its own "Salir" as the waiter would. Also from
+' Cuenta: credit customers (frmPos_AsignarCredito), transfers (frmPos_Transferencias), the table map
+' (FrmPos_AdmMesas, frmPos_OpcAm), cash in/out; and the fingerprint reader (frmPos_AltaHuellas, frmPos_AccesoHd).
 
 <Collection("till")>
 Public Class CuentaTests
@@ -48,9 +49,12 @@ Public Class CuentaTests
         SetGlobal("mVecEmp", New String(vecEmp))
         SetGlobal("mEmp", cve) : SetGlobal("mAut", aut) : SetGlobal("mNomEmpL", "MESERO " & cve)
         SetGlobal("mCli", "") : SetGlobal("mTip", 0) : SetGlobal("mTel", 0) : SetGlobal("mPan", 0) : SetGlobal("mCdx", 0)
+        ' No charge of separate notes, single ticket or closing left pending by an earlier screen.
+        SetGlobal("mbolCobNotSep", False) : SetGlobal("mNotSep", 0) : SetGlobal("mbolES", False) : SetGlobal("mStaCtaAut", False)
+        SetGlobal("mSalirOrd", 0) : SetGlobal("mCerApl", 0) : SetGlobal("mintMaxCta", 0)
     End Sub
 
-    ''' <summary>Answers the dialogs on the way: the guests (keys <paramref name="guests"/> and Enter) and the order
+    ''' <summary>Answers the dialogs on the way: the guests (keys <paramref name="guests"/> and Enter), the sale type and the order
     ''' screen (noted with the account it opened on, then left).</summary>
     Private Function Answer(seen As List(Of String), guests As String, orders As List(Of String), Optional onOrder As Action = Nothing) As System.Windows.Forms.Timer
         Dim tmr = AnswerDialogs(seen)
@@ -62,6 +66,9 @@ Public Class CuentaTests
                                                  CType(f.Controls.Find("btn" & ch, True)(0), Button).PerformClick()
                                              Next
                                              CType(f.Controls.Find("btnEnter", True)(0), Button).PerformClick()
+                                         Case "frmPos_AsignarTipo"
+                                             ' The sale type: "Mostrador" (type 3).
+                                             If f.Visible AndAlso f.Tag Is Nothing Then f.Tag = "answered" : CType(f.Controls.Find("btnMos", True)(0), Button).PerformClick()
                                          Case "frmPos_Ordenar"
                                              If f.Visible AndAlso Not orders.Contains(f.GetHashCode().ToString()) Then
                                                  orders.Add(f.GetHashCode().ToString())
@@ -83,18 +90,22 @@ Public Class CuentaTests
     End Sub
 
     <Fact>
-    Public Sub A_new_account_asks_the_guests_and_leads_to_the_order_screen()
+    Public Sub A_new_account_asks_the_guests_and_sale_type_and_leads_to_the_order_screen()
         Board() : Waiter("1101", "1")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000042")
         Dim seen As New List(Of String), orders As New List(Of String)
-        Dim rows As Integer = -1, guests As Integer = -1
+        Dim rows As Integer = -1, guests As Integer = -1, tip As Integer = -1
         OnUiThread(Sub()
                        Terminal()
+                       ' Terminal flag 13: each new account asks its sale type.
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(12) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
                        LogIn("1101", "1")
                        ' While the order screen is up, the account row is there, in use, with its guests.
                        Dim tmr = Answer(seen, "3", orders, Sub()
                                                                 rows = CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = @p0 AND PdvCta_Abr = @p1 AND PdvCta_Sta = '1'", "000042", "1101"))
                                                                 guests = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Per) FROM PdvCta WHERE PdvCta_Cta = @p0", "000042"))
+                                                                tip = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Tip) FROM PdvCta WHERE PdvCta_Cta = @p0", "000042"))
                                                             End Sub)
                        Using frm As New PosPdv.frmPos_Cuenta
                            frm.Show()
@@ -108,6 +119,7 @@ Public Class CuentaTests
         Assert.Equal("000042/3", orders(1))
         Assert.Equal(1, rows)
         Assert.Equal(3, guests)
+        Assert.Equal(3, tip)
         ' Left with nothing ordered, the order screen drops the account.
         Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = @p0", "000042")))
     End Sub
@@ -223,5 +235,157 @@ Public Class CuentaTests
         Assert.Empty(seen)
         Assert.Equal("1106", CStr(Scalar(fx.Db, "SELECT PdvCta_Abr FROM PdvCta WHERE PdvCta_Con = @p0", ptr)).Trim())
         Assert.Equal("1106", CStr(Scalar(fx.Db, "SELECT PdvCdx_Abr FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)).Trim())
+    End Sub
+
+    Private Sub Finger(ctl As Control, n As Integer)
+        CType(ctl.Controls.Find("Finger" & n, True)(0), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub A_finger_enrolled_in_AltaHuellas_clocks_its_employee_in_and_another_is_refused()
+        Waiter("1108", "0")
+        Exec(fx.Db, "UPDATE PdvEmp SET PdvEmp_Turno = '0' WHERE PdvEmp_Cve = @p0", "1108")
+        Exec(fx.Db, "DELETE FROM PdvFgr WHERE PdvFgr_Cve = @p0", "1108")
+        Exec(fx.Db, "DELETE FROM PdvEys WHERE PdvEys_Cve = @p0", "1108")
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       Dim tmr = AnswerDialogs(seen)
+                       ' Enrolment (MasOpcCta's fingerprints): pick the employee, put finger 3 on the reader.
+                       Using frm As New PosPdv.frmPos_AltaHuellas
+                           frm.Show()
+                           Application.DoEvents()
+                           Dim grd = CType(frm.Controls.Find("grdPlu", True)(0), DataGridView)
+                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) Convert.ToString(c.Value).Trim() = "1108"))
+                           Dim cell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) Convert.ToString(c.Value).Trim() = "1108")
+                           grd.ClearSelection() : grd.CurrentCell = cell : cell.Selected = True
+                           frm.GetType().GetMethod("grdPlu_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {grd, New DataGridViewCellEventArgs(cell.ColumnIndex, row.Index)})
+                           Finger(frm.Controls.Find("EnrollmentControl", True)(0), 3)
+                       End Using
+                       ' A fingerprint terminal (flag 68): the clock-in asks for the finger. Finger 4 is no one's.
+                       Dim vecPdv = CStr(GetGlobal("mVecPdv")).ToCharArray() : vecPdv(67) = "1"c
+                       SetGlobal("mVecPdv", New String(vecPdv))
+                       Dim put = 4
+                       Dim reader As New System.Windows.Forms.Timer With {.Interval = 300}
+                       AddHandler reader.Tick, Sub()
+                                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                       If f.GetType().Name = "frmPos_AccesoHd" AndAlso f.Visible Then Finger(f.Controls.Find("VerificationControl", True)(0), put)
+                                                   Next
+                                               End Sub
+                       reader.Start()
+                       Using frm As New PosPdv.frmPos_MenuPrincipal
+                           SetGlobal("mEmp", "1108")
+                           CallPrivate(frm, "Proceso_Enter")
+                           put = 3
+                           SetGlobal("mEmp", "1108")
+                           CallPrivate(frm, "Proceso_Enter")
+                       End Using
+                       reader.Stop() : tmr.Stop()
+                   End Sub)
+        Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvFgr WHERE PdvFgr_Cve = @p0 AND PdvFgr_f3 IS NOT NULL", "1108")))
+        Assert.Equal({"Error en lectura de huella digital"}, seen.ToArray())
+        Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvEys WHERE PdvEys_Cve = @p0", "1108")))
+        Assert.Equal("1", CStr(Scalar(fx.Db, "SELECT PdvEmp_Turno FROM PdvEmp WHERE PdvEmp_Cve = @p0", "1108")).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub A_table_picked_on_the_map_opens_its_account()
+        Board() : Waiter("1109", "1")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000015")
+        Exec(fx.Db, "DELETE FROM PdvMes WHERE PdvMes_Cve = @p0", "1015")
+        Exec(fx.Db, "INSERT INTO PdvMes (PdvMes_Cve, PdvMes_Sta, PdvMes_Sec, PdvMes_Mes, PdvMes_Px, PdvMes_Py) VALUES (@p0, '1', '1', '015', 20, 20)", "1015")
+        Dim seen As New List(Of String), orders As New List(Of String), steps As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       ' Behind the table-manager licence (position 1 of the licence string the start reads); the map
+                       ' shows each table's summary first (terminal flag 103); section 1.
+                       SetGlobal("mAutPdv", "1" & StrDup(99, "0"))
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(102) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
+                       SetGlobal("mSec", 1)
+                       LogIn("1109", "1")
+                       Dim v = CStr(GetGlobal("mVecEmp")).ToCharArray() : v(74) = "1"c
+                       SetGlobal("mVecEmp", New String(v))
+                       Dim tmr = Answer(seen, "2", orders)
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    If Not f.Visible OrElse f.Tag IsNot Nothing Then Continue For
+                                                    Select Case f.GetType().Name
+                                                        Case "FrmPos_AdmMesas"
+                                                            f.Tag = "answered"
+                                                            Dim lbl = f.Controls.Find("m015", True)
+                                                            steps.Add("map " & lbl.Length)
+                                                            If lbl.Length > 0 Then
+                                                                ' After this tick: the click opens the options dialog, which the next ticks answer.
+                                                                Dim map = f
+                                                                f.BeginInvoke(New Action(Sub() map.GetType().GetMethod("removeLbl").Invoke(map, {lbl(0), EventArgs.Empty})))
+                                                            Else
+                                                                f.Close()
+                                                            End If
+                                                        Case "frmPos_OpcAm"
+                                                            f.Tag = "answered"
+                                                            steps.Add("options " & CType(f.Controls.Find("lblCta", True)(0), Label).Text)
+                                                            CType(f.Controls.Find("btnCta", True)(0), Button).PerformClick()
+                                                    End Select
+                                                Next
+                                            End Sub
+                       Dim stray As New System.Windows.Forms.Timer With {.Interval = 3000}
+                       AddHandler stray.Tick, Sub()
+                                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                      If f.Modal Then seen.Add("modal: " & f.GetType().Name & " " & String.Join(",", steps)) : f.Close()
+                                                  Next
+                                              End Sub
+                       stray.Start()
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btnAdmMesas", True)(0), Button).PerformClick()
+                           Application.DoEvents()
+                       End Using
+                       tmr.Stop() : stray.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        Assert.Equal({"map 1", "options 000015"}, steps.ToArray())
+        Assert.Equal(2, orders.Count)
+        Assert.Equal("000015/2", orders(1))
+    End Sub
+
+    <Fact>
+    Public Sub Cash_in_out_gets_an_automatic_account_or_is_refused_while_accounts_are_open()
+        Board() : Waiter("1110", "1")
+        ' An open account keeps a waiter without the automatic-account flags out of cash in/out.
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000046")
+        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_NumImp, PdvCta_StaAbi, PdvCta_Sta, PdvCta_NomCta, PdvCta_Tip) VALUES ('14:10', GETDATE(), '01', @p0, 2, 1, '1110', 0, 0, '0', '0', @p1, 1)", "000046", "MESA 46")
+        Dim seen As New List(Of String), orders As New List(Of String)
+        Dim rows As Integer = -1
+        OnUiThread(Sub()
+                       Terminal()
+                       Dim tmr = Answer(seen, "5", orders, Sub() rows = CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = @p0 AND PdvCta_Abr = @p1", CStr(GetGlobal("mCta")), "1110")))
+                       LogIn("1110", "1")
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btnESefectivo", True)(0), Button).PerformClick()
+                           Application.DoEvents()
+                       End Using
+                       ' Flags 2 (automatic accounts) and 76 (cash in/out by automatic account).
+                       LogIn("1110", "1")
+                       Dim v = CStr(GetGlobal("mVecEmp")).ToCharArray() : v(1) = "1"c : v(75) = "1"c
+                       SetGlobal("mVecEmp", New String(v))
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btnESefectivo", True)(0), Button).PerformClick()
+                           Application.DoEvents()
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Equal({"Opción no autorizada"}, seen.Distinct().ToArray())
+        ' A single ticket: no guests asked (one guest, note 1), on a numbered account of its own.
+        Assert.Equal(2, orders.Count)
+        Assert.Matches("^\d{6}/01$", orders(1))
+        Assert.NotEqual("000046/01", orders(1))
+        Assert.Equal(1, rows)
     End Sub
 End Class

@@ -1,7 +1,6 @@
 ' 008 PosPdv: a home-delivery sale behind the licence check (Cuenta → "Domicilio", frmPos_AsignarTelefono): the
 ' phone is keyed and looked up, the new customer's details are keyed, and "Domicilio" saves the customer and
 ' hands the account its customer (mCli, mNomCli), the telephone sale (mTel 1) and the sale type (mTip 4).
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class DeliveryTests

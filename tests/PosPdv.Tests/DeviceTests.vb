@@ -1,7 +1,6 @@
 ' 008 PosPdv: the order screen's device and service paths (issue 17), begun behind the licence check as in
 ' OrderTests: the card charge through the pinpad (EvoPayments against stubs/Pinpad), the airtime top-up
-' (Autorizar_TiempoAire through 011 against stubs/TAireWs).
-Imports System.Windows.Forms
+' (Autorizar_TiempoAire through 011 against stubs/TAireWs), a weighed PLU read from the scale (dllBascula).
 
 <Collection("till")>
 Public Class DeviceTests
@@ -33,17 +32,21 @@ Public Class DeviceTests
         ' Airtime: 10701, flag 115 (the only PLU of its account), short name = the provider's product code.
         Dim vecTa = StrDup(200, "0").ToCharArray() : vecTa(114) = "1"c
         plu("10701", "TIEMPO AIRE TELCEL 100", 100D, New String(vecTa))
-        Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_NomC = 'TEL100' WHERE PdvPlu_Cve = '88701'")
+        Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_NomC = 'TEL100' WHERE PdvPlu_Cve = '10701'")
         If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPlu WHERE PdvPlu_Cve = '91101'")) = 0 Then plu("91101", "EFECTIVO", 0D, StrDup(100, "0"))
         board("T21", "10101")
         board("T22", "93102")
         board("T23", "10701")
+        ' A weighed PLU (flag 10), priced per kilo.
+        Dim vecKg = StrDup(200, "0").ToCharArray() : vecKg(9) = "1"c
+        plu("10801", "QUESO OAXACA KG", 200D, New String(vecKg))
+        board("T24", "10801")
     End Sub
 
     Private Sub Template(folder As String, name As String)
-        File.WriteAllText(fx.Work & folder & "\" & name, "")
         Dim d = Path.Combine(fx.Work, folder.Trim("\"c).Replace("\"c, "/"c))
         Directory.CreateDirectory(d)
+        File.WriteAllText(fx.Work & folder & "\" & name, "")
         File.WriteAllText(Path.Combine(d, name), "")
     End Sub
 
@@ -152,14 +155,7 @@ Public Class DeviceTests
                                                   Press(frm, k)
                                               Next
                                           End Sub,
-                          setup:=Sub(mp)
-                                     ' The pinpad's tables as EvoPayments creates them, and terminal 01's row pointing
-                                     ' at the stand-in, with its user; the start then reads the credentials.
-                                     CallEvo("RevisarBDPdv")
-                                     Exec(fx.Db, "DELETE FROM PdvEvoCfg WHERE PdvEvoCfg_POS = '01'")
-                                     Exec(fx.Db, "INSERT INTO PdvEvoCfg (PdvEvoCfg_POS, PdvEvoCfg_IP, PdvEvoCfg_Puerto, PdvEvoCfg_Timeout, PdvEvoCfg_IP_2, PdvEvoCfg_Puerto_2, PdvEvoCfg_Usuario, PdvEvoCfg_Contraseña, PdvEvoCfg_TunnelTimeout) VALUES ('01', '127.0.0.1', @p0, '60000', '127.0.0.1', @p0, 'cajero01', 'clave01', 15000)", port.ToString())
-                                     CallPrivate(mp, "Leer_Credenciales")
-                                 End Sub)
+                          setup:=PinpadAt(port))
             Assert.Empty(seen)
         Finally
             pinpad.Kill()
@@ -176,6 +172,43 @@ Public Class DeviceTests
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvCta_StaAbi, PdvCta_Fol FROM PdvCta WHERE PdvCta_Cta = '000731'")
         Assert.Equal("1", CStr(t.Rows(0)(0)).Trim())
         Assert.True(CInt(t.Rows(0)(1)) > 0, "no folio")
+    End Sub
+
+    ''' <summary>The pinpad's tables as EvoPayments creates them and terminal 01's row pointing at the stand-in,
+    ''' with its user; the start then reads the credentials (Leer_Credenciales).</summary>
+    Private Function PinpadAt(port As Integer) As Action(Of Form)
+        Return Sub(mp)
+                   CallEvo("RevisarBDPdv")
+                   Exec(fx.Db, "DELETE FROM PdvEvoCfg WHERE PdvEvoCfg_POS = '01'")
+                   Exec(fx.Db, "INSERT INTO PdvEvoCfg (PdvEvoCfg_POS, PdvEvoCfg_IP, PdvEvoCfg_Puerto, PdvEvoCfg_Timeout, PdvEvoCfg_IP_2, PdvEvoCfg_Puerto_2, PdvEvoCfg_Usuario, PdvEvoCfg_Contraseña, PdvEvoCfg_TunnelTimeout) VALUES ('01', '127.0.0.1', @p0, '60000', '127.0.0.1', @p0, 'cajero01', 'clave01', 15000)", port.ToString())
+                   CallPrivate(mp, "Leer_Credenciales")
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub A_pinpad_charge_the_bank_declines_is_logged_and_leaves_the_account_open()
+        Dim port As Integer
+        Dim pinpad = StartPinpad(port)
+        Dim seen As New List(Of String)
+        Try
+            ' A partial charge of 50.99: the stand-in's bank declines amounts ending in .99 (code 5).
+            OnOrderScreen("000734", seen, Sub(frm)
+                                              Press(frm, "btn01")
+                                              Press(frm, "btnTotal")
+                                              Press(frm, "btn01")
+                                              For Each k In {"btn5", "btn0", "btnPun", "btn9", "btn9", "btnEnter"}
+                                                  Press(frm, k)
+                                              Next
+                                          End Sub, setup:=PinpadAt(port))
+        Finally
+            pinpad.Kill()
+        End Try
+        Assert.Equal(1, seen.Count)
+        Assert.Contains("Cargo no autorizado", seen(0))
+        Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", "000734"))
+        Assert.Equal(5, CInt(Scalar(fx.Db, "SELECT PdvEvoCdx_trn_internal_respcode FROM PdvEvoCdx WHERE PdvEvoCdx_CtaPtr = @p0", ptr)))
+        Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPag WHERE PdvPag_Cta = @p0", "000734")))
+        Assert.Equal("0", CStr(Scalar(fx.Db, "SELECT PdvCta_StaAbi FROM PdvCta WHERE PdvCta_Con = @p0", ptr)).Trim())
     End Sub
 
     ''' <summary>The phone dialog (frmPos_AsignarTel), asked twice: the number, then Enter.</summary>
@@ -231,10 +264,6 @@ Public Class DeviceTests
         Finally
             ws.Kill()
         End Try
-        Dim dbg = fx.Db.Table("BDTAire", "SELECT * FROM BDTAireM3rCdx")
-        For Each r As DataRow In dbg.Rows
-            File.AppendAllText("/tmp/d008_dbg.txt", String.Join("|", dbg.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName & "=" & r(c).ToString())) & vbLf)
-        Next
         Assert.Empty(seen)
         Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", "000732"))
         Dim t = fx.Db.Table("BDTAire", "SELECT BDTAireM3rCdx_Status, BDTAireM3rCdx_ResConfirmacion, BDTAireM3rCdx_EnvTelefono, BDTAireM3rCdx_ResFolio FROM BDTAireM3rCdx WHERE BDTAireM3rCdx_Folio = " & ptr)
@@ -250,5 +279,29 @@ Public Class DeviceTests
         Dim text = File.ReadAllText(jobs.Last())
         Assert.Contains("5512345678", text)
         Assert.Contains(refGiven.Trim(), text)
+    End Sub
+
+    <Fact>
+    Public Sub A_weighed_PLU_takes_its_weight_from_the_scale()
+        Dim seen As New List(Of String)
+        Dim rows As New List(Of String)
+        Environment.SetEnvironmentVariable("POS_SCALE_WEIGHT", "1.250")
+        Try
+            OnOrderScreen("000733", seen, Sub(frm)
+                                              Press(frm, "btn01")
+                                              Dim dav = CType(frm.GetType().GetField("davCdx", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), DataView)
+                                              For Each r As DataRowView In dav
+                                                  rows.Add(CStr(r("aPlu")).Trim() & "|" & CDec(r("aCan")).ToString("0.000", Globalization.CultureInfo.InvariantCulture) & "|" & CDec(r("aExt")).ToString("0.00", Globalization.CultureInfo.InvariantCulture))
+                                              Next
+                                          End Sub,
+                          setup:=Sub(mp)
+                                     ' The terminal's scale on COM1, read automatically (not typed: mBasMan 0).
+                                     SetGlobal("mComBascula", 1) : SetGlobal("mBasMan", 0)
+                                 End Sub, board:="T24")
+        Finally
+            Environment.SetEnvironmentVariable("POS_SCALE_WEIGHT", Nothing)
+        End Try
+        Assert.Empty(seen)
+        Assert.Equal({"10801|1.250|250.00"}, rows.ToArray())
     End Sub
 End Class

@@ -1,7 +1,6 @@
 ' 008 PosPdv: "re-send kitchen orders" (frmPos_ReimprimirComandas, from Cuenta → more options) behind the
 ' licence check: the open accounts are listed, one is chosen, and "Enviar" queues its lines again in PdvReEnv
 ' (time, employee, account, quantity, PLU, terminal, location) for the kitchen.
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class KitchenOrderTests

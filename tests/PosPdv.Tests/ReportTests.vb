@@ -2,7 +2,6 @@
 ' report routine leaves its rows in modDataView and opens the viewer frmPos_ImpReportes with its modRep; the
 ' viewer (ExhibeReporte) takes the typed report of that modRep, keeps a PDF under the reports folder and, on a
 ' terminal that prints (flag 1 of mVecPdv off), prints it on the note printer and closes.
-Imports System.Windows.Forms
 
 <Collection("till")>
 Public Class ReportTests

@@ -2,7 +2,6 @@
 ' parameters and terminal and stops at the code's licensed-terminal check, since the shipped data carries no
 ' authorisation: its message box (title "NO  AUTORIZADO  -  Sólo tiene 0 licencias POS autorizadas.", text
 ' "Excede las 0 POS autorizadas") shows, and the program closes. The box is looked for among the X windows.
-Imports System.Runtime.InteropServices
 
 <Collection("till")>
 Public Class StartTests

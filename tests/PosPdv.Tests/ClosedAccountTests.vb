@@ -109,6 +109,7 @@ Public Class ClosedAccountTests
                            SetGlobal("mSvrSmtp", "127.0.0.1") : SetGlobal("mPtoSmtp", port) : SetGlobal("mSegSmtp", "1")
                            SetGlobal("mDeEmi", "till@example.com") : SetGlobal("mPswEmi", "x") : SetGlobal("mAsuEmi", "PRUEBA") : SetGlobal("mMsgEmi", "")
                            pdf = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Pdf\Reps\49_FoliosCancelados.pdf"
+                           Directory.CreateDirectory(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Pdf\Reps") ' as the start's Verifica_CarpetasPdv does
                            Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
                            Using frm As New PosPdv.frmPos_CuentasCerradas
                                frm.Show()

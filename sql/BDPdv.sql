@@ -333,7 +333,7 @@ GO
 
 -- Huellas (fingerprint templates), one image column per finger.
 CREATE TABLE PdvFgr (
-    PdvFgr_Cve char(4) NOT NULL PRIMARY KEY,
+    PdvFgr_Cve int NOT NULL PRIMARY KEY,
     PdvFgr_f1 varbinary(max),
     PdvFgr_f2 varbinary(max),
     PdvFgr_f3 varbinary(max),
@@ -420,9 +420,9 @@ GO
 
 -- Mensajes impresos en las notas, por posicion.
 CREATE TABLE PdvMsg (
-    PdvMsg_Cve char(4),
+    PdvMsg_Cve char(5),
     PdvMsg_Pos char(2),
-    PdvMsg_Lin char(2),
+    PdvMsg_Lin char(3),
     PdvMsg_Des char(250)
 )
 GO

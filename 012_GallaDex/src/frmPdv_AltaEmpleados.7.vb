@@ -610,8 +610,7 @@ Partial Public Class frmPdv_AltaEmpleados
     End Sub
 
     ''' <summary>
-    ''' This handler and the next have no Handles clause and run only when attached with AddHandler;
-    ''' together they keep the two options mutually exclusive.
+    ''' This handler and the next keep the two options mutually exclusive.
     ''' </summary>
     Private Sub chkTarReqParEnt_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTarReqParEnt.CheckedChanged
 

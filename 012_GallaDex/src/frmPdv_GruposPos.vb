@@ -127,6 +127,8 @@ Public Class frmPdv_GruposPos
                     CortarToolStripButton.Enabled = True
                     grdPlu.Enabled = True
                     grdCat.Enabled = True
+                    ' The members shown and assigned are those of the group typed (not of the grid's current row).
+                    strCveGpo = txtCve.Text : Exhibe_Pos()
                 Else
                     CortarToolStripButton.Enabled = False
                 End If

@@ -194,7 +194,7 @@ CREATE TABLE PdvPos (
     PdvPos_ForNot char(2),
     PdvPos_PanPre int,
     PdvPos_Bascula int,
-    PdvPos_EstPre char(1),
+    PdvPos_EstPre char(700),
     PdvPos_Ip char(20),
     PdvPos_Sec int,
     PdvPos_ModeloBascula int
@@ -448,8 +448,7 @@ CREATE TABLE PdvPep (
     PdvPep_Num char(2),
     PdvPep_Hr1 char(5),
     PdvPep_Hr2 char(5),
-    PdvPep_TabPre char(1),
-    PdvPep_Tpo int
+    PdvPep_TabPre char(1)
 )
 GO
 
@@ -755,7 +754,7 @@ CREATE VIEW vwNotSep AS SELECT PdvCta_Cta AS aCta, PdvCta_NomCta AS aDes, PdvCta
 GO
 CREATE VIEW vwPsn AS SELECT PdvCdx_Plu AS aPlu, PdvCdx_NomC AS aDes, SUM(PdvCdx_Can) AS aCan, SUM(PdvCdx_Sub) AS aSub FROM PdvCdx WHERE PdvCdx_Not > 1 GROUP BY PdvCdx_Plu, PdvCdx_NomC
 GO
-CREATE VIEW vwPep AS SELECT PdvPep_Cve AS aCve, PdvPep_Pos AS aPos, PdvPep_Dia AS aDia, PdvPep_Num AS aNum, PdvPep_Hr1 AS aHr1, PdvPep_Hr2 AS aHr2, PdvPep_TabPre AS aTabPre, PdvPep_Tpo AS aTpo FROM PdvPep
+CREATE VIEW vwPep AS SELECT PdvPep_Cve AS aCve, PdvPep_Pos AS aPos, PdvPep_Dia AS aDia, PdvPep_Num AS aNum, PdvPep_Hr1 AS aHr1, PdvPep_Hr2 AS aHr2, PdvPep_TabPre AS aTab FROM PdvPep
 GO
 -- PLU catalogue for the sold-out screen; aPluAgo is filled in by that screen.
 CREATE VIEW vwPluCat AS SELECT PdvPlu_Cve AS aCve, PdvPlu_NomL AS aNomL, PdvPlu_NomC AS aNomC, PdvPlu_Mod AS aMod, PdvPlu_Vec AS aVec, ' ' AS aPluAgo FROM PdvPlu

@@ -390,6 +390,7 @@ Public Class frmPdv_AltaCmbMacPaq
                 If davTab.Count = 25 Then
                     Beep()
                     ErrorProv.SetError(Me.txtPlu, "Excede máximo de 25 plus.")
+                    Exit Sub   ' as its twins (AltaCmbMac, AltaCmbMacCan): the 26th is not added.
                 Else
                     ErrorProv.SetError(Me.txtPlu, "")
                 End If

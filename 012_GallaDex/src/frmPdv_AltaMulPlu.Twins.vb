@@ -21,4 +21,63 @@ Partial Public Class frmPdv_AltaMulPlu
         Next
     End Sub
 
+    ' From its twin in frmPdv_AltaPlu.20.vb: the same toolbar button opens and closes GroupBox10 (btnOk and its options).
+    Private Sub SustituirToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SustituirToolStripButton1.Click
+        If Not GroupBox10.Enabled Then
+            GroupBox10.Enabled = True
+        Else
+            GroupBox10.Enabled = False
+        End If
+    End Sub
+
+    ' From its twin in frmPdv_AltaPlu.20.vb (strPsw and stmRuta, declared here and used by nothing else, are its fields).
+    Private Sub PicLogo_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click
+        'PASSWORD
+        strPsw = InputBox("Para uso exclusivo de Norvex...", "Clave de acceso...")
+        If strPsw <> ((Now.Year + Now.Month) + Now.Day + 1991).ToString Then
+            Beep()
+            MessageBox.Show("Contraseña inválida", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        opfExplorador.Reset()
+        opfExplorador.InitialDirectory = strPathDocs                        'Directorio default "" para abrir el cuadro de dialogo
+        opfExplorador.Filter = "csv files (*.csv)|*.csv|All files (*.csv)|*.csv"  'Filtro de archivos de texto
+        opfExplorador.FilterIndex = 2
+        opfExplorador.RestoreDirectory = True
+        If opfExplorador.ShowDialog() = Windows.Forms.DialogResult.OK Then  '*si se eligio un archivo
+            Try
+                stmRuta = opfExplorador.OpenFile                            '***abre el archivo en el objeto Stream
+            Catch ex As Exception
+                Beep()
+                MessageBox.Show("El archivo " + opfExplorador.FileName.Trim + " está en uso", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End Try
+            If Not stmRuta Is Nothing Then                                  '***si ya se abrio el archivo en el objeto Stream
+                strTxt = opfExplorador.FileName.Trim
+                stmRuta.Close()
+                Cursor.Current = Cursors.WaitCursor
+                Calcular_registros()
+                Cursor.Current = Cursors.Default
+                Respuesta = MessageBox.Show("Desea dar de alta los plus que contiene el archivo " + Chr(13) + (strTxt) + " ?" + Chr(13) + "Total: " + intKont.ToString + " Plus" + Chr(13) + Chr(13) + "PROCESO: " + Chr(13) + "     Alta de nuevos PLUS. " + Chr(13) + "     Actualización de PLUS existentes. " + Chr(13) + Chr(13) + "Confirmar...", "Alta de PLUS...", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+                If Respuesta = MsgBoxResult.Yes Then
+                    Registrar_Plus()
+                    Exhibe_Plu()
+                    If intErr > 0 Then
+                        Beep()
+                        MessageBox.Show("Se detectaron " + intErr.ToString + " registros con error. " + Chr(13), "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Exhibe_Errores()
+                    Else
+                        Beep()
+                        MessageBox.Show("Fueron registradas " + intAlt.ToString + " altas de plus. " + Chr(13), "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
+                Else
+                    Exit Sub
+                End If
+            Else
+                Exit Sub
+            End If
+        End If
+    End Sub
+
 End Class

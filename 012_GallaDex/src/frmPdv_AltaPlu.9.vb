@@ -144,6 +144,7 @@ Partial Public Class frmPdv_AltaPlu
                 davRef = New DataView
 
                 davRef = dasRef.Tables("TabRef").DefaultView
+                bolExiste = davRef.Count > 0   ' ValidaBaja reads this flag: a routed PLU is not deleted.
             End If
         Catch exc As Exception
             ' The error is shown but not rethrown. If the query fails before davRef is reassigned,
@@ -172,6 +173,7 @@ Partial Public Class frmPdv_AltaPlu
                 davRef = New DataView
 
                 davRef = dasRef.Tables("TabRef").DefaultView
+                bolExiste = davRef.Count > 0   ' ValidaBaja reads this flag: a PLU on a board is not deleted.
             End If
         Catch exc As Exception
             ' Same as in Leer_Enrutamiento: on failure davRef keeps the rows of the previous

@@ -101,14 +101,14 @@ Partial Public Class frmPdv_AltaPos
         Return True
     End Function
 
-    ''' <summary>A terminal can be removed when it exists and the user confirms.</summary>
+    ''' <summary>A terminal can be removed when it exists (Proceso_Borrar asks the user).</summary>
     Private Function ValidaBaja() As Boolean
         Leer_Pos()
         If Not bolExistePos Then
             Beep() : ErrorProv.SetError(txtCve, "No existe la terminal")
             Return False
         End If
-        Return MessageBox.Show("¿ Desea dar de baja la terminal " & strPosX & " ?", "Baja...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes
+        Return True
     End Function
 
     ' ---- The owner's events with no handler joined (issue 14), after the txtTabIni_* handlers.

@@ -29,6 +29,11 @@ Partial Public Class frmPdv_CalcularVtaSuc
     Public Sub New()
         InitializeComponent()
         Crear_Objetos(Me)
+        ' The grid shows each branch's sale beside its name (the columns Inicializa_Loc adds).
+        For Each strCol As String In {"aSub", "aIva", "aTot"}
+            DataGridTableStyle1.GridColumnStyles.Add(New DataGridTextBoxColumn With {.MappingName = strCol, .HeaderText = Mid(strCol, 2), .Format = "#,##0.00", .Width = 90})
+        Next
+        AddHandler AltaToolStripButton.Click, AddressOf CortarToolStripButton_Click
     End Sub
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -45,9 +50,11 @@ Partial Public Class frmPdv_CalcularVtaSuc
     End Sub
 
     ''' <summary>Clears the sales figures of every branch in the list before a new calculation.</summary>
+    ''' <summary>The branches' amounts (aSub, aIva, aTot) to zero, adding the columns vwSuc lacks.</summary>
     Private Sub Inicializa_Loc()
         If davLoc Is Nothing OrElse davLoc.Table Is Nothing Then Exit Sub
         For Each strCol As String In {"aSub", "aIva", "aTot"}
+            If Not davLoc.Table.Columns.Contains(strCol) Then davLoc.Table.Columns.Add(strCol, GetType(Decimal))
             If davLoc.Table.Columns.Contains(strCol) Then
                 For intJ = 0 To davLoc.Count - 1
                     Try : davLoc(intJ)(strCol) = 0 : Catch ex As Exception : End Try
@@ -67,9 +74,22 @@ Partial Public Class frmPdv_CalcularVtaSuc
     End Sub
 
     ''' <summary>"Actualizar": the sales of the chosen day, then the totals.</summary>
+    ''' <summary>
+    ''' Each branch's sale of the chosen day: Cargar_Vta reads it from the branch's own comparison database
+    ''' (BDAnv_&lt;licence&gt;_&lt;year&gt; on the server of its aUrl, as frmPdv_ReportesPos names it) into the
+    ''' branch's row; then Calcular_Totales. The program's own BDAnv connection is put back after.
+    ''' </summary>
     Private Sub btnAct_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAct.Click
         Cursor.Current = Cursors.WaitCursor
-        Cargar_Vta()
+        Dim strCnxAnv As String = modstrcnnBDAnv, strBDAnv As String = modstrBDAnv
+        Inicializa_Loc()
+        For intSuc = 0 To davLoc.Count - 1
+            modstrBDAnv = "BDAnv_" & davLoc(intSuc)("aLic").ToString.Trim & "_" & dtpFec.Value.Year.ToString
+            modstrcnnBDAnv = "Data Source=" & davLoc(intSuc)("aUrl").ToString.Trim & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDAnv & ";POOLING=FALSE"
+            Cargar_Vta()
+            davLoc(intSuc)("aSub") = decSub : davLoc(intSuc)("aIva") = decIva : davLoc(intSuc)("aTot") = decTot
+        Next
+        modstrcnnBDAnv = strCnxAnv : modstrBDAnv = strBDAnv
         Calcular_Totales()
         ImprimirToolStripButton.Enabled = True
         Cursor.Current = Cursors.Default

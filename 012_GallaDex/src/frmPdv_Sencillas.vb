@@ -51,14 +51,6 @@ Public Class frmPdv_AudCxc
     End Sub
 End Class
 
-''' <summary>Módulos y secciones: the modules and sections.</summary>
-Public Class frmPdv_ManModSec
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Módulos y secciones", "Módulos y secciones")
-    End Sub
-End Class
-
 ''' <summary>Auditoría de certificados: the certificate audit.</summary>
 Public Class frmPdv_AudCer
     Inherits frmPdv_Sencilla

@@ -106,19 +106,95 @@ Partial Public Class frmPdv_MenuPrincipal
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.22.vb.
+    ' The report flags of the employee's vector (Enviar_Email_Pos), from its twin Asignar_ReportePos in 004 ImpRep.
     Private Sub Asignar_Reporte()
-
         Select Case intRep
-            Case 1 : strRepPos = "02_VentasPorCategoria"
-            Case 2 : strRepPos = "03_VentasPorSubCategoria"
-            Case 3 : strRepPos = "04_VentasPorHora"
-            Case 4 : strRepPos = "10_AltoMovPluPorImporte"
-            Case 5 : strRepPos = "11_AltoMovPluPorCantidad"
-            Case 6 : strRepPos = "14_AuditoriaDeCuentas"
-            Case 7 : strRepPos = "27_VentasDelDia"
-            Case 8 : strRepPos = "30_ReporteEjecutivo"
-            Case Else : strRepPos = ""
+            Case 1
+                strRepPos = "01_VentasPorSupercategoria"
+            Case 2
+                strRepPos = "02_VentasPorCategoria"
+            Case 3
+                strRepPos = "03_VentasPorSubCategoria"
+            Case 4
+                strRepPos = "04_VentasPorHora"
+            Case 5
+                strRepPos = "05_VentasPorClasificacion"
+            Case 6
+                strRepPos = "06_VentasPorPlu"
+            Case 10
+                strRepPos = "10_AltoMovPluPorImporte"
+            Case 11
+                strRepPos = "11_AltoMovPluPorCantidad"
+            Case 12
+                strRepPos = "12_VentasEmpleadoAbre"
+            Case 13
+                strRepPos = "13_VentasEmpleadoOrdena"
+            Case 14
+                strRepPos = "14_AuditoriaDeCuentas"
+            Case 16
+                strRepPos = "16_CortesiasDescuentos"
+            Case 17
+                strRepPos = "17_Cancelaciones"
+            Case 18
+                strRepPos = "18_Transferencias"
+            Case 19
+                strRepPos = "19_Propinas"
+            Case 21
+                strRepPos = "21_Comisiones"
+            Case 23
+                strRepPos = "23_Bonos"
+            Case 25
+                strRepPos = "25_CuentasAbiertas"
+            Case 26
+                strRepPos = "26_VentasPorTipo"
+            Case 27
+                strRepPos = "27_VentasDelDia"
+            Case 29
+                strRepPos = "29_ImpresionDeCuentas"
+            Case 30
+                strRepPos = "30_EstadisticaDeVentas"
+            Case 31
+                strRepPos = "31_PlusTransferidos"
+            Case 32
+                strRepPos = "32_VentasUpcSku"
+            Case 33
+                strRepPos = "33_CobradoPorCajeros"
+            Case 34
+                strRepPos = "34_CatalogoEmpleados"
+            Case 35
+                strRepPos = "35_MotivosDeCancelacion"
+            Case 36
+                strRepPos = "36_RotacionDeMesas"
+            Case 37
+                strRepPos = "37_NotasModificadas"
+            Case 38
+                strRepPos = "38_PlusSeparadosEnNotas"
+            Case 42
+                strRepPos = "42_BasculaManual"
+            Case 44
+                strRepPos = "44_PromotoresDeVenta"
+            Case 46
+                strRepPos = "46_Repartidores"
+            Case 47
+            ' Flags 48-51 map to file prefixes 47-50. Flags 52-54 reuse prefixes 14, 34 and 30
+            ' with different names.
+            Case 48
+                strRepPos = "47_Correcciones"
+            Case 49
+                strRepPos = "48_ImpresorasRe-direccionadas"
+            Case 50
+                strRepPos = "49_FoliosCancelados"
+            Case 51
+                strRepPos = "50_FoliosModificados"
+            Case 52
+                strRepPos = "14_AuditoriaDeTiempos"
+            Case 53
+                strRepPos = "34_EmpleadosTiempoTrabaj"
+            Case 54
+                strRepPos = "30_ComparativoVentas"
+            ' Any flag number not listed gets an empty name, giving the path "Reps\.pdf".
+            Case Else
+                strRepPos = ""
         End Select
 
     End Sub

@@ -263,7 +263,7 @@ Partial Public Class frmPdv_MenuPrincipal
     ''' with ReDim.
     ''' </summary>
     Private ctrlMenu() As System.Windows.Forms.MenuItem
-    Private intMaxRep As Object
+    Private intMaxRep As Object = 54 ' the highest report flag, as 004 ImpRep's intMaxRep
     Private strLicencia As String
     Private strSSKey As String
     Private strVectorOpciones As String

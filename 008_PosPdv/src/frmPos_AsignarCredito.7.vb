@@ -186,7 +186,7 @@ Partial Public Class frmPos_AsignarCredito
 
             ' Rows are grouped per document and due date. The balance is debits minus credits,
             ' e.g. 1000 - 400 = 600; any positive balance past its due date flags the customer.
-            strSum = "SELECT CxcCdx_Cli AS aCli, CxcCdx_Doc AS aDoc, SUM(CxcCdx_Deb) AS aDeb, SUM(CxcCdx_Hab) AS aHab, SUM(CxcCdx_Deb - CxcCdx_Hab) AS aSal, CxcCdx_Ven AS aVen FROM CxcCdx GROUP BY CxcCdx_Cli, CxcCdx_Doc, CxcCdx_Ven HAVING (CxcCdx_Cli = " + PreparaStr(mCli) + ") AND (NOT (CxcCdx_Doc = 'Pago'))"
+            strSum = "SELECT CxcCdx_Cli AS aCli, CxcCdx_Doc AS aDoc, SUM(CxcCdx_Deb) AS aDeb, SUM(CxcCdx_Hab) AS aHab, SUM(CxcCdx_Deb - CxcCdx_Hab) AS aSal, CxcCdx_Ven AS aVen FROM CxcCdx GROUP BY CxcCdx_Cli, CxcCdx_Doc, CxcCdx_Ven HAVING (CxcCdx_Cli = " + PreparaStr(txtCve.Text) + ") AND (NOT (CxcCdx_Doc = 'Pago'))"
 
             dapSum.SelectCommand = New SqlCommand(strSum, cnnBDCxc)
 

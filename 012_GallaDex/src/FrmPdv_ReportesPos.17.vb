@@ -119,6 +119,7 @@ Partial Public Class frmPdv_ReportesPos
             mPdf = 1
             Cursor.Current = Cursors.WaitCursor
             Rep_27x()
+            mPdf = 0 : bolGenRep = False    ' The day's sales stay as a PDF; the reports after it are shown again.
             Cursor.Current = Cursors.Default
             Beep()
         End If

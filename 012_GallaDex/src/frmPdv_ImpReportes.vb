@@ -11,7 +11,7 @@ Public Class frmPdv_ImpReportes
     Private cyrReporte As ReportDocument
 
     ''' <summary>A listing with no typed class of its own in 012: known by its name.</summary>
-    Private Class cyrListado
+    Friend Class cyrListado
         Inherits ReportClass
         Private ReadOnly strNombre As String
         Public Sub New(ByVal strNom As String)
@@ -76,16 +76,60 @@ Public Class frmPdv_ImpReportes
             If CInt(Val(modRep)) = 10 AndAlso modDataViewCan IsNot Nothing AndAlso modDataViewCan.Table IsNot Nothing Then
                 Try : cyrReporte.Subreports("MotCan").SetDataSource(modDataViewCan.ToTable) : Catch ex As Exception : End Try
             End If
+            ' The cash cut (8, Rep_15) and the day's sales (15/40, Rep_27x) leave their payments, clock records and cash in/out in views of their own
+            ' (mtipRep 5: the clock records alone); the cash count (41, Rep_41) its dollars, documents, cash
+            ' difference and cash in/out in views 2 to 5, as the till's viewer sets them for its count.
+            Select Case CInt(Val(modRep))
+                Case 8
+                    If mtipRep <> 5 Then Subreporte("Pagos", modDataViewPag) : Subreporte("EntradasSalidas", modDataViewEsEfe)
+                    Subreporte("Eys", modDataViewEys)
+                Case 15, 40
+                    Subreporte("Pagos", modDataViewPag)
+                Case 41
+                    Subreporte("Dolares", modDataView2) : Subreporte("Documentos", modDataView3)
+                    Subreporte("Diferencia", modDataView4) : Subreporte("EntradasSalidas", modDataView5)
+            End Select
             Try
                 cyrReporte.SetParameterValue("Empresa", modNombreEmpresa)
             Catch ex As Exception
             End Try
             CrystalReportViewer1.ReportSource = cyrReporte
+            ' "Generar Reportes POS" and "Enviar a gerente" (mPdf 1) keep the report as a PDF under the reports
+            ' folder, by the name the e-mail of the POS reports attaches (frmPdv_MenuPrincipal), and close.
+            If mPdf = 1 Then
+                Dim strPdf As String = mPathPdf & "Reps\" & Nombre_Reporte() & ".pdf"
+                Directory.CreateDirectory(Path.GetDirectoryName(strPdf.Replace("\"c, Path.DirectorySeparatorChar)))
+                cyrReporte.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, strPdf)
+                BeginInvoke(New MethodInvoker(AddressOf Close))
+            End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Try : Dim claLogo As New claseLogoSierra : claLogo.clase_ExhibeLogo() : Me.Icon = claLogo.clase_icon : Catch ex As Exception : End Try
         Cursor.Current = Cursors.Default
+    End Sub
+
+    ''' <summary>The PDF's name, as the till's viewer names it: the closing reports by the names the e-mail attaches, the rest by modRep.</summary>
+    Friend Shared Function Nombre_Reporte() As String
+        Select Case CInt(Val(modRep))
+            Case 11
+                Select Case mtipRep
+                    Case 2 : Return "02_VentasPorCategoria"
+                    Case 3 : Return "03_VentasPorSubCategoria"
+                    Case 9 : Return "04_VentasPorHora"
+                    Case 5 : Return "10_AltoMovPluPorImporte"
+                    Case 6 : Return "11_AltoMovPluPorCantidad"
+                End Select
+            Case 6 : Return "14_AuditoriaDeCuentas"
+            Case 15, 40 : Return "27_VentasDelDia"
+            Case 67 : Return "30_ReporteEjecutivo"
+        End Select
+        Return "Rep" & Format(CInt(Val(modRep)), "00") & If(mtipRep <> 0, "_" & mtipRep.ToString, "")
+    End Function
+
+    Private Sub Subreporte(ByVal strNom As String, ByVal dav As DataView)
+        If dav Is Nothing OrElse dav.Table Is Nothing Then Exit Sub
+        Try : cyrReporte.Subreports(strNom).SetDataSource(dav.ToTable) : Catch ex As Exception : End Try
     End Sub
 
     Private Sub frmPdv_ImpReportes_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed

@@ -783,4 +783,16 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         cnnBDSum.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The screen's working objects, declared without New (connections, adapters, views; the zip, the BDPdv
+    ''' upgrade and the amount-in-words classes "Instalar fecha" and the note use), created before its Load.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        Crear_Objetos(Me)
+        If ZipForge1 Is Nothing Then ZipForge1 = New ComponentAce.Compression.ZipForge.ZipForge
+        If ActualizaBDPdv Is Nothing Then ActualizaBDPdv = New dllActualizaBDPdv.claActBDPdv
+        If claImpTxt Is Nothing Then claImpTxt = New claseImporteAtexto
+        MyBase.OnLoad(e)
+    End Sub
+
 End Class

@@ -454,7 +454,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
     'Para poder grabar las notas de pedido contra entrega (Codigo Sup),
     'las notas de credito (Codigo Ts), las clasificaciones infografia, vendedor especial(SE),
     'las dietas (Cd), los puntos de promociones (PM), etc
-    Dim decTotCla(), decTotSup() As Decimal
+    Dim decTotCla(8), decTotSup(8) As Decimal     ' Sized as the till's twin sizes them (slots 1 to 8); unsized, the note's class totals failed
 
     'Para la confirmación
     Dim Respuesta As Object

@@ -297,7 +297,8 @@ Partial Public Class frmPdv_ReportesPos
     ''' <summary>
     ''' The screen's start (its Load is in no part), after the till's frmPos_ReportesPos: the sales date,
     ''' the live database kept as the one to come back to after "Instalar fecha", the reports the user's
-    ''' vector allows (positions 11 to 49 and 100 to 109 of mVecEmp, as the till reads them) and the logo.
+    ''' vector allows (positions 11 to 49 and 100 to 109 of mVecEmp, as the till reads them), the folder a past
+    ''' day's backup is restored into, the branch name, the employees, "Enviar a gerente" and the logo.
     ''' </summary>
     Private Sub frmPdv_ReportesPos_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
@@ -307,15 +308,61 @@ Partial Public Class frmPdv_ReportesPos
             strPF = Environment.GetEnvironmentVariable("programfiles")
         End If
         datFecVta = If(mdatFecVta = Nothing, Today, mdatFecVta)
-        Try : dtpFec.Value = datFecVta : Catch ex As Exception : End Try
         strVecRep = Mid(mVecEmp, 11, 39) & Mid(mVecEmp, 100, 10)
+        strPathTrfPdv = Mid(CurDir, 1, 2) & "\TrfPdv"
         modstrcnnBDPdvOri = modstrcnnBDPdv
+        strNomSucA = mNomSuc
+        Leer_Suc()
+        mNomSuc = strNomSuc
+        Exhibe_Emp()
+        dtpFec.MaxDate = Date.Today
+        ' "Enviar a gerente" shows, as in the till, with flag 150 of mVecPos and to a manager (mAut 9).
+        btnEnvRepCie.Visible = (Mid(mVecPos, (12 * 12) + 6, 1) = "1" AndAlso mAut = "9")
         If mRes = 1 Then
             Dim clsResize As New claseResizeForm
             clsResize.ResizeForm(Me, mWidht, mHeight)
             Me.CenterToScreen()
         End If
         Try : Dim claLogo As New claseLogoSierra : claLogo.clase_ExhibeLogo() : PicLogo.Image = claLogo.clase_picLogo1c : Me.Icon = claLogo.clase_icon : Catch ex As Exception : End Try
+    End Sub
+
+    ''' <summary>
+    ''' Leaves the screen as the till's twin does: a past day installed is detached and its files removed, and
+    ''' the live database and the sales date come back.
+    ''' </summary>
+    Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
+        Separar_BD()
+        Borrar_Bd()
+        modstrcnnBDPdv = modstrcnnBDPdvOri      'Recupera referencia completa
+        mdatFecVta = datFecVta
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' "Generar Reportes POS" (in no part): the closing reports the till runs for the manager's e-mail
+    ''' (frmPos_ReportesPos' batch, the same eight in the same order), each kept as a PDF under the name
+    ''' frmPdv_MenuPrincipal's e-mail of the POS reports attaches (mPdf 1, the viewer's export), without asking.
+    ''' </summary>
+    Private Sub btnGenRepPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenRepPdf.Click
+        bolGenRep = True
+        mPdf = 1
+        mOpc = 1
+        Cursor.Current = Cursors.WaitCursor
+        intMax = 8
+        Parametros_ProgressBar()
+        modRep = 11 : mtipRep = 2 : pbar1.PerformStep() : Rep_02()
+        modRep = 11 : mtipRep = 3 : pbar1.PerformStep() : Rep_03()
+        modRep = 11 : mtipRep = 9 : pbar1.PerformStep() : Rep_04()
+        modRep = 11 : mtipRep = 5 : pbar1.PerformStep() : Rep_10()
+        modRep = 11 : mtipRep = 6 : pbar1.PerformStep() : Rep_11()
+        modRep = 6 : mtipRep = 0 : mOpc = 1 : mSel = 1 : pbar1.PerformStep() : Rep_14()
+        modRep = 15 : mtipRep = 0 : pbar1.PerformStep() : Rep_27x()
+        modRep = 67 : mtipRep = 0 : mOpc = 3 : pbar1.PerformStep() : Rep_30()
+        pbar1.Visible = False
+        mPdf = 0
+        bolGenRep = False
+        Cursor.Current = Cursors.Default
+        Beep()
     End Sub
 
 End Class

@@ -487,16 +487,16 @@ Partial Public Class frmPdv_ReportesPos
     Dim bolExiste As Boolean
 
     ''' <summary>
-    ''' Nothing until ReDim. ReDim without Preserve resets every element to 0.
+    ''' Sized as the till's twin sizes them (slots 1 to 8); they were Nothing, and Cargar_GridTipo failed on them.
     ''' </summary>
-    Dim decCanSup() As Decimal
-    Dim decSubSup() As Decimal
+    Dim decCanSup(8) As Decimal
+    Dim decSubSup(8) As Decimal
 
     ''' <summary>
-    ''' Nothing until ReDim. ReDim without Preserve resets every element to 0.
+    ''' Sized as the till's twin sizes them (slots 1 to 5).
     ''' </summary>
-    Dim decCanCla() As Decimal
-    Dim decSubCla() As Decimal
+    Dim decCanCla(5) As Decimal
+    Dim decSubCla(5) As Decimal
 
     Dim intMax As Integer
     Dim intR As Integer
@@ -583,7 +583,7 @@ Partial Public Class frmPdv_ReportesPos
 
     '***********************************
 
-    Dim ActualizaBDPdv As dllActualizaBDPdv.claActBDPdv
+    Dim ActualizaBDPdv As New dllActualizaBDPdv.claActBDPdv ' New, as "Instalar fecha" upgrades the restored day with it
 
     '***********************************
     Dim datFecSel As Date
@@ -614,10 +614,10 @@ Partial Public Class frmPdv_ReportesPos
     Dim bolError, bolRed As Boolean
 
     ''' <summary>
-    ''' Declared without WithEvents, so no Handles clause can bind to its events. It is Nothing
-    ''' until an instance is created.
+    ''' Declared without WithEvents, so no Handles clause can bind to its events. Created here, as
+    ''' the till's twin declares it ("Instalar fecha" unzips the day's backup with it).
     ''' </summary>
-    Dim ZipForge1 As ComponentAce.Compression.ZipForge.ZipForge
+    Dim ZipForge1 As New ComponentAce.Compression.ZipForge.ZipForge
     Dim intPtr, intErr As Integer
 
     '********************

@@ -27,22 +27,6 @@ Public Class frmPdv_Sencilla
     End Sub
 End Class
 
-''' <summary>Asignar recompensa: a reward redeemed against a points card.</summary>
-Public Class frmPdv_AsignarRecompensa
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Asignar recompensa", "Asignar recompensa")
-    End Sub
-End Class
-
-''' <summary>Nota de cobro: the reprint of a closed account's payment note.</summary>
-Public Class frmPdv_ImpNotaCobro
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Nota de cobro", "Nota de cobro")
-    End Sub
-End Class
-
 ''' <summary>Auditoría de cuentas por cobrar: the receivables audit.</summary>
 Public Class frmPdv_AudCxc
     Inherits frmPdv_Sencilla
@@ -80,22 +64,6 @@ Public Class frmPdv_ProgAudVta
     Inherits frmPdv_Sencilla
     Public Sub New()
         MyBase.New("Programar auditoría de ventas", "Programar auditoría de ventas")
-    End Sub
-End Class
-
-''' <summary>Asignar certificado: a gift certificate.</summary>
-Public Class frmPdv_AsignarCertificado
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Asignar certificado", "Asignar certificado")
-    End Sub
-End Class
-
-''' <summary>Formas de pago: the payment forms of a closed account.</summary>
-Public Class frmPdv_ConsultarFormasPago
-    Inherits frmPdv_Sencilla
-    Public Sub New()
-        MyBase.New("Formas de pago", "Formas de pago")
     End Sub
 End Class
 

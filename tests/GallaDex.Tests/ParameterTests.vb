@@ -250,7 +250,7 @@ Public Class MaintenanceMenuTests
         Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Sub, PdvCta_Iva, PdvCta_StaAbi, PdvCta_Tip, PdvCta_Fwd, PdvCta_Sta) VALUES ('13:00', @p0, '73', '000731', 100, 0, '0', 1, 't', '1')", Today)
         Dim seen As New List(Of String)
         Dim busy = Function() CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = '73' AND PdvPos_Sta = '1'")) +
-                              CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Sta = '1'"))
+                              CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = '000731' AND PdvCta_Sta = '1'"))
         For Each yes In {False, True}
             OnUiThread(Sub()
                            Dim tmr = Answer(seen, yes)

@@ -152,4 +152,93 @@ Public Module Behind
         If f Is Nothing Then Throw New MissingFieldException(target.GetType().Name, name)
         Return CType(f.GetValue(target), T)
     End Function
+
+    ''' <summary>
+    ''' Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns what was seen
+    ''' (message boxes, dialogs). With <paramref name="confirm"/> the user answers Yes to each question. A modal
+    ''' dialog named in <paramref name="dialogs"/> gets its steps run on it and is then closed (its FormClosing
+    ''' hands back what it edited); any other modal dialog (an access-code box) is closed unanswered.
+    ''' </summary>
+    Public Function OnScreen(Of T As {Form, New})(fx As StandInFixture, steps As Action(Of T), Optional confirm As Boolean = False,
+                                                  Optional dialogs As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
+        SetStart(fx)
+        SetGlobal("mVecPdv", StrDup(250, "0"))
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       Dim frm As New T
+                       Dim w As New Watcher(frm, seen, confirm, If(dialogs, New Dictionary(Of String, Action(Of Form))))
+                       Try
+                           frm.Show()
+                           Application.DoEvents()
+                           steps(frm)
+                           Application.DoEvents()
+                       Finally
+                           w.Stop()
+                           frm.Close()
+                           frm.Dispose()
+                       End Try
+                   End Sub)
+        Return seen
+    End Function
+
+    Public Function Dialog(name As String, steps As Action(Of Form)) As Dictionary(Of String, Action(Of Form))
+        Return New Dictionary(Of String, Action(Of Form)) From {{name, steps}}
+    End Function
+
+    Public Sub Typed(frm As Form, box As String, text As String)
+        Member(Of TextBox)(frm, box).Text = text
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Two timers: one answers message boxes and closes stray modal boxes, one works the named dialogs.</summary>
+    Public Class Watcher
+        Private ReadOnly boxes As New System.Windows.Forms.Timer With {.Interval = 300}
+        Private ReadOnly dlgs As New System.Windows.Forms.Timer With {.Interval = 400}
+        Private ReadOnly handled As New HashSet(Of Form)
+
+        Public Sub New(main As Form, seen As List(Of String), confirm As Boolean, dialogs As Dictionary(Of String, Action(Of Form)))
+            AddHandler boxes.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If f Is main OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
+                                           Dim n = f.GetType().Name
+                                           If n.Contains("MessageBox") Then
+                                               seen.Add("MessageBox: " & f.Text & " " & BoxText(f))
+                                               Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
+                                               If confirm AndAlso yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                                           ElseIf f.Modal AndAlso Not dialogs.ContainsKey(n) Then
+                                               handled.Add(f)
+                                               seen.Add("Closed: " & n & " " & f.Text)
+                                               f.Close()
+                                           End If
+                                       Next
+                                   End Sub
+            AddHandler dlgs.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          Dim n = f.GetType().Name
+                                          If f Is main OrElse Not f.Visible OrElse handled.Contains(f) OrElse Not dialogs.ContainsKey(n) Then Continue For
+                                          handled.Add(f)
+                                          seen.Add(n)
+                                          dialogs(n)(f)
+                                          Application.DoEvents()
+                                          f.Close()
+                                      Next
+                                  End Sub
+            boxes.Start()
+            dlgs.Start()
+        End Sub
+
+        ''' <summary>The text of a message box: Mono's box draws it from a field of its own, not from a control.</summary>
+        Private Shared Function BoxText(f As Form) As String
+            Dim texts = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f))).Where(Function(s) Not String.IsNullOrEmpty(s))
+            Return String.Join(" ", texts.Concat(f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+        End Function
+
+        Public Sub [Stop]()
+            boxes.Stop()
+            dlgs.Stop()
+        End Sub
+    End Class
 End Module

@@ -11,53 +11,8 @@ Public Class CatalogueTests
         fx = fixture
     End Sub
 
-    ''' <summary>
-    ''' Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns the messages
-    ''' seen. With <paramref name="confirm"/> the user answers Yes to the screen's questions (else they are closed).
-    ''' </summary>
-    Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), Optional confirm As Boolean = False) As List(Of String)
-        SetStart(fx)
-        SetGlobal("mVecPdv", StrDup(250, "0"))
-        ' The user the start's login leaves (each save writes its audit entry under it).
-        SetGlobal("modClaveUsuarioAcceso", "0001")
-        SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
-        Dim seen As New List(Of String)
-        OnUiThread(Sub()
-                       Dim tmr = If(confirm, Answering(seen), CloseDialogs(seen))
-                       Dim frm As New T
-                       frm.Show()
-                       Application.DoEvents()
-                       steps(frm)
-                       Application.DoEvents()
-                       tmr.Stop()
-                       frm.Close()
-                       frm.Dispose()
-                   End Sub)
-        Return seen
-    End Function
-
-    ''' <summary>Answers Yes to each question box (closes any other box), noting its title.</summary>
-    Private Shared Function Answering(seen As List(Of String)) As System.Windows.Forms.Timer
-        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If Not f.GetType().Name.Contains("MessageBox") Then Continue For
-                                     seen.Add("MessageBox: " & f.Text)
-                                     Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
-                                     If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
-                                 Next
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
-    Private Shared Sub Typed(frm As Form, box As String, text As String)
-        Member(Of TextBox)(frm, box).Text = text
-        Application.DoEvents()
-    End Sub
-
     Private Function SaveSku(cve As String, nomL As String) As List(Of String)
-        Return OnScreen(Of GallaDex.frmPdv_AltaSku)(
+        Return OnScreen(Of GallaDex.frmPdv_AltaSku)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", cve)
                 ' Enter on the key reads it (txtCve_KeyDown): a new one opens the fields.
@@ -89,7 +44,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub A_new_plu_is_saved_in_PdvPlu()
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10001")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 ' Five digits: TextChanged runs Proceso_Cve, which opens the fields of a new PLU.
                 Typed(frm, "txtCve", "10001")
@@ -107,7 +62,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub A_new_employee_is_saved_in_PdvEmp()
         Exec(fx.Db, "DELETE PdvEmp WHERE PdvEmp_Cve = @p0", "0123")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "0123")
                 Typed(frm, "txtNomL", "MARIA LOPEZ PEREZ")
@@ -122,7 +77,7 @@ Public Class CatalogueTests
     End Sub
 
     Private Function SavePos(cve As String, des As String, tabIni As String) As List(Of String)
-        Return OnScreen(Of GallaDex.frmPdv_AltaPos)(
+        Return OnScreen(Of GallaDex.frmPdv_AltaPos)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", cve)
                 Typed(frm, "txtDes", des)
@@ -149,7 +104,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub A_new_printer_is_saved_in_PdvImp()
         Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve = @p0", "005")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaImpresoras)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaImpresoras)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "005")
                 Typed(frm, "txtDes", "COCINA CALIENTE")
@@ -165,7 +120,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub A_new_client_is_saved_in_PdvCli()
         Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = @p0", "5512345678")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "5512345678")
                 ' Enter on the key (txtCve_KeyDown) reads it.
@@ -187,7 +142,7 @@ Public Class CatalogueTests
             Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = @p0", "40001")
             Dim vec = StrDup(250, "0")
             Mid(vec, 26, 1) = "1" : Mid(vec, 41, 1) = "1"
-            Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
+            Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(fx,
                 Sub(frm)
                     SetGlobal("mVecPdv", vec)
                     SetGlobal("modstrcnnBDRfc", other.ConnectionString("BDRfc_"))
@@ -222,7 +177,7 @@ Public Class CatalogueTests
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10081")
         Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3)", "10081", "PAPAS A LA FRANCESA", "PAPAS", 30D)
         ' Altas > Tableros: a new board with its 100 empty buttons.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTableros)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTableros)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "081")
                 Typed(frm, "txtDes", "BEBIDAS")
@@ -230,7 +185,7 @@ Public Class CatalogueTests
             End Sub)
         Assert.True(CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbc WHERE PdvTbc_Tab = @p0", "081")) = 100, "board 081 buttons; messages: " & String.Join(" | ", seen))
         ' Altas > Asignar plus en tableros: the PLU on button 5; a PLU that does not exist is refused.
-        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaTablerosPlu)(
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaTablerosPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtTab", "081")
                 Typed(frm, "txtBtn", "6")
@@ -243,7 +198,7 @@ Public Class CatalogueTests
         Assert.Equal(DBNull.Value, Scalar(fx.Db, "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = @p0", "081006"))
         Assert.Equal("10081", CStr(Scalar(fx.Db, "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = @p0", "081005")).Trim)
         ' Tableros > Duplicar: board 082 as a copy of 081, buttons and PLU included.
-        seen.AddRange(OnScreen(Of GallaDex.frmPdv_DupTab)(
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_DupTab)(fx,
             Sub(frm)
                 Typed(frm, "txtOri", "081")
                 Typed(frm, "txtDes", "082")
@@ -262,7 +217,7 @@ Public Class CatalogueTests
         For Each cve In {"50001", "50002", "50003"}
             Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p1, @p2)", cve, "PLU " & cve, 1D)
         Next
-        Dim seen = OnScreen(Of GallaDex.frmPdv_BajaMultPlus)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_BajaMultPlus)(fx,
             Sub(frm)
                 Typed(frm, "txtIni", "50001")
                 Typed(frm, "txtFin", "50002")
@@ -278,7 +233,7 @@ Public Class CatalogueTests
     Public Sub The_price_change_saves_the_edited_prices_as_the_plus_temporary_prices()
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "60001")
         Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Mod) VALUES (@p0, @p1, @p1, @p2, @p3)", "60001", "PLU 60001", 10D, "0")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_ModifPrecios)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ModifPrecios)(fx,
             Sub(frm)
                 ' The price typed in the grid, then Guardar (confirmed).
                 For Each drv As DataRowView In Member(Of DataView)(frm, "davPlu")
@@ -310,7 +265,7 @@ Public Class CatalogueTests
                        "0202,LUISA TORRES,LUISA,3",
                        "203,SIN CUATRO DIGITOS,X,1")
         InstallationFolder("VortexDocs", "Pdv")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(fx,
             Sub(frm)
                 ' What Importar_Empleados does once the file is chosen and the import confirmed.
                 SetField(frm, "strTxt", file)
@@ -332,7 +287,7 @@ Public Class CatalogueTests
                        "2,5598765432,JOSE DIAZ,CALLE 3 NUM 4,",
                        "3,12345,TELEFONO CORTO,CALLE 5,")
         InstallationFolder("SierraDocs", "Pdv")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(fx,
             Sub(frm)
                 SetField(frm, "strTxt", file)
                 Run(frm, "Calcular_Registros")
@@ -357,7 +312,7 @@ Public Class CatalogueTests
         Dim seen As List(Of String)
         Try
             Directory.SetCurrentDirectory("/j")
-            seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(
+            seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(fx,
                 Sub(frm)
                     ' What ImportarPluToolStripButton1 runs once the file is chosen and the import confirmed.
                     SetField(frm, "strTxt", file)

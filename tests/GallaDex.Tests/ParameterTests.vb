@@ -434,11 +434,9 @@ Public Class ParameterChildTests
     Public Sub A_reservation_is_saved_with_its_client_and_confirmed_by_mail()
         Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = '5512345678'")
         Dim mailDir = Path.Combine(Path.GetTempPath(), "galladex-e-mail-" & Guid.NewGuid().ToString("N").Substring(0, 8))
-        Dim smtp As New Process()
-        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        smtp.Start()
+        Dim smtp = TestSupport.SmtpStandIn.Start(mailDir)
         Try
-            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            Dim port = smtp.Port
             SetGlobal("mSvrSmtp", "127.0.0.1") : SetGlobal("mPtoSmtp", port) : SetGlobal("mSegSmtp", "1")
             SetGlobal("mDeEmi", "reservas@example.com") : SetGlobal("mPswEmi", "x") : SetGlobal("mCopia", "") : SetGlobal("mAsuEmi", "") : SetGlobal("mMsgEmi", "") : SetGlobal("modNombreEmpresa", "LA FONDA")
             Dim seen As New List(Of String)
@@ -470,7 +468,6 @@ Public Class ParameterChildTests
             Assert.Contains("AVISO DE RESERVACION", env)
             Assert.Empty(seen)
         Finally
-            smtp.Kill()
             smtp.Dispose()
         End Try
     End Sub

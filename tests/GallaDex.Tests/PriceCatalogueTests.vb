@@ -20,7 +20,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "DELETE PdvTbc WHERE PdvTbc_Tab = @p0", "092")
         Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu) VALUES ('092001', '092', '1', @p0)", "10202")
         ' Edit: the key reads the PLU (Proceso_Cve), the name is changed and saved.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "10201")
                 Assert.Equal("TACO AL PASTOR", Member(Of TextBox)(frm, "txtNomL").Text.Trim)
@@ -29,7 +29,7 @@ Public Class PriceCatalogueTests
             End Sub)
         Assert.True(Str("SELECT PdvPlu_NomL FROM PdvPlu WHERE PdvPlu_Cve = @p0", "10201") = "TACO DE PASTOR", "edited name" & Said(seen))
         ' Delete (Cortar, confirmed); the PLU on board 092 is refused.
-        seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "10201")
                 Run(frm, "CortarToolStripButton_Click")
@@ -47,7 +47,7 @@ Public Class PriceCatalogueTests
         NewPlu("97001", "RESERVADO", 1D)
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "61109")
         ' Altas > Precios temporales: the key reads the PLU, the temporary price is typed and saved.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "61101")
                 Typed(frm, "txtPre1", "35.50")
@@ -57,20 +57,20 @@ Public Class PriceCatalogueTests
         Assert.True(Not IsDBNull(t.Rows(0)(0)) AndAlso CDec(t.Rows(0)(0)) = 35.5D, "temporary price" & Said(seen))
         Assert.Equal(40D, CDec(t.Rows(0)(1)))
         ' A "97" key is reserved and an unknown one is refused: the save stays off.
-        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "97001")
                 Assert.Equal("Reservado por el sistema", ErrorOf(frm, "txtCve"))
                 Assert.False(Member(Of ToolStripButton)(frm, "GuardarToolStripButton").Enabled)
             End Sub)
-        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "61109")
                 Assert.Equal("No existe el plu", ErrorOf(frm, "txtCve"))
                 Assert.False(Member(Of ToolStripButton)(frm, "GuardarToolStripButton").Enabled)
             End Sub)
         ' Cortar (confirmed) removes the PLU.
-        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaPrecioTemp)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "61101")
                 Run(frm, "CortarToolStripButton_Click")
@@ -84,7 +84,7 @@ Public Class PriceCatalogueTests
         NewPlu("62002", "PASTEL SIN PRECIO", 0D)
         Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Pre8 = @p1 WHERE PdvPlu_Cve IN ('62001', @p0)", "62002", 7D)
         ' Precios > Duplicar (as frmPdv_ModifPrecios opens it): the same column is refused, then 1 is copied into 8.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_DupTabPre)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_DupTabPre)(fx,
             Sub(frm)
                 Member(Of NumericUpDown)(frm, "nudTem").Value = 1
                 Member(Of NumericUpDown)(frm, "nudPre").Value = 1
@@ -104,7 +104,7 @@ Public Class PriceCatalogueTests
         NewPlu("63002", "TE DE MANZANILLA", 15D)
         Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Pre9 = PdvPlu_Pre1, PdvPlu_Prk9 = @p1 WHERE PdvPlu_Cve = @p0", "63001", 22D)
         Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Pre9 = PdvPlu_Pre1, PdvPlu_Prk9 = 0 WHERE PdvPlu_Cve = @p0", "63002")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_ActualizarTablas)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ActualizarTablas)(fx,
             Sub(frm)
                 Member(Of NumericUpDown)(frm, "nudTem").Value = 9
                 Member(Of NumericUpDown)(frm, "nudPre").Value = 9
@@ -143,7 +143,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "DELETE PdvTna WHERE PdvTna_Pos = @p0", "05")
         Const rows = "SELECT COUNT(*) FROM PdvTna WHERE PdvTna_Pos = '05' AND PdvTna_Plu = '10501'"
         ' Tableros > Estrategia (frmPdv_AltaTableros' EstrategiaToolStripButton1).
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstTab)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstTab)(fx,
             Sub(frm)
                 ' Terminal 00 is refused.
                 Typed(frm, "txtCve", "00")
@@ -176,7 +176,7 @@ Public Class PriceCatalogueTests
         NewPos("06", "CAJA SALON")
         Exec(fx.Db, "DELETE PdvPep WHERE PdvPep_Pos = @p0", "06")
         ' Altas > Estrategia de precios with flag 135 of the POS vector off.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPre)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPre)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "06")
                 Member(Of ComboBox)(frm, "cmbDiaSem").SelectedIndex = 0
@@ -195,7 +195,7 @@ Public Class PriceCatalogueTests
         Assert.Equal("11:59", CStr(pep.Rows(0)(4)).Trim)
         Assert.Equal("2", CStr(pep.Rows(0)(5)).Trim)
         ' Read back, then Borrar (confirmed).
-        seen = OnScreen(Of GallaDex.frmPdv_AltaEstPre)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaEstPre)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "06")
                 Assert.Equal("07:00", Member(Of Label)(frm, "lbl111").Text)
@@ -212,7 +212,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "DELETE PdvEpt WHERE PdvEpt_Pos = @p0", "07")
         Const rows = "SELECT COUNT(*) FROM PdvEpt WHERE PdvEpt_Pos = '07' AND PdvEpt_Tpo = 1 AND PdvEpt_Dia = '5'"
         ' Altas > Estrategia de precios with flag 135 of the POS vector on.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPreTpo)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPreTpo)(fx,
             Sub(frm)
                 ' Sale type 1 (the first of vwTpo) opens the terminal key.
                 Member(Of ComboBox)(frm, "cmbTpo").SelectedIndex = 0
@@ -244,7 +244,7 @@ Public Class PriceCatalogueTests
     Public Sub The_week_window_of_a_sale_type_is_written_once_a_day()
         NewPos("08", "CAJA AUTOSERVICIO")
         Exec(fx.Db, "DELETE PdvEpt WHERE PdvEpt_Pos = @p0", "08")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPreTpo)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPreTpo)(fx,
             Sub(frm)
                 Member(Of ComboBox)(frm, "cmbTpo").SelectedIndex = 1
                 Application.DoEvents()
@@ -274,7 +274,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "DELETE PdvGpl WHERE PdvGpl_Gpo = @p0", "901")
         NewPlu("10901", "FLAN NAPOLITANO", 35D)
         ' Grupos on the PLU screen's toolbar opens frmPdv_GruposPlu.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm) Run(frm, "GrupoToolStripButton1_Click"), confirm:=True,
             dialogs:=Dialog("frmPdv_GruposPlu",
                 Sub(g)
@@ -312,7 +312,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Vec = @p0 WHERE PdvPlu_Vec IS NULL", StrDup(150, "0"))
         NewPlu("10601", "ENSALADA CESAR", 80D)
         NewPlu("88601", "COMBO FAMILIAR", 300D)
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm) Run(frm, "PlataformaToolStripButton2_Click"), confirm:=True,
             dialogs:=Dialog("frmPdv_Plataformas",
                 Sub(p)
@@ -335,7 +335,7 @@ Public Class PriceCatalogueTests
         Next
         NewBoard("093", "BEBIDAS CALIENTES")
         Const tabs = "SELECT PdvPlu_Cve, PdvPlu_Tab FROM PdvPlu WHERE PdvPlu_Cve IN ('71', '71001', '71002', '72001') ORDER BY PdvPlu_Cve"
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm) Run(frm, "TableroToolStripButton_Click"), confirm:=True,
             dialogs:=Dialog("frmPdv_AsigTabCat",
                 Sub(a)
@@ -360,7 +360,7 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10801")
         NewBoard("091", "REFRESCOS") : NewBoard("092", "PAPAS") : NewBoard("093", "POSTRES")
         Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = @p0", "099")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "10801")
                 Typed(frm, "txtNomL", "091;092")
@@ -397,7 +397,7 @@ Public Class PriceCatalogueTests
         Next
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "19998")
         ' Counted combo: boards with how many come without price and the most that may be taken.
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "10802")
                 Typed(frm, "txtNomL", "0910103")
@@ -418,7 +418,7 @@ Public Class PriceCatalogueTests
                 End Sub))
         Assert.Contains("frmPdv_AltaCmbMacCan", seen)
         ' Package combo: 25 PLUs at most, and only PLUs that exist.
-        seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(
+        seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "10803")
                 Typed(frm, "txtNomL", String.Join(";", plus.Take(24)))
@@ -443,7 +443,7 @@ Public Class PriceCatalogueTests
 
     <Fact>
     Public Sub The_bulk_plu_screen_opens_its_case_options_and_its_logo_asks_the_access_code()
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(fx,
             Sub(frm)
                 Dim options = Member(Of GroupBox)(frm, "GroupBox10")
                 Assert.False(options.Enabled)
@@ -461,92 +461,6 @@ Public Class PriceCatalogueTests
     End Sub
 
 #Region "Helpers"
-
-    ''' <summary>
-    ''' Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns what was seen
-    ''' (message boxes, dialogs). With <paramref name="confirm"/> the user answers Yes to each question. A modal
-    ''' dialog named in <paramref name="dialogs"/> gets its steps run on it and is then closed (its FormClosing
-    ''' hands back what it edited); any other modal dialog (an access-code box) is closed unanswered.
-    ''' </summary>
-    Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), Optional confirm As Boolean = False,
-                                                   Optional dialogs As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
-        SetStart(fx)
-        SetGlobal("mVecPdv", StrDup(250, "0"))
-        SetGlobal("modClaveUsuarioAcceso", "0001")
-        SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
-        Dim seen As New List(Of String)
-        OnUiThread(Sub()
-                       Dim frm As New T
-                       Dim w As New Watcher(frm, seen, confirm, If(dialogs, New Dictionary(Of String, Action(Of Form))))
-                       frm.Show()
-                       Application.DoEvents()
-                       steps(frm)
-                       Application.DoEvents()
-                       w.Stop()
-                       frm.Close()
-                       frm.Dispose()
-                   End Sub)
-        Return seen
-    End Function
-
-    ''' <summary>Two timers: one answers message boxes and closes stray modal boxes, one works the named dialogs.</summary>
-    Private Class Watcher
-        Private ReadOnly boxes As New System.Windows.Forms.Timer With {.Interval = 300}
-        Private ReadOnly dlgs As New System.Windows.Forms.Timer With {.Interval = 400}
-        Private ReadOnly handled As New HashSet(Of Form)
-
-        Public Sub New(main As Form, seen As List(Of String), confirm As Boolean, dialogs As Dictionary(Of String, Action(Of Form)))
-            AddHandler boxes.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                           If f Is main OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
-                                           Dim n = f.GetType().Name
-                                           If n.Contains("MessageBox") Then
-                                               seen.Add("MessageBox: " & f.Text & " " & BoxText(f))
-                                               Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
-                                               If confirm AndAlso yes IsNot Nothing Then yes.PerformClick() Else f.Close()
-                                           ElseIf f.Modal AndAlso Not dialogs.ContainsKey(n) Then
-                                               handled.Add(f)
-                                               seen.Add("Closed: " & n & " " & f.Text)
-                                               f.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            AddHandler dlgs.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                          Dim n = f.GetType().Name
-                                          If f Is main OrElse Not f.Visible OrElse handled.Contains(f) OrElse Not dialogs.ContainsKey(n) Then Continue For
-                                          handled.Add(f)
-                                          seen.Add(n)
-                                          dialogs(n)(f)
-                                          Application.DoEvents()
-                                          f.Close()
-                                      Next
-                                  End Sub
-            boxes.Start()
-            dlgs.Start()
-        End Sub
-
-        ''' <summary>The text of a message box: Mono's box draws it from a field of its own, not from a control.</summary>
-        Private Shared Function BoxText(f As Form) As String
-            Dim texts = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-                Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f))).Where(Function(s) Not String.IsNullOrEmpty(s))
-            Return String.Join(" ", texts.Concat(f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-        End Function
-
-        Public Sub [Stop]()
-            boxes.Stop()
-            dlgs.Stop()
-        End Sub
-    End Class
-
-    Private Shared Function Dialog(name As String, steps As Action(Of Form)) As Dictionary(Of String, Action(Of Form))
-        Return New Dictionary(Of String, Action(Of Form)) From {{name, steps}}
-    End Function
-
-    Private Shared Sub Typed(frm As Form, box As String, text As String)
-        Member(Of TextBox)(frm, box).Text = text
-        Application.DoEvents()
-    End Sub
 
     Private Shared Sub Pick(frm As Form, combo As String, item As String)
         Member(Of ComboBox)(frm, combo).SelectedItem = item

@@ -27,11 +27,9 @@ Public Class ResendTests
         vec(10) = "1"c : vec(107) = "1"c
         Exec(fx.Db, "DELETE PdvEmp WHERE PdvEmp_Cve = '0077'")
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('0077', 'GERENTE GENERAL', 'GERENTE', '0', '7', @p0, 'gerente@example.com')", New String(vec))
-        Dim smtp As New Process()
-        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        smtp.Start()
+        Dim smtp = TestSupport.SmtpStandIn.Start(mailDir)
         Try
-            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            Dim port = smtp.Port
             Dim seen As New List(Of String)
             OnUiThread(Sub()
                            ' Confirm, then "only the PDV reports".
@@ -51,7 +49,6 @@ Public Class ResendTests
             Assert.Equal({"01_VentasPorSupercategoria.pdf", "47_Correcciones.pdf"}, attached)
             Assert.Equal({"01,47|Reportes Pdv enviados"}, Rows(fx.Db, "SELECT PdvEnv_Rep, PdvEnv_Msg FROM PdvEnv WHERE PdvEnv_Emp = '0077'"))
         Finally
-            smtp.Kill()
             smtp.Dispose()
         End Try
     End Sub

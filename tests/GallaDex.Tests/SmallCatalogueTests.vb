@@ -12,67 +12,6 @@ Public Class SmallCatalogueTests
         fx = fixture
     End Sub
 
-    ''' <summary>
-    ''' Opens a screen as the menu does (New + shown), runs the steps on it and closes it; returns the messages
-    ''' seen. The user answers Yes to the screen's questions and closes its other message boxes.
-    ''' </summary>
-    Private Function OnScreen(Of T As {Form, New})(steps As Action(Of T), Optional dialogs As Action(Of Form) = Nothing) As List(Of String)
-        SetStart(fx)
-        SetGlobal("mVecPdv", StrDup(250, "0"))
-        ' The user the start's login leaves (each save writes its audit entry under it).
-        SetGlobal("modClaveUsuarioAcceso", "0001")
-        SetGlobal("modNombreUsuarioAcceso", "SUPERVISOR")
-        Dim seen As New List(Of String)
-        OnUiThread(Sub()
-                       Dim tmr = Answering(seen, dialogs)
-                       Dim frm As New T
-                       Try
-                           frm.Show()
-                           Application.DoEvents()
-                           steps(frm)
-                           Application.DoEvents()
-                       Finally
-                           tmr.Stop()
-                           frm.Close()
-                           frm.Dispose()
-                       End Try
-                   End Sub)
-        Return seen
-    End Function
-
-    ''' <summary>
-    ''' Answers Yes to each question box (closes any other box), noting its title and text; hands any other
-    ''' form the screen opens to <paramref name="dialogs"/>.
-    ''' </summary>
-    Private Shared Function Answering(seen As List(Of String), dialogs As Action(Of Form)) As System.Windows.Forms.Timer
-        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If f.GetType().Name.Contains("MessageBox") Then
-                                         seen.Add(f.Text & ": " & BoxText(f))
-                                         Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sí")
-                                         If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
-                                     ElseIf dialogs IsNot Nothing AndAlso f.Modal AndAlso f.Visible Then
-                                         dialogs(f)
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
-    ''' <summary>The text of a message box (Mono's box draws it from a field of its own, not from a control).</summary>
-    Private Shared Function BoxText(box As Form) As String
-        Dim fields = box.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly)
-        Return String.Join(" ", fields.Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(box))).
-                           Concat(box.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-    End Function
-
-    Private Shared Sub Typed(frm As Form, box As String, text As String)
-        Member(Of TextBox)(frm, box).Text = text
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Enter pressed in a box (its KeyDown handler).</summary>
     Private Shared Sub Enter(frm As Form, box As String)
         Handler(frm, box & "_KeyDown", Member(Of TextBox)(frm, box), New KeyEventArgs(Keys.Enter))
@@ -135,7 +74,7 @@ Public Class SmallCatalogueTests
     Public Sub Locations_are_saved_read_back_edited_and_deleted_and_one_without_description_is_refused()
         Exec(fx.Db, "DELETE PdvLoc WHERE PdvLoc_Cve = @p0", "7")
         Dim desRead = "", almRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaLocalizaciones)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaLocalizaciones)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "7")
                 Click(frm, "GuardarToolStripButton")
@@ -151,7 +90,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal("TERRAZA NORTE", Text("SELECT PdvLoc_Des FROM PdvLoc WHERE PdvLoc_Cve = @p0", "7"))
                 Typed(frm, "txtCve", "7")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(desRead = "TERRAZA" AndAlso almRead = "003", "read back: " & desRead & "/" & almRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvLoc WHERE PdvLoc_Cve = @p0", "7"))
     End Sub
@@ -166,7 +105,7 @@ Public Class SmallCatalogueTests
             Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des) VALUES (@p0, @p1)", cve, "CAJA " & cve)
         Next
         Dim desRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_GruposPos)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_GruposPos)(fx,
             Sub(frm)
                 ' Enter on the description saves; an empty one is refused.
                 Typed(frm, "txtCve", "905")
@@ -192,7 +131,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal("BARRA NORTE", Text("SELECT PdvGpo_Des FROM PdvGpo WHERE PdvGpo_Cve = @p0", "905"))
                 Typed(frm, "txtCve", "905")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(desRead = "BARRA", "read back: " & desRead & Said(seen))
         Assert.Contains(seen, Function(m) m.Contains("ya está asignada"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvGpo WHERE PdvGpo_Cve = @p0", "905"))
@@ -206,7 +145,7 @@ Public Class SmallCatalogueTests
             Exec(fx.Db, "INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des) VALUES (@p0, @p1)", cve, "IMPRESORA " & cve)
         Next
         Dim read1 = "", read2 = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaReprodComandas)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaReprodComandas)(fx,
             Sub(frm)
                 ClickRow(frm, "grdImp", "davImp", "aCve", "931", "grdImp_Click")
                 Typed(frm, "txtImp1", "932")
@@ -225,7 +164,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal("932", Text("SELECT PdvImp_VecCmd FROM PdvImp WHERE PdvImp_Cve = @p0", "931"))
                 ClickRow(frm, "grdImp", "davImp", "aCve", "931", "grdImp_Click")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(read1 = "932" AndAlso read2 = "933", "read back: " & read1 & "/" & read2 & Said(seen))
         Assert.Null(Text("SELECT PdvImp_VecCmd FROM PdvImp WHERE PdvImp_Cve = @p0", "931"))
     End Sub
@@ -239,7 +178,7 @@ Public Class SmallCatalogueTests
         Next
         Exec(fx.Db, "INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4)", "9410941", "94", "10941", "941", "0")
         Exec(fx.Db, "INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4)", "9410943", "94", "10943", "943", "0")
-        Dim seen = OnScreen(Of GallaDex.frmPdv_ModImp)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ModImp)(fx,
             Sub(frm)
                 ' The source printer is chosen (the first grid click after opening), the target not yet: refused.
                 ClickRow(frm, "grdImp", "davImp", "aCve", "941", "grdImp_Click")
@@ -250,7 +189,7 @@ Public Class SmallCatalogueTests
                 Member(Of CheckBox)(frm, "chkAct").Checked = True
                 Member(Of CheckBox)(frm, "chkSta").Checked = True
                 Click(frm, "btnSustituir")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.Contains(seen, Function(m) m.Contains("Debe seleccionar impresora destino"))
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvRef_Plu, PdvRef_Imp, PdvRef_Sta FROM PdvRef WHERE PdvRef_Pos = '94' ORDER BY PdvRef_Plu")
         Assert.True(CStr(t.Rows(0)(1)).Trim = "942", "route of 10941 on " & CStr(t.Rows(0)(1)) & Said(seen))
@@ -263,7 +202,7 @@ Public Class SmallCatalogueTests
         Exec(fx.Db, "DELETE PdvIva WHERE PdvIva_Cve = @p0", "7")
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10907")
         Dim porRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTablaIva)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTablaIva)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "7")
                 Typed(frm, "txtPor", "8")
@@ -280,7 +219,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM PdvIva WHERE PdvIva_Cve = @p0", "7"))
                 Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10907")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(porRead = "8.00", "read back: " & porRead & Said(seen))
         Assert.Contains(seen, Function(m) m.Contains("asignada a un plu"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvIva WHERE PdvIva_Cve = @p0", "7"))
@@ -290,7 +229,7 @@ Public Class SmallCatalogueTests
     Public Sub An_ieps_table_typed_with_one_digit_is_saved_under_two_read_back_edited_and_deleted()
         Exec(fx.Db, "DELETE PdvIeps WHERE PdvIeps_Cve = @p0", "07")
         Dim porRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTablaIeps)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTablaIeps)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "7")
                 Enter(frm, "txtCve")
@@ -303,7 +242,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal(30D, CDec(Scalar(fx.Db, "SELECT PdvIeps_Porc FROM PdvIeps WHERE PdvIeps_Cve = @p0", "07")))
                 Typed(frm, "txtCve", "07")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(porRead = "26.50", "read back: " & porRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvIeps WHERE PdvIeps_Cve = @p0", "07"))
     End Sub
@@ -315,7 +254,7 @@ Public Class SmallCatalogueTests
             Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des) VALUES (@p0, @p1)", cve, "CAJA " & cve)
         Next
         Dim refused = "", desRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMensaje)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMensaje)(fx,
             Sub(frm)
                 ' A terminal that does not exist is refused.
                 Typed(frm, "txtCve", "55")
@@ -340,7 +279,7 @@ Public Class SmallCatalogueTests
                 Rebind(Member(Of DataGrid)(frm, "grdCdx"))
                 Member(Of DataGrid)(frm, "grdCdx").CurrentRowIndex = 0
                 Handler(frm, "grdCdx_DoubleClick1", Member(Of DataGrid)(frm, "grdCdx"), EventArgs.Empty)
-            End Sub)
+            End Sub, confirm:=True)
         Assert.Equal("No existe la terminal pos", refused)
         Assert.True(desRead = "GRACIAS POR SU VISITA", "read back: " & desRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvMsg WHERE PdvMsg_Pos = @p0", "93"))
@@ -354,7 +293,7 @@ Public Class SmallCatalogueTests
     Public Sub A_cancellation_reason_is_saved_read_back_through_its_lookup_edited_and_deleted_and_one_without_description_is_refused()
         Exec(fx.Db, "DELETE PdvMca WHERE PdvMca_Cve = @p0", "97")
         Dim desRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMotivosCanc)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMotivosCanc)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "97")
                 Click(frm, "GuardarToolStripButton")
@@ -370,12 +309,11 @@ Public Class SmallCatalogueTests
                 Assert.Equal("CLIENTE SE FUE", Text("SELECT PdvMca_Des FROM PdvMca WHERE PdvMca_Cve = @p0", "97"))
                 Typed(frm, "txtCve", "97")
                 Click(frm, "CortarToolStripButton")
-            End Sub, dialogs:=Sub(f)
-                                  If f.GetType().Name <> "frmPdv_ConsultarMot" Then Return
+            End Sub, confirm:=True, dialogs:=Dialog("frmPdv_ConsultarMot", Sub(f)
                                   Dim grd = Member(Of DataGridView)(f, "grdCon")
                                   grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("aCve").ToString.Trim = "97").Cells(0)
                                   Member(Of Button)(f, "btnAceptar").PerformClick()
-                              End Sub)
+                              End Sub))
         Assert.True(desRead = "CLIENTE SE RETIRO", "read back: " & desRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvMca WHERE PdvMca_Cve = @p0", "97"))
     End Sub
@@ -404,15 +342,15 @@ Public Class SmallCatalogueTests
         Next
         Dim maskRead As New Dictionary(Of String, Integer)
         Dim mask = Function(frm As Form) Member(Of DPFP.Gui.Enrollment.EnrollmentControl)(frm, "EnrollmentControl").EnrolledFingerMask
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaHuellas)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaHuellas)(fx,
             Sub(frm)
                 For Each cve In {"2109", "0109"}
                     PickEmployee(frm, cve)
                     Finger(frm, 1)
                     Finger(frm, 7)
                 Next
-            End Sub)
-        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaHuellas)(
+            End Sub, confirm:=True)
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaHuellas)(fx,
             Sub(frm)
                 For Each cve In {"2109", "0109"}
                     PickEmployee(frm, cve)
@@ -423,7 +361,7 @@ Public Class SmallCatalogueTests
                 Finger(frm, 7)
                 Assert.True(Count("SELECT COUNT(*) FROM PdvFgr WHERE PdvFgr_Cve = '2109' AND PdvFgr_f1 IS NOT NULL AND PdvFgr_f7 IS NULL") = 1, "finger 7 of 2109 not deleted")
                 Finger(frm, 1)
-            End Sub))
+            End Sub, confirm:=True))
         Dim both = DPFP.Gui.Enrollment.EnrollmentControl.FingerBit(1) Or DPFP.Gui.Enrollment.EnrollmentControl.FingerBit(7)
         Assert.True(maskRead("2109") = both, "fingers read back for 2109: " & maskRead("2109") & Said(seen))
         Assert.True(maskRead("0109") = both, "fingers read back for 0109: " & maskRead("0109") & Said(seen))
@@ -437,7 +375,7 @@ Public Class SmallCatalogueTests
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", "0931", "ROSA MENDEZ", "ROSA", "1", "8", StrDup(200, "0"), "1111")
         Exec(fx.Db, "INSERT INTO PdvFgr (PdvFgr_Cve, PdvFgr_f1) VALUES (@p0, @p1)", "0931", New Byte() {1, 2, 3})
         Dim nomRead = "", autRead = -1
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "0931")
                 nomRead = Member(Of TextBox)(frm, "txtNomL").Text
@@ -452,7 +390,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal("ROSY", Text("SELECT PdvEmp_NomC FROM PdvEmp WHERE PdvEmp_Cve = @p0", "0931"))
                 Typed(frm, "txtCve", "0931")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(nomRead = "ROSA MENDEZ" AndAlso autRead = 8, "read back: " & nomRead & "/" & autRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvEmp WHERE PdvEmp_Cve = @p0", "0931"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvFgr WHERE PdvFgr_Cve = @p0", "0931"))
@@ -464,29 +402,25 @@ Public Class SmallCatalogueTests
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", "0932", "JORGE SALAS", "JORGE", "1", "7", StrDup(200, "0"), "2222")
         ' Reports (the statistics button, for levels 7 and 9): two boxes ticked, then closed.
         Dim shown As New List(Of String)
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "0932")
                 Click(frm, "EstadisticaToolStripButton")
                 Click(frm, "GuardarToolStripButton")
-            End Sub, dialogs:=Sub(f)
-                                  If f.GetType().Name <> "frmPdv_RepVtaAud" Then Return
+            End Sub, confirm:=True, dialogs:=Dialog("frmPdv_RepVtaAud", Sub(f)
                                   Member(Of CheckBox)(f, "chkVtaEmp").Checked = True
                                   Member(Of CheckBox)(f, "chkAnvCla").Checked = True
-                                  f.Close()
-                              End Sub)
+                              End Sub))
         Dim vec = Text("SELECT PdvEmp_Vec FROM PdvEmp WHERE PdvEmp_Cve = @p0", "0932")
         Assert.True(Mid(vec, 151, 1) = "1" AndAlso Mid(vec, 189, 1) = "1", "vector: " & vec & Said(seen))
         Assert.Equal(StrDup(150, "0"), Mid(vec, 1, 150))
-        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(
+        seen.AddRange(OnScreen(Of GallaDex.frmPdv_AltaEmpleados)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "0932")
                 Click(frm, "EstadisticaToolStripButton")
-            End Sub, dialogs:=Sub(f)
-                                  If f.GetType().Name <> "frmPdv_RepVtaAud" Then Return
+            End Sub, confirm:=True, dialogs:=Dialog("frmPdv_RepVtaAud", Sub(f)
                                   shown.Add(String.Join(",", {"chkVtaEmp", "chkAnvCla", "chkCorte"}.Select(Function(n) Member(Of CheckBox)(f, n).Checked.ToString)))
-                                  f.Close()
-                              End Sub))
+                              End Sub)))
         Assert.Equal({"True,True,False"}, shown.ToArray())
     End Sub
 
@@ -496,7 +430,7 @@ Public Class SmallCatalogueTests
         Exec(fx.Db, "DELETE PdvCta WHERE PdvCta_Cli = @p0", "5511112222")
         Exec(fx.Db, "INSERT INTO PdvCli (PdvCli_Cve, PdvCli_Nom, PdvCli_Dom, PdvCli_Vec, PdvCli_Rfc) VALUES (@p0, @p1, @p2, @p3, @p4)", "5511112222", "LAURA CRUZ", "CALLE PINO 8", StrDup(100, "0"), "CULA800101AB2")
         Dim nomRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "5511112222")
                 Enter(frm, "txtCve")
@@ -514,7 +448,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM PdvCli WHERE PdvCli_Cve = @p0", "5511112222"))
                 Exec(fx.Db, "DELETE PdvCta WHERE PdvCta_Cli = @p0", "5511112222")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(nomRead = "LAURA CRUZ", "read back: " & nomRead & Said(seen))
         Assert.Contains(seen, Function(m) m.Contains("Ya se registró venta"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvCli WHERE PdvCli_Cve = @p0", "5511112222"))
@@ -529,7 +463,7 @@ Public Class SmallCatalogueTests
         Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_TabIni, PdvPos_Sta, PdvPos_Vec) VALUES (@p0, @p1, @p2, @p3, @p4)", "95", "CAJA PATIO", "095", "1", StrDup(100, "0"))
         Exec(fx.Db, "INSERT INTO PdvPep (PdvPep_Cve, PdvPep_Pos, PdvPep_Dia) VALUES (@p0, @p1, @p2)", "0001", "95", "1")
         Dim desRead = ""
-        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPos)(
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPos)(fx,
             Sub(frm)
                 Typed(frm, "txtCve", "95")
                 desRead = Member(Of TextBox)(frm, "txtDes").Text
@@ -543,7 +477,7 @@ Public Class SmallCatalogueTests
                 Assert.Equal("095", Text("SELECT PdvPos_TabIni FROM PdvPos WHERE PdvPos_Cve = @p0", "95"))
                 Typed(frm, "txtCve", "95")
                 Click(frm, "CortarToolStripButton")
-            End Sub)
+            End Sub, confirm:=True)
         Assert.True(desRead = "CAJA PATIO", "read back: " & desRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = @p0", "95"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvPep WHERE PdvPep_Pos = @p0", "95"))

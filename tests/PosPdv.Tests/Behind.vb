@@ -177,4 +177,11 @@ Public Module Behind
             Throw ex.InnerException
         End Try
     End Sub
+
+    ''' <summary>The text of each job the printer stand-in got for <paramref name="printer"/> since <paramref name="since"/>.</summary>
+    Public Function Spooled(fx As StandInFixture, printer As String, since As DateTime) As List(Of String)
+        Dim dir = Path.Combine(fx.Work, "spool", printer)
+        If Not Directory.Exists(dir) Then Return New List(Of String)
+        Return Directory.GetFiles(dir).Where(Function(f) File.GetLastWriteTime(f) >= since).Select(Function(f) File.ReadAllText(f)).ToList()
+    End Function
 End Module

@@ -30,12 +30,6 @@ Public Class ClosedAccountTests
         File.WriteAllText(Path.Combine(d, name), "")
     End Sub
 
-    Private Function Spooled(printer As String, since As DateTime) As List(Of String)
-        Dim dir = Path.Combine(fx.Work, "spool", printer)
-        If Not Directory.Exists(dir) Then Return New List(Of String)
-        Return Directory.GetFiles(dir).Where(Function(f) File.GetLastWriteTime(f) >= since).Select(Function(f) File.ReadAllText(f)).ToList()
-    End Function
-
     ''' <summary>Answers the message boxes (MessageBox.Show) that open on this UI thread with Yes / OK, as the user would.</summary>
     Private Shared Function AnswerMessageBoxes(seen As List(Of String)) As System.Windows.Forms.Timer
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
@@ -76,7 +70,7 @@ Public Class ClosedAccountTests
                        t1.Stop() : t2.Stop()
                    End Sub)
         Assert.True(listed >= 1)
-        Dim jobs = Spooled("NOTASDUP", since)
+        Dim jobs = Spooled(fx, "NOTASDUP", since)
         Assert.Single(jobs)
         Assert.Contains("ENCHILADAS REPRINT", jobs(0))
         Assert.Contains("D  U  P  L  I  C  A  D  O", jobs(0))
@@ -90,12 +84,10 @@ Public Class ClosedAccountTests
         Dim vec = StrDup(200, "0").ToCharArray() : vec(120) = "1"c
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9612', 'GERENTE ALERTAS', 'GERENTE', '1', '7', @p0, 'gerente@example.com')", New String(vec))
         Dim mailDir = Path.Combine(fx.Work, "mail")
-        Dim smtp As New Process()
-        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        smtp.Start()
+        Dim smtp = TestSupport.SmtpStandIn.Start(mailDir)
         Dim pdf As String = Nothing
         Try
-            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            Dim port = smtp.Port
             Dim since = DateTime.Now.AddSeconds(-1)
             Dim seen As New List(Of String)
             OnUiThread(Sub()
@@ -128,7 +120,7 @@ Public Class ClosedAccountTests
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCtaCer WHERE PdvCta_Cta = '000612'")))
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdxCer WHERE PdvCdx_Cta = '000612'")))
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPagCer WHERE PdvPag_Cta = '000612'")))
-            Dim jobs = Spooled("NOTASCAN", since)
+            Dim jobs = Spooled(fx, "NOTASCAN", since)
             Assert.Contains(jobs, Function(j) j.Contains("POZOLE CANCELADO") AndAlso j.Contains("F O L I O   C A N C E L A D O"))
             ' The alert: one message to the manager with the cancelled-folios PDF listing the folio.
             Dim deadline = DateTime.Now.AddSeconds(10)
@@ -141,7 +133,7 @@ Public Class ClosedAccountTests
             Assert.EndsWith("49_FoliosCancelados.pdf", attached)
             Assert.Contains("00000612", File.ReadAllText(attached))
         Finally
-            smtp.Kill()
+            smtp.Dispose()
             If pdf IsNot Nothing Then File.Delete(pdf)
         End Try
     End Sub

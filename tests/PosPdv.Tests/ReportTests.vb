@@ -12,12 +12,6 @@ Public Class ReportTests
         fx = fixture
     End Sub
 
-    Private Function Spooled(printer As String, since As DateTime) As List(Of String)
-        Dim dir = Path.Combine(fx.Work, "spool", printer)
-        If Not Directory.Exists(dir) Then Return New List(Of String)
-        Return Directory.GetFiles(dir).Where(Function(f) File.GetLastWriteTime(f) >= since).Select(Function(f) File.ReadAllText(f)).ToList()
-    End Function
-
     <Fact>
     Public Sub The_viewer_prints_the_typed_report_of_modRep_with_the_rows_it_was_given()
         Dim since = DateTime.Now.AddSeconds(-1)
@@ -35,7 +29,7 @@ Public Class ReportTests
                            frm.ShowDialog()
                        End Using
                    End Sub)
-        Dim jobs = Spooled("NOTAS29", since)
+        Dim jobs = Spooled(fx, "NOTAS29", since)
         Assert.Single(jobs)
         Assert.Contains("Report: cyrBon", jobs(0))
         Assert.Contains("TERRAZA 7", jobs(0))
@@ -56,7 +50,7 @@ Public Class ReportTests
                            CallPrivate(frm, "Rep_25")
                        End Using
                    End Sub)
-        Dim jobs = Spooled("NOTAS25", since)
+        Dim jobs = Spooled(fx, "NOTAS25", since)
         Assert.Single(jobs)
         Assert.Contains("Report: cyrCtaAbi", jobs(0))
         Assert.Contains("000451", jobs(0))
@@ -88,7 +82,7 @@ Public Class ReportTests
                        End Using
                        tmr.Stop()
                    End Sub)
-        Dim jobs = Spooled("NOTAS14", since)
+        Dim jobs = Spooled(fx, "NOTAS14", since)
         Assert.Single(jobs)
         Assert.Contains("Report: cyrAudCtaCer", jobs(0))
         Assert.Contains("00000814", jobs(0))
@@ -104,12 +98,10 @@ Public Class ReportTests
         File.WriteAllText(pf & "\Orvalia Software\Punto de Venta\Reps\cyrRep06.rpt", "")
         File.WriteAllText(Path.Combine(pf, "Orvalia Software", "Punto de Venta", "Reps", "cyrRep06.rpt"), "")
         Dim mailDir = Path.Combine(fx.Work, "mail-closing")
-        Dim smtp As New Process()
-        smtp.StartInfo = New ProcessStartInfo("dotnet", """" & Path.Combine(TestSupport.Paths.RepoRoot, "stubs", "Smtp", "bin", "Debug", "Smtp.dll") & """ --port 0 --dir """ & mailDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        smtp.Start()
+        Dim smtp = TestSupport.SmtpStandIn.Start(mailDir)
         Try
             Environment.SetEnvironmentVariable("programfiles", pf)
-            Dim port = Text.RegularExpressions.Regex.Match(smtp.StandardOutput.ReadLine(), "127\.0\.0\.1:(\d+)").Groups(1).Value
+            Dim port = smtp.Port
             OnUiThread(Sub()
                            SetTerminal(fx)
                            SetGlobal("mSuc", "000") : SetGlobal("mCaj", "1001") : SetGlobal("mEmp", "1001") : SetGlobal("mdatFecVta", Today)
@@ -144,7 +136,7 @@ Public Class ReportTests
                 Assert.Contains(name & ".pdf", envelope)
             Next
         Finally
-            smtp.Kill()
+            smtp.Dispose()
             Environment.SetEnvironmentVariable("programfiles", fx.Work)
         End Try
     End Sub

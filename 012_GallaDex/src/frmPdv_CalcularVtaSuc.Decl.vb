@@ -49,17 +49,14 @@ Partial Public Class frmPdv_CalcularVtaSuc
         Try : Dim claLogo As New claseLogoSierra : claLogo.clase_ExhibeLogo() : PicLogo.Image = claLogo.clase_picLogo1c : Me.Icon = claLogo.clase_icon : Catch ex As Exception : End Try
     End Sub
 
-    ''' <summary>Clears the sales figures of every branch in the list before a new calculation.</summary>
     ''' <summary>The branches' amounts (aSub, aIva, aTot) to zero, adding the columns vwSuc lacks.</summary>
     Private Sub Inicializa_Loc()
         If davLoc Is Nothing OrElse davLoc.Table Is Nothing Then Exit Sub
         For Each strCol As String In {"aSub", "aIva", "aTot"}
             If Not davLoc.Table.Columns.Contains(strCol) Then davLoc.Table.Columns.Add(strCol, GetType(Decimal))
-            If davLoc.Table.Columns.Contains(strCol) Then
-                For intJ = 0 To davLoc.Count - 1
-                    Try : davLoc(intJ)(strCol) = 0 : Catch ex As Exception : End Try
-                Next
-            End If
+            For intJ = 0 To davLoc.Count - 1
+                Try : davLoc(intJ)(strCol) = 0 : Catch ex As Exception : End Try
+            Next
         Next
     End Sub
 
@@ -73,9 +70,8 @@ Partial Public Class frmPdv_CalcularVtaSuc
         frmImp.Dispose()
     End Sub
 
-    ''' <summary>"Actualizar": the sales of the chosen day, then the totals.</summary>
     ''' <summary>
-    ''' Each branch's sale of the chosen day: Cargar_Vta reads it from the branch's own comparison database
+    ''' "Actualizar": each branch's sale of the chosen day: Cargar_Vta reads it from the branch's own comparison database
     ''' (BDAnv_&lt;licence&gt;_&lt;year&gt; on the server of its aUrl, as frmPdv_ReportesPos names it) into the
     ''' branch's row; then Calcular_Totales. The program's own BDAnv connection is put back after.
     ''' </summary>

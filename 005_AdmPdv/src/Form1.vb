@@ -269,7 +269,7 @@ Public Class Form1
 
         Select Case chkRep.Checked
             Case False
-                proProc.StartInfo.Arguments = strLicencia + " " + strInstancia
+                proProc.StartInfo.Arguments = strLicencia + " """ + strInstancia + """"
             Case True
                 Try
                     ' The file is deleted and rewritten with append off, so it always holds a
@@ -293,7 +293,7 @@ Public Class Form1
                 objStreamWriter.Close()
 
                 ' Reports mode passes a third argument "1" after license and instance.
-                proProc.StartInfo.Arguments = strLicencia + " " + strInstancia + " " + "1"
+                proProc.StartInfo.Arguments = strLicencia + " """ + strInstancia + """ " + "1"
 
         End Select
         proProc.StartInfo.WindowStyle = ProcessWindowStyle.Normal

@@ -13,8 +13,8 @@ Public Class AdmPdvTests
         fx.Exec("ALTER TABLE PdvSuc ADD PdvSuc_Lic char(6)")
         fx.Exec("DROP VIEW vwSuc")
         fx.Exec("CREATE VIEW vwSuc AS SELECT PdvSuc_Cve AS aCve, PdvSuc_Des AS aDes, PdvSuc_Url AS aUrl, PdvSuc_Psw AS aPsw, PdvSuc_Lic AS aLic FROM PdvSuc")
-        fx.Exec("INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Lic) VALUES ('0001', 'Centro', 'SRVCENTRO', 'LIC001')")
-        fx.Exec("INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Lic) VALUES ('0002', 'Norte', 'SRVNORTE', 'LIC002')")
+        fx.Exec("INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Lic) VALUES ('0001', 'Centro', 'SRVCENTRO\SQLEXPRESS', 'LIC001')")
+        fx.Exec("INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Lic) VALUES ('0002', 'Norte', 'localhost\NORTE', 'LIC002')")
         Directory.CreateDirectory(Nortex & "/Pdv")
         ' Where 005 looks for 012: %programfiles%\Sistemas NORTEX\Punto de Venta\GallaDex.exe. Here a recorder
         ' (FormHarness under that name) that writes the arguments it was started with.
@@ -40,11 +40,11 @@ Public Class AdmPdvTests
         Dim run As New HarnessRun("005_AdmPdv", "AdmPdv.exe", fx.Db.Server & " IMPSVR", "8,12", "dblclick:grdLoc@1", Env())
         Dim shown = run.WaitFor(1)
 
-        Assert.Contains("ROW|Form1/GroupBox1/grdLoc|0001|Centro|SRVCENTRO||LIC001", shown)
-        Assert.Contains("ROW|Form1/GroupBox1/grdLoc|0002|Norte|SRVNORTE||LIC002", shown)
+        Assert.Contains("ROW|Form1/GroupBox1/grdLoc|0001|Centro|SRVCENTRO\SQLEXPRESS||LIC001", shown)
+        Assert.Contains("ROW|Form1/GroupBox1/grdLoc|0002|Norte|localhost\NORTE||LIC002", shown)
         Assert.Equal("2", HarnessRun.Control(shown, "lblReg")(1))
         run.Finish()
-        Assert.Equal("GallaDex.exe|LIC002 SRVNORTE", GallaDex())
+        Assert.Equal("GallaDex.exe|LIC002 localhost\NORTE", GallaDex())
         Assert.Contains("#EXITED", run.All)
     End Sub
 
@@ -55,7 +55,7 @@ Public Class AdmPdvTests
 
         Assert.True(File.Exists(Nortex & "/AdmS.dat"))
         Assert.Equal(fx.Db.Server & "|\\IMPSVR", File.ReadAllText(Nortex & "/Pdv/AdmSuc.dat").Trim())
-        Assert.Equal("GallaDex.exe|LIC001 SRVCENTRO 1", GallaDex())
+        Assert.Equal("GallaDex.exe|LIC001 SRVCENTRO\SQLEXPRESS 1", GallaDex())
     End Sub
 
     <Fact>

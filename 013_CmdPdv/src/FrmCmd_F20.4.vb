@@ -142,6 +142,7 @@ Partial Public Class frmCmd_F20
                 Dim dteFecTmp As Date, timDif As TimeSpan, strTieTmp As String
                 davCdx1 = New DataView : davCdx1 = dasCdx1.Tables("tabCdx1").DefaultView()
                 DataGridView1.DataSource = davCdx1
+                FormatDataGridView(DataGridView1)
                 ' Logging runs only when the marker file exists under the current drive (the first
                 ' two characters of CurDir, such as "C:"). It also runs only once per order key,
                 ' and never for an empty order.
@@ -226,6 +227,7 @@ Partial Public Class frmCmd_F20
                 Dim dteFecTmp As Date, timDif As TimeSpan, strTieTmp As String
                 davCdx2 = New DataView : davCdx2 = dasCdx2.Tables("tabCdx2").DefaultView()
                 DataGridView2.DataSource = davCdx2
+                FormatDataGridView(DataGridView2)
                 If davCdx2.Count > 0 AndAlso IO.File.Exists(Mid$(CurDir(), 1, 2) & "\SybeDex\Pdv\Debug_CmdEle.dat") AndAlso _
                     Not lstCtas.Contains(davCdx2.Item(0).Item(0)) Then
                     dteFecTmp = CDate(davCdx2.Item(davCdx2.Count - 1).Item(4))
@@ -291,6 +293,7 @@ Partial Public Class frmCmd_F20
                 Dim dteFecTmp As Date, timDif As TimeSpan, strTieTmp As String
                 davCdx3 = New DataView : davCdx3 = dasCdx3.Tables("tabCdx3").DefaultView()
                 DataGridView3.DataSource = davCdx3
+                FormatDataGridView(DataGridView3)
                 If davCdx3.Count > 0 AndAlso IO.File.Exists(Mid$(CurDir(), 1, 2) & "\SybeDex\Pdv\Debug_CmdEle.dat") AndAlso _
                     Not lstCtas.Contains(davCdx3.Item(0).Item(0)) Then
                     dteFecTmp = CDate(davCdx3.Item(davCdx3.Count - 1).Item(4))

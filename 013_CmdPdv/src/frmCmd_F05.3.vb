@@ -201,6 +201,7 @@ Partial Public Class frmCmd_F05
                 dav(dgvId) = New DataView
                 dav(dgvId) = das(dgvId).Tables(tab(dgvId)).DefaultView
                 dgv(dgvId).DataSource = dav(dgvId)
+                FormatDataGridView(dgv(dgvId))
                 'Grabar log detallado de pedidos capturados en los grids "Debug_CmdEle.dat" 
                 If dav(dgvId).Count > 0 AndAlso File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") AndAlso Not lstCtas.Contains(CInt(dav(dgvId)(0)(0))) Then
                     Dim elapsed As System.TimeSpan

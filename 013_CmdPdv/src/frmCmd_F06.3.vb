@@ -326,6 +326,7 @@ no_tiene_sonido:
                 dav(dgvId) = New DataView
                 dav(dgvId) = das(dgvId).Tables(tab(dgvId)).DefaultView
                 dgv(dgvId).DataSource = dav(dgvId)
+                FormatDataGridView(dgv(dgvId))
 
                 ' Debug logging runs only when Debug_CmdEle.dat exists under SybeDex\Pdv on the
                 ' current drive; Mid(CurDir, 1, 2) is that drive, such as "C:".

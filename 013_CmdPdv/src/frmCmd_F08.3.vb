@@ -288,6 +288,7 @@ Partial Public Class frmCmd_F08
                 dav(dgvId) = New DataView
                 dav(dgvId) = das(dgvId).Tables(tab(dgvId)).DefaultView
                 dgv(dgvId).DataSource = dav(dgvId)
+                FormatDataGridView(dgv(dgvId))
 
                 If dav(dgvId).Count > 0 Then
                     If File.Exists(Mid(CurDir, 1, 2) & "\NortexDocs\Pdv\Debug_CmdEle.dat") Then

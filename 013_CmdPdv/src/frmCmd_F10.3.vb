@@ -546,6 +546,7 @@ Partial Public Class frmCmd_F10
                 dav(dgvId) = New DataView()
                 dav(dgvId) = das(dgvId).Tables(tab(dgvId)).DefaultView
                 dgv(dgvId).DataSource = dav(dgvId)
+                FormatDataGridView(dgv(dgvId))
                 ' Logging happens only while Debug_CmdEle.dat exists on the current drive. A key
                 ' enters lstCtas only after Grabar_ErrLog reports success, so each order is logged
                 ' once and a failed write is tried again on the next refresh.

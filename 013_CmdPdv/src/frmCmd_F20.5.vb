@@ -37,6 +37,7 @@ Partial Public Class frmCmd_F20
                 davCdx4 = New DataView
                 davCdx4 = dasCdx4.Tables("tabCdx4").DefaultView
                 DataGridView4.DataSource = davCdx4
+                FormatDataGridView(DataGridView4)
                 '
                 If Not davCdx4.Count <= 0 AndAlso
                     IO.File.Exists(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Debug_CmdEle.dat") Then
@@ -158,6 +159,7 @@ Partial Public Class frmCmd_F20
                 davCdx5 = New DataView
                 davCdx5 = dasCdx5.Tables("tabCdx5").DefaultView
                 DataGridView5.DataSource = davCdx5
+                FormatDataGridView(DataGridView5)
                 '
                 If Not davCdx5.Count <= 0 AndAlso
                     IO.File.Exists(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Debug_CmdEle.dat") Then

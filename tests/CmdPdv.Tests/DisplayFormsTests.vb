@@ -89,6 +89,7 @@ Public Class DisplayFormsTests
     <InlineData(4, "44")>
     Public Sub Bump_marks_the_selected_order_served_and_takes_it_off_the_screen(format As Integer, station As String)
         Dim a = Queue(station, "201", "2", "SOPA AZTECA")
+        Queue(station, "202", "1", "POZOLE")
         SetStation(fx, station)
         Dim started = DateTime.Now.AddSeconds(-2)
 
@@ -102,7 +103,10 @@ Public Class DisplayFormsTests
                            Ctl(Of Button)(f, "btnBorrar").PerformClick()
                            Pump()
                            Assert.DoesNotContain(GridText(Ctl(Of DataGridView)(f, "DataGridView1")), Function(r) r.Contains("SOPA AZTECA"))
-                           Assert.Equal("0", Ctl(Of Label)(f, "Label2").Text)
+                           Assert.Equal("1", Ctl(Of Label)(f, "Label2").Text)
+                           ' The next order moves into the slot and shows, as before, only its quantity and dish.
+                           Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+                           Assert.Equal({"1", "POZOLE"}, g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) CStr(g.Rows(0).Cells(c.Index).Value).Trim()))
                            f.Close()
                        End Using
                    End Sub)

@@ -191,7 +191,7 @@ CREATE TABLE PdvPos (
     PdvPos_NomCom char(40),
     PdvPos_TabPag char(3),
     PdvPos_Url char(80),
-    PdvPos_ForNot char(2),
+    PdvPos_ForNot char(3),
     PdvPos_PanPre int,
     PdvPos_Bascula int,
     PdvPos_EstPre char(700),

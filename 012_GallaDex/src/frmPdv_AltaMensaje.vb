@@ -396,6 +396,8 @@ Public Class frmPdv_AltaMensaje
             ' empty.
             strCdx = "SELECT * FROM vwMsg WHERE aPos = " & PreparaStr(txtCve.Text)
             dapCdx.SelectCommand = New SqlCommand(strCdx, cnnBDPdv)
+            ' Mono's DataGrid, bound while its table fills, keeps row 0 from then on: it is bound again below.
+            grdCdx.DataSource = Nothing
             dapCdx.Fill(dasCdx, "tabCdx")
             If Not dasCdx Is Nothing Then
                 grdCdx.DataSource = dasCdx.Tables("tabCdx")

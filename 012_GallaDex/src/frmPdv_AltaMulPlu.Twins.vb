@@ -30,6 +30,52 @@ Partial Public Class frmPdv_AltaMulPlu
         End If
     End Sub
 
+    ' In the shape of AltaPlu's btnOk_Click (frmPdv_AltaPlu.17.vb): the text of the base buttons (radBas) or of the
+    ' board buttons (radTab) to upper (radMay) or lower case (radMin), after a confirmation.
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        Beep()
+        If radMay.Checked = True And radBas.Checked = True Then
+            Respuesta = MessageBox.Show("¿ Desea cambiar a mayúsculas el texto de todos los botones base ?" + vbCr _
+              + vbCr + "Confirmar...", "Cambiar a mayúsculas...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            intSel = 1
+        ElseIf radMay.Checked = False And radBas.Checked = True Then
+            Respuesta = MessageBox.Show("¿ Desea cambiar a minúsculas el texto de todos los botones base ?" + vbCr _
+              + vbCr + "Confirmar...", "Cambiar a minúsculas...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            intSel = 2
+        ElseIf radMay.Checked = True And radBas.Checked = False Then
+            Respuesta = MessageBox.Show("¿ Desea cambiar a mayúsculas el texto de todos los botones de los tableros ?" + vbCr _
+              + vbCr + "Confirmar...", "Cambiar a mayúsculas...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            intSel = 3
+        Else
+            Respuesta = MessageBox.Show("¿ Desea cambiar a minúsculas el texto de todos los botones de los tableros ?" + vbCr _
+              + vbCr + "Confirmar...", "Cambiar a minúsculas...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            intSel = 4
+        End If
+
+        If Respuesta = MsgBoxResult.Yes Then
+            Select Case intSel
+                Case 1
+                    strDatos = "UPDATE PdvBas SET PdvBas_Txt = UPPER(PdvBas_Txt)"
+                    strMsg = "Modifica a mayúsculas texto botones base"
+                Case 2
+                    strDatos = "UPDATE PdvBas SET PdvBas_Txt = LOWER(PdvBas_Txt)"
+                    strMsg = "Modifica a minúsculas texto botones base"
+                Case 3
+                    strDatos = "UPDATE PdvTbc SET PdvTbc_Txt = UPPER(PdvTbc_Txt)"
+                    strMsg = "Modifica a mayúsculas texto botones tableros"
+                Case 4
+                    strDatos = "UPDATE PdvTbc SET PdvTbc_Txt = LOWER(PdvTbc_Txt)"
+                    strMsg = "Modifica a minúsculas texto botones tableros"
+            End Select
+            Actualiza_datos()
+
+            strTipo = "P"
+            strActividad = "Modificación Botones:  " + strMsg
+            Registra_seguridad()
+            Beep()
+        End If
+    End Sub
+
     ' From its twin in frmPdv_AltaPlu.20.vb (strPsw and stmRuta, declared here and used by nothing else, are its fields).
     Private Sub PicLogo_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click
         'PASSWORD

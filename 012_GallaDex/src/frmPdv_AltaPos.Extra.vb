@@ -154,9 +154,14 @@ Partial Public Class frmPdv_AltaPos
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then txtForNot.Focus()
     End Sub
 
+    ''' <summary>The note format has no table: a full box moves on.</summary>
+    Private Sub txtForNot_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtForNot.TextChanged
+        If bLoad = False AndAlso Len(txtForNot.Text) = txtForNot.MaxLength Then txtLimCta.Focus()
+    End Sub
+
     Private Sub txtForNot_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtForNot.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtForNot.Text) > 0 Then txtForNot.Text = StrDup(2 - Len(txtForNot.Text), "0") & txtForNot.Text
+            If Len(txtForNot.Text) > 0 Then txtForNot.Text = StrDup(txtForNot.MaxLength - Len(txtForNot.Text), "0") & txtForNot.Text
             txtLimCta.Focus()
         End If
     End Sub

@@ -91,8 +91,8 @@ Partial Public Class frmPdv_CalcularVtaSuc
         Cursor.Current = Cursors.Default
     End Sub
 
-    ''' <summary>A click on a branch removes it from the list (the grid's tooltip says so).</summary>
-    Private Sub grdLoc_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles grdLoc.DoubleClick, grdLoc.Click
+    ''' <summary>A click on a branch removes it from the list (the grid's tooltip says so); a double click is one Click, so it removes one.</summary>
+    Private Sub grdLoc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles grdLoc.Click
         If grdLoc.CurrentRowIndex < 0 OrElse davLoc Is Nothing OrElse grdLoc.CurrentRowIndex >= davLoc.Count Then Exit Sub
         davLoc.Delete(grdLoc.CurrentRowIndex)
         lblReg.Text = davLoc.Count.ToString

@@ -460,6 +460,23 @@ Public Class PriceCatalogueTests
         Assert.DoesNotContain(seen, Function(s) s.Contains("OpenFileDialog"))
     End Sub
 
+    <Fact>
+    Public Sub The_bulk_plu_screen_turns_the_base_buttons_text_to_lower_case_and_leaves_the_boards()
+        Exec(fx.Db, "DELETE PdvBas WHERE PdvBas_Tab = 93")
+        Exec(fx.Db, "INSERT INTO PdvBas (PdvBas_Tab, PdvBas_Btn, PdvBas_Txt) VALUES (93, 1, @p0)", "COBRAR Cuenta")
+        Exec(fx.Db, "DELETE PdvTbc WHERE PdvTbc_Cve = '093001'")
+        Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Txt) VALUES ('093001', '093', '1', @p0)", "Cafe Solo")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(fx,
+            Sub(frm)
+                Member(Of ToolStripButton)(frm, "SustituirToolStripButton1").PerformClick()
+                Member(Of RadioButton)(frm, "radMin").Checked = True
+                Member(Of RadioButton)(frm, "radBas").Checked = True
+                Member(Of Button)(frm, "btnOk").PerformClick()
+            End Sub, confirm:=True)
+        Assert.True(Str("SELECT PdvBas_Txt FROM PdvBas WHERE PdvBas_Tab = 93") = "cobrar cuenta", "base button: " & Str("SELECT PdvBas_Txt FROM PdvBas WHERE PdvBas_Tab = 93") & Said(seen))
+        Assert.Equal("Cafe Solo", Str("SELECT PdvTbc_Txt FROM PdvTbc WHERE PdvTbc_Cve = '093001'"))
+    End Sub
+
 #Region "Helpers"
 
     Private Shared Sub Pick(frm As Form, combo As String, item As String)

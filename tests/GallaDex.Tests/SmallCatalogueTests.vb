@@ -49,14 +49,6 @@ Public Class SmallCatalogueTests
         Handler(frm, clickHandler, grd, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Binds a DataGrid again to what it shows (see the message test).</summary>
-    Private Shared Sub Rebind(grd As DataGrid)
-        Dim source = grd.DataSource
-        grd.DataSource = Nothing
-        grd.DataSource = source
-        Application.DoEvents()
-    End Sub
-
     Private Function Text(sql As String, ParamArray values As Object()) As String
         Dim v = Scalar(fx.Db, sql, values)
         Return If(v Is Nothing OrElse IsDBNull(v), Nothing, CStr(v).Trim)
@@ -263,10 +255,8 @@ Public Class SmallCatalogueTests
                 Member(Of ComboBox)(frm, "cmbPos").SelectedIndex = 1
                 Typed(frm, "txtDes", "GRACIAS POR SU VISITA")
                 Enter(frm, "txtDes")
-                ' The line in the grid, clicked: its text comes back; edited and saved with Enter. (Mono's DataGrid
-                ' does not grow its rows when the table it shows is filled again: the binding is set anew.)
+                ' The line in the grid, clicked: its text comes back; edited and saved with Enter.
                 Member(Of TextBox)(frm, "txtDes").Text = ""
-                Rebind(Member(Of DataGrid)(frm, "grdCdx"))
                 Member(Of DataGrid)(frm, "grdCdx").CurrentRowIndex = 0
                 Handler(frm, "grdCdx_Click", Member(Of DataGrid)(frm, "grdCdx"), EventArgs.Empty)
                 desRead = Member(Of TextBox)(frm, "txtDes").Text.Trim
@@ -276,7 +266,6 @@ Public Class SmallCatalogueTests
                 Typed(frm, "txtPosDup", "94")
                 Click(frm, "DuplicarToolStripButton")
                 ' Double click on the line deletes it.
-                Rebind(Member(Of DataGrid)(frm, "grdCdx"))
                 Member(Of DataGrid)(frm, "grdCdx").CurrentRowIndex = 0
                 Handler(frm, "grdCdx_DoubleClick1", Member(Of DataGrid)(frm, "grdCdx"), EventArgs.Empty)
             End Sub, confirm:=True)
@@ -287,6 +276,26 @@ Public Class SmallCatalogueTests
         Assert.True(t.Rows.Count = 1, "lines of 94: " & t.Rows.Count & Said(seen))
         Assert.Equal("94001", CStr(t.Rows(0)(0)).Trim)
         Assert.Equal("VUELVA PRONTO", CStr(t.Rows(0)(2)).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub The_message_lines_of_a_terminal_are_each_copied_once_to_another()
+        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve IN ('86','87')")
+        Exec(fx.Db, "DELETE PdvMsg WHERE PdvMsg_Pos IN ('86','87')")
+        For Each cve In {"86", "87"}
+            Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des) VALUES (@p0, @p1)", cve, "CAJA " & cve)
+        Next
+        For Each lin In {"001", "002"}
+            Exec(fx.Db, "INSERT INTO PdvMsg (PdvMsg_Cve, PdvMsg_Pos, PdvMsg_Lin, PdvMsg_Des) VALUES (@p0, '86', @p1, @p2)", "86" & lin, lin, "LINEA " & lin)
+        Next
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMensaje)(fx,
+            Sub(frm)
+                Typed(frm, "txtCve", "86")
+                Typed(frm, "txtPosDup", "87")
+                Click(frm, "DuplicarToolStripButton")
+            End Sub, confirm:=True)
+        Assert.True(Rows(fx.Db, "SELECT PdvMsg_Cve, PdvMsg_Des FROM PdvMsg WHERE PdvMsg_Pos = '87' ORDER BY PdvMsg_Cve").SequenceEqual({"87001|LINEA 001", "87002|LINEA 002"}),
+                    "lines of 87: " & String.Join(", ", Rows(fx.Db, "SELECT PdvMsg_Cve, PdvMsg_Des FROM PdvMsg WHERE PdvMsg_Pos = '87'")) & Said(seen))
     End Sub
 
     <Fact>
@@ -481,5 +490,28 @@ Public Class SmallCatalogueTests
         Assert.True(desRead = "CAJA PATIO", "read back: " & desRead & Said(seen))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = @p0", "95"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM PdvPep WHERE PdvPep_Pos = @p0", "95"))
+    End Sub
+
+    <Fact>
+    Public Sub The_note_format_moves_on_when_full_and_Enter_pads_it_to_three_digits()
+        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve = @p0", "96")
+        Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = @p0", "096")
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des) VALUES (@p0, @p1)", "096", "TABLERO BARRA")
+        Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_TabIni, PdvPos_Sta, PdvPos_Vec, PdvPos_ForNot) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "96", "CAJA BARRA", "096", "1", StrDup(100, "0"), "000")
+        Dim moved = False
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPos)(fx,
+            Sub(frm)
+                Typed(frm, "txtCve", "96")
+                ' Enter on the format as read ("000", the box full).
+                Enter(frm, "txtForNot")
+                Member(Of TextBox)(frm, "txtForNot").Focus()
+                Typed(frm, "txtForNot", "012")
+                moved = frm.ActiveControl Is Member(Of TextBox)(frm, "txtLimCta")
+                Typed(frm, "txtForNot", "7")
+                Enter(frm, "txtForNot")
+                Click(frm, "GuardarToolStripButton")
+            End Sub, confirm:=True)
+        Assert.True(moved, "a full note format stays" & Said(seen))
+        Assert.Equal("007", Text("SELECT PdvPos_ForNot FROM PdvPos WHERE PdvPos_Cve = @p0", "96"))
     End Sub
 End Class

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The routing routines frmPdv_AltaEnrutamiento calls and no piece holds: the terminal lookup, the
 ''' printers vector, the write of one PdvRef route and the save/delete loops over PLUs and
-''' terminals, and the clearing of the fields. The route key is terminal + PLU (strCveX/strClave).
+''' terminals, the lookup of the main and second printers, and the clearing of the fields. The
+''' route key is terminal + PLU (strCveX/strClave).
 ''' </summary>
 Partial Public Class frmPdv_AltaEnrutamiento
     Inherits System.Windows.Forms.Form
@@ -27,6 +28,15 @@ Partial Public Class frmPdv_AltaEnrutamiento
         Finally
             cnnBD.Close() : cnnBD.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>The main and second printers looked up as the additional ones are (Leer_Impresora): ValidaEnruta reads bolExisteImp.</summary>
+    Private Sub txtImp_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtImp.TextChanged, txtImp2.TextChanged
+        If bLoad OrElse Len(sender.Text) <> sender.MaxLength Then Exit Sub
+        strImpX = sender.Text
+        Leer_Impresora()
+        bolExisteImp = bolExiste
+        ErrorProv.SetError(sender, If(bolExiste, "", "No existe impresora"))
     End Sub
 
     ''' <summary>The five additional printers, three characters each at positions 1, 6, 11, 16 and 21 (as Ejecuta_Proceso filters them).</summary>

@@ -127,6 +127,9 @@ Partial Public Class frmPdv_MenuPrincipal
         Leer_Licencia_SSkey()
         If Not mExisteLicSS Then
             frmSplash.Close()
+            ' Mono puts the MainMenu on the window after Load returns, and this Close has destroyed
+            ' that window; without the menu the refused start ends cleanly, as 008's does.
+            Me.Menu = Nothing
             Me.Close()
             Exit Sub
         End If
@@ -215,9 +218,11 @@ Partial Public Class frmPdv_MenuPrincipal
         Return True
     End Function
 
-    ''' <summary>With the user known (modClaveUsuarioAcceso/modNombreUsuarioAcceso): the options it is allowed, the status bar and the entry in the audit log.</summary>
+    ''' <summary>With the user known (modClaveUsuarioAcceso/modNombreUsuarioAcceso): the employee's globals, the options it is allowed, the status bar and the entry in the audit log.</summary>
     Friend Sub Iniciar_Usuario()
         strUsuarioSistema = modClaveUsuarioAcceso
+        mEmp = modClaveUsuarioAcceso
+        Leer_Emp()
         Leer_Opciones()
         Autoriza_Opciones()
         sbpNumeroEmpresa.Text = mSuc
@@ -227,6 +232,27 @@ Partial Public Class frmPdv_MenuPrincipal
         strTipo = "E"
         strActividad = "Entrada a GallaDex"
         Registra_seguridad()
+    End Sub
+
+    ''' <summary>The employee mEmp's long name and authorisation (PdvEmp), which the reports read, as the till's login (Leer_Emp) sets them.</summary>
+    Private Sub Leer_Emp()
+        mNomEmpL = ""
+        mAut = "0"
+        Dim cnnBD As New SqlConnection(modstrcnnBDPdv)
+        Try
+            cnnBD.Open()
+            Dim cmd As New SqlCommand("SELECT PdvEmp_NomL, PdvEmp_Aut FROM PdvEmp WHERE PdvEmp_Cve = @Cve", cnnBD)
+            cmd.Parameters.AddWithValue("@Cve", mEmp)
+            Using dar As SqlDataReader = cmd.ExecuteReader
+                If dar.Read Then
+                    mNomEmpL = If(dar.IsDBNull(0), "", dar.GetString(0).Trim)
+                    mAut = If(dar.IsDBNull(1), "", dar.GetString(1).Trim)
+                End If
+            End Using
+        Catch ex As Exception
+        Finally
+            cnnBD.Close() : cnnBD.Dispose()
+        End Try
     End Sub
 
     ''' <summary>Modes 4, 5 and 6 (the till's "Alta de Upc/Sku", "Alta clientes", "Alta de plus") open their screen and end with it.</summary>

@@ -75,6 +75,32 @@ Public Module Behind
         SetGlobal("mMet", 0)
     End Sub
 
+    ''' <summary>
+    ''' What the start runs past the licence check when no user of today is kept: Iniciar_Menu, the login
+    ''' (frmPdv_Acceso) answered with the employee's key and password through its own button, Iniciar_Usuario.
+    ''' </summary>
+    Public Sub LogIn(fx As StandInFixture, cve As String, psw As String)
+        SetStart(fx)
+        OnUiThread(Sub()
+                       Dim frm As New GallaDex.frmPdv_MenuPrincipal
+                       Dim w As New Watcher(frm, New List(Of String), False, Dialog("frmPdv_Acceso", Sub(f)
+                                                                                                         Typed(f, "txtUsr", cve)
+                                                                                                         Typed(f, "txtPsw", psw)
+                                                                                                         Member(Of Button)(f, "btnAceptar").PerformClick()
+                                                                                                     End Sub))
+                       Try
+                           CallPrivate(frm, "Iniciar_Menu")
+                           Using acceso As New GallaDex.frmPdv_Acceso
+                               If acceso.ShowDialog() <> DialogResult.OK Then Throw New Exception("login of " & cve & " refused")
+                           End Using
+                           CallPrivate(frm, "Iniciar_Usuario")
+                       Finally
+                           w.Stop()
+                           frm.Dispose()
+                       End Try
+                   End Sub)
+    End Sub
+
     ''' <summary>Sets one of the back office's globals (its Module1 is Friend to the program).</summary>
     Public Sub SetGlobal(name As String, value As Object)
         Dim f = Module1Type().GetField(name, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)

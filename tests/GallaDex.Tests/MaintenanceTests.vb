@@ -16,21 +16,15 @@ Public Class MaintenanceTests
         SetStart(fx)
         SetGlobal("modOpciones", StrDup(100, "1"))
         Exec(fx.Db, "DELETE PdvRef WHERE PdvRef_Cve = @p0", "0312345")
-        Dim seen As New List(Of String)
-        OnUiThread(Sub()
-                       Dim tmr = CloseDialogs(seen)
-                       Dim frm As New GallaDex.frmPdv_AltaEnrutamiento
-                       frm.Show()
-                       Application.DoEvents()
-                       Member(Of TextBox)(frm, "txtPos").Text = "03"
-                       Member(Of TextBox)(frm, "txtPlu").Text = "12345"
-                       Member(Of TextBox)(frm, "txtImp").Text = "002"
-                       Member(Of TextBox)(frm, "txtImpA2").Text = "7"
-                       CallPrivate(frm, "Grabar_plu")
-                       tmr.Stop()
-                       frm.Close()
-                       frm.Dispose()
-                   End Sub)
+        Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve IN ('002', '007')")
+        Exec(fx.Db, "INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des) VALUES ('002', 'COCINA'), ('007', 'BARRA')")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEnrutamiento)(fx, Sub(frm)
+                                                                       Typed(frm, "txtPos", "03")
+                                                                       Typed(frm, "txtPlu", "12345")
+                                                                       Typed(frm, "txtImp", "002")
+                                                                       Typed(frm, "txtImpA2", "7")
+                                                                       Member(Of ToolStripButton)(frm, "GuardarToolStripButton").PerformClick()
+                                                                   End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_VecImp FROM PdvRef WHERE PdvRef_Cve = '0312345'")
         Assert.True(t.Rows.Count = 1, "no route; messages: " & String.Join(" | ", seen))
         Assert.Equal("03", CStr(t.Rows(0)(0)).Trim)

@@ -21,23 +21,22 @@ Public Class PosReportTests
     ''' in cash with a 20.00 tip), clocked in and out, and took a 50.00 cash entry; the classification 1 of
     ''' PLUs starting with 1.
     ''' </summary>
-    Private Sub Seed()
+    Private Sub Seed(Optional aut As String = "1")
         SetStart(fx)
-        ' All reports allowed; positions 70 and 71 (accounts and payments hidden in the cash cut) off.
-        SetGlobal("mVecEmp", StrDup(69, "1") & "00" & StrDup(129, "1"))
-        SetGlobal("mdecTc", 18)
-        SetGlobal("mOpc", 1)
-        ' The user of today, as the start leaves it (Iniciar_Usuario): the accounts audit is theirs.
-        SetGlobal("mEmp", "0151")
-        SetGlobal("mNomEmpL", "ROSA MEDINA CRUZ")
-        SetGlobal("mPathPdf", Drive & "/SierraDocs/Pdv/Pdf/")
         For Each t In {"PdvPag WHERE PdvPag_Cta IN ('000751', '000752')", "PdvCdx WHERE PdvCdx_Cta IN ('000751', '000752')", "PdvCta WHERE PdvCta_Cta IN ('000751', '000752', 'ENT751')",
                        "PdvEys WHERE PdvEys_Cve IN ('0151', '0152')", "PdvArq WHERE PdvArq_Caj = '0151'", "PdvEmp WHERE PdvEmp_Cve IN ('0151', '0152')",
                        "PdvPlu WHERE PdvPlu_Cve IN ('17501', '91751')", "PdvTip WHERE PdvTip_Cve = '1'"}
             Exec(fx.Db, "DELETE " & t)
         Next
-        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw) VALUES ('0151', 'ROSA MEDINA CRUZ', 'ROSA', '1', '1', @p0, '1')", StrDup(100, "0"))
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw) VALUES ('0151', 'ROSA MEDINA CRUZ', 'ROSA', '1', @p1, @p0, '1')", StrDup(100, "0"), aut)
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw) VALUES ('0152', 'OMAR SIN ENTRADA', 'OMAR', '1', '1', @p0, '1')", StrDup(100, "0"))
+        ' 0151 logs in at the start: the accounts audit is theirs.
+        LogIn(fx, "0151", "1")
+        ' All reports allowed; positions 70 and 71 (accounts and payments hidden in the cash cut) off.
+        SetGlobal("mVecEmp", StrDup(69, "1") & "00" & StrDup(129, "1"))
+        SetGlobal("mdecTc", 18)
+        SetGlobal("mOpc", 1)
+        SetGlobal("mPathPdf", Drive & "/SierraDocs/Pdv/Pdf/")
         Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Tab, PdvPlu_Mod, PdvPlu_Vec, PdvPlu_Inv, PdvPlu_TabIva) VALUES ('17501', 'TACOS DE CANASTA', 'TACOS', 100, '001', '0', @p0, 0, '1')", StrDup(100, "0"))
         Exec(fx.Db, "INSERT INTO PdvTip (PdvTip_Cve, PdvTip_Des) VALUES ('1', 'ALIMENTOS')")
         For Each c In {New With {.Cta = "000751", .Caj = "0151"}, New With {.Cta = "000752", .Caj = "0152"}}
@@ -202,11 +201,10 @@ Public Class PosReportTests
 
     <Fact>
     Public Sub Enviar_a_gerente_keeps_the_days_sales_and_the_next_report_is_shown_again()
-        Seed()
+        ' A manager (authorisation 9) logged in, with flag 150 of mVecPos: the screen shows the button.
+        Seed("9")
         Dim pdf = Drive & "/SierraDocs/Pdv/Pdf/Reps/27_VentasDelDia.pdf"
         If File.Exists(pdf) Then File.Delete(pdf)
-        ' A manager (mAut 9) with flag 150 of mVecPos, to whom the screen shows the button.
-        SetGlobal("mAut", "9")
         SetGlobal("mVecPos", StrDup(149, "0") & "1" & StrDup(50, "0"))
         Dim seen As New List(Of String)
         Run(seen, "", Sub(frm)

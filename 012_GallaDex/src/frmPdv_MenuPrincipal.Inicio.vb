@@ -127,9 +127,6 @@ Partial Public Class frmPdv_MenuPrincipal
         Leer_Licencia_SSkey()
         If Not mExisteLicSS Then
             frmSplash.Close()
-            ' Mono puts the MainMenu on the window after Load returns, and this Close has destroyed
-            ' that window; without the menu the refused start ends cleanly, as 008's does.
-            Me.Menu = Nothing
             Me.Close()
             Exit Sub
         End If
@@ -361,6 +358,9 @@ Partial Public Class frmPdv_MenuPrincipal
     End Sub
 
     Private Sub frmPdv_MenuPrincipal_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Mono puts the MainMenu on the window after Load returns; a Close inside Load (refused start, no database,
+        ' login cancelled) has destroyed that window by then. Without the menu those starts end cleanly, as 008's do.
+        Me.Menu = Nothing
         If modClaveUsuarioAcceso <> "" Then
             frmfin = New frmPdv_Fin
             frmfin.ShowDialog()

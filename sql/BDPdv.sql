@@ -721,7 +721,7 @@ CREATE VIEW vwCla AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDe
 GO
 CREATE VIEW vwCliGrl AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
 GO
-CREATE VIEW vwProSug AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
+CREATE VIEW vwProSug AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva, '-' AS aTot
 GO
 CREATE VIEW vwSalCert AS SELECT '-' AS aPlu, '-' AS aNomL, 0.000 AS aCan, '-' AS aDes, '-' AS aDls, 0.00 AS aExt, 0.0000 AS aIva, 0.0000 AS aPro, '0' AS aTabIva
 GO

@@ -232,6 +232,10 @@ Partial Public Class frmPos_Ordenar
             End Try
             strNomCX = mNumCert
         End If
+        ' Mono's DataGrid, bound to an empty list, fails when the list gets its first row (it moves to the
+        ' row before counting it) and then ignores every CurrentRowIndex (the payment loops): the grid lets
+        ' go of the list while the row is added.
+        grdCdx2.DataSource = Nothing
         ' Any failure while adding the row is swallowed. The payment then continues without this
         ' row, and the totals below are computed from whatever rows exist.
         Try
@@ -287,6 +291,7 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         End Try
+        grdCdx2.DataSource = davCdx2
         If mdecPro > 0 Then
             If mPropEfe Then
                 Try

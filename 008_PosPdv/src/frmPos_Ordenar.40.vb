@@ -4383,6 +4383,7 @@ Salir:
         ReDim intB(50)
         ReDim intB2(50)
         ReDim intB3(14)
+        intMaxDig = 3
         ReDim intNumAlerta(3)
         lstImp = New List(Of String)
         ReDim pluB(50)

@@ -208,6 +208,10 @@ Partial Public Class frmPos_Ordenar_K
         End If
 
 
+        ' Mono's DataGrid, bound to an empty list, fails when the list gets its first row (it moves to the
+        ' row before counting it) and then ignores every CurrentRowIndex (the payment loops): the grid lets
+        ' go of the list while the row is added.
+        grdCdx2.DataSource = Nothing
         ' The same field values are written here and to davDsc below. An exception in either block
         ' is ignored, and the payment goes on.
         Try
@@ -250,6 +254,7 @@ Partial Public Class frmPos_Ordenar_K
         Catch ex As Exception
 
         End Try
+        grdCdx2.DataSource = davCdx2
 
         Try
             With davDsc.AddNew

@@ -77,33 +77,6 @@ Public Class ClosedAccountTests
     End Sub
 
     <Fact>
-    Public Sub Cancelling_a_closed_ticket_shows_only_its_question_and_its_confirmation()
-        ClosedAccount("000613", 613, "10613", "TAMALES CANCELADOS")
-        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
-        Dim seen As New List(Of String)
-        OnUiThread(Sub()
-                       SetTerminal(fx)
-                       Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(98) = "1"c
-                       SetGlobal("mVecEmp", New String(vecEmp))
-                       SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
-                       Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
-                       Using frm As New PosPdv.frmPos_CuentasCerradas
-                           frm.Show()
-                           Application.DoEvents()
-                           Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
-                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000613")
-                           grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-                           grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
-                           CType(frm.Controls.Find("btnCanc", True)(0), Button).PerformClick()
-                           frm.Close()
-                       End Using
-                       t1.Stop() : t2.Stop()
-                   End Sub)
-        ' The tax line of the cancelled folio (vwProSug's aTot) no longer stops on a box of its own.
-        Assert.Equal({"IMPORTANTE:  Cancelar folio.", "FOLIO  CANCELADO"}, seen)
-    End Sub
-
-    <Fact>
     Public Sub A_closed_ticket_is_cancelled_into_the_Cer_tables_and_the_alert_is_mailed()
         Dim ptr = ClosedAccount("000612", 612, "10612", "POZOLE CANCELADO")
         Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
@@ -142,6 +115,8 @@ Public Class ClosedAccountTests
                            End Using
                            t1.Stop() : t2.Stop()
                        End Sub)
+            ' The tax line of the cancelled folio (vwProSug's aTot) stops on no box of its own.
+            Assert.Equal({"IMPORTANTE:  Cancelar folio.", "FOLIO  CANCELADO"}, seen)
             Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Con = @p0", ptr)))
             Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)))
             Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCtaCer WHERE PdvCta_Cta = '000612'")))

@@ -561,22 +561,14 @@ Public Class BranchTests
         For Each cve In {"0004", "0005", "0006"}
             Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw, PdvSuc_Lic) VALUES (@p0, @p1, '', '', @p0)", cve, "SUCURSAL " & cve)
         Next
-        Dim seen As New List(Of String)
         Dim left As List(Of String) = Nothing
-        OnUiThread(Sub()
-                       Dim tmr = Answer(seen)
-                       Dim frm As New GallaDex.frmPdv_CalcularVtaSuc
-                       frm.Show()
-                       Application.DoEvents()
-                       ' A double click on the first branch: the grid raises Click, then DoubleClick.
-                       Dim grd = Member(Of DataGrid)(frm, "grdLoc")
-                       CallPrivate(grd, "OnClick", EventArgs.Empty)
-                       CallPrivate(grd, "OnDoubleClick", EventArgs.Empty)
-                       left = CType(grd.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("aCve").ToString().Trim()).ToList()
-                       tmr.Stop()
-                       frm.Close()
-                       frm.Dispose()
-                   End Sub)
+        Dim seen = OnScreen(Of GallaDex.frmPdv_CalcularVtaSuc)(fx, Sub(frm)
+                                                                     ' A double click on the first branch: the grid raises Click, then DoubleClick.
+                                                                     Dim grd = Member(Of DataGrid)(frm, "grdLoc")
+                                                                     CallPrivate(grd, "OnClick", EventArgs.Empty)
+                                                                     CallPrivate(grd, "OnDoubleClick", EventArgs.Empty)
+                                                                     left = CType(grd.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("aCve").ToString().Trim()).ToList()
+                                                                 End Sub)
         Assert.Equal({"0005", "0006"}, left)
         Assert.Empty(seen)
     End Sub

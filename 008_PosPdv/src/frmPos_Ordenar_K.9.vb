@@ -536,8 +536,8 @@ Partial Public Class frmPos_Ordenar_K
                         Exhibir_MsgEntEfeCobrar()
                     Else
                         ' Val stops at the first character it cannot read, so "1,250.00" gives 1,
-                        ' and text starting with a non-digit gives 0.
-                        If Val(lblTot.Text) = 0 Then
+                        ' and text starting with a non-digit gives 0: the kiosk's "$120.00" loses its "$" first.
+                        If Val(Replace(lblTot.Text, "$", "")) = 0 Then
                             mMsg1 = "Debe registrar plus"
                             mMsg1Aut = "NO  AUTORIZADO"
                             mintMsgAut = 0

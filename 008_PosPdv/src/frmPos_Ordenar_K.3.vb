@@ -62,8 +62,6 @@ Partial Public Class frmPos_Ordenar_K
 
         grdCdx.Visible = True 'Exhibir gridview
         grdCdx2.Visible = False
-        ' Mono's DataGrid moves CurrentRowIndex (the payment loops) only once it has a handle; a hidden one gets none.
-        Dim hndGrdCdx2 As IntPtr = grdCdx2.Handle
 
         fraTotPagos.Visible = False
 

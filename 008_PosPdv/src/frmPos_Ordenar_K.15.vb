@@ -1020,7 +1020,7 @@ Partial Public Class frmPos_Ordenar_K
 
                             If Mid(strPluX, 1, 3) = "912" Then
                                 'validar que se hayan ordenado plus
-                                If Not Val(lblTot.Text) = 0 Then
+                                If Not Val(Replace(lblTot.Text, "$", "")) = 0 Then
                                 Else
                                     mMsg1 = "Debe registrar plus"
                                     mMsg1Aut = "NO  AUTORIZADO"

@@ -30,7 +30,7 @@ Public Class StartTests
             Try
                 Dim until = DateTime.Now.AddSeconds(90)
                 Do
-                    refusal = X11.WindowTitles().FirstOrDefault(Function(t) t.StartsWith("Acceso no autorizado"))
+                    refusal = TestSupport.X11.WindowTitles().FirstOrDefault(Function(t) t.StartsWith("Acceso no autorizado"))
                     If refusal IsNot Nothing OrElse p.HasExited Then Exit Do
                     Thread.Sleep(150)
                 Loop Until DateTime.Now > until
@@ -38,7 +38,7 @@ Public Class StartTests
                 ' Behind the refusal nothing reached the database: no entry in the audit log.
                 Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvSeguridad WHERE PdvSeguridad_Act = @p0", "Entrada a GallaDex")))
                 ' The box closed as its window's close button would: the program ends cleanly.
-                X11.Close(refusal)
+                TestSupport.X11.Close(refusal)
                 Assert.True(p.WaitForExit(30000), "still running once the refusal was closed")
                 Assert.True(p.ExitCode = 0, "GallaDex ended with " & p.ExitCode & ": " & err.Result)
             Finally
@@ -112,80 +112,4 @@ Public Class StartTests
                    End Sub)
         Assert.Contains(screen, seen)
     End Sub
-
-    ''' <summary>Names of the X windows on $DISPLAY (libX11, as Mono's Windows Forms uses it).</summary>
-    Private NotInheritable Class X11
-        <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XCloseDisplay(d As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(d As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XQueryTree(d As IntPtr, w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFetchName(d As IntPtr, w As IntPtr, ByRef name As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFree(p As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XInternAtom(d As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XSendEvent(d As IntPtr, w As IntPtr, propagate As Boolean, mask As IntPtr, ev As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFlush(d As IntPtr) As Integer
-        End Function
-
-        Public Shared Function WindowTitles() As List(Of String)
-            Dim result As New List(Of String)
-            Dim d = XOpenDisplay(IntPtr.Zero)
-            If d = IntPtr.Zero Then Return result
-            Try
-                Walk(d, XDefaultRootWindow(d), result)
-            Finally
-                XCloseDisplay(d)
-            End Try
-            Return result
-        End Function
-
-        ''' <summary>Sends the window titled <paramref name="title"/> WM_DELETE_WINDOW, as its close button does (an XClientMessageEvent, 64-bit layout).</summary>
-        Public Shared Sub Close(title As String)
-            Dim d = XOpenDisplay(IntPtr.Zero)
-            Dim ev = Marshal.AllocHGlobal(192)
-            Try
-                Dim names As New List(Of String), windows As New List(Of IntPtr)
-                Walk(d, XDefaultRootWindow(d), names, windows)
-                Dim w = windows(names.IndexOf(title))
-                For i = 0 To 191 : Marshal.WriteByte(ev, i, 0) : Next
-                Marshal.WriteInt32(ev, 0, 33)
-                Marshal.WriteInt32(ev, 16, 1)
-                Marshal.WriteIntPtr(ev, 24, d)
-                Marshal.WriteIntPtr(ev, 32, w)
-                Marshal.WriteIntPtr(ev, 40, XInternAtom(d, "WM_PROTOCOLS", False))
-                Marshal.WriteInt32(ev, 48, 32)
-                Marshal.WriteIntPtr(ev, 56, XInternAtom(d, "WM_DELETE_WINDOW", False))
-                XSendEvent(d, w, False, IntPtr.Zero, ev)
-                XFlush(d)
-            Finally
-                Marshal.FreeHGlobal(ev)
-                XCloseDisplay(d)
-            End Try
-        End Sub
-
-        Private Shared Sub Walk(d As IntPtr, w As IntPtr, result As List(Of String), Optional windows As List(Of IntPtr) = Nothing)
-            Dim name As IntPtr
-            If XFetchName(d, w, name) <> 0 AndAlso name <> IntPtr.Zero Then
-                result.Add(Marshal.PtrToStringAnsi(name))
-                If windows IsNot Nothing Then windows.Add(w)
-                XFree(name)
-            End If
-            Dim root, parent, children As IntPtr, count As Integer
-            If XQueryTree(d, w, root, parent, children, count) = 0 Then Exit Sub
-            Try
-                For i = 0 To count - 1
-                    Walk(d, Marshal.ReadIntPtr(children, i * IntPtr.Size), result, windows)
-                Next
-            Finally
-                If children <> IntPtr.Zero Then XFree(children)
-            End Try
-        End Sub
-    End Class
 End Class

@@ -620,11 +620,11 @@ Public Class MoreOptionsTests
                                         End SyncLock
                                         If title IsNot Nothing Then
                                             Dim shown = Date.Now.AddSeconds(60)
-                                            Do Until Date.Now > shown OrElse X11.WindowTitles().Any(Function(w) w.StartsWith(title))
+                                            Do Until Date.Now > shown OrElse TestSupport.X11.WindowTitles().Any(Function(w) w.StartsWith(title))
                                                 Thread.Sleep(200)
                                             Loop
                                             SyncLock runs
-                                                runs.Add(If(X11.WindowTitles().Any(Function(w) w.StartsWith(title)), "shown: " & title, "not shown: " & title))
+                                                runs.Add(If(TestSupport.X11.WindowTitles().Any(Function(w) w.StartsWith(title)), "shown: " & title, "not shown: " & title))
                                             End SyncLock
                                         End If
                                         Try
@@ -696,50 +696,4 @@ Public Class MoreOptionsTests
             Assert.True(back(i) >= killed(i), "the till did not wait for 012 (run " & i & ")")
         Next
     End Sub
-
-    ''' <summary>Names of the X windows on $DISPLAY (libX11, as Mono's Windows Forms uses it).</summary>
-    Private NotInheritable Class X11
-        <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XCloseDisplay(d As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(d As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XQueryTree(d As IntPtr, w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFetchName(d As IntPtr, w As IntPtr, ByRef name As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFree(p As IntPtr) As Integer
-        End Function
-
-        Public Shared Function WindowTitles() As List(Of String)
-            Dim titles As New List(Of String)
-            Dim d = XOpenDisplay(IntPtr.Zero)
-            If d = IntPtr.Zero Then Throw New InvalidOperationException("no X display (run the tests under xvfb-run)")
-            Try
-                Collect(d, XDefaultRootWindow(d), titles)
-            Finally
-                XCloseDisplay(d)
-            End Try
-            Return titles
-        End Function
-
-        Private Shared Sub Collect(d As IntPtr, w As IntPtr, titles As List(Of String))
-            Dim name As IntPtr
-            If XFetchName(d, w, name) <> 0 AndAlso name <> IntPtr.Zero Then
-                titles.Add(Marshal.PtrToStringAnsi(name))
-                XFree(name)
-            End If
-            Dim root, parent, children As IntPtr
-            Dim count As Integer
-            If XQueryTree(d, w, root, parent, children, count) = 0 Then Return
-            Try
-                For i = 0 To count - 1
-                    Collect(d, Marshal.ReadIntPtr(children, i * IntPtr.Size), titles)
-                Next
-            Finally
-                If children <> IntPtr.Zero Then XFree(children)
-            End Try
-        End Sub
-    End Class
 End Class

@@ -30,7 +30,7 @@ Public Class StartTests
             Try
                 Dim until = DateTime.Now.AddSeconds(90)
                 Do
-                    refusal = X11.WindowTitles().FirstOrDefault(Function(t) t.StartsWith("NO  AUTORIZADO  -  S") AndAlso t.Contains("0 licencias POS autorizadas"))
+                    refusal = TestSupport.X11.WindowTitles().FirstOrDefault(Function(t) t.StartsWith("NO  AUTORIZADO  -  S") AndAlso t.Contains("0 licencias POS autorizadas"))
                     If refusal IsNot Nothing OrElse p.HasExited Then Exit Do
                     Thread.Sleep(150)
                 Loop Until DateTime.Now > until
@@ -42,50 +42,4 @@ Public Class StartTests
             End Try
         End Using
     End Sub
-
-    ''' <summary>Names of the X windows on $DISPLAY (libX11, as Mono's Windows Forms uses it).</summary>
-    Private NotInheritable Class X11
-        <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XCloseDisplay(d As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(d As IntPtr) As IntPtr
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XQueryTree(d As IntPtr, w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFetchName(d As IntPtr, w As IntPtr, ByRef name As IntPtr) As Integer
-        End Function
-        <DllImport("libX11.so.6")> Private Shared Function XFree(p As IntPtr) As Integer
-        End Function
-
-        Public Shared Function WindowTitles() As List(Of String)
-            Dim titles As New List(Of String)
-            Dim d = XOpenDisplay(IntPtr.Zero)
-            If d = IntPtr.Zero Then Throw New InvalidOperationException("no X display (run the tests under xvfb-run)")
-            Try
-                Collect(d, XDefaultRootWindow(d), titles)
-            Finally
-                XCloseDisplay(d)
-            End Try
-            Return titles
-        End Function
-
-        Private Shared Sub Collect(d As IntPtr, w As IntPtr, titles As List(Of String))
-            Dim name As IntPtr
-            If XFetchName(d, w, name) <> 0 AndAlso name <> IntPtr.Zero Then
-                titles.Add(Marshal.PtrToStringAnsi(name))
-                XFree(name)
-            End If
-            Dim root, parent, children As IntPtr
-            Dim count As Integer
-            If XQueryTree(d, w, root, parent, children, count) = 0 Then Return
-            Try
-                For i = 0 To count - 1
-                    Collect(d, Marshal.ReadIntPtr(children, i * IntPtr.Size), titles)
-                Next
-            Finally
-                If children <> IntPtr.Zero Then XFree(children)
-            End Try
-        End Sub
-    End Class
 End Class

@@ -107,6 +107,28 @@ Public Module Behind
         SetGlobal("mNomImpNot", "NOTAS")
     End Sub
 
+    ''' <summary>An empty board T90 for Cuenta and the order screen to show (the order tests own T01/T02).</summary>
+    Public Sub AccountsBoard(fx As StandInFixture)
+        If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbt WHERE PdvTbt_Cve = 'T90'")) > 0 Then Exit Sub
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des, PdvTbt_Exh, PdvTbt_Cua) VALUES ('T90', 'CUENTAS', @p0, @p0)", StrDup(100, "0"))
+        For b = 1 To 100
+            Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu, PdvTbc_Txt, PdvTbc_Img, PdvTbc_NegBla, PdvTbc_TamLet, PdvTbc_NorNeg, PdvTbc_Mod) VALUES (@p0, 'T90', @p1, '', '', '', 0, 4, 0, '0')",
+                 "T90" & b.ToString("000"), b.ToString())
+        Next
+    End Sub
+
+    ''' <summary>The terminal after the start: the state SetTerminal gives, with the catalogues the start reads after its
+    ''' licence check read by its own routines.</summary>
+    Public Sub StartTerminal(fx As StandInFixture)
+        SetTerminal(fx)
+        Using mp As New PosPdv.frmPos_MenuPrincipal
+            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
+                CallPrivate(mp, r)
+            Next
+        End Using
+        SetTerminal(fx)
+    End Sub
+
     ''' <summary>Sets one of the till's globals (its Module1 is Friend to the program).</summary>
     Public Sub SetGlobal(name As String, value As Object)
         Dim m = GetType(PosPdv.frmPos_MenuPrincipal).Assembly.GetType("PosPdv.Module1")

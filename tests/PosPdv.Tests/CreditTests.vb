@@ -23,13 +23,7 @@ Public Class CreditTests
     Private Sub Terminal(ParamArray empFlags As Integer())
         Exec(fx.Db, "DELETE FROM PdvEmp WHERE PdvEmp_Cve = '1301'")
         Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw, PdvEmp_UltCta, PdvEmp_Turno, PdvEmp_Email) VALUES ('1301', 'MESERO 1301', 'MES1301', '0', '1', @p0, '1234', 0, '1', '')", StrDup(200, "0"))
-        SetTerminal(fx)
-        Using mp As New PosPdv.frmPos_MenuPrincipal
-            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
-                CallPrivate(mp, r)
-            Next
-        End Using
-        SetTerminal(fx)
+        StartTerminal(fx)
         SetGlobal("mTabIni", "T90") : SetGlobal("mTabPag", "T90")
         Dim v = StrDup(200, "0").ToCharArray()
         For Each f In empFlags : v(f - 1) = "1"c : Next

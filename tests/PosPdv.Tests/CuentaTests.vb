@@ -14,25 +14,9 @@ Public Class CuentaTests
         fx = fixture
     End Sub
 
-    ''' <summary>An empty board T90 for the order screen to show (the order tests own T01/T02).</summary>
-    Private Sub Board()
-        If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbt WHERE PdvTbt_Cve = 'T90'")) > 0 Then Exit Sub
-        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des, PdvTbt_Exh, PdvTbt_Cua) VALUES ('T90', 'CUENTAS', @p0, @p0)", StrDup(100, "0"))
-        For b = 1 To 100
-            Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu, PdvTbc_Txt, PdvTbc_Img, PdvTbc_NegBla, PdvTbc_TamLet, PdvTbc_NorNeg, PdvTbc_Mod) VALUES (@p0, 'T90', @p1, '', '', '', 0, 4, 0, '0')",
-                 "T90" & b.ToString("000"), b.ToString())
-        Next
-    End Sub
-
     ''' <summary>The terminal after the start: its catalogues read by the start's own routines.</summary>
     Private Sub Terminal()
-        SetTerminal(fx)
-        Using mp As New PosPdv.frmPos_MenuPrincipal
-            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
-                CallPrivate(mp, r)
-            Next
-        End Using
-        SetTerminal(fx)
+        StartTerminal(fx)
         SetGlobal("mTabIni", "T90") : SetGlobal("mTabPag", "T90")
     End Sub
 
@@ -91,7 +75,7 @@ Public Class CuentaTests
 
     <Fact>
     Public Sub A_new_account_asks_the_guests_and_sale_type_and_leads_to_the_order_screen()
-        Board() : Waiter("1101", "1")
+        AccountsBoard(fx) : Waiter("1101", "1")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000042")
         Dim seen As New List(Of String), orders As New List(Of String)
         Dim rows As Integer = -1, guests As Integer = -1, tip As Integer = -1
@@ -126,7 +110,7 @@ Public Class CuentaTests
 
     <Fact>
     Public Sub An_open_account_is_resumed_by_its_opener_and_refused_to_another_waiter()
-        Board() : Waiter("1102", "0") : Waiter("1103", "0")
+        AccountsBoard(fx) : Waiter("1102", "0") : Waiter("1103", "0")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000043")
         Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_NumImp, PdvCta_StaAbi, PdvCta_Sta, PdvCta_NomCta, PdvCta_Tip) VALUES ('14:10', GETDATE(), '01', @p0, 2, 1, '1102', 0, 0, '0', '0', @p1, 1)", "000043", "MESA 43")
         Dim seen As New List(Of String), orders As New List(Of String)
@@ -155,7 +139,7 @@ Public Class CuentaTests
 
     <Fact>
     Public Sub A_credit_account_takes_the_customer_chosen_in_AsignarCredito()
-        Board() : Waiter("1104", "1")
+        AccountsBoard(fx) : Waiter("1104", "1")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000044")
         Exec(fx.Db, "DELETE FROM PdvCli WHERE PdvCli_Cve = @p0", "20001")
         ' A customer with credit granted (StaCre 1) and no PIN (vector positions 97-100 "0000").
@@ -291,7 +275,7 @@ Public Class CuentaTests
 
     <Fact>
     Public Sub A_table_picked_on_the_map_opens_its_account()
-        Board() : Waiter("1109", "1")
+        AccountsBoard(fx) : Waiter("1109", "1")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000015")
         Exec(fx.Db, "DELETE FROM PdvMes WHERE PdvMes_Cve = @p0", "1015")
         Exec(fx.Db, "INSERT INTO PdvMes (PdvMes_Cve, PdvMes_Sta, PdvMes_Sec, PdvMes_Mes, PdvMes_Px, PdvMes_Py) VALUES (@p0, '1', '1', '015', 20, 20)", "1015")
@@ -353,7 +337,7 @@ Public Class CuentaTests
 
     <Fact>
     Public Sub Cash_in_out_gets_an_automatic_account_or_is_refused_while_accounts_are_open()
-        Board() : Waiter("1110", "1")
+        AccountsBoard(fx) : Waiter("1110", "1")
         ' An open account keeps a waiter without the automatic-account flags out of cash in/out.
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000046")
         Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_NumImp, PdvCta_StaAbi, PdvCta_Sta, PdvCta_NomCta, PdvCta_Tip) VALUES ('14:10', GETDATE(), '01', @p0, 2, 1, '1110', 0, 0, '0', '0', @p1, 1)", "000046", "MESA 46")

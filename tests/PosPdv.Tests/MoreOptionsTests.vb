@@ -13,25 +13,9 @@ Public Class MoreOptionsTests
         fx = fixture
     End Sub
 
-    ''' <summary>An empty board T90 for Cuenta to show (as CuentaTests makes it).</summary>
-    Private Sub Board()
-        If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvTbt WHERE PdvTbt_Cve = 'T90'")) > 0 Then Exit Sub
-        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des, PdvTbt_Exh, PdvTbt_Cua) VALUES ('T90', 'CUENTAS', @p0, @p0)", StrDup(100, "0"))
-        For b = 1 To 100
-            Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu, PdvTbc_Txt, PdvTbc_Img, PdvTbc_NegBla, PdvTbc_TamLet, PdvTbc_NorNeg, PdvTbc_Mod) VALUES (@p0, 'T90', @p1, '', '', '', 0, 4, 0, '0')",
-                 "T90" & b.ToString("000"), b.ToString())
-        Next
-    End Sub
-
     ''' <summary>The terminal after the start: its catalogues read by the start's own routines.</summary>
     Private Sub Terminal()
-        SetTerminal(fx)
-        Using mp As New PosPdv.frmPos_MenuPrincipal
-            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
-                CallPrivate(mp, r)
-            Next
-        End Using
-        SetTerminal(fx)
+        StartTerminal(fx)
         SetGlobal("mTabIni", "T90") : SetGlobal("mTabPag", "T90")
     End Sub
 
@@ -105,7 +89,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub Redirection_sends_a_printer_to_its_alternate_and_logs_it()
-        Board()
+        AccountsBoard(fx)
         Printer("081", "BARRA", "081") : Printer("082", "TERRAZA", "082")
         Exec(fx.Db, "DELETE FROM PdvRed WHERE PdvRed_Imp = @p0", "081")
         Dim seen As New List(Of String)
@@ -161,7 +145,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub The_drawer_opens_for_an_employee_with_its_flag_and_not_for_another()
-        Board()
+        AccountsBoard(fx)
         Dim seen As New List(Of String)
         Dim before = Spooled("NOTAS")
         Dim opened As String() = Nothing
@@ -186,7 +170,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub More_options_refuse_what_the_terminal_or_the_employee_does_not_allow()
-        Board()
+        AccountsBoard(fx)
         Dim seen As New List(Of String), runs As New List(Of String), screens As New List(Of String)
         OnUiThread(Sub()
                        Terminal()
@@ -220,7 +204,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub A_manager_ends_another_employees_shift_from_more_options()
-        Board()
+        AccountsBoard(fx)
         ' The waiter 1216 clocked in three hours ago, no account open.
         LogIn("1216", "0")
         Exec(fx.Db, "DELETE FROM PdvEys WHERE PdvEys_Cve = @p0", "1216")
@@ -262,7 +246,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub A_table_is_reserved_and_released_but_not_one_in_use()
-        Board()
+        AccountsBoard(fx)
         For Each t In {"000071", "000072", "000073", "000074"}
             Exec(fx.Db, "DELETE FROM PdvRes WHERE PdvRes_Cve = @p0", t)
             Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", t)
@@ -303,7 +287,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub A_zone_reserves_its_free_tables_and_names_those_in_use()
-        Board()
+        AccountsBoard(fx)
         For Each t In {"000091", "000092", "000093"}
             Exec(fx.Db, "DELETE FROM PdvRes WHERE PdvRes_Cve = @p0", t)
             Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", t)
@@ -345,7 +329,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub The_reservations_list_shows_today_or_all_and_a_booking_in_full()
-        Board()
+        AccountsBoard(fx)
         Exec(fx.Db, "DELETE FROM PdvRsv")
         Dim ins = "INSERT INTO PdvRsv (PdvRsv_Fec, PdvRsv_Fev, PdvRsv_Ref, PdvRsv_Hor, PdvRsv_Per, PdvRsv_Nom, PdvRsv_Tel, PdvRsv_Imp, PdvRsv_Des, PdvRsv_Ant, PdvRsv_Sta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)"
         Exec(fx.Db, ins, Date.Today.AddDays(-3), Date.Today, "CUMPLEAÑOS", "20:30", 6, "ANA LOPEZ", "5551112222", 1500D, "MESA JUNTO A LA VENTANA", 500D, "1")
@@ -399,7 +383,7 @@ Public Class MoreOptionsTests
     ''' shows, then it is closed. Screens named in <paramref name="screens"/> are answered once each, messages noted.
     ''' </summary>
     Private Sub OnOrderScreen(cta As String, ptr As Integer, emp As String, flags As Integer(), seen As List(Of String), screens As Dictionary(Of String, Action(Of Form)), body As Action(Of Form), Optional setup As Action = Nothing)
-        Board()
+        AccountsBoard(fx)
         OnUiThread(Sub()
                        Terminal()
                        LogIn(emp, "1", flags)
@@ -645,7 +629,7 @@ Public Class MoreOptionsTests
 
     <Fact>
     Public Sub Upc_Plu_and_customer_options_start_012_in_modes_4_6_and_5_and_wait_for_it()
-        Board()
+        AccountsBoard(fx)
         InstallGallaDex("BraveMex") : InstallGallaDex("Grupo Alfa")
         Dim seen As New List(Of String), runs As New List(Of String), killed As New List(Of Date), back As New List(Of Date)
         Dim cwd = Environment.CurrentDirectory

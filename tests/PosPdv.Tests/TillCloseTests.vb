@@ -153,13 +153,7 @@ Public Class ManagerTests
     ''' <summary>The terminal after the start (its catalogues read by the start's own routines) and a manager logged in
     ''' to sell with the given flags of PdvEmp_Vec (1-based).</summary>
     Private Sub Terminal(ParamArray flags As Integer())
-        SetTerminal(fx)
-        Using mp As New PosPdv.frmPos_MenuPrincipal
-            For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
-                CallPrivate(mp, r)
-            Next
-        End Using
-        SetTerminal(fx)
+        StartTerminal(fx)
         SetGlobal("mTabIni", "T80") : SetGlobal("mTabPag", "T80")
         Dim v = StrDup(250, "0").ToCharArray()
         For Each f In flags : v(f - 1) = "1"c : Next

@@ -27,13 +27,7 @@ Public Class DriveFixture
 
     ''' <summary>Runs a statement with @p0, @p1, ... against a database of the stand-in.</summary>
     Public Function Exec(db As String, sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(Me.Db.ConnectionString(db)), cmd As New SqlCommand(sql, cn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            cn.Open()
-            Return cmd.ExecuteNonQuery()
-        End Using
+        Return Me.Db.Execute(db, sql, values)
     End Function
 
     Public Function Value(sql As String) As Object

@@ -61,28 +61,12 @@ Public Module Behind
 
     ''' <summary>Runs a parameterised statement against BDPdv.</summary>
     Public Function Exec(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return db.Execute("BDPdv", sql, values)
     End Function
 
     ''' <summary>Reads one value with a parameterised query against BDPdv.</summary>
     Public Function Value(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Return db.Scalar("BDPdv", sql, values)
     End Function
 
     ''' <summary>The state Form1 leaves once PdvPrm's licence flag and the station's PdvImp row are read.</summary>

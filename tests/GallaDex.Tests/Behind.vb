@@ -41,27 +41,11 @@ End Class
 Public Module Behind
 
     Public Function Exec(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return db.Execute("BDPdv", sql, values)
     End Function
 
     Public Function Scalar(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Return db.Scalar("BDPdv", sql, values)
     End Function
 
     ''' <summary>What the start (frmPdv_MenuPrincipal's Load, Leer_Argumentos) leaves once the licence file was read.</summary>

@@ -48,15 +48,7 @@ Public Class ImpPdvFixture
     End Sub
 
     Public Function Exec(sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(Db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return Db.Execute("BDPdv", sql, values)
     End Function
 
     ''' <summary>Every job printed so far on a printer of the stand-in, oldest first.</summary>

@@ -66,27 +66,11 @@ Public Module Behind
 
     ''' <summary>Runs a parameterised statement against BDPdv (@p0, @p1, ...).</summary>
     Public Function Exec(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return db.Execute("BDPdv", sql, values)
     End Function
 
     Public Function Scalar(db As TestSupport.SqlStandIn, sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(db.ConnectionString("BDPdv"))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Return db.Scalar("BDPdv", sql, values)
     End Function
 
     ''' <summary>The state the start (frmPos_MenuPrincipal's Load) leaves once terminal 01 passed the licence check.</summary>

@@ -17,13 +17,7 @@ Public Class DriveFixture
 
     ''' <summary>Runs a statement with @p0, @p1, ... against BDPdv.</summary>
     Public Function Exec(sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(Db.ConnectionString("BDPdv")), cmd As New SqlCommand(sql, cn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            cn.Open()
-            Return cmd.ExecuteNonQuery()
-        End Using
+        Return Db.Execute("BDPdv", sql, values)
     End Function
 
     Public Shared Sub Run(program As String, arguments As String)

@@ -136,22 +136,28 @@ Public NotInheritable Class SqlStandIn
         Return "Data Source=" & Server & ";Initial Catalog=" & db & ";User ID=sa;Password=x;Pooling=False"
     End Function
 
-    Public Function Execute(db As String, sql As String) As Integer
-        Using cn As New SqlConnection(ConnectionString(db))
+    ''' <summary>Runs a statement against a database, with <paramref name="values"/> for @p0, @p1, ...</summary>
+    Public Function Execute(db As String, sql As String, ParamArray values As Object()) As Integer
+        Using cn As New SqlConnection(ConnectionString(db)), cmd = Command(cn, sql, values)
             cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                Return cmd.ExecuteNonQuery()
-            End Using
+            Return cmd.ExecuteNonQuery()
         End Using
     End Function
 
-    Public Function Scalar(db As String, sql As String) As Object
-        Using cn As New SqlConnection(ConnectionString(db))
+    ''' <summary>Reads one value from a database, with <paramref name="values"/> for @p0, @p1, ...</summary>
+    Public Function Scalar(db As String, sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(ConnectionString(db)), cmd = Command(cn, sql, values)
             cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                Return cmd.ExecuteScalar()
-            End Using
+            Return cmd.ExecuteScalar()
         End Using
+    End Function
+
+    Private Shared Function Command(cn As SqlConnection, sql As String, values As Object()) As SqlCommand
+        Dim cmd As New SqlCommand(sql, cn)
+        For i = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+        Next
+        Return cmd
     End Function
 
     Public Function Table(db As String, sql As String) As DataTable

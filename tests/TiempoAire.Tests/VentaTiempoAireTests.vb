@@ -33,15 +33,7 @@ Public Class TiempoAireFixture
     End Sub
 
     Public Function Exec(dbName As String, sql As String, ParamArray values As Object()) As Integer
-        Using cn As New SqlConnection(Db.ConnectionString(dbName))
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return Db.Execute(dbName, sql, values)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

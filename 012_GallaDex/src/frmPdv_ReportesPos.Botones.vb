@@ -316,8 +316,8 @@ Partial Public Class frmPdv_ReportesPos
         mNomSuc = strNomSuc
         Exhibe_Emp()
         dtpFec.MaxDate = Date.Today
-        ' "Enviar a gerente" shows, as in the till, with flag 150 of mVecPos and to a manager (mAut 9).
-        btnEnvRepCie.Visible = (Mid(mVecPos, (12 * 12) + 6, 1) = "1" AndAlso mAut = "9")
+        ' "Enviar a gerente" shows to a manager (mAut 9); the back office has no terminal of its own to flag it.
+        btnEnvRepCie.Visible = (mAut = "9")
         If mRes = 1 Then
             Dim clsResize As New claseResizeForm
             clsResize.ResizeForm(Me, mWidht, mHeight)

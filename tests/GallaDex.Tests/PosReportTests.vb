@@ -201,11 +201,10 @@ Public Class PosReportTests
 
     <Fact>
     Public Sub Enviar_a_gerente_keeps_the_days_sales_and_the_next_report_is_shown_again()
-        ' A manager (authorisation 9) logged in, with flag 150 of mVecPos: the screen shows the button.
+        ' A manager (authorisation 9) logged in: the screen shows the button.
         Seed("9")
         Dim pdf = Drive & "/SierraDocs/Pdv/Pdf/Reps/27_VentasDelDia.pdf"
         If File.Exists(pdf) Then File.Delete(pdf)
-        SetGlobal("mVecPos", StrDup(149, "0") & "1" & StrDup(50, "0"))
         Dim seen As New List(Of String)
         Run(seen, "", Sub(frm)
                           Assert.True(Member(Of Button)(frm, "btnEnvRepCie").Visible)
@@ -214,10 +213,14 @@ Public Class PosReportTests
                       End Sub)
         Assert.Contains(seen, Function(s) s.StartsWith("MessageBox:"))
         Assert.True(File.Exists(pdf), String.Join(" / ", seen))
+        Assert.Contains("EFECTIVO EN PESOS", File.ReadAllText(pdf))
         Dim shown = seen.FirstOrDefault(Function(s) s.StartsWith("viewer:"))
         Assert.True(shown IsNot Nothing AndAlso shown.Contains("ROSA MEDINA CRUZ"), String.Join(" / ", seen))
         ' Asked as any report is asked when not generated in a batch.
         Assert.Contains("asked", seen)
+        ' A cashier (authorisation 1) logged in doesn't see it.
+        LogIn(fx, "0152", "1")
+        Run(seen, "", Sub(frm) Assert.False(Member(Of Button)(frm, "btnEnvRepCie").Visible))
     End Sub
 
     <Fact>

@@ -467,13 +467,7 @@ Public Class TransferTests
         Account("000372", "1802", "0", "10102")
         Dim seen As New List(Of String), listed As New List(Of String)
         OnUiThread(Sub()
-                       ' The terminal after the start: its catalogues read by the start's own routines.
-                       SetTerminal(fx)
-                       Using mp As New PosPdv.frmPos_MenuPrincipal
-                           For Each r In {"Leer_Prm", "Leer_Dat", "Leer_Pos", "Cargar_Catalogos"}
-                               CallPrivate(mp, r)
-                           Next
-                       End Using
+                       StartTerminal(fx)
                        LogIn("1801", "1")
                        SetGlobal("mCli", "") : SetGlobal("mTip", 0) : SetGlobal("mTel", 0) : SetGlobal("mPan", 0) : SetGlobal("mCdx", 0)
                        SetGlobal("mbolCobNotSep", False) : SetGlobal("mNotSep", 0) : SetGlobal("mbolES", False) : SetGlobal("mStaCtaAut", False)

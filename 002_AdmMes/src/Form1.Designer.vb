@@ -91,7 +91,7 @@ Partial Class Form1
         Me.btnSec5.Name = "btnSec5"
         Me.btnSec5.Size = New System.Drawing.Size(120, 65)
         Me.btnSec5.TabIndex = 123
-        Me.btnSec5.Text = "Sección 4"
+        Me.btnSec5.Text = "Sección 5"
         Me.btnSec5.UseVisualStyleBackColor = False
         '
         'btnSec4

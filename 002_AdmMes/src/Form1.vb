@@ -127,6 +127,8 @@ Public Class Form1
     Private Sub Inicia_Mapa()
         lstMesas.Sorted = True
 
+        lstMesas.Items.Clear()
+
         ' Numbers are padded to three digits, "7" → "007", so the sorted text order matches
         ' numeric order.
         For intI = 1 To 999
@@ -205,6 +207,7 @@ Public Class Form1
 
         Activar_ColoresAzul()
 
+        If Not btnSec1.BackgroundImage Is Nothing Then btnSec1.BackgroundImage.Dispose()
         Try
             ' If the image file is missing or unreadable, the button is left without a background
             ' image.
@@ -249,6 +252,7 @@ Public Class Form1
 
         Activar_ColoresAzul()
 
+        If Not btnSec2.BackgroundImage Is Nothing Then btnSec2.BackgroundImage.Dispose()
         Try
             btnSec2.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
@@ -291,6 +295,7 @@ Public Class Form1
 
         Activar_ColoresAzul()
 
+        If Not btnSec3.BackgroundImage Is Nothing Then btnSec3.BackgroundImage.Dispose()
         Try
             btnSec3.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
@@ -333,6 +338,7 @@ Public Class Form1
 
         Activar_ColoresAzul()
 
+        If Not btnSec4.BackgroundImage Is Nothing Then btnSec4.BackgroundImage.Dispose()
         Try
             btnSec4.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
@@ -375,6 +381,7 @@ Public Class Form1
 
         Activar_ColoresAzul()
 
+        If Not btnSec5.BackgroundImage Is Nothing Then btnSec5.BackgroundImage.Dispose()
         Try
             btnSec5.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
@@ -415,6 +422,7 @@ Public Class Form1
 
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
 
+            If Not PictureBox1.Image Is Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = dImagen
         Catch ex As Exception
 
@@ -599,7 +607,7 @@ Public Class Form1
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -615,6 +623,7 @@ Public Class Form1
             For Each ctrlLbl As Control In PictureBox1.Controls
                 If TypeOf ctrlLbl Is Label Then
                     PictureBox1.Controls.Remove(ctrlLbl)
+                    ctrlLbl.Dispose()
                 End If
             Next
         Next
@@ -727,7 +736,7 @@ Public Class Form1
         Finally
             cmdMap.Dispose()
             dapMap.Dispose()
-            darMap.Close()
+            If Not darMap Is Nothing Then darMap.Close()
         End Try
     End Sub
 
@@ -735,6 +744,7 @@ Public Class Form1
         ' If mSec is outside 1 to 5, no button is marked red.
         Select Case mSec
             Case 1
+                If Not btnSec1.BackgroundImage Is Nothing Then btnSec1.BackgroundImage.Dispose()
                 Try
                     btnSec1.BackgroundImage = Image.FromFile(strRojo)
                 Catch ex As Exception
@@ -742,6 +752,7 @@ Public Class Form1
                 End Try
 
             Case 2
+                If Not btnSec2.BackgroundImage Is Nothing Then btnSec2.BackgroundImage.Dispose()
                 Try
                     btnSec2.BackgroundImage = Image.FromFile(strRojo)
                 Catch ex As Exception
@@ -749,6 +760,7 @@ Public Class Form1
                 End Try
 
             Case 3
+                If Not btnSec3.BackgroundImage Is Nothing Then btnSec3.BackgroundImage.Dispose()
                 Try
                     btnSec3.BackgroundImage = Image.FromFile(strRojo)
                 Catch ex As Exception
@@ -756,6 +768,7 @@ Public Class Form1
                 End Try
 
             Case 4
+                If Not btnSec4.BackgroundImage Is Nothing Then btnSec4.BackgroundImage.Dispose()
                 Try
                     btnSec4.BackgroundImage = Image.FromFile(strRojo)
                 Catch ex As Exception
@@ -763,6 +776,7 @@ Public Class Form1
                 End Try
 
             Case 5
+                If Not btnSec5.BackgroundImage Is Nothing Then btnSec5.BackgroundImage.Dispose()
                 Try
                     btnSec5.BackgroundImage = Image.FromFile(strRojo)
                 Catch ex As Exception
@@ -772,30 +786,35 @@ Public Class Form1
     End Sub
 
     Private Sub Activar_ColoresAzul()
+        If Not btnSec1.BackgroundImage Is Nothing Then btnSec1.BackgroundImage.Dispose()
         Try
             btnSec1.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception
             btnSec1.BackgroundImage = Nothing
         End Try
 
+        If Not btnSec2.BackgroundImage Is Nothing Then btnSec2.BackgroundImage.Dispose()
         Try
             btnSec2.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception
             btnSec2.BackgroundImage = Nothing
         End Try
 
+        If Not btnSec3.BackgroundImage Is Nothing Then btnSec3.BackgroundImage.Dispose()
         Try
             btnSec3.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception
             btnSec3.BackgroundImage = Nothing
         End Try
 
+        If Not btnSec4.BackgroundImage Is Nothing Then btnSec4.BackgroundImage.Dispose()
         Try
             btnSec4.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception
             btnSec4.BackgroundImage = Nothing
         End Try
 
+        If Not btnSec5.BackgroundImage Is Nothing Then btnSec5.BackgroundImage.Dispose()
         Try
             btnSec5.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception

@@ -281,9 +281,9 @@ Public Class Form1
     Private Sub Leer_PrmAvt()
         Try
             bolExiste = False
+            modNumLoc = "000"
             cnnBDAvt.ConnectionString = modstrcnnBDAvt
             cnnBDAvt.Open()
-            modNumLoc = "000"
             strAvt = "SELECT * FROM AvtPrm WHERE AvtPrm_Cve = " & PreparaStr("0001")
             cmdAvt = New SqlClient.SqlCommand(strAvt, cnnBDAvt)
 
@@ -559,18 +559,18 @@ Public Class Form1
     ''' </summary>
     Private Sub Imprimir_Pdf()
         Try
-            Dim prcPdf As New System.Diagnostics.Process()
-            prcPdf.StartInfo.Verb = "print"
-            prcPdf.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-            prcPdf.StartInfo.CreateNoWindow = True
-            prcPdf.StartInfo.FileName = strPath1
-            prcPdf.Start()
-            ' Waits at most 10 seconds (10000 ms) per document, so the reports are sent one after
-            ' another.
-            prcPdf.WaitForExit(10000)
+            Using prcPdf As New System.Diagnostics.Process()
+                prcPdf.StartInfo.Verb = "print"
+                prcPdf.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                prcPdf.StartInfo.CreateNoWindow = True
+                prcPdf.StartInfo.FileName = strPath1
+                prcPdf.Start()
+                ' Waits at most 10 seconds (10000 ms) per document, so the reports are sent one after
+                ' another.
+                prcPdf.WaitForExit(10000)
 
-            prcPdf.CloseMainWindow()
-            prcPdf = Nothing
+                prcPdf.CloseMainWindow()
+            End Using
         Catch ex As Exception
 
         End Try

@@ -95,6 +95,7 @@ Public Class Form1
             Beep()
             MessageBox.Show("Debe ingresar la instancia de Sql", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
 
         mPathUrl = "http://" + mSvr

@@ -120,9 +120,9 @@ Public Class Form1
         Borrar_BDPdvTemp()
         Copiar_BD2()
         Thread.Sleep(intSleep)
-        Respaldar_EnPos()
         Asignar_conexion()
         Separar_BD()
+        Respaldar_EnPos()
     End Sub
 
     Private Sub Asignar_conexion()
@@ -141,6 +141,8 @@ Public Class Form1
             cmdDatos.CommandText = strDesconecBD
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Separar_BD - " & ex.Message.ToString()
+            Call Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -210,9 +212,9 @@ Public Class Form1
            "RESTORE FILELISTONLY FROM DISK = '" & strRuta & strBD & ".bak'"
         Ejecutar_Comando()
         strDatos = "USE MASTER RESTORE DATABASE BDPdv" & strFechaBk & " FROM DISK = '" & strRuta & strBD & ".bak' WITH REPLACE, " & _
-           "MOVE 'BDPdv' TO 'c:\SierraDocs\Pdv\Pdf\BdPdv\BDPdv" & strFechaBk & "_Data.MDF', " & _
-           "MOVE 'BDPdv_log' TO 'c:\SierraDocs\Pdv\Pdf\BdPdv\BDPdv" & strFechaBk & "_Log.LDF'"
-        Ejecutar_Comando()
+           "MOVE 'BDPdv' TO '" & strRuta & "BDPdv" & strFechaBk & "_Data.MDF', " & _
+           "MOVE 'BDPdv_log' TO '" & strRuta & "BDPdv" & strFechaBk & "_Log.LDF'"
+        If Not bolError Then Ejecutar_Comando()
         Dim ex As Exception
 
         Try
@@ -248,7 +250,9 @@ Public Class Form1
             cmdDatos = New SqlCommand(strDatos, cnnBDPdvBak)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            bolError = False
+            bolError = True
+            strMsgLog = "Ejecutar_Comando - " & ex.Message.ToString()
+            Call Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -313,13 +317,14 @@ Public Class Form1
 
     Private Sub Grabar_ErrLog()
         Dim ex As Exception
-        Dim myStream1 As System.IO.StreamWriter
+        Dim myStream1 As System.IO.StreamWriter = Nothing
 
         Try
             myStream1 = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Bitacora_BakEsp.log", True)
-            myStream1.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
-            myStream1.Close()
+            myStream1.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
         Catch ex
+        Finally
+            If myStream1 IsNot Nothing Then myStream1.Close()
         End Try
 
         Call Verifica_Bitacora()
@@ -341,9 +346,9 @@ Public Class Form1
                 If decTamArch > intMaxTam Then
                     Try
                         Kill(strArch1)
+                        Call Grabar_ErrLog()
                     Catch ex
                     End Try
-                    Call Grabar_ErrLog()
                 End If
             End If
         Catch ex
@@ -358,8 +363,9 @@ Public Class Form1
         Try
             objStreamReader = New StreamReader(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\SvrPdv.txt")
             strLinea = objStreamReader.ReadLine.TrimEnd
-            objStreamReader.Close()
         Catch ex
+        Finally
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 

@@ -133,7 +133,9 @@ Public Class Form1
             ZipForge.AddFiles("BDPdv_Data.MDF")
             ZipForge.AddFiles("BDPdv_Log.LDF")
         Catch exc As Exception
-
+            strMsgLog = "Crear_Zip - " & exc.Message.ToString
+            Grabar_ErrLog()
+            Exit Sub
         Finally
             ZipForge.CloseArchive()
         End Try
@@ -220,7 +222,14 @@ Public Class Form1
         bolError = False
 
         cnnBDPdvBak.ConnectionString = modstrcnnBDPdv
-        cnnBDPdvBak.Open()
+        Try
+            cnnBDPdvBak.Open()
+        Catch exc As Exception
+            bolError = True
+            strMsgLog = "Copiar_BD2 - " & exc.Message.ToString
+            Grabar_ErrLog()
+            Exit Sub
+        End Try
 
         'Creamos el backup en disco
         '************************************************************************
@@ -240,7 +249,7 @@ Public Class Form1
 
 
 
-        strDatos = "USE MASTER RESTORE DATABASE BDPdv2 FROM DISK = '" & strRuta & strBD & ".bak' WITH REPLACE, MOVE 'BDPdv' TO 'c:\SierraBDBak\Pdv\BDPdv_Data.MDF', MOVE 'BDPdv_log' TO 'c:\SierraBDBak\Pdv\BDPdv_Log.LDF'"
+        strDatos = "USE MASTER RESTORE DATABASE BDPdv2 FROM DISK = '" & strRuta & strBD & ".bak' WITH REPLACE, MOVE 'BDPdv' TO '" & strRuta & "BDPdv_Data.MDF', MOVE 'BDPdv_log' TO '" & strRuta & "BDPdv_Log.LDF'"
         Ejecutar_Comando()
 
         Asignar_conexion()
@@ -288,7 +297,8 @@ Public Class Form1
             cmdDatos.ExecuteNonQuery()
 
         Catch exc As Exception
-
+            strMsgLog = "Separar_BD - " & exc.Message.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -308,7 +318,9 @@ Public Class Form1
             cmdDatos.ExecuteNonQuery()
 
         Catch exc As Exception
-            bolError = False
+            bolError = True
+            strMsgLog = "Ejecutar_Comando - " & exc.Message.ToString
+            Grabar_ErrLog()
 
         Finally
             cmdDatos.Dispose()
@@ -367,7 +379,7 @@ Public Class Form1
             'Abrimos el archivo de log
             Dim Log As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Bitacora_BakEsp.log", True)
             'Agregamos los datos
-            Log.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper) & strMsgLog, False)
+            Log.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper) & strMsgLog)
             'Cerramos el archivo
             Log.Close()
 
@@ -396,11 +408,10 @@ Public Class Form1
                 If decTamArch > intMaxTam Then
                     Try
                         Kill(strArch1)
-
+                        Grabar_ErrLog()
                     Catch exc As Exception
 
                     End Try
-                    Grabar_ErrLog()
                 End If
             End If
         Catch exc As Exception
@@ -416,9 +427,10 @@ Public Class Form1
             'Open the file to read from.
             objStreamReader = New StreamReader(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\SvrPdv.txt")
             strLinea = objStreamReader.ReadLine().TrimEnd
-            objStreamReader.Close()
         Catch exc As Exception
 
+        Finally
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 

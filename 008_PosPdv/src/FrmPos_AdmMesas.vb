@@ -248,6 +248,7 @@ Partial Public Class FrmPos_AdmMesas
     Private Sub Inicia_Mapa()
         ' Sorted text order equals numeric order only because every entry is padded to three
         ' digits, e.g. 7 becomes "007".
+        lstMesas.Items.Clear()
         lstMesas.Sorted = True
         For intI = 1 To 999
             lstMesas.Items.Add(intI.ToString.PadLeft(3, "0"))
@@ -530,7 +531,11 @@ Partial Public Class FrmPos_AdmMesas
                 End Try
             Else
                 strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
-                btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Try
+                    btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Catch ex As Exception
+                    btnSec1.BackgroundImage = Nothing
+                End Try
             End If
         Else
             Try
@@ -571,7 +576,11 @@ Partial Public Class FrmPos_AdmMesas
                 End Try
             Else
                 strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
-                btnSec2.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Try
+                    btnSec2.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Catch ex As Exception
+                    btnSec2.BackgroundImage = Nothing
+                End Try
             End If
         Else
             Try
@@ -612,7 +621,11 @@ Partial Public Class FrmPos_AdmMesas
                 End Try
             Else
                 strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
-                btnSec3.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Try
+                    btnSec3.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Catch ex As Exception
+                    btnSec3.BackgroundImage = Nothing
+                End Try
             End If
         Else
             Try
@@ -653,7 +666,11 @@ Partial Public Class FrmPos_AdmMesas
                 End Try
             Else
                 strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
-                btnSec4.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Try
+                    btnSec4.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Catch ex As Exception
+                    btnSec4.BackgroundImage = Nothing
+                End Try
             End If
         Else
             Try
@@ -694,7 +711,11 @@ Partial Public Class FrmPos_AdmMesas
                 End Try
             Else
                 strAdj2 = "C:\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
-                btnSec5.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Try
+                    btnSec5.BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+                Catch ex As Exception
+                    btnSec5.BackgroundImage = Nothing
+                End Try
             End If
         Else
             Try
@@ -727,7 +748,9 @@ Partial Public Class FrmPos_AdmMesas
             Dim bm As New Bitmap(strSeccion)
             PictureBox1.AllowDrop = True
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
+            Dim imgAnt As Image = PictureBox1.Image
             PictureBox1.Image = bm
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -932,7 +955,7 @@ Partial Public Class FrmPos_AdmMesas
             'Libera Recursos
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
 
@@ -945,7 +968,10 @@ Partial Public Class FrmPos_AdmMesas
             ' labels. Repeating the pass once per original control clears every label. The Count
             ' is taken once, before the first pass.
             For Each ctrl As Control In PictureBox1.Controls
-                If TypeOf (ctrl) Is Label Then PictureBox1.Controls.Remove(ctrl)
+                If TypeOf (ctrl) Is Label Then
+                    PictureBox1.Controls.Remove(ctrl)
+                    ctrl.Dispose()
+                End If
             Next
         Next
     End Sub
@@ -1157,6 +1183,7 @@ Partial Public Class FrmPos_AdmMesas
             ' Without flag 61, the highlight is SteelBlue when strAdj is a colour name, or the
             ' image at strAdj itself when it is a path.
             strImgX = "SteelBlue"
+            If cmbWebColor.Items.Count = 0 Then Call Combo_Colores()
             Select Case mSec
                 Case 1
                     Try
@@ -1759,8 +1786,9 @@ Partial Public Class FrmPos_AdmMesas
         Dim brush As New System.Drawing.SolidBrush(System.Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
         ' Draws a 30-pixel swatch outline, fills the colour one pixel inside it, and starts the
         ' name at x = 35.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

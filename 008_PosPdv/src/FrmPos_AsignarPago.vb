@@ -170,6 +170,7 @@ Public Class FrmPos_AsignarPago
                 Catch ex As Exception
                     mdecImpPag = CDec(0)
                 End Try
+                Call Calcular_cambio()
                 Try
                     ' The change is read back from the label. The label is empty when there is no
                     ' change, so this yields 0.
@@ -651,8 +652,9 @@ Public Class FrmPos_AsignarPago
         Else
             ' Draws a color swatch next to each color name.
             Dim objBrush As System.Drawing.Brush = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-            e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
             e.Graphics.FillRectangle(objBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+            objBrush.Dispose()
             e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
             e.DrawFocusRectangle()
         End If
@@ -667,6 +669,7 @@ Public Class FrmPos_AsignarPago
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

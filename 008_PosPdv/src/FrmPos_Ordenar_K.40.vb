@@ -21,8 +21,8 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
     Private Sub Cargar_Transacciones()
         Try
-            ' On a failed query the exception is swallowed and datDatos and davDatos keep whatever
-            ' they held before.
+            ' On a failed query the exception is swallowed and datDatos and davDatos are left
+            ' empty.
             strDatos = "SELECT * FROM vwCdx " &
                    "WHERE aFol = " & PreparaStr(strFol)
             dapDatos.SelectCommand = New SqlClient.SqlCommand(strDatos, cnnBDWeb)
@@ -36,7 +36,8 @@ Partial Public Class frmPos_Ordenar_K
                 davDatos = dasDatos.Tables("tabCdx").DefaultView
             End If
         Catch ex As Exception
-
+            datDatos = New DataTable
+            davDatos = datDatos.DefaultView
         Finally
             dapDatos.Dispose()
             dasDatos.Dispose()
@@ -143,7 +144,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If darSku IsNot Nothing Then darSku.Close()
         End Try
 
     End Sub
@@ -407,8 +408,9 @@ Partial Public Class frmPos_Ordenar_K
 
         ' 30-pixel swatch outline, filled one pixel inside; the name is drawn at x = 35, to its
         ' right.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
+        e.Graphics.DrawRectangle(Pens.Black, (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
         e.Graphics.FillRectangle(y, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, (e.Bounds.Height - 6))
+        y.Dispose()
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 
 
@@ -420,6 +422,7 @@ Partial Public Class frmPos_Ordenar_K
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try
@@ -468,11 +471,13 @@ Partial Public Class frmPos_Ordenar_K
             intK += 1
             If intK = mintKio Then
                 strKio = ListBox1.Items(intKio)
+                Dim imgAnt As Image = PictureBox1.BackgroundImage
                 Try
                     PictureBox1.BackgroundImage = Image.FromFile(strKio)
                 Catch ex As Exception
                     PictureBox1.BackgroundImage = Nothing
                 End Try
+                If imgAnt IsNot Nothing Then imgAnt.Dispose()
                 intK = 0
                 ' Wraps back to the first banner after the last.
                 If intKio = ListBox1.Items.Count - 1 Then
@@ -607,9 +612,9 @@ Partial Public Class frmPos_Ordenar_K
         Catch ex As Exception
 
         Finally
-            cmdCta.Dispose()
+            If cmdCta IsNot Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

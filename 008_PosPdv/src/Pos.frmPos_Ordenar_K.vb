@@ -297,11 +297,11 @@ Partial Public Class frmPos_Ordenar_K
                                 cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                 cyrReporte2.PrintToPrinter(1, False, 0, 0)
                             Catch ex As Exception
-
+                                MessageBox.Show("No se pudo imprimir la comanda: " + ex.Message)
                             End Try
 
                         Catch ex As Exception
-
+                            MessageBox.Show("No se pudo imprimir la comanda: " + ex.Message)
                         End Try
 
                     Case 1
@@ -346,11 +346,11 @@ Partial Public Class frmPos_Ordenar_K
                                 cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                 cyrReporte2.PrintToPrinter(1, False, 0, 0)
                             Catch ex As Exception
-
+                                MessageBox.Show("No se pudo imprimir el comprobante: " + ex.Message)
                             End Try
 
                         Catch ex As Exception
-
+                            MessageBox.Show("No se pudo imprimir el comprobante: " + ex.Message)
                         End Try
                 End Select
         End Select

@@ -143,6 +143,10 @@ Public Class claseImpNotCob
         Select Case modRep
             Case 3 'Notas
                 Try
+                    If cyrReporte3 IsNot Nothing Then
+                        cyrReporte3.Close()
+                        cyrReporte3.Dispose()
+                    End If
                     cyrReporte3 = New CrystalDecisions.CrystalReports.Engine.ReportDocument
                     ' Template choice runs in order and the last match wins. Flag 102 of mVecPdv
                     ' replaces any earlier pick, and the cash entry/exit test at 154 replaces
@@ -166,7 +170,7 @@ Public Class claseImpNotCob
                             strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaC000.rpt"
                         End If
                     ElseIf mBolStaNR = bolSal Then
-                        If File.Exists(strRep) Then
+                        If File.Exists(strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN" & mForNot & ".rpt") Then
                             strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN" & mForNot & ".rpt"
                         Else
                             strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN000.rpt"
@@ -381,13 +385,16 @@ Public Class claseImpNotCob
                                         cyrReporte3.PrintToPrinter(1, False, 0, 0)
                                     End If
                             End Select
-                            ' A print failure throws past this line, so no PDF is saved.
+                            ' A print failure throws past this line; the Catch then saves the PDF.
                             Crear_Pdf()
                         Catch ex As Exception
+                            Crear_Pdf()
+                            MessageBox.Show("No se pudo imprimir la nota: " & ex.Message)
                         End Try
                         Exit Sub
                     End If
                 Catch ex As Exception
+                    MessageBox.Show("No se pudo generar la nota: " & ex.Message)
                 End Try
         End Select
         Cursor.Current = Cursors.Default
@@ -568,16 +575,19 @@ Public Class claseImpNotCob
             End Select
             Select Case modRep
                 Case 3 'Notas
+                    System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(mRep))
                     cyrReporte3.Export()
             End Select
         Catch ex As Exception
+            MessageBox.Show("No se pudo guardar el PDF " & mRep & ": " & ex.Message)
         End Try
     End Sub
     Private Sub Agregar_Pagado()
         Try
-            ' Pads the folio to six digits: "123" becomes "000123". With more than six characters
-            ' the count is negative, StrDup throws, and the folio becomes "".
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            ' Pads the folio to six digits: "123" becomes "000123". A longer folio is kept as it is.
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try

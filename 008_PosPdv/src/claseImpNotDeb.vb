@@ -165,6 +165,8 @@ Public Class claseImpNotDeb
             Select Case modRep
                 Case 1
                     Try
+                        cyrReporte1.Close()
+                        cyrReporte1.Dispose()
                         cyrReporte1 = New ReportDocument
                         ' Flag 77 selects the Du template family instead of D. The path is strPF &
                         ' "\Sistemas Vertice\Punto de Venta\Reps\cyrNotaD" & mForNot & ".rpt".
@@ -191,11 +193,10 @@ Public Class claseImpNotDeb
                                     End If
                                 End If
                             ' mRespuesta is always True here, so this branch is the plan empresa
-                            ' case (mBolStaNR True). File.Exists checks the D or Du path built
-                            ' above, not the DN name. When that file exists, the DN template with
-                            ' the same format number is loaded; otherwise cyrNotaDN000.rpt is.
+                            ' case (mBolStaNR True). When the DN template with the same format
+                            ' number exists, it is loaded; otherwise cyrNotaDN000.rpt is.
                             Case mRespuesta
-                                If File.Exists(strRep) Then
+                                If File.Exists(strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN" & mForNot & ".rpt") Then
                                     strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN" & mForNot & ".rpt"
                                 Else
                                     strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN000.rpt"
@@ -414,8 +415,10 @@ Public Class claseImpNotDeb
     Private Sub Agregar_Pagado()
         Try
             ' Pads the folio to six digits, e.g. "123" becomes "000123". A folio longer than six
-            ' gives StrDup a negative count, which throws, and the folio becomes "".
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            ' is kept as it is.
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try
@@ -452,6 +455,7 @@ Public Class claseImpNotDeb
 
     Public Shared Sub AddWatermarkImage(sourceFile As String, outputFile As String, watermarkImage As String)
         Dim stamper As PdfStamper = Nothing
+        Dim fs As FileStream = Nothing
         Dim reader As PdfReader = Nothing
         Dim img As Image = Nothing
         Dim overlay As PdfContentByte = Nothing
@@ -466,7 +470,8 @@ Public Class claseImpNotDeb
             ' Only the first page's size is used to center the image on every page.
             pageSize = reader.GetPageSizeWithRotation(1)
             '--- Poder editar el archivo PDF ---
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
             ' create an instance of the watermark
             img = Image.GetInstance(watermarkImage)
             ' set absolute position to center it on the page
@@ -501,12 +506,26 @@ Public Class claseImpNotDeb
             ' until then because the stamper reads pages from it.
             reader.Close()
         Catch ex As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch ex3 As Exception
+                End Try
+            End If
+            If fs IsNot Nothing Then
+                fs.Close()
+            End If
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
             Throw ex
         End Try
     End Sub
 
     Private Sub Imprimir_NotaAud()
         Try
+            cyrReporte1.Close()
+            cyrReporte1.Dispose()
             cyrReporte1 = New ReportDocument
             ' The audit template has no fallback to a 000 file, binds no subreports and always
             ' fills Td02 with mImpNot.

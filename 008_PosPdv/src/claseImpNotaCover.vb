@@ -132,6 +132,10 @@ Public Class claseImpNotaCover
             Case 3
 
                 Try
+                    If cyrReporte3 IsNot Nothing Then
+                        cyrReporte3.Close()
+                        cyrReporte3.Dispose()
+                    End If
                     cyrReporte3 = New ReportDocument
                     strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCover" & mForNot & ".rpt"
                     cyrReporte3.Load(strRep)
@@ -248,6 +252,7 @@ Public Class claseImpNotaCover
                             Crear_Pdf()
 
                         Catch ex As Exception
+                            MsgBox(ex.Message)
                         End Try
 
                         Exit Sub
@@ -256,6 +261,7 @@ Public Class claseImpNotaCover
 
 
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                 End Try
 
             Case Else
@@ -338,6 +344,7 @@ Public Class claseImpNotaCover
 
             Select Case modRep
                 Case 3
+                    System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(mRep))
                     objExpOpt = cyrReporte3.ExportOptions
                     With objExpOpt
                         .ExportDestinationType = CrystalDecisions.[Shared].ExportDestinationType.DiskFile
@@ -353,7 +360,7 @@ Public Class claseImpNotaCover
             End Select
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -361,7 +368,9 @@ Public Class claseImpNotaCover
     Private Sub Agregar_Pagado()
 
         Try
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try

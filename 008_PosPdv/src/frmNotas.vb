@@ -190,7 +190,7 @@ Public Class frmNotas
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
             dapCdx.Dispose()
 
@@ -327,7 +327,7 @@ Public Class frmNotas
 
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -680,8 +680,9 @@ Public Class frmNotas
 
         br = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
 
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(br, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        br.Dispose()
 
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 
@@ -700,6 +701,7 @@ Public Class frmNotas
         Try
             ' The colour comes from the list entry. A name not in the list makes the lookup fail,
             ' and the colour is set to Nothing.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
 

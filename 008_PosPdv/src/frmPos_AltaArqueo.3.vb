@@ -376,7 +376,7 @@ Partial Public Class frmPos_AltaArqueo
 
     ''' <summary>
     ''' Runs strCdx into a new DataSet and sets davCdx to its default view; on failure the error is
-    ''' ignored and davCdx keeps its previous view.
+    ''' shown and davCdx is set to an empty view.
     ''' </summary>
     Private Sub Exhibe_Ctas()
 
@@ -395,6 +395,8 @@ Partial Public Class frmPos_AltaArqueo
             End If
 
         Catch ex As Exception
+            davCdx = New DataView
+            MessageBox.Show(ex.Message.ToString)
         Finally
             ' The adapter, DataSet and connection are disposed here, and the connection string is
             ' set again on the next call.

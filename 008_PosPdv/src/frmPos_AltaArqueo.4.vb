@@ -22,7 +22,9 @@ Partial Public Class frmPos_AltaArqueo
     ''' </summary>
     Private Sub Asignar_BotonPanTeclado()
         Try
+            Dim imgAnt As Image = intB3(intBtn).BackgroundImage
             intB3(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
         Try
@@ -148,11 +150,13 @@ Partial Public Class frmPos_AltaArqueo
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPlu.Dispose()
-            dapPlu.Dispose()
-            darPlu.Close()
-            cnnBDPlu.Close()
-            cnnBDPlu.Dispose()
+            If cmdPlu IsNot Nothing Then cmdPlu.Dispose()
+            If dapPlu IsNot Nothing Then dapPlu.Dispose()
+            If darPlu IsNot Nothing Then darPlu.Close()
+            If cnnBDPlu IsNot Nothing Then
+                cnnBDPlu.Close()
+                cnnBDPlu.Dispose()
+            End If
         End Try
     End Sub
 #End Region

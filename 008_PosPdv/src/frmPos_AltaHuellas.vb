@@ -69,7 +69,7 @@ Public Class frmPos_AltaHuellas
     End Sub
 
     Private Sub grdPlu_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdPlu.CellClick
-        If Me.grdPlu.CurrentRow.Index <> -1 Then
+        If Me.grdPlu.CurrentRow.Index <> -1 AndAlso Me.grdPlu.SelectedCells.Count > 0 Then
             Me.lblNumero.Text = Me.grdPlu.SelectedCells.Item(0).Value
             ' The first selected cell supplies the employee number for the label, the finger mask
             ' and strNum.
@@ -108,13 +108,14 @@ Public Class frmPos_AltaHuellas
     End Sub
 
     Private Sub EnrollmentControl_OnEnroll1(ByVal Control As Object, ByVal FingerMask As Integer, ByVal Template As DPFP.Template, ByRef EventHandlerStatus As DPFP.Gui.EventHandlerStatus) Handles EnrollmentControl.OnEnroll
+        Dim cnnBDPdv As New SqlConnection
         Try
             Dim ms As New IO.MemoryStream
             Template.Serialize(ms)
             ms.Position = 0
             Dim br As New IO.BinaryReader(ms)
             Dim dat() As Byte = br.ReadBytes(ms.Length)
-            Dim cnnBDPdv As New SqlConnection(modstrcnnBDPdv)
+            cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             Dim selQuery = "SELECT * FROM PdvFgr WHERE PdvFgr_Cve=@Cve"
             Dim cmdPdv = New SqlCommand(selQuery, cnnBDPdv)
@@ -143,13 +144,19 @@ Public Class frmPos_AltaHuellas
             ' Reached only when the save finished; the grid was disabled when the capture started.
             Me.grdPlu.Enabled = True
         Catch ex As Exception
+            EventHandlerStatus = DPFP.Gui.EventHandlerStatus.Failure
+            Me.grdPlu.Enabled = True
+            MessageBox.Show(ex.Message)
+        Finally
+            cnnBDPdv.Close()
         End Try
     End Sub
 
     Private Sub EnrollmentControl_OnDelete(ByVal Control As Object, ByVal FingerMask As Integer, ByRef EventHandlerStatus As DPFP.Gui.EventHandlerStatus) Handles EnrollmentControl.OnDelete
+        Dim cnnBDPdv As New SqlConnection
         Try
             Dim cmdPdv As SqlCommand
-            Dim cnnBDPdv As New SqlConnection(modstrcnnBDPdv)
+            cnnBDPdv.ConnectionString = modstrcnnBDPdv
             Dim strQuery = "UPDATE PdvFgr SET PdvFgr_f" & FingerMask & " = @f WHERE PdvFgr_Cve = @Cve"
             cmdPdv = New SqlCommand(strQuery, cnnBDPdv)
             cmdPdv.Connection.Open()
@@ -169,7 +176,10 @@ Public Class frmPos_AltaHuellas
             End If
             Me.grdPlu.Enabled = True
         Catch ex As Exception
-
+            EventHandlerStatus = DPFP.Gui.EventHandlerStatus.Failure
+            MessageBox.Show(ex.Message)
+        Finally
+            cnnBDPdv.Close()
         End Try
     End Sub
 
@@ -185,8 +195,9 @@ Public Class frmPos_AltaHuellas
         Dim resultString As String = Nothing
         Array.Clear(storedTemplate, 0, storedTemplate.Count)
 
+        Dim cnnBDPdv As New SqlConnection
         Try
-            Dim cnnBDPdv As New SqlConnection(modstrcnnBDPdv)
+            cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             Dim selQuery = "SELECT * FROM PdvFgr WHERE PdvFgr_Cve=@Cve"
             Dim cmdPdv = New SqlCommand(selQuery, cnnBDPdv)
@@ -211,6 +222,8 @@ Public Class frmPos_AltaHuellas
             datPdv.Close()
             cnnBDPdv.Close()
         Catch ex As Exception
+        Finally
+            cnnBDPdv.Close()
         End Try
         If ret Then
             Array.Clear(strDedo, 0, strDedo.Count)
@@ -474,8 +487,9 @@ Public Class frmPos_AltaHuellas
         End If
         Dim _oBrush As Brush = New SolidBrush(Color.FromName(CType(Me.cmbWebColor.Items(e.Index), String)))
         ' A 30 pixel swatch is drawn at the left, and the name starts beside it at x 35.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(_oBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        _oBrush.Dispose()
         e.Graphics.DrawString(CType(Me.cmbWebColor.Items(e.Index), String), Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

@@ -768,6 +768,7 @@ Public Class frmPos_AsignarCajero
         End If
         Try
             ' Matching is exact, so the stored name must be spelled as the KnownColor member.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
 

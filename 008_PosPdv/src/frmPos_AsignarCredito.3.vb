@@ -364,6 +364,7 @@ Partial Public Class frmPos_AsignarCredito
                     ' for a retry.
                     If mTarj = True Then
                         Me.Close()
+                        Exit Sub
                     Else
                         Exit Sub
                     End If
@@ -385,6 +386,7 @@ Partial Public Class frmPos_AsignarCredito
                     Exhibir_Mensaje()
                     If mTarj = True Then
                         Me.Close()
+                        Exit Sub
                     Else
                         Exit Sub
                     End If
@@ -733,6 +735,7 @@ Partial Public Class frmPos_AsignarCredito
                 txtCve.Focus()
                 If mTarj = True Then
                     Me.Close()
+                    Exit Sub
                 Else
                     Exit Sub   'Salir de forma normal
                 End If

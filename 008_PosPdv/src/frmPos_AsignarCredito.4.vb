@@ -144,6 +144,7 @@ Partial Public Class frmPos_AsignarCredito
                             Try
                                 ' Mid(CurDir, 1, 2) keeps only the drive, e.g. "C:", so the image
                                 ' is looked up on the current drive.
+                                If btnSiNo.BackgroundImage IsNot Nothing Then btnSiNo.BackgroundImage.Dispose()
                                 btnSiNo.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\No2.png")
                             Catch ex As Exception
                                 btnSiNo.BackgroundImage = Nothing
@@ -151,6 +152,7 @@ Partial Public Class frmPos_AsignarCredito
                             strStaCre = "0"
                         Case "1"
                             Try
+                                If btnSiNo.BackgroundImage IsNot Nothing Then btnSiNo.BackgroundImage.Dispose()
                                 btnSiNo.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\Si2.png")
                             Catch ex As Exception
                                 btnSiNo.BackgroundImage = Nothing
@@ -209,9 +211,9 @@ Partial Public Class frmPos_AsignarCredito
             End If
         Catch ex As Exception
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -388,11 +390,16 @@ Partial Public Class frmPos_AsignarCredito
         Try
             cnnBDCli.ConnectionString = modstrcnnBDPdv
             cnnBDCli.Open()
-            ' strDatos must already hold the full statement; any error is swallowed, so the caller
-            ' cannot tell whether the update ran.
+            ' strDatos must already hold the full statement; any error is shown to the user, though
+            ' the caller cannot tell whether the update ran.
             cmdDatos = New SqlCommand(strDatos, cnnBDCli)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Beep()
+            mMsg1 = "No se pudieron grabar los datos"
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
         Finally
             cmdDatos.Dispose()
             cnnBDCli.Close()
@@ -462,6 +469,7 @@ Partial Public Class frmPos_AsignarCredito
         btnGrabar.Visible = False
         lblGrabar.Visible = False
         Try
+            If btnSiNo.BackgroundImage IsNot Nothing Then btnSiNo.BackgroundImage.Dispose()
             btnSiNo.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\No2.png")
         Catch ex As Exception
             btnSiNo.BackgroundImage = Nothing

@@ -65,6 +65,7 @@ Partial Public Class frmPos_AsignarCredito
     Private Sub btnSiNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSiNo.Click
         Select Case strStaCre
             Case "0"
+                If btnSiNo.BackgroundImage IsNot Nothing Then btnSiNo.BackgroundImage.Dispose()
                 Try
                     btnSiNo.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir, 1, 2) + "\" + "SierraDocs\Pdv" + "\Botones\Base\BaseSistema\Si2.png")
                 Catch ex As System.Exception
@@ -72,6 +73,7 @@ Partial Public Class frmPos_AsignarCredito
                 End Try
                 strStaCre = "1"
             Case "1"
+                If btnSiNo.BackgroundImage IsNot Nothing Then btnSiNo.BackgroundImage.Dispose()
                 Try
                     btnSiNo.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir, 1, 2) + "\" + "SierraDocs\Pdv" + "\Botones\Base\BaseSistema\No2.png")
                 Catch ex As System.Exception
@@ -310,9 +312,9 @@ Partial Public Class frmPos_AsignarCredito
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -382,10 +384,11 @@ Partial Public Class frmPos_AsignarCredito
                 End If
             End If
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
 
@@ -394,6 +397,7 @@ Partial Public Class frmPos_AsignarCredito
             cmdDatos = New SqlCommand(strDatos, cnnBDCli)
             cmdDatos.ExecuteNonQuery()
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             cmdDatos.Dispose()
         End Try

@@ -41,6 +41,7 @@ Partial Public Class frmPos_AsignarCredito
             Call Exhibe_Conexion()
             cnnBDCxc2.ConnectionString = modstrcnnBDCxc
             cnnBDCxc2.Open()
+            Try
 
             'Se crea el DataSet
             dasCdx2.Clear()
@@ -141,8 +142,10 @@ Partial Public Class frmPos_AsignarCredito
             ' 5500.
             mDisp = mMaxCre - (mdecSalVenc + mdecPorVenc + mdecOtrPag)
 
-            cnnBDCxc2.Close()
-            cnnBDCxc2.Dispose()
+            Finally
+                cnnBDCxc2.Close()
+                cnnBDCxc2.Dispose()
+            End Try
 
             ' The filtered and rewritten view is handed over through modDataView before the report
             ' dialog opens.
@@ -593,9 +596,10 @@ Partial Public Class frmPos_AsignarCredito
 
         ' The swatch is 30 pixels wide at the left of the item. The name is drawn at x = 35,
         ' measured from the control rather than from e.Bounds.Left.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
         e.Graphics.FillRectangle(drawBrush, (e.Bounds.Left) + 3, (e.Bounds.Top) + 3, 29, e.Bounds.Height - 6)
+        drawBrush.Dispose()
 
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 
@@ -613,7 +617,7 @@ Partial Public Class frmPos_AsignarCredito
         End If
 
         Try
-            cmbWebColor.SelectedItem = strImgX
+            cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
         Catch ex As Exception
         End Try
 

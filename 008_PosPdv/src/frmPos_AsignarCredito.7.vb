@@ -181,6 +181,7 @@ Partial Public Class frmPos_AsignarCredito
 
             cnnBDCxc.ConnectionString = modstrcnnBDCxc
             cnnBDCxc.Open()
+            Try
 
             cmdSum = New SqlCommand(strSum, cnnBDCxc)
 
@@ -227,8 +228,10 @@ Partial Public Class frmPos_AsignarCredito
                 End If
             Next
 
+            Finally
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
+            End Try
         End If
     End Sub
 
@@ -284,6 +287,7 @@ Partial Public Class frmPos_AsignarCredito
                         Exhibir_Mensaje()
                         If mTarj = True Then
                             Close()
+                            Exit Sub
                         Else
                             Exit Sub
                         End If
@@ -300,6 +304,7 @@ Partial Public Class frmPos_AsignarCredito
                         Exhibir_Mensaje()
                         If mTarj = True Then
                             Close()
+                            Exit Sub
                         Else
                             Exit Sub
                         End If
@@ -331,6 +336,7 @@ Partial Public Class frmPos_AsignarCredito
                 Exhibir_Mensaje()
                 If mTarj = True Then
                     Close()
+                    Exit Sub
                 Else
                     Exit Sub
                 End If
@@ -627,8 +633,8 @@ Partial Public Class frmPos_AsignarCredito
         Exhibe_Conexion()
 
         Try
-            ' Any failure in the lookup leaves bolExiCliRfc False, and callers then treat the
-            ' customer as missing.
+            ' Any failure in the lookup is shown and marks the number as taken, so callers add no
+            ' record for it.
             bolExiCliRfc = False
             cnnBDCli.ConnectionString = modstrcnnBDRfc
             cnnBDCli.Open()
@@ -655,11 +661,13 @@ Partial Public Class frmPos_AsignarCredito
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            strNom = ""
+            bolExiCliRfc = True
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

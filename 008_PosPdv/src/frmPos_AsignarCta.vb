@@ -434,6 +434,7 @@ Public Class frmPos_AsignarCta
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

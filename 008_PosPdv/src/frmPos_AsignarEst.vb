@@ -38,6 +38,7 @@ Public Class frmPos_AsignarEst
     Dim strAdj As String
     Dim strImgX As String
     Dim strColor As Color
+    Dim imgB7 As Image
 
     Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mOpc defaults to the exit code 0, so closing without a choice reads as exit. Codes: 1
@@ -96,6 +97,13 @@ Public Class frmPos_AsignarEst
     Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
         mOpc = 0
         Me.Close()
+    End Sub
+
+    Private Sub frmPos_AsignarEst_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If imgB7 IsNot Nothing Then
+            imgB7.Dispose()
+            imgB7 = Nothing
+        End If
     End Sub
 
     ''' <summary>
@@ -204,8 +212,10 @@ Public Class frmPos_AsignarEst
             End Try
         Else
             Try
-                ' Image.FromFile keeps the file locked while the image lives.
-                btn(intI).BackgroundImage = Image.FromFile(strAdj)
+                ' Image.FromFile keeps the file locked while the image lives, so a copy is kept.
+                Using imgArc As Image = Image.FromFile(strAdj)
+                    btn(intI).BackgroundImage = New Bitmap(imgArc)
+                End Using
             Catch ex As Exception
                 btn(intI).BackgroundImage = Nothing
             End Try
@@ -254,7 +264,14 @@ Public Class frmPos_AsignarEst
             End Try
         Else
             Try
-                intB7(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                If imgB7 IsNot Nothing Then
+                    imgB7.Dispose()
+                    imgB7 = Nothing
+                End If
+                Using imgArc As Image = Image.FromFile(strAdj)
+                    imgB7 = New Bitmap(imgArc)
+                End Using
+                intB7(intBtn).BackgroundImage = imgB7
             Catch ex As Exception
             End Try
         End If
@@ -328,11 +345,12 @@ Public Class frmPos_AsignarEst
         If e.Index = -1 Then Return
         ' get the name of the color that should be drawn
         ' and create a Brush for FillRectangle with it
-        Dim brush As New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        ' draw the rectangle and give it a black border
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
-        ' draw the rectangle 
-        e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        Using brush As New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
+            ' draw the rectangle and give it a black border
+            e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            ' draw the rectangle 
+            e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        End Using
         ' draw the color name next to the rectangle  
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' draw a focus rectangle if the index is selected
@@ -345,7 +363,7 @@ Public Class frmPos_AsignarEst
             strColor = Nothing
         Else
             Try
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
             End Try
             Try

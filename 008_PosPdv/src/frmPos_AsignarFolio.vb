@@ -160,7 +160,7 @@ Public Class frmPos_AsignarFolio
             e.Handled = True
         Else
             ' Char.IsNumber also accepts non-ASCII digit characters, not only 0 to 9.
-            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
+            If Char.IsNumber(e.KeyChar) Or e.KeyChar = ControlChars.Back Then
             Else
                 e.Handled = True
             End If
@@ -455,8 +455,9 @@ Public Class frmPos_AsignarFolio
         ' Index is -1 when there is no item to draw, e.g. an empty list.
         If e.Index = -1 Then Exit Sub
         Dim solidBrush As Brush = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(solidBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        solidBrush.Dispose()
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -466,7 +467,7 @@ Public Class frmPos_AsignarFolio
             strColor = Nothing
         Else
             Try
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.FindStringExact(strImgX)
             Catch ex As Exception
             End Try
             Try

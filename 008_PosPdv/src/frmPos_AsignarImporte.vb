@@ -513,6 +513,7 @@ salirEnter:
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

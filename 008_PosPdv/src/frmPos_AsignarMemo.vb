@@ -213,6 +213,7 @@ Public Class frmPos_AsignarMemo
                     txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
                 End If
             Case Else
+                If Char.IsControl(e.KeyChar) Then Exit Select
                 ' This path does not check intMaxCar, and MaxLength does not limit Text set in
                 ' code, so a physical keyboard can go past 24 characters here. Proceso_Salir cuts
                 ' each line to intMaxCar.
@@ -235,6 +236,7 @@ Public Class frmPos_AsignarMemo
                     txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
                 End If
             Case Else
+                If Char.IsControl(e.KeyChar) Then Exit Select
                 strTxt(intSel) = strTxt(intSel) & e.KeyChar.ToString
                 txtTxt(intSel).Text = strTxt(intSel)
                 txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
@@ -254,6 +256,7 @@ Public Class frmPos_AsignarMemo
                     txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
                 End If
             Case Else
+                If Char.IsControl(e.KeyChar) Then Exit Select
                 strTxt(intSel) = strTxt(intSel) & e.KeyChar.ToString
                 txtTxt(intSel).Text = strTxt(intSel)
                 txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
@@ -273,6 +276,7 @@ Public Class frmPos_AsignarMemo
                     txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
                 End If
             Case Else
+                If Char.IsControl(e.KeyChar) Then Exit Select
                 strTxt(intSel) = strTxt(intSel) & e.KeyChar.ToString
                 txtTxt(intSel).Text = strTxt(intSel)
                 txtTxt(intSel).Select((txtTxt(intSel).Text.Length), 0)
@@ -1190,8 +1194,9 @@ Public Class frmPos_AsignarMemo
         ' Index is -1 when there is no item to draw.
         If e.Index = -1 Then Return
         Dim brush As Brush = New SolidBrush(Color.FromName(DirectCast(Me.cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         e.Graphics.DrawString(DirectCast(Me.cmbWebColor.Items(e.Index), String), Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -1205,6 +1210,7 @@ Public Class frmPos_AsignarMemo
             Try
                 ' The name must match a KnownColor name exactly as listed in the combo. If no item
                 ' ends up selected, Items(-1) throws and the colour falls back to Nothing.
+                Me.cmbWebColor.SelectedIndex = -1
                 Me.cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 

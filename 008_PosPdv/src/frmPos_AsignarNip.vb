@@ -467,6 +467,7 @@ Public Class frmPos_AsignarNip
             Try
                 ' The hidden combo acts as a lookup of KnownColor names. If nothing ends up
                 ' selected, Items(-1) throws and the colour falls back to Nothing.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -45,6 +45,8 @@ Public Class frmPos_AsignarNombre
     Private strCve As String
 
     Private strNomCtaAnt As String
+    Private strNomCtaIni As String
+    Private blnErrDatos As Boolean
 
     Private intMaxCar As Integer = 40
     Private intB7(1) As Button
@@ -136,6 +138,7 @@ Public Class frmPos_AsignarNombre
         ' Holds the account name in description mode so Enter can put it back. In account-name
         ' mode it stays empty.
         strNomCtaAnt = ""
+        strNomCtaIni = mNomCta
         If mAsiNomDes = 1 Then
             strNomCtaAnt = mNomCta
         End If
@@ -283,21 +286,32 @@ Public Class frmPos_AsignarNombre
             mNomCta = strNomCtaAnt
         Else
             Actualizar_NomCta()
+            If blnErrDatos Then
+                mNomCta = strNomCtaIni
+                Exit Sub
+            End If
         End If
 
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Runs when Enter comes from the physical keyboard. Unlike btnEnter_Click, it makes no cut to
+    ''' Runs when Enter comes from the physical keyboard. Like btnEnter_Click, it cuts the name to
     ''' intMaxCar.
     ''' </summary>
     Private Sub Proceso_Enter()
         mNomCta = txtCve.Text
+        If Len(mNomCta) > intMaxCar Then
+            mNomCta = Mid(mNomCta, 1, intMaxCar)
+        End If
         If mAsiNomDes = 1 Then
             mDesPlu = mNomCta
             mNomCta = strNomCtaAnt
         Else
             Actualizar_NomCta()
+            If blnErrDatos Then
+                mNomCta = strNomCtaIni
+                Exit Sub
+            End If
         End If
         Me.Close()
     End Sub
@@ -314,6 +328,7 @@ Public Class frmPos_AsignarNombre
         Actualiza_datos()
     End Sub
     Private Sub Actualiza_datos()
+        blnErrDatos = False
         Try
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
@@ -322,6 +337,8 @@ Public Class frmPos_AsignarNombre
             cmdDatos.Parameters.AddWithValue("@Con", ValorParam(CStr(mPtr)))
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            blnErrDatos = True
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()

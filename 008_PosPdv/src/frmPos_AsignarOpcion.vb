@@ -48,6 +48,14 @@ Public Class frmPos_AsignarOpcion
         End If
     End Sub
 
+    Private Sub frmPos_AsignarTipo_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        For intSlot As Integer = 1 To 4
+            If Not intB7(intSlot) Is Nothing AndAlso Not intB7(intSlot).BackgroundImage Is Nothing Then
+                intB7(intSlot).BackgroundImage.Dispose()
+            End If
+        Next
+    End Sub
+
     Private Sub btnAbi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbi.Click
         mOpc = 1
         Me.Close()
@@ -201,7 +209,9 @@ Public Class frmPos_AsignarOpcion
             Try
                 ' A missing or unreadable file is swallowed and the button is left without an
                 ' image.
-                intB7(intBtn).BackgroundImage = Bitmap.FromFile(strAdj)
+                Using imgArc As Image = Bitmap.FromFile(strAdj)
+                    intB7(intBtn).BackgroundImage = New Bitmap(imgArc)
+                End Using
             Catch myEx
             End Try
         End If
@@ -313,6 +323,7 @@ Public Class frmPos_AsignarOpcion
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch myEx As Exception
             End Try

@@ -346,6 +346,7 @@ Public Class frmPos_AsignarOpcionEfe
             Try
                 ' The name must match a KnownColor name exactly. If nothing is selected, the
                 ' lookup below throws and the colour becomes Nothing, which is Color.Empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 

@@ -20,6 +20,7 @@ Public Class frmPos_AsignarProp
     Dim strTxt, strAdj As String
     Dim strImgX As String
     Dim strColor As Color
+    Dim imgArc As New List(Of Image)
 
     Private Sub frmPos_AsignarProp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Closing by any path other than the two option buttons leaves mOpc at 0, which means no
@@ -68,6 +69,18 @@ Public Class frmPos_AsignarProp
             s.ResizeForm(Me, mWidht, mHeight)
         End If
 
+    End Sub
+
+    Private Sub frmPos_AsignarProp_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each b As Button In New Button() {btn9, btnRet, btnSalir}
+            If b IsNot Nothing AndAlso b.BackgroundImage IsNot Nothing AndAlso imgArc.Contains(b.BackgroundImage) Then
+                b.BackgroundImage = Nothing
+            End If
+        Next
+        For Each img As Image In imgArc
+            img.Dispose()
+        Next
+        imgArc.Clear()
     End Sub
 
     Private Sub btn9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn9.Click
@@ -189,6 +202,7 @@ Public Class frmPos_AsignarProp
         Else
             Try
                 btn(intI).BackgroundImage = System.Drawing.Bitmap.FromFile(strAdj)
+                imgArc.Add(btn(intI).BackgroundImage)
             Catch ex As Exception
                 btn(intI).BackgroundImage = Nothing
             End Try
@@ -251,6 +265,7 @@ Public Class frmPos_AsignarProp
         Else
             Try
                 intB7(intBtn).BackgroundImage = System.Drawing.Bitmap.FromFile(strAdj)
+                imgArc.Add(intB7(intBtn).BackgroundImage)
             Catch ex As Exception
 
             End Try
@@ -355,6 +370,7 @@ Public Class frmPos_AsignarProp
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch as1 As Exception
         End Try

@@ -44,6 +44,7 @@ Public Class frmPos_AsignarPropina
     ''' Indexes 1 to 14 are used, and index 0 stays empty.
     ''' </summary>
     Dim intB3(14) As Button
+    Private lstImg As New List(Of Image)
 
     Dim strTxt As String
     Dim strAdj As String
@@ -342,6 +343,7 @@ Public Class frmPos_AsignarPropina
                     Exit Sub
             End Select
 
+            If Char.IsControl(e.KeyChar) Then Exit Sub
             strCve = strCve & e.KeyChar.ToString
             txtCve.Text = strCve
             txtCve.Select(txtCve.Text.Length, 0)
@@ -592,6 +594,7 @@ Public Class frmPos_AsignarPropina
             Else
                 Try
                     intB3(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                    lstImg.Add(intB3(intBtn).BackgroundImage)
                 Catch ex As Exception
                 End Try
             End If
@@ -750,6 +753,7 @@ Public Class frmPos_AsignarPropina
         Else
             Try
                 intB7(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                lstImg.Add(intB7(intBtn).BackgroundImage)
             Catch ex As Exception
             End Try
         End If
@@ -876,6 +880,7 @@ Public Class frmPos_AsignarPropina
             Exit Sub
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 
@@ -923,6 +928,7 @@ Public Class frmPos_AsignarPropina
         Else
             Try
                 btn(intI).BackgroundImage = Image.FromFile(strAdj)
+                lstImg.Add(btn(intI).BackgroundImage)
             Catch ex As Exception
                 btn(intI).BackgroundImage = Nothing
             End Try
@@ -957,6 +963,17 @@ Public Class frmPos_AsignarPropina
             btnPropEfe.ForeColor = Color.Black
             mPropEfe = False
         End If
+
+    End Sub
+
+    Private Sub frmPos_AsignarPropina_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each b As Button In intB3.Concat(intB7).Concat(btn)
+            If b IsNot Nothing AndAlso b.BackgroundImage IsNot Nothing AndAlso lstImg.Contains(b.BackgroundImage) Then b.BackgroundImage = Nothing
+        Next
+        For Each img As Image In lstImg
+            img.Dispose()
+        Next
+        lstImg.Clear()
 
     End Sub
 

@@ -568,8 +568,8 @@ Partial Public Class frmPos_AsignarRecompensa
             dapCli.SelectCommand = New SqlCommand(strCli, cnnBDCli)
             dapCli.SelectCommand.Parameters.AddWithValue("@Cve", txtCveTar.Text)
             darCli = cmdCli.ExecuteReader()
-            ' bolExiste becomes True only when a row is read. Any error leaves it False, with
-            ' nothing shown.
+            ' bolExiste becomes True only when a row is read. Any error leaves it False and is
+            ' shown in a message.
             If darCli.HasRows Then          'Si encontro clientes
                 If darCli.Read Then 'Revisa clientes
                     Try
@@ -598,10 +598,12 @@ Partial Public Class frmPos_AsignarRecompensa
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show("No se pudo leer el cliente: " & ex.Message, "Error  -  Clientes.",
+                            MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -637,7 +639,7 @@ Partial Public Class frmPos_AsignarRecompensa
     End Sub
     ''' <summary>
     ''' Runs whatever SQL is in strDatos against BDVip, so strDatos must be set first. Errors are
-    ''' swallowed without notice.
+    ''' shown in a message.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -646,8 +648,10 @@ Partial Public Class frmPos_AsignarRecompensa
             cmdDatos = New SqlCommand(strDatos, cnnBDVip)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show("No se pudo actualizar la información: " & ex.Message, "Error  -  BDVip.",
+                            MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
             cnnBDVip.Close()
             cnnBDVip.Dispose()
         End Try

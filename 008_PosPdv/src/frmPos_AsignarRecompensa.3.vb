@@ -18,7 +18,7 @@ Partial Public Class frmPos_AsignarRecompensa
         btnAct.Enabled = False
         btnMail.Enabled = False
         lblNumCert.Text = "" : strNumTarj = "" : txtCveTar.Text = "" : txtNom.Text = "" : txtTel.Text = "" : txtEma.Text = ""
-        strCve = "" : strNom = "" : strEma = ""
+        strCve = "" : strNom = "" : strEma = "" : strCveTar = ""
         Call ActivarInactivar_Campos(False) : Call ActivarInactivar_Botones(False)
         ' intSel = 1 makes the name box the target of Asignar_txtCve.
         txtCveTar.Enabled = True : intSel = 1
@@ -260,6 +260,8 @@ Partial Public Class frmPos_AsignarRecompensa
         ' 50 and digit 3, sum 123 gives 130 and digit 7, and sum 50 gives 60, so a result of 10 is
         ' folded to 0.
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = ((Val(Mid(strSuma, 1, 1)) * 10) + 10)
             Case 3
@@ -297,15 +299,20 @@ Partial Public Class frmPos_AsignarRecompensa
             cmdVip.Parameters.AddWithValue("@Tel", If(strTel.Trim = "", CObj(DBNull.Value), strTel.Trim))
             cmdVip.Parameters.AddWithValue("@Cve", If(strNumTarj.Trim = "", CObj(DBNull.Value), strNumTarj.Trim))
             dapVip.UpdateCommand = New SqlClient.SqlCommand(strCli, cnnBDVip)
-            ' Beep sounds only when the update returns. A failure is swallowed silently.
+            ' Beep sounds only when the update returns. A failure shows a message and keeps the form as it is.
             strDatos = strVip : cmdVip.ExecuteNonQuery() : Beep()
         Catch ex As Exception
+            mMsg1 = "No se pudieron guardar los datos"
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Call Exhibir_Mensaje()
+            Exit Sub
         Finally
             If cmdVip IsNot Nothing Then cmdVip.Dispose()
             cnnBDVip.Close()
             cnnBDVip.Dispose()
         End Try
-        ' The form is reset whether or not the update succeeded.
+        ' The form is reset only after the update succeeded.
         Call Inicializar_Campos() : strNumTarj = "" : Me.ActiveControl() = txtCveTar : txtCveTar.Focus()
     End Sub
 
@@ -320,7 +327,7 @@ Partial Public Class frmPos_AsignarRecompensa
             Try
                 Dim objSum As Object = cmdSum.ExecuteScalar
                 ' SUM over no rows returns NULL, so a card with no movements shows a zero balance.
-                ' A query error also yields zero.
+                ' A query error also yields zero and shows a message.
                 If IsDBNull(objSum) Then
                     decSalPunt = 0
                 Else
@@ -328,6 +335,10 @@ Partial Public Class frmPos_AsignarRecompensa
                 End If
             Catch ex As Exception
                 decSalPunt = 0
+                mMsg1 = "No se pudo leer el saldo"
+                mMsg1Aut = "NO  AUTORIZADO  - No hay conexión a BDVip"
+                mintMsgAut = 0
+                Call Exhibir_Mensaje()
             End Try
             cnnBDSum.Close()
             cnnBDSum.Dispose()
@@ -376,7 +387,7 @@ Partial Public Class frmPos_AsignarRecompensa
                     Catch ex As Exception
                         strNomVip = ""
                     End Try
-                    Beep()
+                    If bolInter = True Then Beep() Else Beep() : mMsg1 = "No se pudo enviar el correo" : mMsg1Aut = "NO  AUTORIZADO" : Call Exhibir_Mensaje()
                 End If
             Else
                 Beep() : mMsg1 = "Debe indicar un correo electrónico" : mMsg1Aut = "NO  AUTORIZADO" : Call Exhibir_Mensaje() : txtEma.Focus()
@@ -404,6 +415,7 @@ Partial Public Class frmPos_AsignarRecompensa
             ' Mid(CurDir(), 1, 2) is the drive of the current directory, for example "C:". The
             ' content is PNG whatever the extension.
             bm.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\QRcode_RecSierra.jpg", ImageFormat.Png)
+            bm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -466,10 +478,12 @@ Partial Public Class frmPos_AsignarRecompensa
                 If bolEmail = True Then
                     Try
                         ' Disposing the attachments releases the file opened by Attachment, so the
-                        ' next Crear_QrImage can delete it. This runs only after a successful
-                        ' send.
-                        SmtpMail.Send(eMail) : bolInter = True : eMail.Attachments.Dispose()
+                        ' next Crear_QrImage can delete it. This runs whether or not the
+                        ' send succeeds.
+                        SmtpMail.Send(eMail) : bolInter = True
                     Catch ex As Exception
+                    Finally
+                        eMail.Attachments.Dispose()
                     End Try
                 End If
 

@@ -15,6 +15,7 @@ Partial Public Class frmPos_AsignarRecompensa
         Try
             Dim b As Image 'System.Drawing.Image
             ' b is never assigned, so this clears any image left from an earlier styling.
+            If intB7(intBtn).BackgroundImage IsNot Nothing Then intB7(intBtn).BackgroundImage.Dispose()
             intB7(intBtn).BackgroundImage = b
         Catch ex As Exception
             e = ex
@@ -138,8 +139,9 @@ Partial Public Class frmPos_AsignarRecompensa
         Dim newBrush As Brush = New System.Drawing.SolidBrush(Color.FromName(Me.cmbWebColor.Items(e.Index)))
         ' With ItemHeight 20 the outline is 30 by 15 pixels and the fill sits 1 pixel inside it,
         ' 29 by 14.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(newBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        newBrush.Dispose()
         e.Graphics.DrawString(Me.cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -154,6 +156,7 @@ Partial Public Class frmPos_AsignarRecompensa
             strColor = New Color
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 
@@ -285,6 +288,7 @@ Partial Public Class frmPos_AsignarRecompensa
         Dim e As Exception
         Try
             Dim b As Image 'System.Drawing.Image
+            If intB3(intBtn).BackgroundImage IsNot Nothing Then intB3(intBtn).BackgroundImage.Dispose()
             intB3(intBtn).BackgroundImage = b
         Catch ex As Exception
             e = ex
@@ -403,6 +407,7 @@ Partial Public Class frmPos_AsignarRecompensa
         Dim e As Exception
         Try
             Dim b As Image 'System.Drawing.Image
+            If btn(intI).BackgroundImage IsNot Nothing Then btn(intI).BackgroundImage.Dispose()
             btn(intI).BackgroundImage = b
         Catch ex As Exception
             e = ex

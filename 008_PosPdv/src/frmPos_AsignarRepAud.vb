@@ -368,7 +368,7 @@ Public Class frmPos_AsignarRepAud
             strColor = Nothing
         Else
             Try
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
             End Try
             Try

@@ -326,6 +326,7 @@ Public Class frmPos_AsignarRepEmp
         End If
         Try
             ' The name must match a KnownColor name in cmbWebColor for a colour to be found.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -227,7 +227,9 @@ Public Class frmPos_AsignarRepExi
             End Try
         Else
             Try
-                btn(intI).BackgroundImage = Image.FromFile(strAdj)
+                Using imgArc As Image = Image.FromFile(strAdj)
+                    btn(intI).BackgroundImage = New Bitmap(imgArc)
+                End Using
             Catch ex As Exception
                 btn(intI).BackgroundImage = Nothing
             End Try
@@ -275,7 +277,9 @@ Public Class frmPos_AsignarRepExi
             End Try
         Else
             Try
-                intB7(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Using imgArc As Image = Image.FromFile(strAdj)
+                    intB7(intBtn).BackgroundImage = New Bitmap(imgArc)
+                End Using
             Catch ex As Exception
                 intB7(intBtn).BackgroundImage = Nothing
             End Try
@@ -379,6 +383,7 @@ Public Class frmPos_AsignarRepExi
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -398,6 +398,7 @@ Public Class frmPos_AsignarRepPlu
             ' If the name can't be resolved, strColor is left as Nothing, so the button gets no
             ' back colour.
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

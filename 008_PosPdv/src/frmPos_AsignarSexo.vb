@@ -641,6 +641,7 @@ Public Class frmPos_AsignarSexo
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

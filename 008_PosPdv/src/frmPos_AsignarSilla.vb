@@ -468,9 +468,10 @@ Public Class frmPos_AsignarSilla
         If e.Index = -1 Then Exit Sub
         Dim b As System.Drawing.Brush
         b = New System.Drawing.SolidBrush(System.Drawing.Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(System.Drawing.Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, System.Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
+        b.Dispose()
         e.DrawFocusRectangle()
     End Sub
     Private Sub Leer_Color()
@@ -483,7 +484,7 @@ Public Class frmPos_AsignarSilla
         Try
             ' The hidden combo is used as a lookup list; the match is on the exact KnownColor name
             ' and case, such as "Red".
-            cmbWebColor.SelectedItem = strImgX
+            cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
         Catch ex As Exception
 
         End Try

@@ -278,7 +278,7 @@ Public Class frmPos_AsignarTarGpoPlu
             Exit Sub
         End If
         ' The name must match a KnownColor name exactly to be selected.
-        Try : cmbWebColor.SelectedItem = strImgX : Catch ex As Exception : End Try
+        Try : cmbWebColor.SelectedIndex = -1 : cmbWebColor.SelectedItem = strImgX : Catch ex As Exception : End Try
         Try
             strColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
         Catch ex As Exception

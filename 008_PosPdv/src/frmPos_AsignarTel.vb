@@ -361,8 +361,11 @@ Public Class frmPos_AsignarTel
         If e.Index = -1 Then Return
 
         Dim rectEdge As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        Dim penEdge As New Pen(Brushes.Black)
+        e.Graphics.DrawRectangle(penEdge, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(rectEdge, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        penEdge.Dispose()
+        rectEdge.Dispose()
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35.0!, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -372,7 +375,7 @@ Public Class frmPos_AsignarTel
         If strImgX = Nothing Then
             strColor = Nothing
         Else
-            Try : cmbWebColor.SelectedItem = strImgX : Catch ex As Exception : End Try
+            Try : cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX) : Catch ex As Exception : End Try
             Try
                 ' Names missing from the list end in the catch and give an empty colour.
                 strColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))

@@ -26,7 +26,9 @@ Partial Public Class frmPos_AsignarTelefono
     Private Sub Exhibe_BtnRep()
         Try
             ' Both image and colour are cleared first so the previous look does not carry over.
+            Dim imgAnt As System.Drawing.Image = btn(intI).BackgroundImage
             btn(intI).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
 

@@ -401,10 +401,11 @@ Public Class frmPos_AsignarTiempo
             Return
         End If
 
-        Dim b As New SolidBrush(System.Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(System.Drawing.Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
-        e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
-        e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, System.Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
+        Using b As New SolidBrush(System.Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String))), p As New Pen(System.Drawing.Brushes.Black)
+            e.Graphics.DrawRectangle(p, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+            e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, System.Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
+        End Using
         e.DrawFocusRectangle()
 
     End Sub
@@ -419,7 +420,7 @@ Public Class frmPos_AsignarTiempo
             Try
                 ' The hidden combo acts as a lookup list of KnownColor names, so it must be filled
                 ' by Combo_Colores first. The name must match an item exactly.
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
             End Try
 

@@ -220,7 +220,7 @@ Public Class frmPos_AsignarTipo
         Finally
             cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
         End Try
     End Sub
     Private Sub Exhibir_Tipos()
@@ -374,8 +374,8 @@ Public Class frmPos_AsignarTipo
         Actualiza_datosCta()
     End Sub
     ''' <summary>
-    ''' Opens its own connection for the single statement in strDatos. A failure is not reported,
-    ''' and the click handler closes the form either way.
+    ''' Opens its own connection for the single statement in strDatos. A failure is reported and
+    ''' the caller's type and name are put back, and the click handler closes the form either way.
     ''' </summary>
     Private Sub Actualiza_datosCta()
         Try
@@ -384,6 +384,9 @@ Public Class frmPos_AsignarTipo
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            mTip = CInt(strTipo)
+            mNomTip = strNomTipo
+            MsgBox(ex.Message)
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -726,6 +729,7 @@ Public Class frmPos_AsignarTipo
                 ' The lookup uses the KnownColor names loaded into cmbWebColor, so the stored
                 ' value must match one of those names. If nothing is selected, Items(-1) throws
                 ' and strColor falls back to empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -346,8 +346,9 @@ Public Class frmPos_AsignarVtaPos
     End If
 
     Dim br As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-    e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+    e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
     e.Graphics.FillRectangle(br, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+    br.Dispose()
 
     e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
     e.DrawFocusRectangle()
@@ -361,7 +362,7 @@ Public Class frmPos_AsignarVtaPos
       Try
         ' The name must match a KnownColor name exactly. When no item is selected, the lookup
         ' below throws and strColor falls back to an empty color.
-        cmbWebColor.SelectedItem = strImgX
+        cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
       Catch ex As Exception
 
       End Try

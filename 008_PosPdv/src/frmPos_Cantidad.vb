@@ -8,7 +8,7 @@ Public Class frmPos_Cantidad
         lblNum.Text = mintNumKio.ToString
 
         Try
-            Button1.BackgroundImage = Image.FromFile(mImgX)
+            Button1.BackgroundImage = CargarImagen(mImgX)
         Catch ex As Exception
             Button1.BackgroundImage = Nothing
         End Try
@@ -16,7 +16,7 @@ Public Class frmPos_Cantidad
         Try
             ' Mid(CurDir(), 1, 2) keeps only the drive, e.g. "C:" from "C:\Kiosco". If the file is
             ' missing, the designer image stays.
-            btnSalir.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Agregar_Producto.png")
+            btnSalir.BackgroundImage = CargarImagen(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Agregar_Producto.png")
         Catch ex As Exception
 
         End Try
@@ -65,18 +65,20 @@ Public Class frmPos_Cantidad
         ' in the order.
         If mintVoid = 0 Then
             Try
-                btnCancelar.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Regresar.png")
+                btnCancelar.BackgroundImage = CargarImagen(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Regresar.png")
             Catch ex As Exception
 
             End Try
         Else
             Try
-                btnCancelar.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Eliminar.png")
+                btnCancelar.BackgroundImage = CargarImagen(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Eliminar.png")
             Catch ex As Exception
 
             End Try
             Try
-                btnSalir.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Actualizar.png")
+                Dim imgAnt As Image = btnSalir.BackgroundImage
+                btnSalir.BackgroundImage = CargarImagen(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Imagenes\Kiosco\Actualizar.png")
+                If imgAnt IsNot Nothing Then imgAnt.Dispose()
             Catch ex As Exception
 
             End Try
@@ -116,5 +118,17 @@ Public Class frmPos_Cantidad
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         mintBtnRes = 1
         Me.Close()
+    End Sub
+
+    Private Function CargarImagen(ByVal ruta As String) As Image
+        Using img As Image = Image.FromFile(ruta)
+            Return New Bitmap(img)
+        End Using
+    End Function
+
+    Private Sub frmPos_Cantidad_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        For Each ctl As Control In New Control() {Button1, btnSalir, btnCancelar}
+            If ctl.BackgroundImage IsNot Nothing Then ctl.BackgroundImage.Dispose()
+        Next
     End Sub
 End Class

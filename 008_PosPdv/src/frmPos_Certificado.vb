@@ -138,11 +138,10 @@ Public Class frmPos_Certificado
         Select Case e.KeyChar
             Case Chr(13)
                 Try
-                    ' Text ending in "?" is a swipe. Substring(13, 4) throws when the swipe is
-                    ' shorter than 17 characters, and Enter on an empty box throws on
-                    ' Substring(-1); both are swallowed, so nothing is processed.
+                    ' Text ending in "?" is a swipe. Enter on an empty box throws on
+                    ' Substring(-1); that is swallowed, so nothing is processed.
                     If txtCveTar.Text.Substring(txtCveTar.Text.Length - 1) = "?" Then
-                        strCveTar = txtCveTar.Text.Substring(13, 4)
+                        strCveTar = Mid(txtCveTar.Text, 14, 4)
                         strBanda = txtCveTar.Text
                     Else
                         strCveTar = txtCveTar.Text
@@ -422,7 +421,11 @@ Public Class frmPos_Certificado
 
     Private Sub Asigna_Mascara()
         If Mid(mVecPdv, 69, 1) = "1" Then
-            mNumCert = "xxxxxxxxxxxx" & Mid(mNumCert, 13, 4)
+            If Len(mNumCert) = 7 Then
+                mNumCert = "xxx" & Mid(mNumCert, 4, 4)
+            Else
+                mNumCert = "xxxxxxxxxxxx" & Mid(mNumCert, 13, 4)
+            End If
         Else
             mNumCert = mNumCert
         End If
@@ -641,7 +644,7 @@ Public Class frmPos_Certificado
         Finally
             cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If darCer IsNot Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try
@@ -677,7 +680,7 @@ Public Class frmPos_Certificado
         Finally
             cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If darCer IsNot Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try

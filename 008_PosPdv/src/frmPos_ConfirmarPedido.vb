@@ -325,9 +325,10 @@ Public Class frmPos_ConfirmarPedido
             Return
         End If
         Dim knownColorBrush As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' fill rectangle a little smaller
         e.Graphics.FillRectangle(knownColorBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        knownColorBrush.Dispose()
         ' draw combobox item text
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' On set to set focus to the right combobox item, also it draws the rectangle.
@@ -342,6 +343,7 @@ Public Class frmPos_ConfirmarPedido
             Try
                 ' The lookup goes through the combo items, so BindWebColors must have filled them.
                 ' With no match, Items(-1) throws and the catch gives Color.Empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch e
 

@@ -110,13 +110,13 @@ Public Class frmPos_ConsultarAlm
 
     Private Sub grdPlu_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPlu.CellClick
 
-        If Me.grdPlu.CurrentCell.RowIndex <> -1 Then
+        If e.RowIndex <> -1 Then
 
             ' Values are read from davPlu at the grid's row index. Column-header sorting sorts
             ' davPlu itself, and the name filter is davPlu's RowFilter, so grid rows and view rows
             ' stay aligned.
-            mGpo = Me.davPlu.Item(Me.grdPlu.CurrentRow.Index()).Item("aCve").ToString.Trim
-            mNomGpo = Me.davPlu.Item(Me.grdPlu.CurrentRow.Index()).Item("aDes").ToString.Trim
+            mGpo = Me.davPlu.Item(e.RowIndex).Item("aCve").ToString.Trim
+            mNomGpo = Me.davPlu.Item(e.RowIndex).Item("aDes").ToString.Trim
 
             mMsg1 = mGpo + "   " + mNomGpo
             mMsg1Aut = " SELECCIONAR  ALMACEN"
@@ -224,7 +224,7 @@ Public Class frmPos_ConsultarAlm
 
         ' A prefix match using DataView wildcards. Typing ab gives (aDes LIKE 'ab*'), and quotes
         ' are doubled by PreparaStr.
-        strFilNombre = "(aDes LIKE " + PreparaStr(Me.txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(Me.txtNombre.Text.Replace("[", "").Replace("%", "").Replace("*", "") + "*") + ")"
 
         strFiltro = ""
         If Me.txtNombre.Text <> "" Then
@@ -490,8 +490,9 @@ Public Class frmPos_ConsultarAlm
 
         ' A 30-pixel outlined swatch with its fill inset by 1 pixel, then the name at x 35. With
         ' ItemHeight 20, the fill is 14 pixels high.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(currentbrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        currentbrush.Dispose()
 
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()

@@ -109,11 +109,11 @@ Public Class frmPos_ConsultarDocCxc
     End Sub
 
     Private Sub grdPlu_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdDoc.CellClick
-        If grdDoc.CurrentCell.RowIndex <> -1 Then
+        If e.RowIndex <> -1 Then
             Try
                 ' intI is a class field shared with Load, Calcular_saldos and the button setup
                 ' loops. Here it becomes the clicked row's index into mdatDoc.
-                intI = grdDoc.CurrentRow.Index
+                intI = mdatDoc.Rows.IndexOf(CType(grdDoc.Rows(e.RowIndex).DataBoundItem, DataRowView).Row)
             Catch ex As Exception
                 intI = 0
             End Try
@@ -221,8 +221,14 @@ Public Class frmPos_ConsultarDocCxc
     End Sub
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        grdDoc.DataSource = mdavDoc
-        lblReg.Text = mdavDoc.Count.ToString
+        ' A quote, bracket or inner wildcard typed in the box makes an invalid pattern; the
+        ' grid then keeps its last filter instead of failing the keypad tap.
+        Try
+            mdatDoc.DefaultView.RowFilter = strFiltro
+        Catch ex As Exception
+        End Try
+        grdDoc.DataSource = mdatDoc
+        lblReg.Text = mdatDoc.DefaultView.Count.ToString
     End Sub
     Private Sub Ejecuta_Proceso()
         strFilNombre = "(aDoc LIKE '*" & txtCve.Text & "*')"
@@ -448,8 +454,9 @@ Public Class frmPos_ConsultarDocCxc
         If e.Index = -1 Then Exit Sub
         Dim theBrush As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
         ' Draw a rectangle representing the Color.FromName(colorName)
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(theBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        theBrush.Dispose()
         ' Draw a string representing the Color.FromName(colorName)
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' If the ComboBox has focus, draw a focus rectangle around the selected item.

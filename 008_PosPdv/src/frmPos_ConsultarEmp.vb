@@ -275,6 +275,7 @@ Public Class frmPos_ConsultarEmp
                 grdPlu.DataSource = davPlu
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Disposing the adapter and the DataSet does not drop the loaded table, so davPlu
             ' stays bound. The connection string is set again on every call before Open.
@@ -321,9 +322,9 @@ Public Class frmPos_ConsultarEmp
 
     Private Sub Ejecuta_Proceso()
         ' This is a contains match on the long name: "ANA" gives aNomL LIKE '*ANA*'. Quotes are
-        ' doubled so the filter expression stays valid. With the default
+        ' doubled and "[", "%" and "*" dropped so the filter expression stays valid. With the default
         ' DataTable.CaseSensitive=False, upper-case keys match mixed-case names.
-        strFilNombre = "(aNomL LIKE '*" & Replace(txtCve.Text, "'", "''") & "*')"
+        strFilNombre = "(aNomL LIKE '*" & Replace(txtCve.Text, "'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
         strFiltro = ""
         ' Empty text clears the filter and shows every row.
         If txtCve.Text = "" Then
@@ -579,6 +580,7 @@ Public Class frmPos_ConsultarEmp
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch Exs As Exception
             End Try

@@ -147,6 +147,7 @@ Public Class frmPos_ConsultarGpo
                         grdPlu.DataSource = davPlu
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
                 Finally
                     dapPlu.Dispose()
                     dasPlu.Dispose()
@@ -186,6 +187,7 @@ Public Class frmPos_ConsultarGpo
                         grdPlu.DataSource = davPlu
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
                 Finally
                     dapPlu.Dispose()
                     dasPlu.Dispose()
@@ -211,7 +213,7 @@ Public Class frmPos_ConsultarGpo
     Private Sub Ejecuta_Proceso()
         ' This is a prefix match with quotes doubled. "Ca" gives "(aDes LIKE 'Ca*')" and "O'B"
         ' gives "(aDes LIKE 'O''B*')".
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text.Replace("[", "").Replace("%", "").Replace("*", "") + "*") + ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then
@@ -459,8 +461,9 @@ Public Class frmPos_ConsultarGpo
         Dim brsh As Brush = New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
 
         ' draw the color swatch inside the item RECT
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brsh, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brsh.Dispose()
 
         ' draw the text next to the color
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

@@ -121,7 +121,7 @@ Public Class frmPos_ConsultarMasPedido
     ''' <summary>
     ''' Loads the rows of vwTel for strAno whose aCve is 10 characters long, ordered by aCan
     ''' descending and then by aNomP. For strAno "2025" the condition reads aAno = '2025'. Any error
-    ''' is swallowed, and davPlu keeps its previous view.
+    ''' is reported to the user, and davPlu keeps its previous view.
     ''' </summary>
     Private Sub Exhibe_CliPdv()
         Try
@@ -144,6 +144,7 @@ Public Class frmPos_ConsultarMasPedido
                 grdCli.DataSource = davPlu
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlu.Dispose()
             dasPlu.Dispose()
@@ -218,7 +219,7 @@ Public Class frmPos_ConsultarMasPedido
     ''' empty text clears every filter. aNum and lblReg are not recalculated here.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aNom LIKE '*" & txtCve.Text & "*')"
+        strFilNombre = "(aNom LIKE '*" & txtCve.Text.Replace("'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
         strFiltro = ""
         If txtCve.Text <> "" Then
             strFiltro = strFilNombre
@@ -429,8 +430,9 @@ Public Class frmPos_ConsultarMasPedido
             Exit Sub
         End If
         Dim kColor As Brush = New SolidBrush(Color.FromName(CStr(Me.cmbWebColor.Items(e.Index))))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(kColor, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        kColor.Dispose()
         e.Graphics.DrawString(CStr(Me.cmbWebColor.Items(e.Index)), Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -444,6 +446,7 @@ Public Class frmPos_ConsultarMasPedido
             Me.strColor = Nothing
         Else
             Try
+                Me.cmbWebColor.SelectedIndex = -1
                 Me.cmbWebColor.SelectedItem = Me.strImgX
             Catch ex As Exception
             End Try

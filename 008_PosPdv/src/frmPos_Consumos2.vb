@@ -62,9 +62,9 @@ Public Class frmPos_Consumos2
         ' for the watermark image path.
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture") : If strPF = "AMD64" Then strPF = System.Environment.GetEnvironmentVariable("programfiles(x86)") Else strPF = System.Environment.GetEnvironmentVariable("programfiles")
         lblCli.Text = mCli & "  " & mNomCli
+        strAno = Today.Year.ToString 'Año actual
         Verificar_Carpeta()
         strFol = ""
-        strAno = Today.Year.ToString 'Año actual
         Exhibe_Tkts()
         Asignar_PrmGrdTkt()
         Try
@@ -83,6 +83,7 @@ Public Class frmPos_Consumos2
         If Mid(mVecPos, 61, 1) = "1" AndAlso mExisteBotPer Then
             Combo_Colores()
             Cargar_OtrosBotones()
+            Leer_BtnBas7()
             Exhibir_OtrosBotones()
         End If
 
@@ -134,6 +135,7 @@ Public Class frmPos_Consumos2
                 grdTkt.DataSource = davTkt
             End If
         Catch x As Exception
+            MessageBox.Show(x.Message)
         Finally
             dapTkt.Dispose()
             ' The grid keeps its rows after this, since disposing a DataSet does not clear its
@@ -162,6 +164,7 @@ Public Class frmPos_Consumos2
                 decTot = 0
             End Try
         Catch ex As Exception
+            decTot = 0
         Finally
             Try
                 cnnBDSum.Close()
@@ -261,6 +264,7 @@ Public Class frmPos_Consumos2
         Dim img As iTextSharp.text.Image = Nothing
         Dim overContent As PdfContentByte = Nothing
         Dim pageRect As iTextSharp.text.Rectangle = Nothing
+        Dim fs As System.IO.FileStream = Nothing
         Dim numOfPages = 0
         Dim xCoord, yCoord As Single
         Try
@@ -269,7 +273,8 @@ Public Class frmPos_Consumos2
             ' Page 1's size, with rotation applied, is used for every page, so all pages get the
             ' same scale and position.
             pageRect = reader.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(reader, New System.IO.FileStream(outputFile, System.IO.FileMode.Create))
+            fs = New System.IO.FileStream(outputFile, System.IO.FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
             img = iTextSharp.text.Image.GetInstance(watermarkImage)
             ' Scale the image that it is guaranteed to fit
             If img.Width > pageRect.Width OrElse img.Height > pageRect.Height Then
@@ -297,6 +302,8 @@ Public Class frmPos_Consumos2
             stamper.Close()
             reader.Close()
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub
@@ -523,8 +530,10 @@ Public Class frmPos_Consumos2
             Exit Sub
         End If
         Dim brush As New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
+        Dim pen As New Pen(Brushes.Black)
+        e.Graphics.DrawRectangle(pen, (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
         e.Graphics.FillRectangle(brush, (e.Bounds.Left + 3), (e.Bounds.Top + 3), 29, (e.Bounds.Height - 6))
+        pen.Dispose() : brush.Dispose()
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, (e.Bounds.Top + 2))
         e.DrawFocusRectangle()
     End Sub

@@ -466,13 +466,13 @@ Partial Public Class frmPos_Cuenta
 
         ' bolCnx starts True and only an exception turns it False. Verifica_CnxSvr loops on this
         ' flag, so any failure in connecting, writing or reading counts as "no connection".
+        Dim tcpClient As New System.Net.Sockets.TcpClient()
+
         Try
 
             bolCnx = True
 
             Dim clientStream As NetworkStream
-
-            Dim tcpClient As New System.Net.Sockets.TcpClient()
 
             Dim strIp As String
 
@@ -517,6 +517,8 @@ Partial Public Class frmPos_Cuenta
 
         Catch ex As Exception
             bolCnx = False
+        Finally
+            tcpClient.Close()
         End Try
 
     End Sub
@@ -724,7 +726,7 @@ Partial Public Class frmPos_Cuenta
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -770,7 +772,7 @@ Partial Public Class frmPos_Cuenta
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -815,7 +817,7 @@ Partial Public Class frmPos_Cuenta
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

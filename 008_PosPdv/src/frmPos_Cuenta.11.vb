@@ -91,6 +91,7 @@ Partial Public Class frmPos_Cuenta
                 davBas = dasBas.Tables("tabBas").DefaultView
             End If
         Catch ex As Exception
+            davBas = New DataView
         Finally
             dapBas.Dispose()
             dasBas.Dispose()
@@ -105,7 +106,9 @@ Partial Public Class frmPos_Cuenta
     ''' </summary>
     Private Sub Asignar_BotonPan()
         Try
+            Dim imgAnt As Image = intB1(intBtn).BackgroundImage
             intB1(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch Ex As Exception
         End Try
         Try
@@ -360,9 +363,9 @@ Partial Public Class frmPos_Cuenta
             End If
         Catch ex As Exception
         Finally
-            cmdPdv.Dispose()
+            If cmdPdv IsNot Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -556,9 +559,9 @@ Partial Public Class frmPos_Cuenta
             End If
         Catch ex As Exception
         Finally
-            cmdCta.Dispose()
+            If cmdCta IsNot Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

@@ -12,8 +12,7 @@ Partial Public Class frmPos_Cuenta
 
         Leer_BtnTeclado()
 
-        ' If the load fails, davBas keeps the view it already held, so this loop repaints from the
-        ' earlier rows.
+        ' If the load fails, davBas is left as an empty view, so this loop paints nothing.
         For intI = 0 To davBas.Count - 1
 
             Try
@@ -91,6 +90,8 @@ Partial Public Class frmPos_Cuenta
             End If
 
         Catch ex As Exception
+            davBas = New DataView
+            MsgBox(ex.Message)
         Finally
             ' Runs even when the query fails. The view read afterwards still refers to the filled
             ' table.
@@ -107,7 +108,9 @@ Partial Public Class frmPos_Cuenta
         Try
             ' Clears the image and the colour first, so nothing from an earlier layout is left if
             ' a later step fails.
+            Dim imgAnt As Image = intB3(intBtn).BackgroundImage
             intB3(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
 
         End Try
@@ -209,6 +212,7 @@ Partial Public Class frmPos_Cuenta
 
         ' Index is -1 when there is no item to draw.
         If e.Index = -1 Then
+            blackPen.Dispose()
             Exit Sub
         End If
 
@@ -225,6 +229,9 @@ Partial Public Class frmPos_Cuenta
 
         e.DrawFocusRectangle()
 
+        oWebColor.Dispose()
+        blackPen.Dispose()
+
     End Sub
 
     Private Sub Leer_Color()
@@ -234,6 +241,7 @@ Partial Public Class frmPos_Cuenta
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try
@@ -610,14 +618,15 @@ Partial Public Class frmPos_Cuenta
             End If
 
         Catch ex As Exception
+            davPrg = New DataView
+            MsgBox(ex.Message)
         Finally
             dapPrg.Dispose()
             dasPrg.Dispose()
             cnnBDPrg.Close()
             cnnBDPrg.Dispose()
         End Try
-        ' Assigned even when the query failed, in which case it takes the view davPrg already
-        ' held.
+        ' Assigned even when the query failed, in which case it takes an empty view.
         mdavPrg = davPrg
     End Sub
 

@@ -22,6 +22,9 @@ Partial Public Class frmPos_Cuenta
                 If decMaxCreMes > 0 Then
                     mMaxCre = decMaxCreMes
                     mintMc = 2
+                Else
+                    mMaxCre = 0
+                    mintMc = 1
                 End If
             End If
         End If
@@ -71,7 +74,7 @@ Partial Public Class frmPos_Cuenta
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

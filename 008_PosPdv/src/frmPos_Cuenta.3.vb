@@ -55,8 +55,8 @@ Partial Public Class frmPos_Cuenta
         Exhibir_Cuentas()
         txtCve.Focus()
 
-        ' Exceeding the open-account limit exits Load here. Resizing, custom buttons, reservation
-        ' display and the cash label are then skipped.
+        ' Exceeding the open-account limit shows a message and skips the automatic account. The
+        ' rest of Load still runs.
         If Mid(mVecEmp, 67, 1) = "1" Then
             If mintMaxCta <> 0 Then
                 If intCtasAbi + 1 > mintMaxCta Then
@@ -67,7 +67,7 @@ Partial Public Class frmPos_Cuenta
                     txtCve.Text = ""
                     strCve = ""
                     txtCve.Focus()
-                    Exit Sub
+                    mSalirOrd = 1
                 End If
             End If
             ' A nonzero mSalirOrd suppresses the automatic account once and is reset, so the next
@@ -96,7 +96,7 @@ Partial Public Class frmPos_Cuenta
                 ' afterwards.
                 tmrOrd.Enabled = False
                 Administrador_Mesas()
-                tmrOrd.Enabled = True
+                tmrOrd.Enabled = (Mid(mVecEmp, 97, 1) <> "1" AndAlso mAut <> "5")
                 If mintBtnRes = 1 Then
                     ' Indica que ya se escogió la mesa, asignar su numero
                     If mCta <> "" Then
@@ -378,9 +378,9 @@ Partial Public Class frmPos_Cuenta
             Try
                 ' The account becomes the employee number followed by the last two characters of
                 ' the entry. For example, employee "15" with entry "000042" gives "1542". A
-                ' one-character entry, which is possible when position 28 skips padding, makes Mid
-                ' start at 0; that throws, and mCta is left empty.
-                mCta = mEmp & Mid(strCve, Len(strCve) - 1)
+                ' one-character entry, which is possible when position 28 skips padding, is kept
+                ' whole, so "5" gives "155".
+                mCta = mEmp & Strings.Right(strCve, 2)
             Catch ex As Exception
                 mCta = ""
             End Try
@@ -628,7 +628,7 @@ Partial Public Class frmPos_Cuenta
                 mintBtnRes = 1
                 tmrOrd.Enabled = False
                 Administrador_Mesas()
-                tmrOrd.Enabled = True
+                tmrOrd.Enabled = (Mid(mVecEmp, 97, 1) <> "1" AndAlso mAut <> "5")
                 If mintBtnRes = 1 Then
                     ' Indica que ya se escogió la mesa, asignar su numero
                     If mCta <> "" Then

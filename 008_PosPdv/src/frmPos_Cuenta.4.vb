@@ -192,11 +192,13 @@ Partial Public Class frmPos_Cuenta
                     ' A missing or unreadable image leaves the button without a background instead
                     ' of raising an error.
                     strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\OcultarTeclado.png" ' Ocultar
+                    Dim imgAnt = btnOcuTec.BackgroundImage
                     Try
                         btnOcuTec.BackgroundImage = Image.FromFile(strImg)
                     Catch ex As Exception
                         btnOcuTec.BackgroundImage = Nothing
                     End Try
+                    If imgAnt IsNot Nothing Then imgAnt.Dispose()
                 End If
 
                 Me.ActiveControl = txtCve
@@ -217,11 +219,13 @@ Partial Public Class frmPos_Cuenta
                     Call Asigna_BotonTec()
                 Else
                     strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\ExhibirTeclado3.png" ' Exhibir
+                    Dim imgAnt = btnOcuTec.BackgroundImage
                     Try
                         btnOcuTec.BackgroundImage = Image.FromFile(strImg)
                     Catch ex As Exception
                         btnOcuTec.BackgroundImage = Nothing
                     End Try
+                    If imgAnt IsNot Nothing Then imgAnt.Dispose()
                 End If
 
                 Me.ActiveControl = grdCdx

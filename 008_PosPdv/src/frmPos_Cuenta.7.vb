@@ -159,7 +159,7 @@ Partial Public Class frmPos_Cuenta
                     ' types the first three methods exclude.
                     strSum = "SELECT SUM(a94) FROM vwCta WHERE aStaAbi = '1' AND aCaj = " & PreparaStr(mCaj)
                 Else
-                    strSum = "SELECT SUM(a94) FROM vwCta WHERE aStaAbi = '1' AND aAbr = " & PreparaStr(mCaj)
+                    strSum = "SELECT SUM(a94) FROM vwCta WHERE aStaAbi = '1' AND aCaj = " & PreparaStr(mCaj)
                 End If
 
             Case 1

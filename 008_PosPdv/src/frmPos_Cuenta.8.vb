@@ -35,9 +35,8 @@ LeerCta:
                     If Mid(mVecPos, 28, 1) = "1" Then
                         mCta = intFolio.ToString.Trim
                     Else
-                        ' A folio longer than six digits makes the StrDup count negative, StrDup
-                        ' throws, and the catch leaves mCta empty.
-                        mCta = StrDup(6 - Len(intFolio.ToString.Trim), "0") + intFolio.ToString.Trim   ' 1.4.3
+                        ' A folio longer than six digits keeps its last six, as PdvCta_Cta holds six.
+                        mCta = Strings.Right(intFolio.ToString.Trim.PadLeft(6, "0"c), 6)   ' 1.4.3
                     End If
                 Catch ex As Exception
                     mCta = ""
@@ -115,10 +114,10 @@ LeerCta:
     End Sub
     Private Sub Leer_RegEnt()
         Try
-            dasCdx.Clear()
+            dasEys.Clear()
             cnnBDEys.ConnectionString = modstrcnnBDPdv
             cnnBDEys.Open()
-            strEys = "SELECT * FROM vwEys WHERE aCve = " + PreparaStr("aCve") + " AND aTur = " + PreparaStr("0")
+            strEys = "SELECT * FROM vwEys WHERE aCve = " + PreparaStr(mEmp) + " AND aTur = " + PreparaStr("0")
             dapEys.SelectCommand = New SqlCommand(strEys, cnnBDEys)
             dapEys.Fill(dasEys, "tabEys")
             davEys = dasEys.Tables("tabEys").DefaultView

@@ -106,7 +106,7 @@ Partial Public Class frmPos_Cuenta
         Try
             mAbrNom = grdCdx.Rows(mPtrUltCtaSel).Cells("NomL").Value.Trim
         Catch ex As Exception
-            mAbrNom = 0
+            mAbrNom = ""
         End Try
         mAbrNom = mAbr + "  " + mAbrNom
         '
@@ -247,10 +247,12 @@ Partial Public Class frmPos_Cuenta
                 End If
             End If
         Catch ex As Exception
+            strMsgLog = "Leer_Cta :" & ex.Message
+            Grabar_ErrLog()
         Finally
-            cmdCta.Dispose()
+            If cmdCta IsNot Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -367,9 +369,9 @@ Partial Public Class frmPos_Cuenta
             End If
         Catch ex As Exception
         Finally
-            cmdTip.Dispose()
+            If cmdTip IsNot Nothing Then cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
             cnnBDTip.Close()
             cnnBDTip.Dispose()
         End Try
@@ -382,6 +384,8 @@ Partial Public Class frmPos_Cuenta
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datos :" & ex.Message & " " & strDatos
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -413,7 +417,7 @@ Partial Public Class frmPos_Cuenta
             Dim mLogEnt As System.IO.StreamWriter
             Dim mDirOfTerm As String = CurDir()
             mLogEnt = My.Computer.FileSystem.OpenTextFileWriter(Mid(mDirOfTerm, 1, 2) + "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" + mPos + ".log", True)
-            mLogEnt.WriteLine(UCase(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")) + strMsgLog, False)
+            mLogEnt.WriteLine(UCase(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")) + strMsgLog)
             mLogEnt.Close()
         Catch ex As Exception
         End Try
@@ -427,6 +431,8 @@ Partial Public Class frmPos_Cuenta
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDSum)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datos2 :" & ex.Message & " " & strDatos
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try

@@ -276,9 +276,9 @@ Partial Public Class frmPos_CuentasCerradas
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -560,9 +560,9 @@ Partial Public Class frmPos_CuentasCerradas
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPos.Dispose()
+            If cmdPos IsNot Nothing Then cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If darPos IsNot Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try

@@ -248,9 +248,9 @@ Partial Public Class frmPos_CuentasCerradas
                 mintMsgAut = 0
             Finally
                 Try
-                    cmdCer.Dispose()
+                    If cmdCer IsNot Nothing Then cmdCer.Dispose()
                     dapCer.Dispose()
-                    darCer.Close()
+                    If darCer IsNot Nothing Then darCer.Close()
                     cnnBDCer.Close()
                     cnnBDCer.Dispose()
                 Catch Ex As Exception
@@ -281,9 +281,9 @@ Partial Public Class frmPos_CuentasCerradas
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCer.Dispose()
+            If cmdCer IsNot Nothing Then cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If darCer IsNot Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try
@@ -317,6 +317,7 @@ Partial Public Class frmPos_CuentasCerradas
             fs.Close()
         Catch ex As Exception
         Finally
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
     Private Sub Asignar_DatosTel()

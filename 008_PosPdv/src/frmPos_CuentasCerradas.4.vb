@@ -94,6 +94,8 @@ Partial Public Class frmPos_CuentasCerradas
                 grdCta.DataSource = davCta
             End If
         Catch ex As Exception
+            davCta = New DataView : grdCta.DataSource = Nothing
+            MsgBox(ex.Message)
         Finally
             dapCta.Dispose()
             dasCta.Dispose()
@@ -241,9 +243,11 @@ Partial Public Class frmPos_CuentasCerradas
         modDataViewDsc = davDsc
         '---------------------------------------------------------------------------------------------
         If Mid(mVecPos, 5, 1) = "1" Then
-            ' Only the overall total is reset here; decTotCla keeps whatever it already holds
-            ' before the groups are added.
+            ' The overall total, the class totals and the class rows are reset before the
+            ' groups are added.
             decTotClasif = 0
+            For intK = 1 To 5 : decTotCla(intK) = 0 : Next intK
+            Try : davCla.Table.Clear() : Catch ex As Exception : End Try
             For intS = 1 To 8
                 ' Each of the 8 characters of mVecSup gives the class (0-4) for that group; a
                 ' missing or non-numeric character falls back to 4. For example, with "01234444"
@@ -280,13 +284,14 @@ Partial Public Class frmPos_CuentasCerradas
         pagesize = Nothing
         Dim positionX, positionY As Single
         Dim i As Integer
+        Dim fs As IO.FileStream = Nothing
         Try
             reader = New pdf.PdfReader(sourceFile)
             ' Size and rotation come from page 1 only, so every page gets the watermark at the
             ' position worked out for the first page.
             pagesize = reader.GetPageSizeWithRotation(1)
-            stamper = New pdf.PdfStamper(reader, _
-            New IO.FileStream(outputFile, IO.FileMode.Create))
+            fs = New IO.FileStream(outputFile, IO.FileMode.Create)
+            stamper = New pdf.PdfStamper(reader, fs)
             watermark = Image.GetInstance(watermarkImage)
 
             ' The image is shrunk only when it is wider or taller than the page; ScaleToFit keeps
@@ -314,10 +319,16 @@ Partial Public Class frmPos_CuentasCerradas
             Next
             ' Closing the stamper writes the output file, so it must come before the reader is
             ' closed.
-            stamper.Close()
-            reader.Close()
+            stamper.Close() : stamper = Nothing
+            reader.Close() : reader = Nothing
         Catch ex As Exception
             Throw ex
+        Finally
+            If stamper IsNot Nothing Then
+                Try : stamper.Close() : Catch ex As Exception : End Try
+            End If
+            If reader IsNot Nothing Then reader.Close()
+            If fs IsNot Nothing Then fs.Dispose()
         End Try
     End Sub
 

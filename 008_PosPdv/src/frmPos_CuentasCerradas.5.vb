@@ -128,11 +128,12 @@ Partial Public Class frmPos_CuentasCerradas
             End If
 
         Catch ex As Exception
+            bolFac = True
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdRfc.Dispose()
             dapRfc.Dispose()
-            darRfc.Close()
+            If darRfc IsNot Nothing Then darRfc.Close()
             cnnBDRfc.Close()
             cnnBDRfc.Dispose()
         End Try
@@ -192,11 +193,12 @@ Partial Public Class frmPos_CuentasCerradas
             End If
 
         Catch ex As Exception
+            bolFac = True
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdRfc.Dispose()
             dapRfc.Dispose()
-            darRfc.Close()
+            If darRfc IsNot Nothing Then darRfc.Close()
             cnnBDRfc.Close()
             cnnBDRfc.Dispose()
         End Try
@@ -230,7 +232,7 @@ Partial Public Class frmPos_CuentasCerradas
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -372,44 +374,47 @@ Partial Public Class frmPos_CuentasCerradas
     Private Sub Borrar_Cuenta()
         cnnBDCta.ConnectionString = modstrcnnBDPdv
         cnnBDCta.Open()
+        Try
 
-        ' The account is copied to PdvCtaCer before any of the deletes below, so the copy is made
-        ' from rows that still exist.
-        Grabar_Cta()
+            ' The account is copied to PdvCtaCer before any of the deletes below, so the copy is made
+            ' from rows that still exist.
+            Grabar_Cta()
 
-        ' intPtr is used as the key by all three deletes below, so it must be set before them.
-        Leer_Ptr()
-        Registrar_Cardex()
-        Registar_Pago()
+            ' intPtr is used as the key by all three deletes below, so it must be set before them.
+            Leer_Ptr()
+            Registrar_Cardex()
+            Registar_Pago()
 
-        ' PdvCta is matched on PdvCta_Con, while PdvCdx and PdvPag are matched on their _Ptr
-        ' column, all with the same intPtr.
-        strCta = "DELETE PdvCta WHERE PdvCta_Con = " & PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
+            ' PdvCta is matched on PdvCta_Con, while PdvCdx and PdvPag are matched on their _Ptr
+            ' column, all with the same intPtr.
+            strCta = "DELETE PdvCta WHERE PdvCta_Con = " & PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
 
-        strDatos = strCta
+            strDatos = strCta
 
-        Actualiza_datos()
+            Actualiza_datos()
 
-        strMsgLog = "Cuentas cerradas Borra cuenta Ptr:" & mPtr.ToString & "  Cta:" & mCta & "  Pos:" & mPos
-        Grabar_ErrLog()
+            strMsgLog = "Cuentas cerradas Borra cuenta Ptr:" & mPtr.ToString & "  Cta:" & mCta & "  Pos:" & mPos
+            Grabar_ErrLog()
 
-        strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " & PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
+            strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " & PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
 
-        strDatos = strCta
+            strDatos = strCta
 
-        Actualiza_datos()
+            Actualiza_datos()
 
-        strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " & PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
+            strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " & PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta)
 
-        strDatos = strCta
+            strDatos = strCta
 
-        Actualiza_datos()
+            Actualiza_datos()
 
-        cnnBDCta.Close()
-        cnnBDCta.Dispose()
+        Finally
+            cnnBDCta.Close()
+            cnnBDCta.Dispose()
+        End Try
 
     End Sub
 

@@ -31,7 +31,7 @@ Partial Public Class frmPos_CuentasCerradas
         Finally
             cmdPtr.Dispose()
             dapPtr.Dispose()
-            darPtr.Close()
+            If darPtr IsNot Nothing Then darPtr.Close()
             cnnBDPtr.Close()
             cnnBDPtr.Dispose()
         End Try
@@ -141,6 +141,7 @@ Partial Public Class frmPos_CuentasCerradas
             End If
             '----------------------------------------------------------
         Catch ex As Exception
+            Throw
         Finally
             dapCta2.Dispose()
             dasCta2.Dispose()
@@ -163,9 +164,10 @@ Partial Public Class frmPos_CuentasCerradas
             End If
             '----------------------------------------------------------
         Catch ex As Exception
+            Throw
         Finally
             dapCdx2.Dispose()
-            dasCdx2.Dispose()
+            If dasCdx2 IsNot Nothing Then dasCdx2.Dispose()
             cnnBDCdx2.Close()
             cnnBDCdx2.Dispose()
         End Try
@@ -185,6 +187,7 @@ Partial Public Class frmPos_CuentasCerradas
             End If
             '----------------------------------------------------------
         Catch ex As Exception
+            Throw
         Finally
             dapPag2.Dispose()
             dasPag2.Dispose()
@@ -197,6 +200,7 @@ Partial Public Class frmPos_CuentasCerradas
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try

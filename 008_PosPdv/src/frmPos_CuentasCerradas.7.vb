@@ -261,6 +261,7 @@ Partial Public Class frmPos_CuentasCerradas
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
                 Catch ex As Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
                 Try
                     strEmail1 = dr1.Item("aEmail").trim
@@ -284,8 +285,8 @@ Partial Public Class frmPos_CuentasCerradas
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub Enviar_EmailAlerta()
-        Dim myEmail As System.Net.Mail.MailMessage
-        Dim miEnvio As System.Net.Mail.SmtpClient
+        Dim myEmail As System.Net.Mail.MailMessage = Nothing
+        Dim miEnvio As System.Net.Mail.SmtpClient = Nothing
         Dim miadjunto1 As System.Net.Mail.Attachment
         Cursor.Current = Cursors.WaitCursor
         Try
@@ -345,6 +346,9 @@ Partial Public Class frmPos_CuentasCerradas
                 End If
 
             Catch ex As Exception
+            Finally
+                If myEmail IsNot Nothing Then myEmail.Dispose()
+                If miEnvio IsNot Nothing Then miEnvio.Dispose()
             End Try
         Catch ex As Exception
         End Try
@@ -388,7 +392,7 @@ Partial Public Class frmPos_CuentasCerradas
         Crear_Pdf49()
     End Sub
     Private Sub Crear_Pdf49()
-        Dim objRep As cyrAudCtaCer
+        Dim objRep As cyrAudCtaCer = Nothing
         Try
             objRep = New cyrAudCtaCer
             strRepPos = "49_FoliosCancelados"
@@ -409,9 +413,12 @@ Partial Public Class frmPos_CuentasCerradas
             ' Each export overwrites the same file. Errors are swallowed, and the mail step only
             ' checks that a file exists at this path and can be opened.
             objRep.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, strPath1)
-            objRep.Close()
-            objRep.Dispose()
         Catch ex As Exception
+        Finally
+            If objRep IsNot Nothing Then
+                objRep.Close()
+                objRep.Dispose()
+            End If
         End Try
     End Sub
 End Class

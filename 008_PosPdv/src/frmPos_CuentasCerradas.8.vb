@@ -247,8 +247,9 @@ Partial Public Class frmPos_CuentasCerradas
             Dim brush As System.Drawing.Brush = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
             ' The border is 30 pixels wide and inset 2 pixels, and the fill sits 1 pixel inside
             ' it. With a height of 20 that is a 15-pixel border and a 14-pixel fill.
-            e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
             e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+            brush.Dispose()
             ' The name starts at x 35, just right of the swatch.
             e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
             e.DrawFocusRectangle()
@@ -263,7 +264,7 @@ Partial Public Class frmPos_CuentasCerradas
             Try
                 ' The lookup goes through cmbWebColor, so only names loaded by Combo_Colores can
                 ' resolve. The combo's selection changes as a side effect.
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
             End Try
             Try
@@ -549,9 +550,9 @@ Partial Public Class frmPos_CuentasCerradas
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -231,9 +231,9 @@ Partial Public Class frmPos_CuentasCerradas
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCta.Dispose()                                                                            'Descarg. mĂ©todos y propiedades
+            If cmdCta IsNot Nothing Then cmdCta.Dispose() 'Descarg. mĂ©todos y propiedades
             dapCta.Dispose()                                                                            'Descarg. mĂ©todos y propiedades
-            darCta.Close()                                                                              'Cerrar DtaRdr
+            If darCta IsNot Nothing Then darCta.Close() 'Cerrar DtaRdr
             cnnBDCta.Close()                                                                            'Cerrar CN
             cnnBDCta.Dispose()                                                                          'Descarg.mĂ©todos y propiedades
         End Try
@@ -273,7 +273,7 @@ Partial Public Class frmPos_CuentasCerradas
         Finally
             cmdEmp.Dispose()                                                                            'Descarg. mĂ©todos y propiedades
             dapEmp.Dispose()                                                                            'Descarg. mĂ©todos y propiedades
-            darEmp.Close()                                                                              'Cerrar DtaRdr
+            If darEmp IsNot Nothing Then darEmp.Close() 'Cerrar DtaRdr
             cnnBDEmp.Close()                                                                            'Cerrar CN
             cnnBDEmp.Dispose()                                                                          'Descarg.mĂ©todos y propiedades
         End Try
@@ -334,6 +334,7 @@ Partial Public Class frmPos_CuentasCerradas
             davCdx = New DataView()                                                                 'Crea Vista
             davCdx = dasCdx.Tables("tabCdx").DefaultView                                            'Asigna Vista
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx.Dispose()                                                                        'Descarg. mĂ©todos y propiedades
             cnnBDCdx.Close()                                                                        'Cerrar CN

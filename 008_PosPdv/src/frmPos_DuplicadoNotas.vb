@@ -440,10 +440,10 @@ Public Class frmPos_DuplicadoNotas
                 datFec = Today.Date
             End Try
             ' Formatting to dd/MM/yyyy and converting back drops the time so the date can be
-            ' compared with Today. The conversion back follows the current culture's date order.
+            ' compared with Today. The conversion back reads the same dd/MM/yyyy pattern.
             strFec = Format(datFec, "dd/MM/yyyy").ToString()
             Try
-                datFec = strFec
+                datFec = Date.ParseExact(strFec, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
             Catch ex As Exception
                 datFec = Today.Date
             End Try
@@ -668,13 +668,15 @@ Public Class frmPos_DuplicadoNotas
         Dim Cb As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim PagSize As iTextSharp.text.Rectangle = Nothing
         Dim NumPags As Integer = 0
+        Dim Fs As FileStream = Nothing
         Dim PosX As Single
         Dim PosY As Single
         Try
             Rd = New iTextSharp.text.pdf.PdfReader(sourceFile)
             PagSize = Rd.GetPageSizeWithRotation(1)
 
-            Pdfst = New iTextSharp.text.pdf.PdfStamper(Rd, New FileStream(outputFile, FileMode.Create))
+            Fs = New FileStream(outputFile, FileMode.Create)
+            Pdfst = New iTextSharp.text.pdf.PdfStamper(Rd, Fs)
             Imgx = iTextSharp.text.Image.GetInstance(watermarkImage)
             ' Example: on a 226 × 600 page, a 300 × 150 image scales to 226 × 113 and sits at (0,
             ' 243.5). A 100 × 50 image keeps its size and sits at (63, 275).
@@ -699,6 +701,12 @@ Public Class frmPos_DuplicadoNotas
             Pdfst.Close()
             Rd.Close()
         Catch ex As Exception
+            Try
+                If Pdfst IsNot Nothing Then Pdfst.Close()
+            Catch
+            End Try
+            If Rd IsNot Nothing Then Rd.Close()
+            If Fs IsNot Nothing Then Fs.Close()
             Throw ex
         End Try
     End Sub
@@ -827,10 +835,14 @@ Public Class frmPos_DuplicadoNotas
                     Try
                         SmtpMail.Send(mailMsg)
                         bolInter = True
+                    Catch ex As Exception
+                        mMsg1 = "No se pudo enviar el correo"
+                        mMsg1Aut = "NO  AUTORIZADO"
+                        mintMsgAut = 0
+                        Exhibir_Mensaje()
+                    Finally
                         ' Releases the open handle on the ticket PDF.
                         mailMsg.Attachments.Dispose()
-                    Catch ex As Exception
-
                     End Try
                 End If
             Catch ex As Exception

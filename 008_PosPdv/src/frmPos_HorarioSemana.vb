@@ -190,6 +190,7 @@ Public Class frmPos_HorarioSemana
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -288,12 +289,13 @@ Public Class frmPos_HorarioSemana
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             cmdHor.Dispose()
             dapHor.Dispose()
             ' The reader must be closed before the next call runs another command on the same open
             ' connection.
-            darHor.Close()
+            If darHor IsNot Nothing Then darHor.Close()
         End Try
     End Sub
     Private Sub Nombre_DelDia()
@@ -349,26 +351,30 @@ Public Class frmPos_HorarioSemana
             datFecX = datFec.AddDays(intI)
             intDiaAno = datFecX.DayOfYear
             intDiaSem = datFecX.DayOfWeek
+            Nombre_DelDia()
             Leer_Horario()
 
             If bolExisteHor Then
+                Dim drvNuevo As DataRowView = Nothing
                 Try
-                    With davCdx2.AddNew()
+                    drvNuevo = davCdx2.AddNew()
+                    With drvNuevo
                         .BeginEdit()
-                        ' Copies row intI of davCdx, which is ordered by aFec, so position rather
-                        ' than datFecX picks the row. When davCdx has fewer rows, the error is
-                        ' swallowed and that day is left out.
-                        .Item("aNum") = davCdx.Item(intI).Item("aNum")
-                        .Item("aNomL") = davCdx.Item(intI).Item("aNomL")
-                        .Item("aDia") = davCdx.Item(intI).Item("aDia")
-                        .Item("aHr1") = davCdx.Item(intI).Item("aHr1")
-                        .Item("aHr2") = davCdx.Item(intI).Item("aHr2")
-                        .Item("aFec") = davCdx.Item(intI).Item("aFec")
-                        .Item("aNomDia") = davCdx.Item(intI).Item("aNomDia")
+                        ' The employee comes from davCdx. The day, hours, date and day name come
+                        ' from the shift Leer_Horario read for datFecX. When davCdx has no rows,
+                        ' the error is swallowed and that day is left out.
+                        .Item("aNum") = davCdx.Item(0).Item("aNum")
+                        .Item("aNomL") = davCdx.Item(0).Item("aNomL")
+                        .Item("aDia") = CStr(intDiaAno)
+                        .Item("aHr1") = strHor1
+                        .Item("aHr2") = strHor2
+                        .Item("aFec") = datFecX
+                        .Item("aNomDia") = strDia
                         .EndEdit()
                     End With
 
                 Catch ex As Exception
+                    If drvNuevo IsNot Nothing Then drvNuevo.CancelEdit()
                 End Try
             End If
         Next
@@ -625,6 +631,7 @@ Public Class frmPos_HorarioSemana
             Try
                 ' The name must equal one of the KnownColor names in the list. Otherwise no item
                 ' is selected, the index read below fails, and strColor becomes Color.Empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

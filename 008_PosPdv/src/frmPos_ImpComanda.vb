@@ -241,6 +241,7 @@ Public Class frmPos_ImpComanda
                                     cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                     cyrReporte2.PrintToPrinter(1, False, 0, 0)
                                 Catch ex As Exception
+                                    MessageBox.Show("Error al imprimir reporte:" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
                                 Me.Close()
                             End If
@@ -285,6 +286,7 @@ Public Class frmPos_ImpComanda
                                     cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                     cyrReporte2.PrintToPrinter(1, False, 0, 0)
                                 Catch ex As Exception
+                                    MessageBox.Show("Error al imprimir reporte:" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
                                 Me.Close()
                             End If
@@ -320,15 +322,17 @@ Public Class frmPos_ImpComanda
     Private Sub Agregar_Pagado()
         ' Pone el mensaje en caso de ser un reimpresion
         Try
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") + mstrFolio
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") + mstrFolio
+            End If
         Catch EX As Exception
             mstrFolio = ""
         End Try
         strPdf1 = mPathPdf + "Notas\" + mstrFolio + ".pdf"
         strPdf2 = mPathPdf + "Notas\" + mstrFolio + "P.pdf"
         ' Order: drop the leftover "P" copy, stamp into it, delete the original, then rename the
-        ' copy to the original name. Every step ignores its own error and the next step still
-        ' runs.
+        ' copy to the original name. A failed stamp stops here and keeps the original; the other
+        ' steps ignore their own error and the next step still runs.
         If File.Exists(strPdf1) Then
             Try
                 FileSystem.Kill(strPdf2)
@@ -338,6 +342,7 @@ Public Class frmPos_ImpComanda
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Exit Sub
             End Try
             Try
                 ' The original must be gone before the rename, because Rename fails when the
@@ -365,12 +370,14 @@ Public Class frmPos_ImpComanda
         Dim cb As PdfContentByte = Nothing
         Dim pageSize As iTextSharp.text.Rectangle = Nothing
         Dim pageCount As Integer = 0
+        Dim fs As FileStream = Nothing
         Try
             reader = New PdfReader(sourceFile)
             pageSize = reader.GetPageSizeWithRotation(1)
             ' The reader keeps the source open, so the output path must differ from the source.
             ' FileMode.Create overwrites any existing output.
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
             img = iTextSharp.text.Image.GetInstance(watermarkImage)
             Dim x As Single
             Dim y As Single
@@ -393,6 +400,8 @@ Public Class frmPos_ImpComanda
             stamper.Close()
             reader.Close()
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub

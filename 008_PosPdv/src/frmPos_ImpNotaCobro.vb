@@ -186,7 +186,7 @@ Public Class frmPos_ImpNotaCobro
                     End If
                     ' When mBolStaNR is False, an existing C or Cu template is kept under the same
                     ' path, and a missing one falls back to cyrNotaC000.rpt. When it is True, the
-                    ' existence of that C or Cu file decides between cyrNotaCN plus mForNot and
+                    ' existence of that C or Cu file and of the CN file decides between cyrNotaCN plus mForNot and
                     ' cyrNotaCN000.rpt. With mForNot "001", the paths are cyrNotaC001.rpt and
                     ' cyrNotaCN001.rpt.
                     Select Case mBolStaNR
@@ -201,7 +201,7 @@ Public Class frmPos_ImpNotaCobro
                                 strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaC000.rpt"
                             End If
                         Case bolOk
-                            If File.Exists(strRep) Then
+                            If File.Exists(strRep) AndAlso File.Exists(strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN" & mForNot & ".rpt") Then
                                 strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN" & mForNot & ".rpt"
                             Else
                                 strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCN000.rpt"
@@ -211,7 +211,7 @@ Public Class frmPos_ImpNotaCobro
                     If Mid(mVecPdv, 102, 1) = "1" Then
                         ' Flag 102 of mVecPdv replaces whatever was chosen above, with no
                         ' existence check. From here on, any exception lands in the outer Catch,
-                        ' which silently skips printing and the PDF.
+                        ' which reports it and skips printing and the PDF.
                         strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaCb" & mForNot & ".rpt"
                     End If
                     cyrReporte3.Load(strRep)
@@ -422,6 +422,10 @@ Public Class frmPos_ImpNotaCobro
                     End If
                     '
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                    If mExhRep <> 1 Then
+                        Me.Close()
+                    End If
                 End Try
         End Select
         '
@@ -551,9 +555,11 @@ Public Class frmPos_ImpNotaCobro
     Private Sub Agregar_Pagado()
         Try
             ' Pads the folio to six characters, e.g. "123" becomes "000123". A folio longer than
-            ' six makes StrDup throw and the folio becomes empty. The shared mstrFolio keeps the
+            ' six is kept as is. The shared mstrFolio keeps the
             ' padded value.
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try
@@ -571,6 +577,7 @@ Public Class frmPos_ImpNotaCobro
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Return
             End Try
             Try
                 Kill(strPdf1)
@@ -593,6 +600,7 @@ Public Class frmPos_ImpNotaCobro
         ' Page 1's size, rotation included, is used to place the image on every page.
         Dim pageSize As Rectangle
         Dim objStamper As PdfStamper = Nothing
+        Dim fsSalida As System.IO.FileStream = Nothing
         Dim imgMarca As Image = Nothing
         Dim imageContent As PdfContentByte = Nothing
         Dim locationX As Single
@@ -610,9 +618,9 @@ Public Class frmPos_ImpNotaCobro
             '    en el resto de las páginas del PDF 
             pageSize = objReader.GetPageSizeWithRotation(1)
             'Hacer instancias de la clase PdfStamper 
-            objStamper = New PdfStamper(objReader, _
-              New System.IO.FileStream(outputFile, _
-                  System.IO.FileMode.Create))
+            fsSalida = New System.IO.FileStream(outputFile, _
+                  System.IO.FileMode.Create)
+            objStamper = New PdfStamper(objReader, fsSalida)
             'La imagen de la marca de agua 
             imgMarca = Image.GetInstance(watermarkImage)
             'Si el tamaño de la imagen de marca de agua es más grande que 
@@ -651,6 +659,8 @@ Public Class frmPos_ImpNotaCobro
             objReader.Close()
         Catch ex As Exception
             ' Agregar_Pagado catches this, so a failed stamp does not stop the form.
+            If objReader IsNot Nothing Then objReader.Close()
+            If fsSalida IsNot Nothing Then fsSalida.Close()
             Throw ex
         End Try
     End Sub

@@ -164,6 +164,7 @@ Public Class frmPos_ImpNotaCover
         Select Case modRep
             Case 3
                 Try
+                    If cyrReporte3 IsNot Nothing Then cyrReporte3.Dispose()
                     cyrReporte3 = New ReportDocument
                     ' The layout file is chosen by mForNot, e.g. mForNot "2" loads
                     ' cyrNotaCover2.rpt from the install folder.
@@ -269,8 +270,8 @@ Public Class frmPos_ImpNotaCover
                             Case 2
                         End Select
                     Else
-                        ' Printing and the PDF export share one Try, so a printer error also skips
-                        ' the PDF. The form still closes afterwards.
+                        ' A printer error is shown to the user and the PDF is still written. The
+                        ' form still closes afterwards.
                         Try
                             cyrReporte3.PrintOptions.PrinterName = mNomImpNot
                             ' mSoloEnv 1 only saves the PDF without printing; 0 and 2 print one
@@ -282,13 +283,15 @@ Public Class frmPos_ImpNotaCover
                                 Case 2
                                     cyrReporte3.PrintToPrinter(1, False, 0, 0)
                             End Select
-                            Crear_Pdf()
                         Catch ex As Exception
+                            MessageBox.Show(ex.Message)
                         End Try
+                        Crear_Pdf()
                         Me.Close()
                     End If
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
         End Select
 
@@ -395,7 +398,9 @@ Public Class frmPos_ImpNotaCover
     Private Sub Agregar_Pagado()
 
         Try
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try
@@ -440,6 +445,7 @@ Public Class frmPos_ImpNotaCover
         Dim reader As PdfReader = Nothing
         Dim r As Rectangle
         Dim stamper As PdfStamper = Nothing
+        Dim fs As FileStream = Nothing
         Dim img As Image = Nothing
         Dim cb As PdfContentByte = Nothing
         Dim rect As Rectangle = Nothing
@@ -455,7 +461,8 @@ Public Class frmPos_ImpNotaCover
             r = reader.GetPageSizeWithRotation(1)
 
             ' open the wtermarked PDF
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
 
             ' create the imaage form the file
             img = Image.GetInstance(watermarkImage)
@@ -502,6 +509,19 @@ Public Class frmPos_ImpNotaCover
             reader.Close()
 
         Catch ex As System.Exception
+
+            Try
+                If stamper IsNot Nothing Then stamper.Close()
+            Catch
+            End Try
+            Try
+                If fs IsNot Nothing Then fs.Close()
+            Catch
+            End Try
+            Try
+                If reader IsNot Nothing Then reader.Close()
+            Catch
+            End Try
 
             ' throw the exception ot the caller wich will handle the pdfReader if needed
             Throw ex

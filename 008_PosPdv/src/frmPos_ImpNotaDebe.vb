@@ -154,13 +154,16 @@ Public Class frmPos_ImpNotaDebe
     End Sub
 
     ''' <summary>
-    ''' Only mode 1 loads a report in ExhibeReporte, so only that mode releases it here. Errors
+    ''' Mode 1 and the audit note load a report, so it is released here in every mode. Errors
     ''' while closing are ignored.
     ''' </summary>
     Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
             Select Case modRep
                 Case 1  'facturas
+                    cyrReporte1.Close()
+                    cyrReporte1.Dispose()
+                Case Else
                     cyrReporte1.Close()
                     cyrReporte1.Dispose()
             End Select
@@ -201,9 +204,9 @@ Public Class frmPos_ImpNotaDebe
                                 End If
                             End If
                         Case cInte
-                            ' This existence test checks the D or Du name built above. The result
-                            ' then selects cyrNotaDN plus the format, or cyrNotaDN000.
-                            If File.Exists(strRep) Then
+                            ' This existence test checks cyrNotaDN plus the format. A missing
+                            ' file falls back to cyrNotaDN000.
+                            If File.Exists(strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN" & mForNot & ".rpt") Then
                                 strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN" & mForNot & ".rpt"
                             Else
                                 strRep = strPF & strDirZalvirio & strDirPdv & "\cyrNotaDN000.rpt"
@@ -342,7 +345,7 @@ Public Class frmPos_ImpNotaDebe
                         strExhRep = mExhRep
                     End If
                     ' "1" shows a preview in the viewer. Anything else prints straight to the note
-                    ' printer and closes the form, even when printing fails.
+                    ' printer and closes the form. A print failure is shown before closing.
                     If strExhRep = "1" Then
                         cyrReporte1.PrintOptions.PrinterName = mNomImpNot
                         CrystalReportViewer1.ReportSource = cyrReporte1
@@ -352,6 +355,8 @@ Public Class frmPos_ImpNotaDebe
                             ' One copy, not collated. Start and end page 0 print all pages.
                             cyrReporte1.PrintToPrinter(1, False, 0, 0)
                         Catch ex As Exception
+                            MessageBox.Show("Error al imprimir nota: " & ex.Message, _
+                             "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                         Me.Close()
                     End If
@@ -432,8 +437,10 @@ Public Class frmPos_ImpNotaDebe
     Private Sub Agregar_Pagado()
         Try
             ' Pads the folio to six digits, e.g. "123" becomes "000123". A folio longer than six
-            ' characters makes the count negative, StrDup throws, and the folio becomes empty.
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            ' characters is kept as it is.
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") & mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try
@@ -450,6 +457,7 @@ Public Class frmPos_ImpNotaDebe
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Exit Sub
             End Try
             Try
                 Kill(strPdf1)
@@ -471,6 +479,7 @@ Public Class frmPos_ImpNotaDebe
         Dim rectangle As iTextSharp.text.Rectangle
         Dim st As iTextSharp.text.pdf.PdfStamper = Nothing
         Dim img As iTextSharp.text.Image = Nothing
+        Dim fs As FileStream = Nothing
         Dim cb As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim rect As iTextSharp.text.Rectangle = Nothing
         Dim n As Integer = 0
@@ -482,7 +491,8 @@ Public Class frmPos_ImpNotaDebe
             ' Only the size of page 1, rotation included, is read. Every page gets the image at
             ' the same position.
             rect = Pr.GetPageSizeWithRotation(1)
-            st = New iTextSharp.text.pdf.PdfStamper(Pr, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            st = New iTextSharp.text.pdf.PdfStamper(Pr, fs)
             img = iTextSharp.text.Image.GetInstance(watermarkImage)
 
 
@@ -515,6 +525,12 @@ Public Class frmPos_ImpNotaDebe
             st.Close()
             Pr.Close()
         Catch ex As Exception
+            Try
+                If st IsNot Nothing Then st.Close()
+            Catch
+            End Try
+            If fs IsNot Nothing Then fs.Close()
+            If Pr IsNot Nothing Then Pr.Close()
             Throw ex
         End Try
     End Sub

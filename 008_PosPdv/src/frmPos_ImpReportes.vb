@@ -394,6 +394,9 @@ Partial Public Class frmPos_ImpReportes
                 Case 65
                     cyrReporte65.Close()
                     cyrReporte65.Dispose()
+                Case 67
+                    cyrReporte67.Close()
+                    cyrReporte67.Dispose()
                 Case 68
                     cyrReporte68.Close()
                     cyrReporte68.Dispose()

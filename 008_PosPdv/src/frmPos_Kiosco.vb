@@ -186,7 +186,7 @@ Public Class frmPos_Kiosco
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -205,18 +205,22 @@ Public Class frmPos_Kiosco
 ValidaCtaAuto:
                 '-- Obtener el folio
                 strFol = "EXEC dbo.sp_FolioCta"
-                ' Genera_Folio swallows errors, so after a failure intFolio keeps the value from
-                ' the previous call.
+                ' Genera_Folio swallows errors and leaves intFolio at -1 after a failure, so no
+                ' account is created then.
                 Genera_Folio()
+                If intFolio < 0 Then
+                    Beep()
+                    Me.Close()
+                    Exit Sub
+                End If
                 intKont += 1
                 Try
                     If Mid(mVecPos, 28, 1) = "1" Then
                         mCta = intFolio.ToString.Trim
                     Else
                         ' Pads the folio to six digits, so 42 becomes "000042". A folio longer
-                        ' than six digits makes the StrDup count negative, which throws. mCta is
-                        ' then left empty, and PreparaStr sends that as NULL.
-                        mCta = StrDup(6 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                        ' than six digits keeps its last six, as PdvCta_Cta holds six.
+                        mCta = Strings.Right(intFolio.ToString.Trim.PadLeft(6, "0"c), 6)
                     End If
                 Catch ex As Exception
                     mCta = ""
@@ -315,7 +319,7 @@ ValidaCtaAuto:
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -400,7 +404,7 @@ ValidaCtaAuto:
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -412,6 +416,7 @@ ValidaCtaAuto:
     ''' </summary>
     Private Sub Genera_Folio()
         Try
+            intFolio = -1
             ' Abrir conexión a la base de datos
             cnnBDFol.ConnectionString = modstrcnnBDPdv
             cnnBDFol.Open()
@@ -492,7 +497,7 @@ ValidaCtaAuto:
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -518,7 +523,7 @@ ValidaCtaAuto:
             ' D:\Pos and mPos 05, the file is D:\SierraDocs\Bitacoras\Pdv\Bitacora_Pos05.log.
             ' Lines are appended, and any error, such as a missing folder, is ignored.
             Archivo = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
-            Archivo.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            Archivo.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             Archivo.Close()
 
         Catch ex As Exception

@@ -32,6 +32,7 @@ Public Class frmPos_MasOpcCta : Inherits System.Windows.Forms.Form
 
     Dim strDatos As String
     Dim cmdDatos As New SqlClient.SqlCommand
+    Dim bolErrCta As Boolean
 
     Dim strPathBtnCua As String = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Cuadrados"
     Dim strPathBtnRed As String = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Redondos"
@@ -282,14 +283,21 @@ Fin:
             ' entry is made then.
             If mCta <> "" Then
                 Borrar_Comandas()
-                strTipo = "B"
-                strActividad = "Cancelar comandas " & mCta & "  Pos: " & mPos
-                Registra_seguridad()
-                mMsg1 = "Comandas eliminadas de " & mCta
-                mMsg1Aut = "COMANDAS ELIMINADAS"
-                mintMsgAut = 0
-                Beep()
-                Exhibir_Mensaje()
+                If bolErrCta Then
+                    mMsg1 = "No se eliminaron las comandas de " & mCta
+                    mMsg1Aut = "COMANDAS NO ELIMINADAS"
+                    mintMsgAut = 0
+                    Exhibir_Mensaje()
+                Else
+                    strTipo = "B"
+                    strActividad = "Cancelar comandas " & mCta & "  Pos: " & mPos
+                    Registra_seguridad()
+                    mMsg1 = "Comandas eliminadas de " & mCta
+                    mMsg1Aut = "COMANDAS ELIMINADAS"
+                    mintMsgAut = 0
+                    Beep()
+                    Exhibir_Mensaje()
+                End If
             End If
         Else
             mMsg1 = "Opción no autorizada"
@@ -354,15 +362,17 @@ Fin:
     End Sub
 
     ''' <summary>
-    ''' Any SQL error is swallowed, and the caller still logs and announces success.
+    ''' Any SQL error sets bolErrCta, so the caller skips the log and the success message.
     ''' </summary>
     Private Sub Actualiza_datosCta()
+        bolErrCta = False
         Try
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrCta = True
         Finally
             'Cerrar Conexiones
             cmdDatos.Dispose()
@@ -661,8 +671,11 @@ Fin:
             Dim brushX As New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
             ' A 30-pixel swatch outline is drawn first, then filled one pixel inside. The colour
             ' name starts at x 35, just past it.
-            e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            Using penX As New Pen(Brushes.Black)
+                e.Graphics.DrawRectangle(penX, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+            End Using
             e.Graphics.FillRectangle(brushX, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+            brushX.Dispose()
             e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
             e.DrawFocusRectangle()
         End If
@@ -674,7 +687,7 @@ Fin:
             strColor = Nothing
         Else
             Try
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
             End Try
             ' If no item is selected, Items(-1) throws and the colour ends up as Color.Empty.

@@ -205,9 +205,10 @@ Public Class frmPos_MasOpcNot
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
-            ' Any database error is swallowed, so the form closes as if the save worked.
+            ' Any database error is shown to the user before the form closes.
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            MsgBox(exc.Message, MsgBoxStyle.Exclamation)
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -561,7 +562,7 @@ Public Class frmPos_MasOpcNot
             Exit Sub
         End If
         Try
-            cmbWebColor.SelectedItem = strImgX
+            cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
         Catch ex As Exception
         End Try
         Try

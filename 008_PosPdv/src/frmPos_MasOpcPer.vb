@@ -232,7 +232,7 @@ Public Class frmPos_MasOpcPer
     End Sub
     Private Sub Actualiza_datos()
 
-        ' Any failure to open or execute is caught with no message, and Proceso_Enter closes the
+        ' Any failure to open or execute is shown in a message, and Proceso_Enter closes the
         ' form anyway.
         Try
             ' The connection string is set on every call because the Finally block disposes this
@@ -246,6 +246,7 @@ Public Class frmPos_MasOpcPer
             cmdDatos.Parameters.AddWithValue("@Con", ValorParametro(CStr(mPtr)))
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             ' cmdDatos is created with the field, so this Dispose never meets Nothing even if Open
             ' fails.
@@ -525,8 +526,9 @@ Public Class frmPos_MasOpcPer
         If e.Index = -1 Then Exit Sub
 
         Dim objBrush As Brush = New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(objBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        objBrush.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
@@ -538,7 +540,7 @@ Public Class frmPos_MasOpcPer
             Exit Sub
         End If
         Try
-            cmbWebColor.SelectedItem = strImgX
+            cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
         Catch ex As Exception
 
         End Try

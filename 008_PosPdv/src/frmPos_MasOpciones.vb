@@ -58,6 +58,7 @@ Public Class frmPos_MasOpciones
   Dim strAdj As String
   Dim strImgX As String
   Dim strColor As Color
+  Dim lstImgBtn As New System.Collections.Generic.List(Of Image)
   Dim strPf As String
 
   Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -92,6 +93,12 @@ Public Class frmPos_MasOpciones
       res.ResizeForm(Me, mWidht, mHeight)
       Me.CenterToScreen()
     End If
+  End Sub
+  Private Sub frmPos_MasOpciones_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    For Each imgBtn As Image In lstImgBtn
+      imgBtn.Dispose()
+    Next
+    lstImgBtn.Clear()
   End Sub
   Private Sub btnAsiNom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAsiNom.Click
     If Mid(mVecEmp, 90, 1) = "1" Then
@@ -636,7 +643,9 @@ Public Class frmPos_MasOpciones
     Finally
       cmdTkn.Dispose()
       dapTkn.Dispose()
-      darTkn.Close()
+      If darTkn IsNot Nothing Then
+        darTkn.Close()
+      End If
     End Try
   End Sub
   Private Sub Cargar_teclado()
@@ -769,7 +778,9 @@ Public Class frmPos_MasOpciones
         End Try
       Else
         Try
-          intB6(intBtn).BackgroundImage = Image.FromFile(strAdj)
+          Dim imgBtn As Image = Image.FromFile(strAdj)
+          lstImgBtn.Add(imgBtn)
+          intB6(intBtn).BackgroundImage = imgBtn
         Catch ex As Exception
         End Try
       End If
@@ -829,10 +840,11 @@ Public Class frmPos_MasOpciones
     End If
     Dim brushColor As Brush = New SolidBrush _
     (Drawing.Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-    e.Graphics.DrawRectangle(New Drawing.Pen(Brushes.Black), _
+    e.Graphics.DrawRectangle(Pens.Black, _
         e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
     e.Graphics.FillRectangle(brushColor, e.Bounds.Left + 3, _
                       e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+    brushColor.Dispose()
     e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), _
       cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
     e.DrawFocusRectangle()
@@ -847,6 +859,7 @@ Public Class frmPos_MasOpciones
       ' Resolves the name through the combo items, so it must match a KnownColor name exactly.
       ' When nothing is selected, SelectedIndex is -1, the lookup throws, and the colour becomes
       ' Nothing.
+      cmbWebColor.SelectedIndex = -1
       cmbWebColor.SelectedItem = strImgX
     Catch ex As Exception
     End Try

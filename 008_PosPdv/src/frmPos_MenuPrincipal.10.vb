@@ -224,10 +224,10 @@ Partial Public Class frmPos_MenuPrincipal
         sDes = Mid$(CurDir, 1, 2) + "\NorvexDocs\Pdv\Instalador"
 
         Try : Kill(sDes + "\Instalar.msi") : Catch ex As Exception : End Try
-        Try : FileCopy(sFue + "\Instalar.msi", sDes + "\Instalar.msi") : Catch ex As Exception : End Try
+        Try : FileCopy(sFue + "\Instalar.msi", sDes + "\Instalar.msi") : Catch ex As Exception : MessageBox.Show("No se pudo copiar el instalador desde el servidor." + vbCr + ex.Message, "Actualización de software...", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub : End Try
 
         Try : Kill(sDes + "\ActPdv.exe") : Catch ex As Exception : End Try
-        Try : FileCopy(sFue + "\ActPdv.exe", sDes + "\ActPdv.exe") : Catch ex As Exception : End Try
+        Try : FileCopy(sFue + "\ActPdv.exe", sDes + "\ActPdv.exe") : Catch ex As Exception : MessageBox.Show("No se pudo copiar el actualizador desde el servidor." + vbCr + ex.Message, "Actualización de software...", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub : End Try
 
         System.Threading.Thread.Sleep(5000)
 
@@ -343,10 +343,12 @@ Partial Public Class frmPos_MenuPrincipal
 
             Case 1
 
+                lblCtasAbi.Visible = True
                 lblCtasAbi.Text = intCtaAbi.ToString + "   Cuenta abierta"
 
             Case Else
 
+                lblCtasAbi.Visible = True
                 lblCtasAbi.Text = intCtaAbi.ToString + "   Cuentas abiertas"
 
         End Select
@@ -389,6 +391,7 @@ Partial Public Class frmPos_MenuPrincipal
 
         Else
 
+            lblPluNoEnr.Visible = True
             lblPluNoEnr.BackColor = Color.Red
 
         End If
@@ -703,9 +706,9 @@ Partial Public Class frmPos_MenuPrincipal
         Catch ex As Exception
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
 
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
@@ -765,7 +768,7 @@ Partial Public Class frmPos_MenuPrincipal
         Finally
             cmdLoc.Dispose()
             dapLoc.Dispose()
-            darLoc.Close()
+            If Not darLoc Is Nothing Then darLoc.Close()
 
             cnnBDLoc.Close()
             cnnBDLoc.Dispose()

@@ -211,8 +211,8 @@ Partial Public Class frmPos_MenuPrincipal
         End If
 
         strArchBitacora1 = "Bitacora_Pos" & mPos & ".log"
-        ' Month and day are not zero-padded, so the length of the date suffix varies.
-        strArchBitacora2 = "Bitacora_Pos" & mPos & "_" & Today.Year.ToString & Today.Month.ToString & Today.Day.ToString & ".log"
+        ' Month and day are zero-padded, so the date suffix always has eight digits.
+        strArchBitacora2 = "Bitacora_Pos" & mPos & "_" & Today.ToString("yyyyMMdd") & ".log"
 
         Proceso_Bitacora()
 
@@ -539,7 +539,7 @@ Partial Public Class frmPos_MenuPrincipal
             Try
                 ' PosBak.txt is a marker file. Its presence is what lets Verifica_cnxBdPdv2 take
                 ' the backup-server path.
-                System.IO.File.Create(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\PosBak.txt")
+                System.IO.File.Create(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\PosBak.txt").Close()
             Catch ex As Exception
             End Try
         Else

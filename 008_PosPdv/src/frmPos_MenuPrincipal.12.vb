@@ -111,7 +111,9 @@ Partial Public Class frmPos_MenuPrincipal
     ''' </summary>
     Private Sub Asignar_BotonPanTeclado()
         Try
+            Dim imgAnt As Image = intB3(intBtn).BackgroundImage
             intB3(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
 
         End Try
@@ -348,10 +350,11 @@ Partial Public Class frmPos_MenuPrincipal
         Dim _Brush As System.Drawing.Brush = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
 
         'Draw Box
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
         'Refill Box So It forms a border
         e.Graphics.FillRectangle(_Brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        _Brush.Dispose()
 
 
         'Draw String
@@ -366,7 +369,7 @@ Partial Public Class frmPos_MenuPrincipal
             strColor = Nothing
         Else
             Try
-                cmbWebColor.SelectedItem = strImgX
+                cmbWebColor.SelectedIndex = cmbWebColor.Items.IndexOf(strImgX)
             Catch ex As Exception
 
             End Try
@@ -406,7 +409,7 @@ Partial Public Class frmPos_MenuPrincipal
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -563,7 +566,7 @@ Partial Public Class frmPos_MenuPrincipal
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
 
@@ -650,7 +653,7 @@ Partial Public Class frmPos_MenuPrincipal
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 

@@ -51,6 +51,8 @@ Partial Public Class frmPos_MenuPrincipal
             F.WriteLine(mInstLoc, True)
             F.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error al guardar...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
         txtInstLoc.Visible = False
         btnInstLoc.Visible = False
@@ -80,8 +82,9 @@ Partial Public Class frmPos_MenuPrincipal
         mintRes = 0
         Try
             objStreamReader = New StreamReader(Mid(CurDir(), 1, 2) & "\NorvexDocs\Pdv\" & "Res1280x1024.txt")
-            strLinea = objStreamReader.ReadLine().TrimEnd()
+            strLinea = objStreamReader.ReadLine()
             Try
+                strLinea = strLinea.TrimEnd()
                 mintRes = CInt(strLinea)
             Catch ex As Exception
                 mintRes = 14

@@ -123,11 +123,13 @@ Partial Public Class frmPos_MenuPrincipal
             Beep()
             MessageBox.Show("Debe ingresar un número de terminal pos", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
         If modSvrSql = "" Then
             Beep()
             MessageBox.Show("Debe ingresar la instancia de Sql", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
 
         modstrBDPdv = "BDPdv"
@@ -428,7 +430,7 @@ Partial Public Class frmPos_MenuPrincipal
                 Catch ex As Exception
 
                 End Try
-                strAdj = "C:\JalsanixDocs\Pdv\Botones\Base\BaseSistema\JalsanixD300_Logotipo.png"
+                strAdj = VB.Left(CurDir(), 2) + "\JalsanixDocs\Pdv\Botones\Base\BaseSistema\JalsanixD300_Logotipo.png"
                 Try
                     PictureBox1.Image = Image.FromFile(strAdj)
                     PictureBox1.BackColor = Color.White
@@ -450,6 +452,7 @@ Partial Public Class frmPos_MenuPrincipal
             If strAdj = "" Or strAdj = Nothing Then strImgX = "Blue"
 
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 

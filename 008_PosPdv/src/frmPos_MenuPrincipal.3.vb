@@ -337,10 +337,10 @@ Partial Public Class frmPos_MenuPrincipal
                             txtCve.Focus()
                             Exit Sub
                         Else
-                            ' Registrar_Entrada swallows its own errors, so Actualizar_Emp runs
-                            ' even when the clock-in row was not inserted.
+                            ' Actualizar_Emp runs only when Registrar_Entrada inserted the
+                            ' clock-in row.
                             Registrar_Entrada()
-                            Actualizar_Emp()
+                            If bolEntradaReg Then Actualizar_Emp()
                         End If
                     Else
                         mMsg1 = "Error en lectura de huella digital"
@@ -357,7 +357,7 @@ Partial Public Class frmPos_MenuPrincipal
                 Else
 
                     Registrar_Entrada()
-                    Actualizar_Emp()
+                    If bolEntradaReg Then Actualizar_Emp()
                 End If
 
             Else
@@ -812,8 +812,11 @@ Partial Public Class frmPos_MenuPrincipal
 
     End Sub
 
+    Private bolEntradaReg As Boolean
+
     Private Sub Registrar_Entrada()
         Try
+            bolEntradaReg = False
 
             strHora = Format(Now(), "HH:mm").ToString
             strFechaG = Format(Now(), "yyyyMMdd HH:mm:ss").ToString
@@ -834,10 +837,12 @@ Partial Public Class frmPos_MenuPrincipal
 
             dapPdv.InsertCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
-            Actualiza_datos()
+            Actualiza_datosCta()
+            bolEntradaReg = True
 
         Catch ex As Exception
-
+            bolEntradaReg = False
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -897,8 +902,8 @@ Partial Public Class frmPos_MenuPrincipal
 
     ''' <summary>
     ''' Opens the connection, runs strDatos and closes it on every call. ConnectionString is set
-    ''' each time because the connection is disposed at the end. Execution errors are swallowed, so
-    ''' the caller cannot tell whether the statement ran.
+    ''' each time because the connection is disposed at the end. Errors are passed on to the
+    ''' caller after the connection is closed.
     ''' </summary>
     Private Sub Actualiza_datosCta()
 
@@ -924,6 +929,7 @@ Partial Public Class frmPos_MenuPrincipal
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            Throw
         Finally
             'Eliminar la instrucción SQL
             cmdDatos.Dispose()

@@ -41,6 +41,19 @@ Public Class BakEspTests
     End Sub
 
     <Fact>
+    Public Sub BakEsp_RunFromAnotherDrive_CopiesTheDatabaseToTheMirror()
+        fx.OtherDrive("/SierraDocs/Pdv/Pdf/BdPdv")
+        Espejo("1", Drive & "/Espejo")
+
+        Assert.Equal(0, DriveFixture.RunProgram("006_BakEsp", "BakEsp.exe", "1"))
+
+        Dim data = Drive & "/Espejo/SierraBD/Pdv/BdPdv_Data.MDF"
+        Assert.True(File.Exists(data), "no " & data)
+        Assert.Equal(1, Cuentas(fx, data, "000042"))
+        Assert.False(fx.Attached("BDPdv20260305"))
+    End Sub
+
+    <Fact>
     Public Sub BakEsp_WithoutFlag66_CopiesNothing()
         Espejo("0", Drive & "/Espejo")
 
@@ -94,6 +107,23 @@ Public Class BakBriletiaTests
         ' Only the zip is left: the restored copy BDPdv2 is detached and its files and the .bak are deleted.
         Assert.Equal({"BDPdv.zip"}, Directory.GetFiles(Drive & "/SierraBDBak/Pdv").Select(Function(f) Path.GetFileName(f)).ToArray())
         Assert.False(fx.Attached("BDPdv2"))
+    End Sub
+
+    <Fact>
+    Public Sub BakBriletia_RunFromAnotherDrive_ZipsACopyOfTheDatabase()
+        fx.Exec("BDPdv", "INSERT INTO PdvCta (PdvCta_Cta, PdvCta_StaAbi, PdvCta_Tip) VALUES ('000042', '1', 1)")
+        fx.OtherDrive("/SierraBDBak/Pdv")
+
+        Assert.Equal(0, DriveFixture.RunProgram("007_BakBriletia", "BakBriletia.exe", ""))
+
+        Dim check = Path.Combine(Path.GetTempPath(), "bak-" & Guid.NewGuid().ToString("N"))
+        ZipFile.ExtractToDirectory(Drive & "/SierraBDBak/Pdv/BDPdv.zip", check)
+        Try
+            Assert.Equal({"BDPdv_Data.MDF", "BDPdv_Log.LDF"}, Directory.GetFiles(check).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray())
+            Assert.Equal(1, Cuentas(fx, Path.Combine(check, "BDPdv_Data.MDF"), "000042"))
+        Finally
+            Directory.Delete(check, True)
+        End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

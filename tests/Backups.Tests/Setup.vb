@@ -24,6 +24,13 @@ Public Class DriveFixture
         Return Me.Db.Execute(db, sql, values)
     End Function
 
+    ''' <summary>The stand-in's C: becomes a folder of its own (with the given folder in it), not the run folder:
+    ''' the program then runs from another drive than C.</summary>
+    Public Sub OtherDrive(folder As String)
+        Run("rm", "-f " & Db.DataFolder & "/C")
+        Directory.CreateDirectory(Db.DataFolder & "/C" & folder)
+    End Sub
+
     Public Function Attached(name As String) As Boolean
         Return CInt(Db.Scalar("master", "SELECT COUNT(*) FROM sys.databases WHERE name = '" & name & "'")) > 0
     End Function

@@ -308,4 +308,49 @@ Public Class CreditTests
         ' The account stays on credit to 20106.
         Assert.Equal("1/20106", credit)
     End Sub
+
+    <Fact>
+    Public Sub A_payment_on_the_document_list_sorted_by_a_column_goes_to_the_document_clicked()
+        ' Two open documents of customer 20107 in accounts receivable: F0001 owes 100.00, F0002 owes 300.00.
+        Using cxc = TestSupport.SqlStandIn.Start("BDCxc_01")
+            Using cn As New SqlConnection(cxc.ConnectionString("BDCxc_01"))
+                cn.Open()
+                For Each d In {New Object() {"C0001", "F0001", 100D}, New Object() {"C0002", "F0002", 300D}}
+                    Using cmd As New SqlCommand("INSERT INTO CxcDoc (CxcDoc_Cve, CxcDoc_Doc, CxcDoc_Par, CxcDoc_Cli, CxcDoc_Nom, CxcDoc_Imp, CxcDoc_Abo, CxcDoc_Fec, CxcDoc_Ven, CxcDoc_Tca, CxcDoc_Sta) VALUES (@Cve, @Doc, '01', '20107', 'CLIENTE 20107', @Imp, 0, @Fec, @Fec, 1, 0)", cn)
+                        cmd.Parameters.AddWithValue("@Cve", d(0)) : cmd.Parameters.AddWithValue("@Doc", d(1))
+                        cmd.Parameters.AddWithValue("@Imp", d(2)) : cmd.Parameters.AddWithValue("@Fec", Today)
+                        cmd.ExecuteNonQuery()
+                    End Using
+                Next
+            End Using
+            Dim paid As New Dictionary(Of String, Decimal)
+            Dim res As Integer = -1
+            OnUiThread(Sub()
+                           Terminal()
+                           SetGlobal("mCnxBdCxc", 1) : SetGlobal("modstrBDCxc", "BDCxc_01") : SetGlobal("modstrcnnBDCxc", cxc.ConnectionString("BDCxc_01"))
+                           ' A payment of 300.00 received from the customer, to apply on the document list.
+                           SetGlobal("mCli", "20107") : SetGlobal("mNomCli", "CLIENTE 20107") : SetGlobal("mdecImp", 300D) : SetGlobal("mintBtnRes", 0)
+                           Using frm As New PosPdv.frmPos_ConsultarDocCxc
+                               frm.Show()
+                               Application.DoEvents()
+                               Dim grd = CType(frm.Controls.Find("grdDoc", True)(0), DataGridView)
+                               ' The cashier sorts the list by document, newest first (header clicks), and touches the top row, F0002.
+                               grd.Sort(grd.Columns("Plu"), System.ComponentModel.ListSortDirection.Descending)
+                               Application.DoEvents()
+                               grd.CurrentCell = grd.Rows(0).Cells("Plu")
+                               GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, {New DataGridViewCellEventArgs(grd.Columns("Plu").Index, 0)})
+                               Application.DoEvents()
+                           End Using
+                           res = CInt(GetGlobal("mintBtnRes"))
+                           For Each r As DataRow In CType(GetGlobal("mdatDoc"), DataTable).Rows
+                               paid(CStr(r("aDoc")).Trim()) = CDec(r("aPago"))
+                           Next
+                           SetGlobal("mCnxBdCxc", 0) : SetGlobal("modstrcnnBDCxc", "")
+                       End Sub)
+            ' The whole payment went to F0002, which the order screen then records; the list closed as confirmed.
+            Assert.Equal(300D, paid("F0002"))
+            Assert.Equal(0D, paid("F0001"))
+            Assert.Equal(1, res)
+        End Using
+    End Sub
 End Class

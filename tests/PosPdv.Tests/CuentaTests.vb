@@ -109,6 +109,33 @@ Public Class CuentaTests
     End Sub
 
     <Fact>
+    Public Sub A_profile_2_waiter_keying_one_digit_opens_his_account_with_that_digit()
+        AccountsBoard(fx) : Waiter("1108", "2")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Abr = @p0", "1108")
+        Dim seen As New List(Of String), orders As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       ' Terminal flag 28: account numbers are kept as keyed, not padded to six digits.
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(27) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
+                       LogIn("1108", "2")
+                       Dim tmr = Answer(seen, "2", orders)
+                       Using frm As New PosPdv.frmPos_Cuenta
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btn5", True)(0), Button).PerformClick()
+                           CallPrivate(frm, "Proceso_Enter")
+                           Application.DoEvents()
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        ' Profile 2: the waiter's number, then the digit keyed.
+        Assert.Equal(2, orders.Count)
+        Assert.Equal("11085/2", orders(1))
+    End Sub
+
+    <Fact>
     Public Sub An_open_account_is_resumed_by_its_opener_and_refused_to_another_waiter()
         AccountsBoard(fx) : Waiter("1102", "0") : Waiter("1103", "0")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000043")

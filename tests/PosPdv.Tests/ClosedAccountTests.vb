@@ -139,4 +139,60 @@ Public Class ClosedAccountTests
             If pdf IsNot Nothing Then File.Delete(pdf)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_manager_without_report_flags_gets_no_cancelled_folios_mail()
+        ' Two managers in key order: the first asks for the cancelled-folios PDF (flag 121), the second has no
+        ' flags at all (PdvEmp_Vec NULL): he must not get the first one's PDF.
+        ClosedAccount("000614", 614, "10614", "MOLE SIN ALERTA")
+        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+        Dim vec = StrDup(200, "0").ToCharArray() : vec(120) = "1"c
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9617', 'GERENTE CON PDF', 'CONPDF', '1', '7', @p0, 'conpdf@example.com')", New String(vec))
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('9618', 'GERENTE SIN FLAGS', 'SINFLAGS', '1', '7', NULL, 'sinflags@example.com')")
+        Dim mailDir = Path.Combine(fx.Work, "mail614")
+        Dim smtp = TestSupport.SmtpStandIn.Start(mailDir)
+        Dim pdf As String = Nothing
+        Try
+            Dim port = smtp.Port
+            Dim seen As New List(Of String)
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("mNomImpNot", "NOTASCAN")
+                           Dim vecPdv = StrDup(250, "0").ToCharArray() : vecPdv(53) = "1"c
+                           SetGlobal("mVecPdv", New String(vecPdv))
+                           Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(98) = "1"c
+                           SetGlobal("mVecEmp", New String(vecEmp))
+                           SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
+                           SetGlobal("mSvrSmtp", "127.0.0.1") : SetGlobal("mPtoSmtp", port) : SetGlobal("mSegSmtp", "1")
+                           SetGlobal("mDeEmi", "till@example.com") : SetGlobal("mPswEmi", "x") : SetGlobal("mAsuEmi", "PRUEBA") : SetGlobal("mMsgEmi", "")
+                           pdf = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Pdf\Reps\49_FoliosCancelados.pdf"
+                           Directory.CreateDirectory(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Pdf\Reps")
+                           Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                           Using frm As New PosPdv.frmPos_CuentasCerradas
+                               frm.Show()
+                               Application.DoEvents()
+                               Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                               Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000614")
+                               grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                               grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
+                               CType(frm.Controls.Find("btnCanc", True)(0), Button).PerformClick()
+                               frm.Close()
+                           End Using
+                           t1.Stop() : t2.Stop()
+                       End Sub)
+            Assert.Equal({"IMPORTANTE:  Cancelar folio.", "FOLIO  CANCELADO"}, seen)
+            Dim sentTo = Function(addr As String) Directory.Exists(mailDir) AndAlso Directory.GetFiles(mailDir, "envelope.txt", SearchOption.AllDirectories).Any(Function(f) File.ReadAllText(f).Contains(addr))
+            Dim deadline = DateTime.Now.AddSeconds(10)
+            While DateTime.Now < deadline AndAlso Not sentTo("conpdf@example.com")
+                Thread.Sleep(200)
+            End While
+            Thread.Sleep(1000)
+            Assert.True(sentTo("conpdf@example.com"))
+            Assert.False(sentTo("sinflags@example.com"))
+        Finally
+            smtp.Dispose()
+            Exec(fx.Db, "DELETE FROM PdvEmp WHERE PdvEmp_Cve IN ('9617', '9618')")
+            If pdf IsNot Nothing Then File.Delete(pdf)
+        End Try
+    End Sub
 End Class

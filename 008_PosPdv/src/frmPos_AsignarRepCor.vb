@@ -379,6 +379,7 @@ Public Class frmPos_AsignarRepCor
             Try
                 ' When no item is selected, Items(-1) throws and the colour becomes Color.Empty.
                 ' Assigning Color.Empty sends the button back to its default background.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

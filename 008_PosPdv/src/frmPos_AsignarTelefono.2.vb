@@ -42,6 +42,7 @@ Partial Public Class frmPos_AsignarTelefono
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -317,6 +317,7 @@ Public Class frmPos_AsignarVtaDia
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -279,6 +279,7 @@ Public Class frmPos_ConfirmarPago
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -580,6 +580,7 @@ Public Class frmPos_Consumos
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -329,6 +329,7 @@ Public Class frmPos_MsgNoCnx
             Try
                 ' An unknown name leaves the selection unchanged or empty, and an empty one makes
                 ' the next line fail to Color.Empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

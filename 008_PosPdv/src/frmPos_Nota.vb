@@ -337,6 +337,7 @@ Public Class frmPos_Nota
         Try
             ' Only an exact KnownColor name is selected. Anything else leaves SelectedIndex at -1,
             ' so the next read throws and strColor becomes Nothing.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -453,6 +453,7 @@ Partial Public Class frmPos_Ordenar
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
 

@@ -778,6 +778,7 @@ Public Class frmPos_Personas
         End If
 
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -1452,6 +1452,7 @@ Public Class frmPos_PluAbierto
 
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

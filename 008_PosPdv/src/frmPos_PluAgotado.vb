@@ -640,6 +640,7 @@ Public Class frmPos_PluAgotado
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception '021121
             End Try

@@ -470,6 +470,7 @@ Public Class frmPos_Redireccionar
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As System.Exception
             End Try

@@ -489,6 +489,7 @@ Partial Public Class frmPos_ReimprimirComandas
             ' The color comes from the combo's list, so BindWebColors must fill it before any
             ' button is styled. If no item is selected, SelectedIndex is -1, the read fails, and
             ' the default Color is used.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = CStr(strImgX)
         Catch ex As Exception
         End Try

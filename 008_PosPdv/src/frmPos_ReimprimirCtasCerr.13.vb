@@ -235,6 +235,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Else
             Try
                 'Aquí se le puede mandar el color
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = CStr(strImgX) ' "Gold"
             Catch ex As Exception
             End Try

@@ -263,6 +263,7 @@ Partial Public Class frmPos_ReportesPos
             Try
                 ' The name is matched against the combo items, so BindWebColors must have filled
                 ' the combo first. Any failure to read the selection gives Color.Empty.
+                Me.cmbWebColor.SelectedIndex = -1
                 Me.cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

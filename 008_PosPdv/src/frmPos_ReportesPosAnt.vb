@@ -739,6 +739,7 @@ Public Class frmPos_ReportesPosAnt
 
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

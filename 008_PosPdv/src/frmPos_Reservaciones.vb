@@ -1188,6 +1188,7 @@ Partial Public Class frmPos_Reservaciones
     Private Sub Leer_Color()
         ' Without a name there is no lookup, and strColor stays an empty Color.
         If strImgX = Nothing Then strColor = Nothing : Exit Sub
+        cmbWebColor.SelectedIndex = -1
         Try : cmbWebColor.SelectedItem = strImgX : Catch exc As Exception : End Try
         Try : strColor = Drawing.Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex)) : Catch exc As Exception : strColor = Nothing : End Try
     End Sub

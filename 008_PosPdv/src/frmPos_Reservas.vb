@@ -468,6 +468,7 @@ Public Class frmPos_Reservas
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch exc As Exception
             End Try

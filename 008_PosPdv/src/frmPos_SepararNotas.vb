@@ -165,6 +165,7 @@ Partial Public Class frmPos_SepararNotas
                 ' The name must match a combo entry exactly, so BindWebColors has to run first; an
                 ' unmatched name leaves SelectedIndex at -1 and the lookup below falls back to an
                 ' empty colour.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

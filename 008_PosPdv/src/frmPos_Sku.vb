@@ -895,10 +895,10 @@ Public Class frmPos_Sku
         End If
 
         Try
-            ' The match is case-sensitive against the KnownColor names. A name not in the list
-            ' leaves the previous selection in place, so the last resolved colour is reused.
-            ' Before any selection, SelectedIndex is -1, the lookup below throws, and the colour
-            ' is empty.
+            ' The match is case-sensitive against the KnownColor names. The selection is cleared
+            ' first, so for a name not in the list SelectedIndex is -1, the lookup below throws,
+            ' and the colour is empty.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
 

@@ -468,6 +468,7 @@ Public Class frmPos_TarjetaCredito
         Try
             ' Items are compared by exact string equality, so aImg must match a KnownColor name
             ' exactly.
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

@@ -776,6 +776,7 @@ Partial Public Class frmPos_Transferencias
             strColor = Nothing
         Else
             Try
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch myerror As Exception
             End Try

@@ -501,6 +501,7 @@ Public Class frmPos_Upc
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
 

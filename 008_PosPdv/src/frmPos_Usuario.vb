@@ -394,6 +394,7 @@ Public Class frmPos_Usuario
             Try
                 ' The name must match a KnownColor name exactly. If it does not, SelectedIndex is
                 ' -1, Items(-1) throws, and the colour becomes empty.
+                cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try

@@ -365,6 +365,7 @@ Public Class frmPdv_ConsultarAlm
             Exit Sub
         End If
         Try
+            cmbWebColor.SelectedIndex = -1
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
         End Try

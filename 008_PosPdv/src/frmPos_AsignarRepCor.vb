@@ -364,8 +364,9 @@ Public Class frmPos_AsignarRepCor
         Dim br As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
 
         ' Draw a rectangle with the brush, and draw a string of the name.  
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(br, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        br.Dispose()
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 
         ' Draw a focused rectangle.  

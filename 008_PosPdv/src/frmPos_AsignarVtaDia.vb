@@ -301,9 +301,10 @@ Public Class frmPos_AsignarVtaDia
 
         Dim colorBrush As Brush = New SolidBrush(Color.FromName((CStr(cmbWebColor.Items(e.Index)))))
 
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
         e.Graphics.FillRectangle(colorBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        colorBrush.Dispose()
 
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 

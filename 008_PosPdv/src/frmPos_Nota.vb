@@ -323,8 +323,9 @@ Public Class frmPos_Nota
         End If
 
         Dim brushColor As Brush = New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index).ToString()))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brushColor, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brushColor.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index).ToString(), cmbWebColor.Font, Brushes.Black, 35.0F, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

@@ -682,8 +682,9 @@ Public Class frmPos_Notas
         '****************************************************************************************
         '   Ahora se dibuja el rectángulo del color del combo box y en la zona de entrada
         '****************************************************************************************
-        e.Graphics.DrawRectangle(New Drawing.Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(objBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        objBrush.Dispose()
 
         '****************************************************************************************
         '   Dibuja el string del nombre del color en el combo box

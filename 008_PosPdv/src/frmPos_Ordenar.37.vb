@@ -436,8 +436,9 @@ Partial Public Class frmPos_Ordenar
 
         ' The colour swatch takes the first 30 pixels of the row, and the name is drawn from x =
         ' 35.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(br, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        br.Dispose()
         e.Graphics.DrawString(CType(Me.cmbWebColor.Items(e.Index), String), Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
 

@@ -760,6 +760,7 @@ Public Class frmPos_Personas
         br = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
         e.Graphics.DrawRectangle(System.Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(br, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        br.Dispose()
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, System.Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
 

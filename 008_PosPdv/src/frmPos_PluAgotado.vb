@@ -625,9 +625,10 @@ Public Class frmPos_PluAgotado
         NewBrush = New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
 
         ' Draws a 30-pixel colour swatch with a black border, then the colour name from x = 35.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
         e.Graphics.FillRectangle(NewBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        NewBrush.Dispose()
 
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 

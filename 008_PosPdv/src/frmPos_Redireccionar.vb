@@ -448,7 +448,7 @@ Public Class frmPos_Redireccionar
         Dim brushColor As Brush = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
 
         ' Draw rectangle with color outline
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), _
+        e.Graphics.DrawRectangle(Pens.Black, _
            e.Bounds.Left + 2, e.Bounds.Top + 2, 30, _
            e.Bounds.Height - 5)
 
@@ -456,6 +456,7 @@ Public Class frmPos_Redireccionar
         e.Graphics.FillRectangle(brushColor, _
          e.Bounds.Left + 3, e.Bounds.Top + 3, 29, _
          e.Bounds.Height - 6)
+        brushColor.Dispose()
 
         ' Draw the color name
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), _

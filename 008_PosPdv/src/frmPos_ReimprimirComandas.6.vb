@@ -469,8 +469,9 @@ Partial Public Class frmPos_ReimprimirComandas
 
         Dim myBrush As System.Drawing.Brush = New System.Drawing.SolidBrush(System.Drawing.Color.FromName(cmbWebColor.Items(e.Index)))
 
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(myBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        myBrush.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
 

@@ -216,10 +216,11 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Dim brush As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
 
         ' rectangle for color
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
         '  specific color is filled in the rectangle
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
 
         '  color name is displayed after the rectangle
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

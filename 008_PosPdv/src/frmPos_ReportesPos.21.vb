@@ -246,10 +246,11 @@ Partial Public Class frmPos_ReportesPos
 
         itemText = DirectCast(Me.cmbWebColor.Items(e.Index), String)
         b = New SolidBrush(Color.FromName(itemText))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, _
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, _
             e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, _
             e.Bounds.Height - 6)
+        b.Dispose()
         e.Graphics.DrawString(DirectCast(Me.cmbWebColor.Items(e.Index), String), _
               Me.cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()

@@ -711,12 +711,13 @@ Public Class frmPos_ReportesPosAnt
             (Color.FromName(Me.cmbWebColor.Items(e.Index).ToString))
 
         ' Draws the Rectangle on the Colored Part
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, _
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, _
             e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' The swatch is 29 wide and the height minus 6 tall, inside the black border. The name
         ' starts at x 35, just right of it.
         e.Graphics.FillRectangle(myBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, _
             29, e.Bounds.Height - 6)
+        myBrush.Dispose()
 
         ' Draw the text
         e.Graphics.DrawString(Me.cmbWebColor.Items(e.Index).ToString, _

@@ -1179,8 +1179,9 @@ Partial Public Class frmPos_Reservaciones
         ' Fills a swatch from the item name. Drawing the text at x 35 keeps it right of the
         ' 30-pixel swatch.
         Dim color As Drawing.Brush = New SolidBrush(Drawing.Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-        e.Graphics.DrawRectangle(New Drawing.Pen(Drawing.Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(color, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        color.Dispose()
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

@@ -450,9 +450,10 @@ Public Class frmPos_Reservas
         ' Create a brush filled with the color that this item represents.
         Dim brush As System.Drawing.Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
         ' Draw a rectangle for each item in the cmbWebColor with a small margin for the border.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' The fill sits 1 px inside the black border drawn above it, so the outline stays visible.
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         ' Draw the text.
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' Call this method to draw the focus rectangle.

@@ -149,8 +149,9 @@ Partial Public Class frmPos_SepararNotas
             'Design mode
         Else
             Dim colorbr As System.Drawing.Brush = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String))) 'convert string to brush
-            e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5) 'rectangle border
+            e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5) 'rectangle border
             e.Graphics.FillRectangle(colorbr, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6) 'rectangle fill
+            colorbr.Dispose()
             e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2) 'text
             e.DrawFocusRectangle()
         End If

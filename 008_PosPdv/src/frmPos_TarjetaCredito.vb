@@ -453,8 +453,9 @@ Public Class frmPos_TarjetaCredito
         Dim brush As System.Drawing.Brush = New System.Drawing.SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
         ' The 30-pixel border sits 2 pixels in, the fill 1 pixel inside it, and the name starts at
         ' x 35, right of the swatch.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

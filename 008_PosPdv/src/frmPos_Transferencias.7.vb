@@ -762,8 +762,9 @@ Partial Public Class frmPos_Transferencias
         Dim myBrush As System.Drawing.Brush = New System.Drawing.SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
         ' With ItemHeight 20 the outline is 31 x 16 and the fill is 29 x 14, inset by one pixel.
         ' The text starts at x = 35, just to the right of the swatch.
-        e.Graphics.DrawRectangle(New Pen(System.Drawing.Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(myBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        myBrush.Dispose()
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, System.Drawing.Brushes.Black, 35.0F, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
 

@@ -479,8 +479,9 @@ Public Class frmPos_Upc
         ' Get a brush with the web color.
         Dim brush As Brush = New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items.Item(e.Index), String)))
         ' Draw a sample of the color.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         ' Draw the color's name.
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items.Item(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' Draw the focus rectangle if appropriate.

@@ -381,8 +381,9 @@ Public Class frmPos_Usuario
     Private Sub cmbWebColor_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles cmbWebColor.DrawItem
         If e.Index = -1 Then Exit Sub
         Dim ObjBrush As Brush = New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(ObjBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        ObjBrush.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

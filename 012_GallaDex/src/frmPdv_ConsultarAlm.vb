@@ -353,8 +353,9 @@ Public Class frmPdv_ConsultarAlm
         End If
         ' The swatch is drawn 30 px wide at the left and the colour name at x 35.
         Dim selBrush As Brush = New SolidBrush(Drawing.Color.FromName(cmbWebColor.Items(e.Index).ToString))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(selBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        selBrush.Dispose()
         e.Graphics.DrawString(cmbWebColor.Items(e.Index).ToString, cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

@@ -705,8 +705,9 @@ Public Class frmPdv_MasOpcCta
         ' Each entry is drawn as a 30-pixel swatch with a black border, with its name at x = 35.
         Dim myBrush As Brush = New SolidBrush(Color.FromName(Me.cmbWebColor.Items(e.Index)))
 
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(myBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        myBrush.Dispose()
         e.Graphics.DrawString((DirectCast(Me.cmbWebColor.Items(e.Index), String)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 
         e.DrawFocusRectangle()

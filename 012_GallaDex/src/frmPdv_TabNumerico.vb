@@ -616,8 +616,9 @@ Public Class frmPdv_TabNumerico
         ' Get the color name.
         Dim brushToDraw As New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
         ' Draw the color rectangle.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brushToDraw, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brushToDraw.Dispose()
         ' Draw the color name.
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' Draw the focus rectangle if the mouse hovers over an item.

@@ -646,8 +646,9 @@ Public Class frmPdv_TipoVenta
             Exit Sub
         End If
         Dim aBrush As Brush = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(aBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        aBrush.Dispose()
         ' The text starts at a fixed x of 35, not offset by e.Bounds.Left, just past the 30-pixel
         ' swatch.
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

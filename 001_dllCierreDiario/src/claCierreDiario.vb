@@ -512,7 +512,7 @@ Public Class claCierreDiario
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

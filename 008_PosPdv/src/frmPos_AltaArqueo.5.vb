@@ -257,7 +257,7 @@ Partial Public Class frmPos_AltaArqueo
         Catch exc As Exception
 
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

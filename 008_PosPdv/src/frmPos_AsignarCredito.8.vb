@@ -175,7 +175,7 @@ Partial Public Class frmPos_AsignarCredito
             ' Termina de Llenar cmd y dap  
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -225,7 +225,7 @@ Partial Public Class frmPos_AsignarCredito
             ' Termina de Llenar cmd y dap  
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

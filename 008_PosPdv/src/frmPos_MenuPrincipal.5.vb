@@ -462,7 +462,7 @@ Partial Public Class frmPos_MenuPrincipal
             ' closed before its connection is closed and disposed.
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

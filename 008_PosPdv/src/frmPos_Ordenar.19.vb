@@ -129,7 +129,7 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -146,7 +146,7 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -163,7 +163,7 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

@@ -311,7 +311,7 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdFol.Dispose()
+            If Not cmdFol Is Nothing Then cmdFol.Dispose()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try
@@ -340,9 +340,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdFol.Dispose()
+            If Not cmdFol Is Nothing Then cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try

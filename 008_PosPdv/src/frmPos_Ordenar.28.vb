@@ -124,9 +124,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex1 As Exception
 
         Finally
-            cmdTkn.Dispose()
+            If Not cmdTkn Is Nothing Then cmdTkn.Dispose()
             dapTkn.Dispose()
-            darTkn.Close()
+            If Not darTkn Is Nothing Then darTkn.Close()
             cnnBDTkn.Close()
             cnnBDTkn.Dispose()
         End Try
@@ -251,9 +251,9 @@ Partial Public Class frmPos_Ordenar
             End If
         Catch exc As Exception
         Finally
-            cmdCli.Dispose()
+            If Not cmdCli Is Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

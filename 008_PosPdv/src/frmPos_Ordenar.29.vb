@@ -149,9 +149,9 @@ Partial Public Class frmPos_Ordenar
 			End If
 		Catch ex As Exception
 		Finally
-			cmdCta.Dispose()
+			If Not cmdCta Is Nothing Then cmdCta.Dispose()
 			dapCta.Dispose()
-			darCta.Close()
+			If Not darCta Is Nothing Then darCta.Close()
 			cnnBDCta.Close()
 			cnnBDCta.Dispose()
 		End Try
@@ -178,9 +178,9 @@ Partial Public Class frmPos_Ordenar
 			End If
 		Catch ex As Exception
 		Finally
-			cmdCta.Dispose()
+			If Not cmdCta Is Nothing Then cmdCta.Dispose()
 			dapCta.Dispose()
-			darCta.Close()
+			If Not darCta Is Nothing Then darCta.Close()
 			cnnBDCta.Close()
 			cnnBDCta.Dispose()
 		End Try
@@ -214,9 +214,9 @@ Partial Public Class frmPos_Ordenar
 			End If
 		Catch ex As Exception
 		Finally
-			cmdCta.Dispose()
+			If Not cmdCta Is Nothing Then cmdCta.Dispose()
 			dapCta.Dispose()
-			darCta.Close()
+			If Not darCta Is Nothing Then darCta.Close()
 			cnnBDCta.Close()
 			cnnBDCta.Dispose()
 		End Try

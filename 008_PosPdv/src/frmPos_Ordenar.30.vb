@@ -105,9 +105,9 @@ Partial Public Class frmPos_Ordenar
             End If
         Catch ex As Exception
         Finally
-            cmdSku.Dispose()
+            If Not cmdSku Is Nothing Then cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
             cnnBDSku.Close()
             cnnBDSku.Dispose()
         End Try
@@ -270,9 +270,9 @@ Partial Public Class frmPos_Ordenar
             End If
         Catch ex As Exception
         Finally
-            cmdCer.Dispose()
+            If Not cmdCer Is Nothing Then cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If Not darCer Is Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try
@@ -408,7 +408,7 @@ Partial Public Class frmPos_Ordenar
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -466,7 +466,7 @@ Partial Public Class frmPos_Ordenar
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -490,7 +490,7 @@ Partial Public Class frmPos_Ordenar
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

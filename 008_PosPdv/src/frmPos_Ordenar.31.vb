@@ -28,7 +28,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
 
         End Try
     End Sub

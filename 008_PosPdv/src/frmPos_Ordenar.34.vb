@@ -171,7 +171,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If Not darIns Is Nothing Then darIns.Close()
         End Try
     End Sub
 

@@ -316,9 +316,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdCta.Dispose()
+            If Not cmdCta Is Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -349,9 +349,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdCta.Dispose()
+            If Not cmdCta Is Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

@@ -483,7 +483,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdDatos.Dispose()
             dapDatos.Dispose()
-            darDatos.Close()
+            If Not darDatos Is Nothing Then darDatos.Close()
         End Try
 
     End Sub

@@ -146,7 +146,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
         End Try
     End Sub
 

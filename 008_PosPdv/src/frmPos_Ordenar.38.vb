@@ -473,9 +473,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdEmp.Dispose()
+            If Not cmdEmp Is Nothing Then cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try
@@ -545,9 +545,9 @@ Partial Public Class frmPos_Ordenar
             End Try
         Catch ex As Exception
         Finally
-            cmdEnv.Dispose()
+            If Not cmdEnv Is Nothing Then cmdEnv.Dispose()
             dapEnv.Dispose()
-            darEnv.Close()
+            If Not darEnv Is Nothing Then darEnv.Close()
         End Try
     End Sub
 

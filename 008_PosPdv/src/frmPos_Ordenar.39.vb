@@ -159,7 +159,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdCdx4.Dispose()
             dapCdx4.Dispose()
-            darCdx4.Close()
+            If Not darCdx4 Is Nothing Then darCdx4.Close()
         End Try
     End Sub
 
@@ -265,9 +265,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         Finally
-            cmdEmp.Dispose()
+            If Not cmdEmp Is Nothing Then cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try

@@ -456,7 +456,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
         End Try
     End Sub
 
@@ -840,7 +840,7 @@ Partial Public Class frmPos_Ordenar
         Finally
             cmdDatos.Dispose()
             dapDatos.Dispose()
-            darDatos.Close()
+            If Not darDatos Is Nothing Then darDatos.Close()
         End Try
     End Sub
 
@@ -2466,7 +2466,7 @@ BtnIso:
         Finally
             cmdTkn.Dispose()
             dapTkn.Dispose()
-            darTkn.Close()
+            If Not darTkn Is Nothing Then darTkn.Close()
         End Try
     End Sub
     ''' <summary>
@@ -2761,7 +2761,7 @@ BtnIso:
         Finally
             cmdSum.Dispose()
             dapSum.Dispose()
-            darSum.Close()
+            If Not darSum Is Nothing Then darSum.Close()
         End Try
     End Sub
 
@@ -2995,7 +2995,7 @@ BtnIso:
             Catch ex As Exception
 
             Finally
-                cmdMsg.Dispose()
+                If Not cmdMsg Is Nothing Then cmdMsg.Dispose()
                 cnnBDMsg.Close()
                 cnnBDMsg.Dispose()
             End Try

@@ -679,9 +679,9 @@ Partial Public Class frmPos_Ordenar
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdTab.Dispose()
+            If Not cmdTab Is Nothing Then cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDTab.Close()
             cnnBDTab.Dispose()
         End Try

@@ -203,7 +203,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDTab.Close()
             cnnBDTab.Dispose()
         End Try

@@ -315,7 +315,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try

@@ -586,7 +586,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdSum.Dispose()
             dapSum.Dispose()
-            darSum.Close()
+            If Not darSum Is Nothing Then darSum.Close()
         End Try
     End Sub
 

@@ -440,7 +440,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdTkn.Dispose()
             dapTkn.Dispose()
-            darTkn.Close()
+            If Not darTkn Is Nothing Then darTkn.Close()
             cnnBDTkn.Close()
             cnnBDTkn.Dispose()
         End Try
@@ -585,7 +585,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

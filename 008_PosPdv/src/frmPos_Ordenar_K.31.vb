@@ -298,7 +298,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -338,7 +338,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

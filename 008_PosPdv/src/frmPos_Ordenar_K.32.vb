@@ -213,7 +213,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
             cnnBDSku.Close()
             cnnBDSku.Dispose()
         End Try
@@ -408,7 +408,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If Not darCer Is Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try

@@ -236,7 +236,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdIns.Dispose()                                    ' Destruye el comando
             dapIns.Dispose()                                    ' Destruye el adaptador
-            darIns.Close()                                      ' Cierra el lector
+            If Not darIns Is Nothing Then darIns.Close()                                      ' Cierra el lector
         End Try
     End Sub
 

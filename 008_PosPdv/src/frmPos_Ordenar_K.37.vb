@@ -365,7 +365,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally                                         'Cerrar adaptadores, conexiones y limpiar el DataSet
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()                              'Cerrar el DataReader
+            If Not darCta Is Nothing Then darCta.Close()                              'Cerrar el DataReader
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

@@ -476,7 +476,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
         End Try
     End Sub
 
@@ -521,7 +521,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdDatos.Dispose()
             dapDatos.Dispose()
-            darDatos.Close()
+            If Not darDatos Is Nothing Then darDatos.Close()
         End Try
     End Sub
 

@@ -71,7 +71,7 @@ Partial Public Class frmPos_Ordenar_K
         Finally
             cmdTkn.Dispose()
             dapTkn.Dispose()
-            darTkn.Close()
+            If Not darTkn Is Nothing Then darTkn.Close()
         End Try
     End Sub
 

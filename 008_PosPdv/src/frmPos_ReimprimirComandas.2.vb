@@ -182,9 +182,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdPtr.Dispose()
+            If Not cmdPtr Is Nothing Then cmdPtr.Dispose()
             dapPtr.Dispose()
-            darPtr.Close()
+            If Not darPtr Is Nothing Then darPtr.Close()
 
             cnnBDPtr.Close()
             cnnBDPtr.Dispose()

@@ -199,9 +199,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdCta.Dispose()
+            If Not cmdCta Is Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
 
@@ -301,9 +301,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdEmp.Dispose()
+            If Not cmdEmp Is Nothing Then cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
 
@@ -345,9 +345,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdPos.Dispose()
+            If Not cmdPos Is Nothing Then cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
 
@@ -511,9 +511,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 

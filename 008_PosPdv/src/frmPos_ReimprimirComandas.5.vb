@@ -556,9 +556,9 @@ Partial Public Class frmPos_ReimprimirComandas
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If Not cmdCli Is Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

@@ -542,9 +542,9 @@ Partial Public Class frmPos_ReimprimirComandas
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdCta.Dispose()
+            If Not cmdCta Is Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try

@@ -334,7 +334,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If Not darCer Is Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try

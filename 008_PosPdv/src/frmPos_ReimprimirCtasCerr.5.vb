@@ -499,7 +499,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdPtr.Dispose()
             dapPtr.Dispose()
-            darPtr.Close()
+            If Not darPtr Is Nothing Then darPtr.Close()
             cnnBDPtr.Close()
             cnnBDPtr.Dispose()
         End Try

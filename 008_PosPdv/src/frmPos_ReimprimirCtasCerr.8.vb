@@ -276,7 +276,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -374,7 +374,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try
@@ -418,7 +418,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try
@@ -582,7 +582,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

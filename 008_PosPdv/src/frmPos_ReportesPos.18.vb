@@ -106,7 +106,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If Not darIns Is Nothing Then darIns.Close()
         End Try
     End Sub
 
@@ -367,7 +367,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
         End Try
     End Sub
 
@@ -457,7 +457,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdInsC.Dispose()
             dapInsC.Dispose()
-            darInsC.Close()
+            If Not darInsC Is Nothing Then darInsC.Close()
         End Try
     End Sub
 

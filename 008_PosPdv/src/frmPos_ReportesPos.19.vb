@@ -73,7 +73,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
         End Try
     End Sub
 
@@ -108,7 +108,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -141,7 +141,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
         End Try
     End Sub
 

@@ -438,7 +438,7 @@ Partial Public Class frmPos_ReportesPos
             dapPlu.Dispose()
             ' The reader is closed here because a connection allows only one open reader at a
             ' time. The next lookup on cnnBDPlu needs it closed.
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
 
         End Try
 
@@ -473,7 +473,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
 
         End Try
 
@@ -537,7 +537,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -577,7 +577,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -615,7 +615,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
 
@@ -654,7 +654,7 @@ Partial Public Class frmPos_ReportesPos
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 

@@ -813,7 +813,7 @@ Partial Public Class frmPos_Reservaciones
             ' The reader must be closed before the caller runs another command on cnnBDPlu2. A
             ' SqlConnection serves one open reader at a time unless multiple active result sets
             ' are enabled.
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
 
     End Sub

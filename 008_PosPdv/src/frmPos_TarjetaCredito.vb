@@ -208,7 +208,7 @@ Public Class frmPos_TarjetaCredito
         Finally
             cmdTar.Dispose()
             dapTar.Dispose()
-            darTar.Close()
+            If Not darTar Is Nothing Then darTar.Close()
         End Try
     End Sub
 

@@ -132,7 +132,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try

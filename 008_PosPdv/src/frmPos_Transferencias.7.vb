@@ -209,7 +209,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -279,7 +279,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdCtaD.Dispose()
             dapCtaD.Dispose()
-            darCtaD.Close()
+            If Not darCtaD Is Nothing Then darCtaD.Close()
             cnnBDCtaD.Close()
             cnnBDCtaD.Dispose()
         End Try
@@ -313,7 +313,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdCtaD.Dispose()
             dapCtaD.Dispose()
-            darCtaD.Close()
+            If Not darCtaD Is Nothing Then darCtaD.Close()
             cnnBDCtaD.Close()
             cnnBDCtaD.Dispose()
         End Try
@@ -359,7 +359,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdCtaD.Dispose()
             dapCtaD.Dispose()
-            darCtaD.Close()
+            If Not darCtaD Is Nothing Then darCtaD.Close()
             cnnBDCtaD.Close()
             cnnBDCtaD.Dispose()
         End Try

@@ -543,7 +543,7 @@ Partial Public Class frmPos_Transferencias
         Finally
             cmdCtaD.Dispose()
             dapCtaD.Dispose()
-            darCtaD.Close()
+            If Not darCtaD Is Nothing Then darCtaD.Close()
             cnnBDCtaD.Close()
             cnnBDCtaD.Dispose()
         End Try

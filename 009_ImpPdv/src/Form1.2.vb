@@ -403,7 +403,7 @@ Partial Public Class Form1
       Finally
          cmdPrg.Dispose()
          dapPrg.Dispose()
-         darPrg.Close()
+         If Not darPrg Is Nothing Then darPrg.Close()
       End Try
    End Sub
 
@@ -435,7 +435,7 @@ Partial Public Class Form1
       Finally
          cmdEnv.Dispose()
          dapEnv.Dispose()
-         darEnv.Close()
+         If Not darEnv Is Nothing Then darEnv.Close()
       End Try
    End Sub
 
@@ -460,7 +460,7 @@ Partial Public Class Form1
       Finally
          cmdEnv.Dispose()
          dapEnv.Dispose()
-         darEnv.Close()
+         If Not darEnv Is Nothing Then darEnv.Close()
       End Try
    End Sub
 
@@ -580,7 +580,7 @@ Partial Public Class Form1
       Finally
          cmdCli.Dispose()
          dapCli.Dispose()
-         darCli.Close()
+         If Not darCli Is Nothing Then darCli.Close()
          cnnBDCli.Close()
          cnnBDCli.Dispose()
       End Try

@@ -298,7 +298,7 @@ Partial Public Class Form1
         Finally
             cmdSum.Dispose()
             dapSum.Dispose()
-            darSum.Close()
+            If Not darSum Is Nothing Then darSum.Close()
         End Try
 
     End Sub

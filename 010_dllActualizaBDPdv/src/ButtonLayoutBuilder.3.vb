@@ -54,7 +54,7 @@ Partial Public Class claActBDPdv
             ' the next call.
             _pdvCommand.Dispose()
             _pdvAdapter.Dispose()
-            _pdvReader.Close()
+            If Not _pdvReader Is Nothing Then _pdvReader.Close()
         End Try
     End Sub
 

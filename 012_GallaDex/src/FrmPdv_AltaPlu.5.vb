@@ -607,7 +607,7 @@ Partial Public Class frmPdv_AltaPlu
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try

@@ -1368,7 +1368,7 @@ Public Class frmPdv_AltaPrgImp
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDPrg.Close()
             cnnBDPrg.Dispose()
 

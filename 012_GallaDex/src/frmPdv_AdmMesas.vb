@@ -590,7 +590,7 @@ Public Class frmPdv_AdmMesas
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -856,7 +856,7 @@ Public Class frmPdv_AdmMesas
         Finally
             cmdMap.Dispose()
             dapMap.Dispose()
-            darMap.Close()
+            If Not darMap Is Nothing Then darMap.Close()
 
         End Try
     End Sub

@@ -685,7 +685,7 @@ Partial Public Class frmPdv_AdmMesas2
 
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
 
@@ -869,7 +869,7 @@ Partial Public Class frmPdv_AdmMesas2
 
             cmdMap.Dispose()
             dapMap.Dispose()
-            darMap.Close()
+            If Not darMap Is Nothing Then darMap.Close()
 
         End Try
 
@@ -1008,7 +1008,7 @@ Partial Public Class frmPdv_AdmMesas2
         Finally
             cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If Not darTip Is Nothing Then darTip.Close()
         End Try
 
 

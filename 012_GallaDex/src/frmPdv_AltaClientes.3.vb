@@ -268,7 +268,7 @@ Partial Public Class frmPdv_AltaClientes
             ' only be set on a closed connection, and the next call sets it again.
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

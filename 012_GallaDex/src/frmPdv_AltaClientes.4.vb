@@ -416,7 +416,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
         End Try
     End Sub
 
@@ -439,7 +439,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close() : cnnBDCli.Dispose()
         End Try
     End Sub
@@ -461,7 +461,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
         End Try
     End Sub
 

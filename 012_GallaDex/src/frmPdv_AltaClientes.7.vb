@@ -297,7 +297,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -501,7 +501,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -549,7 +549,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -598,7 +598,7 @@ Partial Public Class frmPdv_AltaClientes
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
-            darCiu.Close()
+            If Not darCiu Is Nothing Then darCiu.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try

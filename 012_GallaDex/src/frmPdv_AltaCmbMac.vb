@@ -385,7 +385,7 @@ Public Class frmPdv_AltaCmbMac
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
 
         End Try
     End Sub
@@ -651,7 +651,7 @@ Public Class frmPdv_AltaCmbMac
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
 
         End Try
     End Sub
@@ -683,7 +683,7 @@ Public Class frmPdv_AltaCmbMac
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
 
         End Try
     End Sub

@@ -527,7 +527,7 @@ Public Class frmPdv_AltaCmbMacCan
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
         End Try
 
     End Sub
@@ -846,7 +846,7 @@ Public Class frmPdv_AltaCmbMacCan
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
 
     End Sub
@@ -879,7 +879,7 @@ Public Class frmPdv_AltaCmbMacCan
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
 
     End Sub

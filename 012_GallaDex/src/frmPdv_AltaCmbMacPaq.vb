@@ -578,7 +578,7 @@ Public Class frmPdv_AltaCmbMacPaq
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
 
 
@@ -614,7 +614,7 @@ Public Class frmPdv_AltaCmbMacPaq
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
 
 
@@ -691,7 +691,7 @@ Public Class frmPdv_AltaCmbMacPaq
             cmdPlu.Dispose()
             dapPlu.Dispose()
             ' Closing the reader here lets the caller close cnnBDPdv afterwards.
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
         End Try
 
 

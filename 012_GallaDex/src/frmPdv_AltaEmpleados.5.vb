@@ -120,7 +120,7 @@ Partial Public Class frmPdv_AltaEmpleados
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try

@@ -303,7 +303,7 @@ Partial Public Class frmPdv_AltaEmpleados
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
         End Try
     End Sub
     Private Sub chkNoTur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNoTur.CheckedChanged

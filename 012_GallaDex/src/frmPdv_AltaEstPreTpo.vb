@@ -534,7 +534,7 @@ Public Class frmPdv_AltaEstPreTpo
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try
@@ -573,7 +573,7 @@ Public Class frmPdv_AltaEstPreTpo
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try
@@ -1125,7 +1125,7 @@ Public Class frmPdv_AltaEstPreTpo
         Finally
             cmdHor.Dispose()
             dapHor.Dispose()
-            darHor.Close()
+            If Not darHor Is Nothing Then darHor.Close()
         End Try
 
     End Sub

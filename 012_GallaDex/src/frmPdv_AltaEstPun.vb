@@ -914,7 +914,7 @@ Public Class frmPdv_AltaEstPun
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDPrg.Close()
             cnnBDPrg.Dispose()
         End Try

@@ -511,7 +511,7 @@ Public Class frmPdv_AltaEstTab
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try
@@ -543,7 +543,7 @@ Public Class frmPdv_AltaEstTab
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
@@ -576,7 +576,7 @@ Public Class frmPdv_AltaEstTab
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try
@@ -1054,7 +1054,7 @@ Public Class frmPdv_AltaEstTab
         Finally
             cmdHor.Dispose()
             dapHor.Dispose()
-            darHor.Close()
+            If Not darHor Is Nothing Then darHor.Close()
         End Try
     End Sub
 

@@ -349,7 +349,7 @@ Public Class frmPdv_AltaImpresoras
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
             cnnBDRef.Close()
             cnnBDRef.Dispose()
         End Try
@@ -508,7 +508,7 @@ Public Class frmPdv_AltaImpresoras
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
         End Try
@@ -538,7 +538,7 @@ Public Class frmPdv_AltaImpresoras
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp2.Close()
             cnnBDImp2.Dispose()
         End Try

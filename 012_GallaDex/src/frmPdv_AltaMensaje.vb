@@ -377,7 +377,7 @@ Public Class frmPdv_AltaMensaje
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             ' Disposing a SqlConnection clears its ConnectionString, which is why it is assigned
             ' again before every Open.
@@ -530,7 +530,7 @@ Public Class frmPdv_AltaMensaje
         Finally
             cmdMsg.Dispose()
             dapMsg.Dispose()
-            darMsg.Close()
+            If Not darMsg Is Nothing Then darMsg.Close()
             cnnBDMsg.Close()
             cnnBDMsg.Dispose()
         End Try

@@ -338,7 +338,7 @@ Partial Public Class frmPdv_AltaMulPlu
     Finally
       cmdPdv.Dispose()
       dapPdv.Dispose()
-      darPdv.Close()
+      If Not darPdv Is Nothing Then darPdv.Close()
       cnnBDPdv.Close()
       cnnBDPdv.Dispose()
     End Try
@@ -363,7 +363,7 @@ Partial Public Class frmPdv_AltaMulPlu
     Finally
       cmdPdv.Dispose()
       dapPdv.Dispose()
-      darPdv.Close()
+      If Not darPdv Is Nothing Then darPdv.Close()
     End Try
   End Sub
 

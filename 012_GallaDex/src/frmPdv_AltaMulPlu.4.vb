@@ -497,7 +497,7 @@ Partial Public Class frmPdv_AltaMulPlu
             'Libera recursos
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
@@ -539,7 +539,7 @@ Partial Public Class frmPdv_AltaMulPlu
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
             ' The reader is closed here so the next command on the same open connection can run.
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
     End Sub
 
@@ -577,7 +577,7 @@ Partial Public Class frmPdv_AltaMulPlu
             'Libera recursos
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
     End Sub
 #End Region

@@ -25,7 +25,7 @@ Partial Public Class frmPdv_AltaMulPlu
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
             cnnBDPdvIva.Close()
             cnnBDPdvIva.Dispose()
         End Try

@@ -220,7 +220,7 @@ Partial Public Class frmPdv_AltaPlu
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
         End Try
     End Sub
 

@@ -380,7 +380,7 @@ Partial Public Class frmPdv_AltaPlu
         Finally
             cmdRfc.Dispose()
             dapRfc.Dispose()
-            darRfc.Close()
+            If Not darRfc Is Nothing Then darRfc.Close()
             cnnBDRfc.Close()
             cnnBDRfc.Dispose()
         End Try
@@ -418,7 +418,7 @@ Partial Public Class frmPdv_AltaPlu
         Finally
             cmdRfc.Dispose()
             dapRfc.Dispose()
-            darRfc.Close()
+            If Not darRfc Is Nothing Then darRfc.Close()
             cnnBDRfc.Close()
             cnnBDRfc.Dispose()
         End Try

@@ -670,7 +670,7 @@ Partial Public Class frmPdv_AltaPlu
             ' the next command or reader on cnnBDTab can run.
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
         End Try
     End Sub
 End Class

@@ -47,7 +47,7 @@ Partial Public Class frmPdv_AltaPlu
 
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDTab.Close()
             cnnBDTab.Dispose()
 
@@ -92,7 +92,7 @@ Partial Public Class frmPdv_AltaPlu
 
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
 
         End Try
 

@@ -34,9 +34,9 @@ Partial Public Class frmPdv_AltaPos
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdTab.Dispose()
+            If Not cmdTab Is Nothing Then cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDTab.Close()
             cnnBDTab.Dispose()
 
@@ -75,9 +75,9 @@ Partial Public Class frmPdv_AltaPos
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 

@@ -70,7 +70,7 @@ Partial Public Class frmPdv_AltaPos
             ' failed statement from a successful one and goes on with its next step.
             MessageBox.Show(E.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

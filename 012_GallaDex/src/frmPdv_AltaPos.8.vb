@@ -352,9 +352,9 @@ Partial Public Class frmPdv_AltaPos
         Catch ex1 As Exception
             MessageBox.Show(ex1.Message.ToString)
         Finally
-            cmdPlu.Dispose()
+            If Not cmdPlu Is Nothing Then cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try

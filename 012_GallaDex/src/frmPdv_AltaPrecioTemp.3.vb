@@ -173,7 +173,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
@@ -289,7 +289,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDTab.Close()
             cnnBDTab.Dispose()
         End Try

@@ -163,7 +163,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdSkuE.Dispose()
             dapSkuE.Dispose()
-            darSkuE.Close()
+            If Not darSkuE Is Nothing Then darSkuE.Close()
         End Try
 
 

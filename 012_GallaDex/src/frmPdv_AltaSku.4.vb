@@ -174,7 +174,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
             cnnBDSku.Close()
             cnnBDSku.Dispose()
         End Try
@@ -219,7 +219,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try

@@ -453,7 +453,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
             cnnBDPdvIva.Close()                                 '2018-06-06 strconCorp
             cnnBDPdvIva.Dispose()                               '2018-06-06 strconCorp
         End Try

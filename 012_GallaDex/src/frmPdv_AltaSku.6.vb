@@ -318,7 +318,7 @@ Partial Public Class frmPdv_AltaSku
             dapSku.Dispose()
             ' The reader is closed here because a connection allows only one open reader at a
             ' time.
-            darSku.Close()
+            If Not darSku Is Nothing Then darSku.Close()
         End Try
     End Sub
 
@@ -339,7 +339,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Dispose()
+            If Not darSku Is Nothing Then darSku.Dispose()
         End Try
     End Sub
 
@@ -370,7 +370,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdSku.Dispose()
             dapSku.Dispose()
-            darSku.Dispose()
+            If Not darSku Is Nothing Then darSku.Dispose()
         End Try
     End Sub
 
@@ -413,7 +413,7 @@ Partial Public Class frmPdv_AltaSku
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If Not darIns Is Nothing Then darIns.Close()
         End Try
     End Sub
 

@@ -286,7 +286,7 @@ Public Class frmPdv_AltaTabPre
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
         End Try

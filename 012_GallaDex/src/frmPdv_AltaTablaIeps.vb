@@ -198,7 +198,7 @@ Public Class frmPdv_AltaTablaIeps
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
             cnnBDRef.Close()
             cnnBDRef.Dispose()
         End Try
@@ -228,7 +228,7 @@ Public Class frmPdv_AltaTablaIeps
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
             cnnBDRef.Close()
             cnnBDRef.Dispose()
         End Try
@@ -301,7 +301,7 @@ Public Class frmPdv_AltaTablaIeps
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
             cnnBDIva.Close()
             cnnBDIva.Dispose()
         End Try

@@ -168,7 +168,7 @@ Public Class frmPdv_AltaTablaIva
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
             cnnBDRef.Close()
             cnnBDRef.Dispose()
         End Try
@@ -194,7 +194,7 @@ Public Class frmPdv_AltaTablaIva
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
             cnnBDRef.Close()
             cnnBDRef.Dispose()
         End Try
@@ -259,7 +259,7 @@ Public Class frmPdv_AltaTablaIva
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
             cnnBDIva.Close()
             cnnBDIva.Dispose()
         End Try

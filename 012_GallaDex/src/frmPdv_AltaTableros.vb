@@ -254,7 +254,7 @@ Public Class frmPdv_AltaTableros
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -746,7 +746,7 @@ Public Class frmPdv_AltaTableros
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
     End Sub
 
@@ -774,7 +774,7 @@ Public Class frmPdv_AltaTableros
         Finally
             cmdPlu2.Dispose()
             dapPlu2.Dispose()
-            darPlu2.Close()
+            If Not darPlu2 Is Nothing Then darPlu2.Close()
         End Try
     End Sub
 

@@ -301,7 +301,7 @@ Public Class frmPdv_AsigTabCat
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
         End Try
     End Sub
 
@@ -325,7 +325,7 @@ Public Class frmPdv_AsigTabCat
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If Not darRef Is Nothing Then darRef.Close()
         End Try
     End Sub
 
@@ -564,7 +564,7 @@ Public Class frmPdv_AsigTabCat
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
@@ -703,7 +703,7 @@ Public Class frmPdv_AsigTabCat
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

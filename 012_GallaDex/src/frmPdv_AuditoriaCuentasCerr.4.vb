@@ -92,7 +92,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         Finally
             cmdPtr.Dispose()
             dapPtr.Dispose()
-            darPtr.Close()
+            If Not darPtr Is Nothing Then darPtr.Close()
             cnnBDPtr.Close()
             cnnBDPtr.Dispose()
         End Try

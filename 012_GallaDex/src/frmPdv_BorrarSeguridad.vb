@@ -94,7 +94,7 @@ Public Class frmPdv_BorrarSeguridad
             MessageBox.Show(eErr.Message.ToString)
         Finally
             cmdSeguridad.Dispose()
-            darSeguridad.Close()
+            If Not darSeguridad Is Nothing Then darSeguridad.Close()
             cnnBDPdv2.Close()
             cnnBDPdv2.Dispose()
         End Try

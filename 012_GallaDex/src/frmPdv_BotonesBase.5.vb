@@ -126,7 +126,7 @@ Partial Public Class frmPdv_BotonesBase
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
             cnnBDBas.Close()
             cnnBDBas.Dispose()
         End Try

@@ -546,7 +546,7 @@ Public Class frmPdv_Certificado
 
             cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If Not darCer Is Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
 

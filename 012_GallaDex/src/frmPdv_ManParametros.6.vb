@@ -527,9 +527,9 @@ Partial Public Class frmPdv_ManParametros
             ' from a missing terminal except by bolExistePos staying False.
             MessageBox.Show(err.Message.ToString)
         Finally
-            cmdPos.Dispose()
+            If Not cmdPos Is Nothing Then cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try

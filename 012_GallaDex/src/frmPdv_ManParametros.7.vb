@@ -267,7 +267,7 @@ Partial Public Class frmPdv_ManParametros
             bolError = True
         Finally
             dapVersion.Dispose()
-            cmdVersion.Dispose()
+            If Not cmdVersion Is Nothing Then cmdVersion.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -17,7 +17,7 @@ Partial Public Class frmPdv_ManParametros
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             If bolAbrir Then cnnBDPdv.Close()
         End Try
     End Sub

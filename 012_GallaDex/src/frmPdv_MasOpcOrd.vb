@@ -380,7 +380,7 @@ Public Class frmPdv_MasOpcOrd
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
             cnnBDBas.Close()
             cnnBDBas.Dispose()
         End Try

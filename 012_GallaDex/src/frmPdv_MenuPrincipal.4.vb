@@ -32,8 +32,8 @@ Partial Public Class frmPdv_MenuPrincipal
         Catch ex As System.Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
-            darTemp.Close()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
+            If Not darTemp Is Nothing Then darTemp.Close()
             cnnBDSeg.Close()
             cnnBDSeg.Dispose()
         End Try

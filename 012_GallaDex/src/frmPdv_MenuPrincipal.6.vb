@@ -635,10 +635,10 @@ Partial Public Class frmPdv_MenuPrincipal
         Catch err As Exception
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
 
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
 
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()

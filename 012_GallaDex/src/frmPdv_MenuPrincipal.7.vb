@@ -94,7 +94,7 @@ Partial Public Class frmPdv_MenuPrincipal
         Catch ex As Exception
             bolError = True
         Finally
-            cmdVersion.Dispose()
+            If Not cmdVersion Is Nothing Then cmdVersion.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -150,7 +150,7 @@ Partial Public Class frmPdv_MenuPrincipal
         Catch ex As Exception
         Finally
             dapVersion.Dispose()
-            cmdVersion.Dispose()
+            If Not cmdVersion Is Nothing Then cmdVersion.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
@@ -343,9 +343,9 @@ Partial Public Class frmPdv_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -100,7 +100,7 @@ Partial Public Class frmPdv_MenuPrincipal
             dapPlu.Dispose()
             ' The reader is closed here because a connection allows only one open reader at a
             ' time. The next lookup on cnnBDPlu needs it closed.
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
 
         End Try
 
@@ -245,7 +245,7 @@ Partial Public Class frmPdv_MenuPrincipal
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv2.Close()
             cnnBDPdv2.Dispose()
         End Try

@@ -95,7 +95,7 @@ Partial Public Class frmPdv_OtrosBotones
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close() : cnnBDPdv.Dispose()
         End Try
     End Sub

@@ -223,7 +223,7 @@ Partial Public Class frmPdv_OtrosBotones
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
             cnnBDBas.Close()
             cnnBDBas.Dispose()
         End Try

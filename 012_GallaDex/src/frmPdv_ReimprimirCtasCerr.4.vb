@@ -635,9 +635,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCta.Dispose()
+            If Not cmdCta Is Nothing Then cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If Not darCta Is Nothing Then darCta.Close()
             cnnBDCta.Close()
             cnnBDCta.Dispose()
         End Try
@@ -733,9 +733,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdEmp.Dispose()
+            If Not cmdEmp Is Nothing Then cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try
@@ -784,9 +784,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPos.Dispose()
+            If Not cmdPos Is Nothing Then cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
         End Try

@@ -139,9 +139,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -414,9 +414,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCer.Dispose()
+            If Not cmdCer Is Nothing Then cmdCer.Dispose()
             dapCer.Dispose()
-            darCer.Close()
+            If Not darCer Is Nothing Then darCer.Close()
             cnnBDCer.Close()
             cnnBDCer.Dispose()
         End Try

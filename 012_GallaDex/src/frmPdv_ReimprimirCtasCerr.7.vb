@@ -425,9 +425,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If Not cmdCli Is Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

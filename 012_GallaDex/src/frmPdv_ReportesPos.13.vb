@@ -316,7 +316,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If Not darIns Is Nothing Then darIns.Close()
         End Try
     End Sub
     Private Sub Asignar_Filtros()
@@ -662,7 +662,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
         End Try
     End Sub
 

@@ -122,7 +122,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdInsC.Dispose()
             dapInsC.Dispose()
-            darInsC.Close()
+            If Not darInsC Is Nothing Then darInsC.Close()
         End Try
     End Sub
     Private Sub Modifica_InsumoCuant()
@@ -379,7 +379,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
         End Try
     End Sub
 #End Region
@@ -409,9 +409,9 @@ Partial Public Class frmPdv_ReportesPos
             End If
         Catch ex As Exception
         Finally
-            cmdIar.Dispose()
+            If Not cmdIar Is Nothing Then cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -444,7 +444,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If Not darIar Is Nothing Then darIar.Close()
         End Try
     End Sub
 #End Region

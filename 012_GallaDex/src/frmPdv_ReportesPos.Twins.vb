@@ -148,9 +148,9 @@ Partial Public Class frmPdv_ReportesPos
         Catch ex As Exception
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -240,9 +240,9 @@ Partial Public Class frmPdv_ReportesPos
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -1134,9 +1134,9 @@ Partial Public Class frmPdv_ReportesPos
         Catch ex As Exception
 
         Finally
-            cmdPdv.Dispose()
+            If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -1538,7 +1538,7 @@ Partial Public Class frmPdv_ReportesPos
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
 
         End Try
 
@@ -1574,9 +1574,9 @@ Partial Public Class frmPdv_ReportesPos
         Catch ex As Exception
 
         Finally
-            cmdPos.Dispose()
+            If Not cmdPos Is Nothing Then cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If Not darPos Is Nothing Then darPos.Close()
             cnnBDPos.Close()
             cnnBDPos.Dispose()
 
@@ -1634,7 +1634,7 @@ Partial Public Class frmPdv_ReportesPos
             dapPlu.Dispose()
             ' The reader is closed here because a connection allows only one open reader at a
             ' time. The next lookup on cnnBDPlu needs it closed.
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
 
         End Try
 

@@ -337,7 +337,7 @@ Public Class frmPdv_TabNumerico
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
             cnnBDBas.Close()
             cnnBDBas.Dispose()
         End Try

@@ -355,7 +355,7 @@ Public Class frmPdv_TipoVenta
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If Not darBas Is Nothing Then darBas.Close()
             cnnBDBas.Close()
             cnnBDBas.Dispose()
         End Try

@@ -231,7 +231,7 @@ Public Class Form1
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
         End Try
@@ -341,7 +341,7 @@ Public Class Form1
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If Not darPdv Is Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -251,7 +251,7 @@ Partial Public Class frmCmd_F05
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
 

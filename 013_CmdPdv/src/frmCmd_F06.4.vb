@@ -481,7 +481,7 @@ Partial Public Class frmCmd_F06
         Finally
             cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
         End Try

@@ -601,9 +601,9 @@ Partial Public Class frmCmd_F10
             'Graba a file
             Grabar_ErrLog(strMsgLog)
         Finally
-            cmdImp.Dispose()
+            If Not cmdImp Is Nothing Then cmdImp.Dispose()
             dapImp.Dispose()
-            darImp.Close()
+            If Not darImp Is Nothing Then darImp.Close()
             cnnBDImp.Close()
             cnnBDImp.Dispose()
         End Try
@@ -633,7 +633,7 @@ Partial Public Class frmCmd_F10
             'Graba a file
             Grabar_ErrLog(strMsgLog)
         Finally
-            cmdDatos.Dispose()
+            If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDSon.Close()
             cnnBDSon.Dispose()
         End Try

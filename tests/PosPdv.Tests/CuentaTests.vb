@@ -301,6 +301,33 @@ Public Class CuentaTests
     End Sub
 
     <Fact>
+    Public Sub A_double_click_on_an_employee_in_AltaHuellas_leaves_none_chosen()
+        Waiter("1111", "0")
+        Dim numero As String = Nothing, enrolling As Boolean = True
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       Using frm As New PosPdv.frmPos_AltaHuellas
+                           frm.Show()
+                           Application.DoEvents()
+                           Dim grd = CType(frm.Controls.Find("grdPlu", True)(0), DataGridView)
+                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) Convert.ToString(c.Value).Trim() = "1111"))
+                           Dim cell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) Convert.ToString(c.Value).Trim() = "1111")
+                           grd.ClearSelection() : grd.CurrentCell = cell : cell.Selected = True
+                           ' The grid's events of a double-click on the employee: a click, then the double-click and the
+                           ' second click.
+                           For Each ev In {"OnCellClick", "OnCellDoubleClick", "OnCellClick"}
+                               GetType(DataGridView).GetMethod(ev, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, {New DataGridViewCellEventArgs(cell.ColumnIndex, row.Index)})
+                               Application.DoEvents()
+                           Next
+                           numero = CType(frm.Controls.Find("lblNumero", True)(0), Label).Text
+                           enrolling = frm.Controls.Find("EnrollmentControl", True)(0).Enabled
+                       End Using
+                   End Sub)
+        Assert.Equal("0000", numero)
+        Assert.False(enrolling)
+    End Sub
+
+    <Fact>
     Public Sub A_table_picked_on_the_map_opens_its_account()
         AccountsBoard(fx) : Waiter("1109", "1")
         Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = @p0", "000015")

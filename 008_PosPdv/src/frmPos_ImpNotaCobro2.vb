@@ -598,7 +598,9 @@ Public Class frmPos_ImpNotaCobro2
         Try
             ' Left-pads the folio to six characters: "123" becomes "000123". A folio longer than
             ' six makes StrDup throw and the folio becomes "".
-            mstrFolio = StrDup(6 - Len(mstrFolio), "0") + mstrFolio
+            If Len(mstrFolio) < 6 Then
+                mstrFolio = StrDup(6 - Len(mstrFolio), "0") + mstrFolio
+            End If
         Catch ex As Exception
             mstrFolio = ""
         End Try

@@ -475,8 +475,8 @@ Partial Public Class frmPos_Ordenar_K
                 mCta = intFolio.ToString.Trim
             Else
                 ' Pads the folio to six digits: 42 becomes "000042". A folio longer than six
-                ' digits makes StrDup's count negative, which throws and leaves mCta empty.
-                mCta = StrDup(6 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                ' digits keeps its last six, as PdvCta_Cta holds six.
+                mCta = Strings.Right(intFolio.ToString.Trim.PadLeft(6, "0"c), 6)
             End If
         Catch ex As Exception
             mCta = ""

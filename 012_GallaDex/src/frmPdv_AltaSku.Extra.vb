@@ -264,7 +264,7 @@ Partial Public Class frmPdv_AltaSku
     Private Sub txtDes_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDes.TextChanged
         If davSku Is Nothing Then Exit Sub
         Try
-            davSku.RowFilter = "aNomL LIKE '%" & Replace(txtDes.Text.Trim, "'", "''") & "%'"
+            davSku.RowFilter = "aNomL LIKE '%" & Replace(txtDes.Text.Trim, "'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "%'"
         Catch ex As Exception
         End Try
     End Sub

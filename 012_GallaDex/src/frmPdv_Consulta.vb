@@ -53,7 +53,7 @@ Public Class frmPdv_Consulta
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtNombre.TextChanged
         Try
-            davCon.RowFilter = strNom & " LIKE '%" & Replace(txtNombre.Text.Trim, "'", "''") & "%'"
+            davCon.RowFilter = strNom & " LIKE '%" & Replace(txtNombre.Text.Trim, "'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "%'"
         Catch ex As Exception
         End Try
     End Sub

@@ -361,10 +361,8 @@ Public Class frmPos_AsignarTel
         If e.Index = -1 Then Return
 
         Dim rectEdge As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
-        Dim penEdge As New Pen(Brushes.Black)
-        e.Graphics.DrawRectangle(penEdge, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(rectEdge, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
-        penEdge.Dispose()
         rectEdge.Dispose()
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35.0!, e.Bounds.Top + 2)
         e.DrawFocusRectangle()

@@ -401,8 +401,8 @@ Public Class frmPos_AsignarTiempo
             Return
         End If
 
-        Using b As New SolidBrush(System.Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String))), p As New Pen(System.Drawing.Brushes.Black)
-            e.Graphics.DrawRectangle(p, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        Using b As New SolidBrush(System.Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
+            e.Graphics.DrawRectangle(System.Drawing.Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
             e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
             e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, System.Drawing.Brushes.Black, 35, e.Bounds.Top + 2)
         End Using

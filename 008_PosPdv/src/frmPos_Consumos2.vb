@@ -530,10 +530,9 @@ Public Class frmPos_Consumos2
             Exit Sub
         End If
         Dim brush As New SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        Dim pen As New Pen(Brushes.Black)
-        e.Graphics.DrawRectangle(pen, (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
+        e.Graphics.DrawRectangle(Pens.Black, (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
         e.Graphics.FillRectangle(brush, (e.Bounds.Left + 3), (e.Bounds.Top + 3), 29, (e.Bounds.Height - 6))
-        pen.Dispose() : brush.Dispose()
+        brush.Dispose()
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, (e.Bounds.Top + 2))
         e.DrawFocusRectangle()
     End Sub

@@ -207,12 +207,10 @@ Partial Public Class frmPos_Cuenta
     Private Sub cmbWebColor_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles cmbWebColor.DrawItem
         Dim sWebColor As String
         Dim oWebColor As SolidBrush
-        Dim blackPen As New Pen(Brushes.Black)
 
 
         ' Index is -1 when there is no item to draw.
         If e.Index = -1 Then
-            blackPen.Dispose()
             Exit Sub
         End If
 
@@ -221,7 +219,7 @@ Partial Public Class frmPos_Cuenta
 
         ' The border starts at +2 and the fill at +3 and is one pixel narrower, so the black
         ' outline stays visible.
-        e.Graphics.DrawRectangle(blackPen, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(oWebColor, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
 
         ' x = 35 puts the name just past the 30-pixel swatch that starts at +2.
@@ -230,7 +228,6 @@ Partial Public Class frmPos_Cuenta
         e.DrawFocusRectangle()
 
         oWebColor.Dispose()
-        blackPen.Dispose()
 
     End Sub
 

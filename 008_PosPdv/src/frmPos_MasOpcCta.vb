@@ -671,9 +671,7 @@ Fin:
             Dim brushX As New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
             ' A 30-pixel swatch outline is drawn first, then filled one pixel inside. The colour
             ' name starts at x 35, just past it.
-            Using penX As New Pen(Brushes.Black)
-                e.Graphics.DrawRectangle(penX, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
-            End Using
+            e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
             e.Graphics.FillRectangle(brushX, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
             brushX.Dispose()
             e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

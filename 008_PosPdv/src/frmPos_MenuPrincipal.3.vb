@@ -841,7 +841,6 @@ Partial Public Class frmPos_MenuPrincipal
             bolEntradaReg = True
 
         Catch ex As Exception
-            bolEntradaReg = False
             MsgBox(ex.Message)
         End Try
 

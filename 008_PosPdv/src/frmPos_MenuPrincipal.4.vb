@@ -11,7 +11,8 @@ Partial Public Class frmPos_MenuPrincipal
     ''' <summary>
     ''' Every shared value set before the query is back to its default if the company row is missing
     ''' or the read fails. mStaEmp, mVecEmp, mTur, mMailEmp, mMaxEfe, mEfeCaj, mVecEmpPos and
-    ''' mintMaxCta are not reset, so in those cases they keep any earlier value.
+    ''' mintMaxCta are not reset, so in those cases they keep any earlier value. A failed read is
+    ''' shown in a message box, and the caller then goes on as for a missing row.
     ''' </summary>
     Private Sub Leer_Emp()
         Try
@@ -122,6 +123,7 @@ Partial Public Class frmPos_MenuPrincipal
             ' path.
             Exit Sub
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
@@ -186,6 +188,7 @@ Partial Public Class frmPos_MenuPrincipal
             End If
             Exit Sub
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()

@@ -260,7 +260,7 @@ Partial Public Class frmPos_MenuPrincipal
     End Sub
 
     ''' <summary>
-    ''' Errors are swallowed, so callers cannot tell whether the statement ran.
+    ''' Errors are shown in a message box, and the caller then goes on.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -269,7 +269,7 @@ Partial Public Class frmPos_MenuPrincipal
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-
+            MsgBox(exc.Message)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()

@@ -18,27 +18,32 @@ Partial Public Class frmPos_MenuPrincipal
 
             While thread
                 'Accepta el llamado del cliente
-                Dim ClientSocket As TcpClient = serverSocket.AcceptTcpClient()
+                Using ClientSocket As TcpClient = serverSocket.AcceptTcpClient()
+                    ' A client that fails or disconnects is dropped alone; the listener goes on
+                    ' with the next one.
+                    Try
+                        'Extrae la cadena requerida por el cliente
+                        Dim IOStream As NetworkStream = ClientSocket.GetStream
 
-                'Extrae la cadena requerida por el cliente
-                Dim IOStream As NetworkStream = ClientSocket.GetStream
+                        Dim SocketStream(ClientSocket.ReceiveBufferSize) As Byte
 
-                Dim SocketStream(ClientSocket.ReceiveBufferSize) As Byte
+                        'Hace la lectura del buffer
+                        IOStream.Read(SocketStream, 0, ClientSocket.ReceiveBufferSize)
 
-                'Hace la lectura del buffer
-                IOStream.Read(SocketStream, 0, ClientSocket.ReceiveBufferSize)
+                        'Remueve el code Null "Nothing" de la cadena
+                        cad = Encoding.ASCII.GetString(SocketStream).Trim(Chr(0))
 
-                'Remueve el code Null "Nothing" de la cadena
-                cad = Encoding.ASCII.GetString(SocketStream).Trim(Chr(0))
+                        strSend = FuncCls.EncryptPassword(mPos)
 
-                strSend = FuncCls.EncryptPassword(mPos)
+                        Dim bytSend As [Byte]() = System.Text.Encoding.ASCII.GetBytes(strSend)
 
-                Dim bytSend As [Byte]() = System.Text.Encoding.ASCII.GetBytes(strSend)
+                        IOStream.Write(bytSend, 0, bytSend.Length)
+                    Catch excCliente As Exception
+                    End Try
 
-                IOStream.Write(bytSend, 0, bytSend.Length)
-
-                'Cierra la conexión del cliente
-                ClientSocket.Close()
+                    'Cierra la conexión del cliente
+                    ClientSocket.Close()
+                End Using
 
 
             End While
@@ -46,11 +51,17 @@ Partial Public Class frmPos_MenuPrincipal
             'Pare el server
             serverSocket.Stop()
         Catch excepcion As Exception
+            ' This runs on the listener thread, with no user to answer a message box, so the
+            ' failure (for example the port already in use) goes to the terminal's log.
+            strMsgLog = "ListenService - " & excepcion.Message
+            Grabar_ErrLog()
+        Finally
+            If serverSocket IsNot Nothing Then serverSocket.Stop()
         End Try
     End Sub
 
     Public Sub Verificar_AccesoPos(ByVal strSend As String)
-        Dim socket As TcpClient
+        Dim socket As TcpClient = Nothing
         Dim cad As String
         Dim bytSend As [Byte]()
         Dim SocketStream() As Byte
@@ -94,6 +105,7 @@ Partial Public Class frmPos_MenuPrincipal
             socket.Close()
         Catch excepcion As Exception
             bolCnx = False
+            If socket IsNot Nothing Then socket.Close()
         End Try
     End Sub
 
@@ -294,6 +306,9 @@ Partial Public Class frmPos_MenuPrincipal
             'Almacena en el ListBox el path
             'de los archivos que se van a copiar
             ListBox1.Items.Clear()
+            ' strD1 still ends with the last file name copied (strA from the previous folder), or
+            ' with "\" on the first call. Only the folder part, up to the last "\", is kept.
+            Dim strDirD As String = Mid(strD1, 1, InStrRev(strD1, "\"))
             For Each strFile In My.Computer.FileSystem.GetFiles(strF1)
                 ListBox1.Items.Add(strFile)
             Next
@@ -305,11 +320,13 @@ Partial Public Class frmPos_MenuPrincipal
                 strF1 = ListBox1.Items(intI)
                 'FileCopy control destinos del archivo de origen
                 strA = My.Computer.FileSystem.GetName(strF1)
-                If Not File.Exists(strD1) Then
+                If Not File.Exists(strDirD & strA) Then
                     Try
 
-                        FileCopy(strF1, strD1)
+                        FileCopy(strF1, strDirD & strA)
                     Catch ex1 As Exception
+                        ' This runs once per file at start, so a failed copy only skips that
+                        ' file. It is still missing at the next start and is copied then.
                         strF1 = strF1
                     End Try
                 End If

@@ -358,7 +358,7 @@ Partial Public Class frmPos_MenuPrincipal
         Dim cmdfingers As SqlCommand
         Dim daradapter As SqlDataAdapter
         ' A new table is created on every capture, so prints changed since the last scan are
-        ' reloaded. If the query fails the error is swallowed and the table stays empty, so the
+        ' reloaded. If the query fails the error is shown and the table stays empty, so the
         ' capture can never verify.
         dtFingers = New DataTable
         cnnfingers = New System.Data.SqlClient.SqlConnection(modstrcnnBDPdv)
@@ -370,6 +370,7 @@ Partial Public Class frmPos_MenuPrincipal
             daradapter.Fill(dtFingers)
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         Finally
             cnnfingers.Close()
@@ -400,6 +401,7 @@ Partial Public Class frmPos_MenuPrincipal
                 davCta = dasCta.Tables("tabCta").DefaultView
             End If
         Catch ex As Exception
+            Throw
 
         Finally
             dapCta.Dispose()
@@ -451,7 +453,7 @@ Partial Public Class frmPos_MenuPrincipal
             cnnBDCat.Dispose()
         End Try
         ' The assignment is outside the Try, so if the load fails mdavCat keeps whatever davCat
-        ' held before (an earlier load or Nothing). The other loaders behave the same way.
+        ' held before (an earlier load or Nothing). Most of the other loaders behave the same way.
         mdavCat = davCat
     End Sub
     '****************************************************************************
@@ -622,6 +624,8 @@ Partial Public Class frmPos_MenuPrincipal
                 davPep = dasPep.Tables("tabPep").DefaultView
             End If
         Catch ex As Exception
+            If Not davPep Is Nothing Then davPep.Table.Clear()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         Finally
             dapPep.Dispose()

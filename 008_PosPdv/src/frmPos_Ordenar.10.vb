@@ -261,10 +261,13 @@ Partial Public Class frmPos_Ordenar
                     If Mid(mVecEmp, 65, 1) <> "1" Then
                         cnnBDTkn.ConnectionString = modstrcnnBDPdv
                         cnnBDTkn.Open()
-                        Asignar_VariablesCor()
-                        Grabar_Correccion()
-                        cnnBDTkn.Close()
-                        cnnBDTkn.Dispose()
+                        Try
+                            Asignar_VariablesCor()
+                            Grabar_Correccion()
+                        Finally
+                            cnnBDTkn.Close()
+                            cnnBDTkn.Dispose()
+                        End Try
                         If Mid(mVecPdv, 54, 1) = "1" Then
                             intAlert = 3
                             intNumAlerta(3) = 1

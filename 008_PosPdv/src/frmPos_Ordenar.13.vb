@@ -1579,11 +1579,12 @@ Partial Public Class frmPos_Ordenar
 
                                                             Exhibir_TablaPuntos()
 
-                                                            ' Second pass over the same table. decSal starts at
-                                                            ' the full debit and is reduced by every package
-                                                            ' used, while decPagPun gathers what points will
-                                                            ' cover.
+                                                            ' Second pass over the same table, from the card's
+                                                            ' full balance again. decSal starts at the full
+                                                            ' debit and is reduced by every package used, while
+                                                            ' decPagPun gathers what points will cover.
                                                             decPunUtil = 0
+                                                            decPunDisp = mdecSalPunt
                                                             decSal = decTotDeb
                                                             decPag = decTotDeb
                                                             decPagPun = 0
@@ -1614,7 +1615,7 @@ Partial Public Class frmPos_Ordenar
                                                                     decRes = 0
                                                                 End Try
 
-                                                                If decEnt > 0 AndAlso (decPunDisp - (decEnt * decPun)) > 0 Then
+                                                                If decEnt > 0 AndAlso (decPunDisp - (decEnt * decPun)) >= 0 Then
                                                                     ' decSal is what is left to pay after the packages.
                                                                     ' decPagPun is the part paid with points and becomes
                                                                     ' the payment amount.
@@ -1994,7 +1995,7 @@ CorrigePago:
                                     txtSku.Focus()
                                     GoTo CorrigePago
 
-                                ElseIf mdecSalCert = 0 Then
+                                ElseIf (mdecSalCert - decCer) <= 0 Then
 
                                     mMsg1 = "El certificado no tiene saldo"
                                     mMsg1Aut = "NO  AUTORIZADO"
@@ -2020,11 +2021,11 @@ CorrigePago:
 
                                 Else
                                     'Aqui pasa la validacion
-                                    If mdecSalCert < decPagCer Then
+                                    If (mdecSalCert - decCer) < decPagCer Then
                                         ' The payment is capped to the certificate balance. With a
                                         ' balance of 150.00 and a debit of 200.00, 150.00 is paid
                                         ' and the rest stays owed.
-                                        decPagCer = mdecSalCert
+                                        decPagCer = mdecSalCert - decCer
                                     End If
                                     decPag = decPagCer
                                     Registrar_Pago()
@@ -2164,7 +2165,7 @@ CorrigePago:
                                         decRes = 0
                                     End Try
 
-                                    If decEnt > 0 AndAlso (decPunDisp - (decEnt * decPun)) > 0 Then
+                                    If decEnt > 0 AndAlso (decPunDisp - (decEnt * decPun)) >= 0 Then
                                         decSal = decSal - (decEnt * decImpP)
                                         decPunUtil = decPunUtil + (decEnt * decPun)
                                         decPunDisp = decPunDisp - (decEnt * decPun)

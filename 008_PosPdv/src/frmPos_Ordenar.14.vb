@@ -154,10 +154,13 @@ Partial Public Class frmPos_Ordenar
             strFechaG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
-            sPtr = mPtr
-            Registra_Pago()
-            cnnBDCta.Close()
-            cnnBDCta.Dispose()
+            Try
+                sPtr = mPtr
+                Registra_Pago()
+            Finally
+                cnnBDCta.Close()
+                cnnBDCta.Dispose()
+            End Try
             Exhibe_Pagos()
             ' Each line with a PLU and a positive aExt has its sign flipped to negative. Lines
             ' already negative stay as they are, so running this again does not flip them back.
@@ -518,9 +521,9 @@ Partial Public Class frmPos_Ordenar
                 End Try
                 intCan = intCan * intCanCmbCub
                 If bolCmbCubPro Then
-                    ' Once the counter has reached intMaxCub, the PLU is rejected, the quantity is
-                    ' cleared and bolExcCubPro is set.
-                    If intPluCub + 1 > intMaxCub Then
+                    ' When the counter plus the quantity would pass intMaxCub, the PLU is rejected,
+                    ' the quantity is cleared and bolExcCubPro is set.
+                    If intPluCub + intCan > intMaxCub Then
                         mMsg1 = "Excede " & (intPluCub + intCan - intMaxCub).ToString() & " de los " & intMaxCub.ToString() & " plus autorizados"
                         mMsg1Aut = "NO  AUTORIZADO" : mintMsgAut = 0 : Exhibir_Mensaje()
                         Me.ActiveControl = txtSku : strCan = "" : lblCan.Text = strCan

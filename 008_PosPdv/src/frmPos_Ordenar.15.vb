@@ -182,19 +182,6 @@ Partial Public Class frmPos_Ordenar
             mBasMan = 0
         End If
 
-        If Mid(mVecPdv, 38, 1) = "1" Then
-            Leer_TablaIva()
-            Try
-                ' Tax is the percentage of the extension, e.g. 200.00 at 16 gives 32.00.
-                decIvaX = decExtX * (decPor / 100)
-            Catch ex As Exception
-                decIvaX = 0
-            End Try
-        Else
-            decIvaX = 0
-        End If
-
-
         ' Rows already marked "s" keep their stored prices.
         If strStaEnvX <> "s" Then
             If bolTabPre = True Then ' hay nvo precio
@@ -269,6 +256,19 @@ Partial Public Class frmPos_Ordenar
             End If
 
         End If
+
+        If Mid(mVecPdv, 38, 1) = "1" Then
+            Leer_TablaIva()
+            Try
+                ' Tax is the percentage of the extension, e.g. 200.00 at 16 gives 32.00.
+                decIvaX = decExtX * (decPor / 100)
+            Catch ex As Exception
+                decIvaX = 0
+            End Try
+        Else
+            decIvaX = 0
+        End If
+
         ' The first combo component (intM = 0) keeps its long name equal to the short name.
         If (bolCmbMac Or bolCmbCub) And intM = 0 Then
             strNomLX = strNomCX
@@ -308,7 +308,7 @@ Partial Public Class frmPos_Ordenar
                                                     strNomLX = "   " + strNomLX
                                                     strNomCX = "   " + strNomCX
                                                 End If
-                                            Case 1
+                                            Case True
                                                 Obtener_CanCmbCub()
                                                 If strDesCc = "" Then
                                                     strNomLX = "   *C* " + strNomLX
@@ -631,6 +631,9 @@ Partial Public Class frmPos_Ordenar
             decCanX = 1
             decUniX = 0
             decExtN = 0
+            decExtX = 0
+            decIvaX = 0
+            decBono = 0
             strCanX = "1"
             strUniX = ""
             strExtX = ""

@@ -1069,7 +1069,7 @@ Sigue01:
                                 Case Is = "1"
                                     If Mid(mVecPdv, 69, 1) = "1" Then
                                         Try
-                                            If Len(mCertificado) = "7" Then
+                                            If Len(mNumCert) = 7 Then
                                                 mCertificado = "GIFT CARD xxx" & Mid(mNumCert, 4, 4)
                                             Else
                                                 mCertificado = "GIFT CARD xxxxxxxxxxxx" & Mid(mNumCert, 13, 4)
@@ -1082,7 +1082,7 @@ Sigue01:
                                     End If
                                 Case Else
                                     If Mid(mVecPdv, 69, 1) = "1" Then
-                                        If Len(mCertificado) = "7" Then
+                                        If Len(mNumCert) = 7 Then
                                             mCertificado = "CERTIFICADO xxx" & Mid(mNumCert, 4, 4)
                                         Else
                                             mCertificado = "CERTIFICADO xxxxxxxxxxxx" & Mid(mNumCert, 13, 4)
@@ -1835,7 +1835,7 @@ salirX01:
                     cnnBDCta.Close()
                     cnnBDCta.Dispose()
                     cnnBDCdx4.Close()
-                    cnnBDCdx.Dispose()
+                    cnnBDCdx4.Dispose()
                 End If
                 ' A customer payment under PLU 88979 posts credits to the receivables database.
                 If intSta97 = 1 Then

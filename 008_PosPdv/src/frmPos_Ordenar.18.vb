@@ -407,7 +407,7 @@ Partial Public Class frmPos_Ordenar
     End Sub
     Private Sub Eliminar_Plu887()
         Try
-            For intI = 0 To davCdx.Count - 1
+            For intI = davCdx.Count - 1 To 0 Step -1
                 ' Removes every row whose PLU starts with "887". Delete errors are ignored.
                 If Mid(davCdx(intI).Item("aPlu"), 1, 3) = "887" Then
                     Try

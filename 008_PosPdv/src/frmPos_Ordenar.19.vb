@@ -263,6 +263,9 @@ Partial Public Class frmPos_Ordenar
                     End Try
                 End If
 
+                message.Dispose()
+                client.Dispose()
+
             Catch ex As Exception
             End Try
 
@@ -433,7 +436,7 @@ Partial Public Class frmPos_Ordenar
                         Case "1"
                             decPorIva = 16
                     End Select
-                    decSubX = mdecTotNota
+                    decSubX = davCdx(intI).Item("aExt")
                     decSubX = decSubX * (1 + decPorDsc)
                     Try
                         decIva = decSubX * (decPorIva / 100)

@@ -73,6 +73,7 @@ Partial Public Class frmPos_Ordenar
                     ' Val gives 0 for text that isn't numeric, so such an mNot leaves printing
                     ' enabled.
                     If Val(mNot) > 1 Then btnImprimir.Enabled = False
+                    intV = intCR
                     Try
                         grdCdx.Rows(intV).Cells("MotCanc").Value = mMotCanc
                     Catch ex As Exception

@@ -20,14 +20,27 @@ Partial Public Class frmPos_Ordenar
             Actualiza_DatosCer()
         End If
 
-        ' With more than one 95 payment, each payment row is written as a credit of its absolute
-        ' amount plus mdecPro. When the flag at position 124 of mVecPos is "1", an email is sent
-        ' for every row.
+        ' With more than one 95 payment, each 95 payment row is written as a credit of its
+        ' absolute amount plus its own aPro amount. When the flag at position 124 of mVecPos is
+        ' "1", an email is sent for every such row.
         If int95 > 1 Then
             cnnBDCer.ConnectionString = modstrcnnBDCer
             cnnBDCer.Open()
 
             For intI = 0 To davCdx2.Count - 1
+                Dim strPluCer As String
+                Dim decProCer As Decimal
+                Try
+                    strPluCer = davCdx2(intI).Item("aPlu")
+                Catch ex As Exception
+                    strPluCer = ""
+                End Try
+                Try
+                    decProCer = davCdx2(intI).Item("aPro")
+                Catch ex As Exception
+                    decProCer = 0
+                End Try
+                If Mid(strPluCer, 1, 2) = "95" Then
                 Try
                     mNumCert = davCdx2(intI).Item("aNomC").Trim()
                 Catch ex As Exception
@@ -40,13 +53,14 @@ Partial Public Class frmPos_Ordenar
                 End Try
 
                 decCar = 0
-                decAbo = decPagCer + mdecPro
+                decAbo = decPagCer + decProCer
 
                 Grabar_Certificado()
 
                 If Mid(mVecPos, 124, 1) = "1" Then
                     intEnv = 2
                     Enviar_Email()
+                End If
                 End If
 
             Next
@@ -229,11 +243,8 @@ Partial Public Class frmPos_Ordenar
         End Try
     End Sub
     Private Sub Calcular_Plus()
-        ' mdecPlus is reset only when there are rows. With an empty view it keeps its previous
-        ' value.
-        If davCdx.Count > 0 Then
-            mdecPlus = 0
-        End If
+        ' mdecPlus is reset on every pass, so an empty view gives zero.
+        mdecPlus = 0
 
         For intS = 1 To 8
             decTotSup(intS) = 0

@@ -135,11 +135,15 @@ Partial Public Class frmPos_Ordenar
                 ' Only paths that start with "C:\" are loaded as images. Anything else falls back
                 ' to a colour from Leer_Color.
                 Case "C:\"
+                    Dim imgAnt As Image = intB(intBtn).BackgroundImage
                     Try
                         intB(intBtn).BackgroundImage = Image.FromFile(strImgX)
                     Catch ex As Exception
                         intB(intBtn).BackgroundImage = Nothing
                     End Try
+                    If imgAnt IsNot Nothing Then
+                        imgAnt.Dispose()
+                    End If
                 Case Else
                     Leer_Color()
                     Try
@@ -151,6 +155,7 @@ Partial Public Class frmPos_Ordenar
                     End Try
             End Select
         Else
+            If intB(intBtn).BackgroundImage IsNot Nothing Then intB(intBtn).BackgroundImage.Dispose()
             intB(intBtn).BackgroundImage = Nothing
             intB(intBtn).BackColor = colorTemp
         End If

@@ -384,7 +384,7 @@ Partial Public Class frmPos_Ordenar
                     For intJ = 0 To mdavCat.Count - 1
                         If strPluX = mdavCat(intJ).Item("aCve") Then
                             Try
-                                strVecPlu = davCat(intJ).Item("aVec").Trim
+                                strVecPlu = mdavCat(intJ).Item("aVec").Trim
                             Catch ex As Exception
                                 strVecPlu = StrDup(200, "0")
                             End Try

@@ -103,7 +103,7 @@ Partial Public Class frmPos_Ordenar
         ' Tiers are tested from the highest threshold down, so the largest threshold reached wins.
         ' With Ep1=1, Ep2=10, Ep3=50, a quantity of 12 takes decPreEp2. If nothing matches, decPre
         ' keeps its previous value. Weighed items always test with quantity 1.
-        If decCan = 0 And decCanEp2 = 0 And decCanEp3 = 0 Then
+        If decCanEp1 = 0 And decCanEp2 = 0 And decCanEp3 = 0 Then
         Else
             If intCan >= decCanEp3 Then
                 decPre = decPreEp3
@@ -225,7 +225,7 @@ Partial Public Class frmPos_Ordenar
     ''' bolCnx ends False only when an exception is raised anywhere in the exchange.
     ''' </summary>
     Public Sub Verificar_AccesoPos(ByVal strSend As String)
-        Dim OurClient As TcpClient
+        Dim OurClient As TcpClient = Nothing
         Dim NetStrm As NetworkStream
         Dim Datasend() As Byte
         Dim Recv() As Byte
@@ -260,6 +260,9 @@ Partial Public Class frmPos_Ordenar
             OurClient.Close()
         Catch ex As Exception
             bolCnx = False                                              'ERROR
+            If OurClient IsNot Nothing Then
+                OurClient.Close()
+            End If
         End Try
     End Sub
     ''' <summary>

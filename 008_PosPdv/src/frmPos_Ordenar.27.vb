@@ -549,7 +549,7 @@ Partial Public Class frmPos_Ordenar
             End If
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message)
         Finally
             dapTpo.Dispose()
             cnnBDTpo.Close()
@@ -582,7 +582,7 @@ Partial Public Class frmPos_Ordenar
             grdDsc.DataSource = davDsc
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message)
         Finally
             dapDsc.Dispose()
             cnnBDDsc.Close()
@@ -702,7 +702,7 @@ Partial Public Class frmPos_Ordenar
             grdCdx2.DataSource = davCdx2
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx2.Dispose()
             cnnBDCdx2.Close()
@@ -713,7 +713,7 @@ Partial Public Class frmPos_Ordenar
         Try
             For intI = 0 To davCdx2.Count - 1
                 If Mid(davCdx2(intI).Item("aPlu"), 1, 2) = "95" Then
-                    davCdx2(intI).Item("aNomL") = "Cer xxxx" + Mid(davCdx2(intI).Item("aNomC"), Len(davCdx2(intI).Item("aNomC").Trim) - 3)
+                    davCdx2(intI).Item("aNomL") = "Cer xxxx" + Mid(davCdx2(intI).Item("aNomC"), Max(1, Len(davCdx2(intI).Item("aNomC").Trim) - 3))
                 End If
             Next
         Catch exc As Exception
@@ -768,7 +768,7 @@ Partial Public Class frmPos_Ordenar
             davNot = dasNot.Tables("tabNot").DefaultView
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message)
         Finally
 
             dapNot.Dispose()

@@ -23,6 +23,7 @@ Partial Public Class frmPos_Ordenar
             Dim bytLogo() As Byte
             Dim conLogo As New ImageConverter
             bytLogo = conLogo.ConvertTo(imgLogo, GetType(Byte()))
+            imgLogo.Dispose()
             ' The image is always loaded, but a row is added only when mCodBar is non-empty. With
             ' no code the table stays empty. Leer_Token sets mCodBar.
             If mCodBar <> "" Then
@@ -44,6 +45,7 @@ Partial Public Class frmPos_Ordenar
             Dim bytLogo() As Byte
             Dim conLogo As New ImageConverter
             bytLogo = conLogo.ConvertTo(imgLogo, GetType(Byte()))
+            imgLogo.Dispose()
             If mCodBarQ <> "" Then
                 Dim x As DataRow = mdatCodBarQ.NewRow
                 x.Item("aCodBarQ") = bytLogo
@@ -63,6 +65,7 @@ Partial Public Class frmPos_Ordenar
             Dim bytLogo() As Byte
             Dim conLogo As New ImageConverter
             bytLogo = conLogo.ConvertTo(imgLogo, GetType(Byte()))
+            imgLogo.Dispose()
             If mCodBarW <> "" Then
                 Dim x As DataRow = mdatCodBarW.NewRow
                 x.Item("aCodBarW") = bytLogo
@@ -171,6 +174,7 @@ Partial Public Class frmPos_Ordenar
             strColCli = ""
             strCiuCli = ""
             strCpCli = ""
+            strTelCli = ""
             mVecCli = StrDup(100, "0")
             strLin1Cli = ""
             strLin2Cli = ""
@@ -280,6 +284,7 @@ Partial Public Class frmPos_Ordenar
                     mdecSalCert = 0
                 End Try
             Catch ex As Exception
+                mdecSalCert = 0
             Finally
                 ' Close and Dispose sit in their own Try so a failure there is not raised to the
                 ' caller.
@@ -314,6 +319,7 @@ Partial Public Class frmPos_Ordenar
                     mdecSalPunt = 0
                 End Try
             Catch ex As Exception
+                mdecSalPunt = 0
             Finally
                 Try
                     cnnBDSum.Close()

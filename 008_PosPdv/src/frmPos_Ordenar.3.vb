@@ -131,7 +131,7 @@ Partial Public Class frmPos_Ordenar
                             bolStaCmb = True
                             Exit For
                         End If
-                        If Mid(mVecPlu, 53, 1) = "1" Then
+                        If Mid(strVecPlu, 53, 1) = "1" Then
                             bolStaCmb = True
                             Exit For
                         End If

@@ -239,10 +239,18 @@ Partial Public Class frmPos_Ordenar
                                 cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                 cyrReporte2.PrintToPrinter(1, False, 0, 0)
                             Catch ex As Exception
-
+                                strMsgLog = "ExhibeReporte: " & ex.Message & "  Pos:" & mPos & "  Cta:" & mCta & "  Imp:" & mNomImpCom
+                                Grabar_ErrLog()
                             End Try
                         Catch ex As Exception
-
+                            strMsgLog = "ExhibeReporte: " & ex.Message & "  Pos:" & mPos & "  Cta:" & mCta & "  Imp:" & mNomImpCom
+                            Grabar_ErrLog()
+                        Finally
+                            If cyrReporte2 IsNot Nothing Then
+                                cyrReporte2.Close()
+                                cyrReporte2.Dispose()
+                                cyrReporte2 = Nothing
+                            End If
                         End Try
                     Case 1 'sin cambio (Comprobante)
                         Try
@@ -281,10 +289,18 @@ Partial Public Class frmPos_Ordenar
                                 cyrReporte2.PrintOptions.PrinterName = mNomImpCom
                                 cyrReporte2.PrintToPrinter(1, False, 0, 0)
                             Catch ex As Exception
-
+                                strMsgLog = "ExhibeReporte: " & ex.Message & "  Pos:" & mPos & "  Cta:" & mCta & "  Imp:" & mNomImpCom
+                                Grabar_ErrLog()
                             End Try
                         Catch ex As Exception
-
+                            strMsgLog = "ExhibeReporte: " & ex.Message & "  Pos:" & mPos & "  Cta:" & mCta & "  Imp:" & mNomImpCom
+                            Grabar_ErrLog()
+                        Finally
+                            If cyrReporte2 IsNot Nothing Then
+                                cyrReporte2.Close()
+                                cyrReporte2.Dispose()
+                                cyrReporte2 = Nothing
+                            End If
                         End Try
                 End Select
         End Select

@@ -126,6 +126,8 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
             ' Any failure ends the remaining loop, and it is reported only through bolErrWeb.
             bolErrWeb = True
+        Finally
+            cnnBDWeb.Close()
         End Try
 
     End Sub
@@ -155,6 +157,8 @@ Partial Public Class frmPos_Ordenar
             End If
 
         Catch ex As Exception
+            davCta = Nothing
+            bolErrWeb = True
         Finally
             dapCta.Dispose()
             dasCta.Dispose()
@@ -417,6 +421,9 @@ Partial Public Class frmPos_Ordenar
 
         Catch ex As Exception
             bolErrWeb = True
+        Finally
+            cnnBDWeb.Close()
+            cnnBDSku.Close()
         End Try
 
     End Sub

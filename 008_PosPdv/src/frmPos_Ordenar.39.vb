@@ -155,7 +155,10 @@ Partial Public Class frmPos_Ordenar
                 End If
             End With
         Catch ex As Exception
-
+            strMsgLog = "Leer_MasPedido: " & ex.Message _
+            & "  Pos:" & mPos & "  Cta:" & mCta _
+            & "  Plu:" & strPluX
+            Grabar_ErrLog()
         Finally
             cmdCdx4.Dispose()
             dapCdx4.Dispose()

@@ -386,8 +386,8 @@ Partial Public Class frmPos_Ordenar
 
                     End If
 
-                    ' This runs last and decides the printed rows: voided ('V') rows are always
-                    ' hidden, and on a split bill only the current note's rows remain.
+                    ' Voided ('V') rows are always hidden, and on a split bill only the current
+                    ' note's rows remain.
                     If mNot > 1 Then
                         davCdx.RowFilter = "NOT aVod = 'V'" & " " & "AND aNot = " & PreparaStr(mNumNota)
                     Else
@@ -395,6 +395,11 @@ Partial Public Class frmPos_Ordenar
                     End If
 
                     Verificar_ExhibirModificadores()
+                    ' Verificar_ExhibirModificadores replaces the filter, so the flag 136 condition
+                    ' that hides zero-amount rows is added to its filter here.
+                    If Mid(mVecPos, 136, 1) = "1" AndAlso bol88 = False Then
+                        davCdx.RowFilter = "aExt > '0' AND (" & davCdx.RowFilter & ")"
+                    End If
 
                     If mExhRep = "1" Then
                         If Mid(mVecPos, 101, 1) = "1" Then

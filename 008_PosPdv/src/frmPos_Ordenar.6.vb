@@ -124,7 +124,7 @@ Partial Public Class frmPos_Ordenar
             End If
         Else
             mdecSub = 0
-            For intI = 0 To modDataView.Count - 1
+            For intI = 0 To davCdx.Count - 1
                 ' Voided rows ("V") do not count toward the subtotal. A row whose aExt cannot be
                 ' added is skipped.
                 If Not (davCdx(intI).Item("aVod") = "V") Then
@@ -242,6 +242,8 @@ Partial Public Class frmPos_Ordenar
         If bolExisteTkn = True Then
             ' If the amount has not changed, nothing is written and PdvTkn_Can stays the same.
             If decTotTot = decImpTkn Then
+                cnnBDTkn.Close()
+                cnnBDTkn.Dispose()
                 Exit Sub
             Else
                 ' PdvTkn_Can counts how many times the amount was written. A new token starts at

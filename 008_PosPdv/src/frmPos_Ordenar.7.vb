@@ -545,12 +545,13 @@ Partial Public Class frmPos_Ordenar
                         End Try
                         decTotCta = mdecTotCta
                 End Select
-                ' Me.Close does not end this method, so the payment keypad setup below still runs
-                ' after the form is asked to close.
+                ' Me.Close does not end this method, so the method is left right after the form is
+                ' asked to close.
                 If mBtnSalir = 1 Then
                     mSalirOrd = 0
                     Inactivar_Cuenta()
                     Me.Close()
+                    Exit Sub
                 End If
                 If bolCrea929 = False Then
                     Verificar_PropInc()

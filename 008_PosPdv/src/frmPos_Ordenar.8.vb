@@ -307,7 +307,8 @@ Partial Public Class frmPos_Ordenar
                     PreparaStr(CStr(decDsc)) & " ,PdvPag_Ext = " & _
                     PreparaStr(strExtX) & " WHERE PdvPag_Ptr = " & _
                     PreparaStr(CStr(mPtr)) & " AND PdvPag_Nota = " & _
-                    PreparaStr(mNumNota)
+                    PreparaStr(mNumNota) & " AND PdvPag_Plu = " & _
+                    PreparaStr(strPluX)
             dapPlu.UpdateCommand = New SqlCommand(strPlu, cnnBDPlu)
             strDatos = strPlu
             Actualiza_datosPlu()

@@ -81,6 +81,7 @@ Partial Public Class frmPos_Ordenar_K
                         mSalirOrd = False
                         Inactivar_Cuenta()
                         Me.Close()
+                        Exit Sub
                     End If
                     ' Verificar_PropInc is skipped when bolCrea929 is set.
                     If bolCrea929 = False Then
@@ -488,7 +489,8 @@ Partial Public Class frmPos_Ordenar_K
                         "SET PdvPag_Imp = " & PreparaStr(decDsc) & " " & _
                         ",PdvPag_Ext = " & PreparaStr(strExtX) & " " & _
                         "WHERE PdvPag_Ptr = " & PreparaStr(mPtr) & " " & _
-                        "AND PdvPag_Nota = " & PreparaStr(mNumNota)
+                        "AND PdvPag_Nota = " & PreparaStr(mNumNota) & " " & _
+                        "AND PdvPag_Plu = " & PreparaStr(strPluX)
             dapPlu.UpdateCommand = New SqlCommand(strPlu, cnnBDPlu)
             strDatos = strPlu
             Actualiza_datosPlu()

@@ -89,6 +89,7 @@ Partial Public Class frmPos_Ordenar_K
             ' The 88910 button toggles. The first press moves the open account to position "00";
             ' the next press returns it to mPosCta. A missing image leaves the button blank, but
             ' the move still happens.
+            Dim imgAnt As System.Drawing.Image = intB(intBtn).BackgroundImage
             Select Case btn88910
                 Case False
                     ' Mid(CurDir(), 1, 2) keeps only the drive of the current directory, e.g. "D:"
@@ -114,6 +115,7 @@ Partial Public Class frmPos_Ordenar_K
                     mPos = mPosCta
                     Actualizar_BD()
             End Select
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         End If
 
         If Mid(strPluX, 1, 2) = "89" Then

@@ -70,9 +70,9 @@ Partial Public Class frmPos_Ordenar_K
             bolMacPluMod = False
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ElseIf bolCmbMac = True Or bolCmbCub = True Then
-            ' In combo mode, any code that is not 5 characters long is registered directly, and
-            ' the combo limit is then checked.
-            If Len(strPluX) <> 5 Then
+            ' In combo mode, any non-empty code that is not 5 characters long is registered
+            ' directly, and the combo limit is then checked.
+            If Len(strPluX) <> 5 And strPluX <> "" Then
                 Registrar_EnGrid2()
                 Verificar_intPluCub()
                 Exit Sub

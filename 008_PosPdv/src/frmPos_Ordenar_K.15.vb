@@ -1285,6 +1285,7 @@ Partial Public Class frmPos_Ordenar_K
                                                     ' decSal counts down what is left to pay and
                                                     ' decPagPun counts up what the points cover.
                                                     decPunUtil = 0
+                                                    decPunDisp = mdecSalPunt
                                                     decSal = decTotDeb
                                                     decPag = decTotDeb
                                                     decPagPun = 0
@@ -1310,14 +1311,13 @@ Partial Public Class frmPos_Ordenar_K
                                                             decRes = 0
                                                         End Try
                                                         If decEnt > 0 Then
-                                                            ' A table row is applied only when points remain
-                                                            ' after taking whole multiples of its aPun. Example:
+                                                            ' A table row takes the whole multiples of its aPun,
+                                                            ' even when no points are left over. Example:
                                                             ' 250 points, aPun 100 and aImp 20 give decEnt 2
                                                             ' with 50 left over. So decSal drops by 40,
                                                             ' decPagPun becomes 40, and 50 points stay for the
-                                                            ' next row. With exactly 200 points the row is not
-                                                            ' applied.
-                                                            If (decPunDisp - ((decEnt) * decPun)) > 0 Then  'pago proporcional
+                                                            ' next row. Exactly 200 points pay the same 40.
+                                                            If (decPunDisp - ((decEnt) * decPun)) >= 0 Then  'pago proporcional
                                                                 decSal = decSal - (decEnt * decImpP)
                                                                 decPunUtil = decPunUtil + ((decEnt) * decPun)
                                                                 decPunDisp = decPunDisp - ((decEnt) * decPun)
@@ -1743,12 +1743,12 @@ Partial Public Class frmPos_Ordenar_K
                                             decRes = 0
                                         End Try
                                         If decEnt > 0 Then
-                                            ' Same rule as the web-app path. A row counts only
-                                            ' when points are left after its whole multiples.
+                                            ' Same rule as the web-app path. A row takes the
+                                            ' whole multiples of its aPun.
                                             ' Example: 250 points against aPun 100 and aImp 20
                                             ' take 40.00 off decSal and leave 50 points for the
                                             ' next row.
-                                            If (decPunDisp - ((decEnt) * decPun)) > 0 Then  'pago proporcional
+                                            If (decPunDisp - ((decEnt) * decPun)) >= 0 Then  'pago proporcional
                                                 decSal = decSal - (decEnt * decImpP)
                                                 decPunUtil = decPunUtil + ((decEnt) * decPun)
                                                 decPunDisp = decPunDisp - ((decEnt) * decPun)

@@ -137,10 +137,13 @@ Partial Public Class frmPos_Ordenar_K
 
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
-            sPtr = mPtr
-            Registra_Pago()
-            cnnBDCta.Close()
-            cnnBDCta.Dispose()
+            Try
+                sPtr = mPtr
+                Registra_Pago()
+            Finally
+                cnnBDCta.Close()
+                cnnBDCta.Dispose()
+            End Try
 
             Exhibe_Pagos()
             For intJ = 0 To davCdx2.Count - 1
@@ -496,7 +499,7 @@ Partial Public Class frmPos_Ordenar_K
                 If bolCmbCubPro = True Then
                     ' The message reports the excess including this selection. With 4 used, 2
                     ' requested and a maximum of 4, it reports 2.
-                    If intPluCub + 1 > intMaxCub Then
+                    If intPluCub + intCan > intMaxCub Then
                         mMsg1 = "Excede " & (intPluCub + intCan - intMaxCub).ToString & " de los " & intMaxCub.ToString & " plus autorizados"
                         mMsg1Aut = "NO  AUTORIZADO"
                         mintMsgAut = 0

@@ -214,13 +214,13 @@ Partial Public Class frmPos_Ordenar_K
                                             Case 0
                                                 If Not bolExhCta Then
                                                     strNomLX = "   " & strNomLX 'C 20131223
-                                                    strNomCX = "   " & strNomLX
+                                                    strNomCX = "   " & strNomCX
                                                 End If
-                                            Case 1
+                                            Case True
                                                 Obtener_CanCmbCub()
                                                 If strDesCc = "" Then
                                                     strNomLX = "   *C* " & strNomLX
-                                                    strNomCX = "   *C* " & strNomLX
+                                                    strNomCX = "   *C* " & strNomCX
                                                 Else
                                                     strNomLX = "   " & strDesCc & " " & strNomLX
                                                     strNomCX = "   " & strDesCc & " " & strNomCX

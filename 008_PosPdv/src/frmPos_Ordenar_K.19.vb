@@ -74,7 +74,7 @@ Partial Public Class frmPos_Ordenar_K
 
     Private Sub Eliminar_Plu887()
         Try
-            For intI = 0 To davCdx.Count - 1
+            For intI = davCdx.Count - 1 To 0 Step -1
                 If (Mid(davCdx(intI)("aPlu"), 1, 3) = "887") Then
                     ' The inner Try lets the loop go on when a single Delete fails.
                     Try
@@ -311,6 +311,9 @@ Partial Public Class frmPos_Ordenar_K
                         bolInter = True
                         correo.Attachments.Dispose()
                     Catch ex As Exception
+                    Finally
+                        correo.Dispose()
+                        smtp.Dispose()
                     End Try
                 End If
             Catch ex As Exception
@@ -354,7 +357,7 @@ Partial Public Class frmPos_Ordenar_K
                     ' is still sent. Convert.ToInt32 rounds half to even, so 12.5 becomes 12 and
                     ' 13.5 becomes 14.
                     If decCar > 0 And decAbo > 0 Then
-                        .Body = Convert.ToInt32(decCar).ToString & " Puntos canjeados  y  " & Convert.ToInt32(decAbo).ToString & " Puntos acumulados por este consumo"
+                        .Body = Convert.ToInt32(decCar).ToString & " Puntos acumulados  y  " & Convert.ToInt32(decAbo).ToString & " Puntos canjeados en este consumo"
                     ElseIf decCar > 0 Then
                         .Body = Convert.ToInt32(decCar).ToString & " Puntos acumulados por este consumo"
                     ElseIf decAbo > 0 Then

@@ -63,12 +63,12 @@ Partial Public Class frmPos_Ordenar_K
 
             ' A PLU starting with "943" also matches the "94" case below, so it adds to both
             ' decTotDsc and dec94.
-            If Mid(strPluX, 1, 3) = "943" Then
+            If Mid(strPluX, 1, 3) = "943" AndAlso strVodX <> "V" Then
                 decTotDsc = decTotDsc + decExtX
             End If
             Select Case Mid(strPluX, 1, 2)
                 Case "94"
-                    dec94 = dec94 + decExtX
+                    If strVodX <> "V" Then dec94 = dec94 + decExtX
             End Select
 
         Next
@@ -121,6 +121,7 @@ Partial Public Class frmPos_Ordenar_K
                     ' as a colour. A file that fails to load leaves no background.
                     Case "C:\"
                         Try
+                            If intB(intBtn).BackgroundImage IsNot Nothing Then intB(intBtn).BackgroundImage.Dispose()
                             intB(intBtn).BackgroundImage = Image.FromFile(strImgX)
                         Catch ex As Exception
                             intB(intBtn).BackgroundImage = Nothing
@@ -134,6 +135,7 @@ Partial Public Class frmPos_Ordenar_K
                         End Try
                 End Select
             Else
+                If intB(intBtn).BackgroundImage IsNot Nothing Then intB(intBtn).BackgroundImage.Dispose()
                 intB(intBtn).BackgroundImage = Nothing
                 intB(intBtn).BackColor = Nothing
             End If
@@ -292,6 +294,8 @@ Partial Public Class frmPos_Ordenar_K
             If Mid(mVecPlu, 42, 1) <> "1" Then
                 intCanCmbCub = 1
             Else
+                intCanCmbCub = 0
+                strDesCc = ""
                 Obtener_CanCmbCub()
                 ' A zero quantity is raised to 1 so a combo item never counts as none.
                 If intCanCmbCub = 0 Then intCanCmbCub = 1

@@ -93,9 +93,8 @@ Partial Public Class frmPos_Ordenar_K
                             Genera_Folio()              'Obtiene folio nuevo
                             Try
                                 ' Pads the folio to three digits, so 7 becomes "007" and 42
-                                ' becomes "042". A folio of four or more digits makes the StrDup
-                                ' count negative, StrDup throws, and the folio becomes empty.
-                                strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                                ' becomes "042". A folio of four or more digits is kept whole.
+                                strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                             Catch ex As Exception
                                 strEnvImp = ""
                             End Try
@@ -247,7 +246,10 @@ Partial Public Class frmPos_Ordenar_K
                         decCan = 0
                     End Try
                     ' Drops the fraction, so 2.75 gives two tickets labelled "1 / 2" and "2 / 2".
-                    ' Any quantity below 1 prints no ticket.
+                    ' A quantity above 0 and below 1 prints one ticket.
+                    If decCan > 0 AndAlso decCan < 1 Then
+                        decCan = 1
+                    End If
                     decCan = Fix(decCan)
                     Try
                         intCan = System.Convert.ToInt32(decCan)

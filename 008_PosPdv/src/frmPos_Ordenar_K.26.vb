@@ -260,80 +260,83 @@ Partial Public Class frmPos_Ordenar_K
         If davCdx2.Count > 0 Then
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
-            decTotPro = 0
-            For intI = 0 To davCdx2.Count - 1
-                grdCdx2.CurrentRowIndex = intI
-                Asignar_ValoresPago()
-                If strStaEnvX <> "s" Then
-                    Select Case intSta97
-                        Case 0 'No Enviado NI
-                            strNomCX = strNomLX
-                        Case 1 'Entrega de Efectivo
-                            strNomCX = strEntEfe
-                        Case 2 'Salida de Efectivo
-                            strNomCX = strSalEfe
-                            If decUniX > 0 Then decUniX = decUniX * -1
-                        Case 3 'Certificados
-                            strNomCX = strCertific
-                        Case 4 'Anticipación
-                            strNomCX = strAnticip
-                    End Select
-                    ' For "929" PLUs strPago keeps the sign of decUniX and decPro is set. Other
-                    ' PLUs store the reversed sign, so 50 becomes "-50.00". decPro is not reset,
-                    ' so other PLUs carry the last value set.
-                    If Mid(strPluX, 1, 3) = "929" Then
-                        strPago = Format(decUniX, "##0.00").ToString
-                        decPro = decUniX                        ''CAMBIOS ALMACENADOR
-                    Else
-                        strPago = Format(-decUniX, "##0.00").ToString
-                    End If
-                    ' The sign is flipped before Registra_Pago and flipped back afterwards, so the
-                    ' cash update below sees the original sign.
-                    If Mid(strPluX, 1, 3) = "929" Then decUniX = decUniX * -1
-                    Verificar_strNomCx()
-                    decUniX = decUniX 'Revisar el movimiento para despues tomarlo para el recibo
-                    strPago = strPago
-                    ' Zero amounts are not written to PdvPag but still reach the cash update.
-                    If decUniX <> 0 Then
-                        sPtr = CStr(mPtr)
-                        Registra_Pago()
-                    End If
-                    If Mid(strPluX, 1, 3) = "929" Then decUniX = decUniX * -1
+            Try
+                decTotPro = 0
+                For intI = 0 To davCdx2.Count - 1
+                    grdCdx2.CurrentRowIndex = intI
+                    Asignar_ValoresPago()
+                    If strStaEnvX <> "s" Then
+                        Select Case intSta97
+                            Case 0 'No Enviado NI
+                                strNomCX = strNomLX
+                            Case 1 'Entrega de Efectivo
+                                strNomCX = strEntEfe
+                            Case 2 'Salida de Efectivo
+                                strNomCX = strSalEfe
+                                If decUniX > 0 Then decUniX = decUniX * -1
+                            Case 3 'Certificados
+                                strNomCX = strCertific
+                            Case 4 'Anticipación
+                                strNomCX = strAnticip
+                        End Select
+                        ' For "929" PLUs strPago keeps the sign of decUniX and decPro is set. Other
+                        ' PLUs store the reversed sign, so 50 becomes "-50.00". decPro is not reset,
+                        ' so other PLUs carry the last value set.
+                        If Mid(strPluX, 1, 3) = "929" Then
+                            strPago = Format(decUniX, "##0.00").ToString
+                            decPro = decUniX                        ''CAMBIOS ALMACENADOR
+                        Else
+                            strPago = Format(-decUniX, "##0.00").ToString
+                        End If
+                        ' The sign is flipped before Registra_Pago and flipped back afterwards, so the
+                        ' cash update below sees the original sign.
+                        If Mid(strPluX, 1, 3) = "929" Then decUniX = decUniX * -1
+                        Verificar_strNomCx()
+                        decUniX = decUniX 'Revisar el movimiento para despues tomarlo para el recibo
+                        strPago = strPago
+                        ' Zero amounts are not written to PdvPag but still reach the cash update.
+                        If decUniX <> 0 Then
+                            sPtr = CStr(mPtr)
+                            Registra_Pago()
+                        End If
+                        If Mid(strPluX, 1, 3) = "929" Then decUniX = decUniX * -1
 #Region "Efectivo en Caja"
 
-                    ' The character must convert to Boolean, for example "1" or "0". A blank value
-                    ' throws InvalidCastException. Cash held changes only when mMaxEfe > 0.
-                    If CBool(Mid(mVecPlu, 33, 1)) = True Then
-                        If mMaxEfe > 0 Then
-                            Select Case Mid(mPlu, 1, 4)
-                                Case "8898"
-                                    mEfeCaj = mEfeCaj - decPag
-                                Case Else
-                                    ' Example: 500 received with 120 change adds 380.
-                                    mEfeCaj = mEfeCaj + decUniX - mDecCamMn
+                        ' The character must convert to Boolean, for example "1" or "0". A blank value
+                        ' throws InvalidCastException. Cash held changes only when mMaxEfe > 0.
+                        If CBool(Mid(mVecPlu, 33, 1)) = True Then
+                            If mMaxEfe > 0 Then
+                                Select Case Mid(mPlu, 1, 4)
+                                    Case "8898"
+                                        mEfeCaj = mEfeCaj - decPag
+                                    Case Else
+                                        ' Example: 500 received with 120 change adds 380.
+                                        mEfeCaj = mEfeCaj + decUniX - mDecCamMn
+                                End Select
+                                Actualiza_EfeCaj()
+                            End If
+                        Else
+                            Select Case strPluX
+                                Case "91101", "91102"
+                                    If mMaxEfe > 0 Then
+                                        Select Case Mid(mPlu, 1, 4)
+                                            Case "8898"
+                                                mEfeCaj = mEfeCaj - decPag
+                                            Case Else
+                                                mEfeCaj = mEfeCaj + decUniX - mDecCamMn
+                                        End Select
+                                        Actualiza_EfeCaj()
+                                    End If
                             End Select
-                            Actualiza_EfeCaj()
                         End If
-                    Else
-                        Select Case strPluX
-                            Case "91101", "91102"
-                                If mMaxEfe > 0 Then
-                                    Select Case Mid(mPlu, 1, 4)
-                                        Case "8898"
-                                            mEfeCaj = mEfeCaj - decPag
-                                        Case Else
-                                            mEfeCaj = mEfeCaj + decUniX - mDecCamMn
-                                    End Select
-                                    Actualiza_EfeCaj()
-                                End If
-                        End Select
-                    End If
 
 #End Region
-                End If
-            Next
-            cnnBDCta.Close()
-            cnnBDCta.Dispose()
+                    End If
+                Next
+            Finally
+                cnnBDCta.Close()
+                cnnBDCta.Dispose()
+            End Try
         End If
     End Sub
 

@@ -479,6 +479,8 @@ Partial Public Class frmPos_Ordenar_K
             davIva2 = New DataView
             davIva2 = dasIva2.Tables("tabIva2").DefaultView
         Catch ex As Exception
+            strMsgLog = "Carga_VistaIva: " & strIva2 & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             dapIva2.Dispose()
             cnnBDIva2.Close()

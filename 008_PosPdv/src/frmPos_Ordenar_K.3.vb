@@ -517,7 +517,7 @@ Partial Public Class frmPos_Ordenar_K
 
         Catch ex As Exception
 
-            mdecPagos = 0
+            mdecImpPag = 0
 
         End Try
 
@@ -578,7 +578,7 @@ Partial Public Class frmPos_Ordenar_K
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
 
             ' The timestamp is uppercased so the month abbreviation is written in capitals.
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try
@@ -600,7 +600,7 @@ Partial Public Class frmPos_Ordenar_K
 
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Cobro.log", True)
 
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try
@@ -622,7 +622,7 @@ Partial Public Class frmPos_Ordenar_K
 
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Imprime.log", True)
 
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try

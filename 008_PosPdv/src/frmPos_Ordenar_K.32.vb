@@ -461,7 +461,7 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
     Private Sub Leer_VistaCli()
         Try
-            dasFir.Clear()
+            dasCli.Clear()
             cnnBDCli.ConnectionString = modstrcnnBDPdv
             cnnBDCli.Open()
             strCli = "SELECT * FROM vwCliGrl WHERE aDes = " & PreparaStr("xxx")
@@ -544,6 +544,8 @@ Partial Public Class frmPos_Ordenar_K
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datos: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -562,8 +564,8 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
     Private Sub Actualiza_datos2()
         Try
-            ' Uses cnnBDCta as left open by the caller. Unlike the other writers, failures are
-            ' appended to strMsgLog and written to the error log.
+            ' Uses cnnBDCta as left open by the caller. Failures are appended to the caller's
+            ' strMsgLog and written to the error log.
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
@@ -604,6 +606,8 @@ Partial Public Class frmPos_Ordenar_K
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCta: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()

@@ -59,8 +59,11 @@ Partial Public Class frmPos_Ordenar_K
                 End If
             End If
         Catch eCta As Exception
+            strMsgLog = "Leer_Ptr: " + strCta + " - " + eCta.ToString()
+            Grabar_ErrLog()
         Finally
-            cmdCta.Dispose() : dapCta.Dispose() : darCta.Close()
+            cmdCta.Dispose() : dapCta.Dispose()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
     End Sub
 
@@ -208,10 +211,15 @@ Partial Public Class frmPos_Ordenar_K
                 davBas = dasBas.Tables("tabBas").DefaultView
             End If
         Catch eBas As Exception
+            davBas = New DataView
+            strMsgLog = "Leer_BtnBas: " + strBas + " - " + eBas.ToString()
+            Grabar_ErrLog()
         Finally
             ' Fill has already loaded the rows, so davBas can still be read after the connection
             ' is closed here.
-            dapBas.Dispose() : dasBas.Dispose() : cnnBDBas.Close() : cnnBDBas.Dispose()
+            dapBas.Dispose()
+            If dasBas IsNot Nothing Then dasBas.Dispose()
+            cnnBDBas.Close() : cnnBDBas.Dispose()
         End Try
     End Sub
 
@@ -394,13 +402,15 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
 
     ''' <summary>
-    ''' Executes whatever statement is in strDatos on cnnBDCxc. Exceptions end here.
+    ''' Executes whatever statement is in strDatos on cnnBDCxc. Exceptions are logged and end here.
     ''' </summary>
     Private Sub Actualiza_datosCxc()
         Try
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCxc)
             cmdDatos.ExecuteNonQuery()
         Catch eCxc As Exception
+            strMsgLog = "Actualiza_datosCxc: " + strDatos + " - " + eCxc.ToString()
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try

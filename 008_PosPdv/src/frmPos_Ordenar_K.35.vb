@@ -12,11 +12,15 @@ Partial Public Class frmPos_Ordenar_K
         ' Only the drive part of the current directory is kept. For example, "D:\Work" gives "D:",
         ' so images always come from that drive's root folder tree.
         strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "8" & ".png"
+        Dim imgAnt As Image = btnN8.BackgroundImage
         Try
-            btnN8.BackgroundImage = Image.FromFile(strImg)
+            Using imgArc As Image = Image.FromFile(strImg)
+                btnN8.BackgroundImage = New Bitmap(imgArc)
+            End Using
         Catch ex As Exception
             btnN8.BackgroundImage = Nothing
         End Try
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
         ' Focus goes back to the SKU box so scanning can continue right after picking a ticket.
         Me.ActiveControl = txtSku
@@ -30,6 +34,7 @@ Partial Public Class frmPos_Ordenar_K
 
         mNota = "9"
         strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "9" & ".png"
+        If btnN9.BackgroundImage IsNot Nothing Then btnN9.BackgroundImage.Dispose()
         Try
             btnN9.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -73,6 +78,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "1"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "1bco" & ".png"
+                If btnN1.BackgroundImage IsNot Nothing Then btnN1.BackgroundImage.Dispose()
                 Try
                     btnN1.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -82,6 +88,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "2"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "2bco" & ".png"
+                If btnN2.BackgroundImage IsNot Nothing Then btnN2.BackgroundImage.Dispose()
                 Try
                     btnN2.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -91,6 +98,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "3"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "3bco" & ".png"
+                If btnN3.BackgroundImage IsNot Nothing Then btnN3.BackgroundImage.Dispose()
                 Try
                     btnN3.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -100,6 +108,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "4"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "4bco" & ".png"
+                If btnN4.BackgroundImage IsNot Nothing Then btnN4.BackgroundImage.Dispose()
                 Try
                     btnN4.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -109,6 +118,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "5"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "5bco" & ".png"
+                If btnN5.BackgroundImage IsNot Nothing Then btnN5.BackgroundImage.Dispose()
                 Try
                     btnN5.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -118,6 +128,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "6"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "6bco" & ".png"
+                If btnN6.BackgroundImage IsNot Nothing Then btnN6.BackgroundImage.Dispose()
                 Try
                     btnN6.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -127,6 +138,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "7"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "7bco" & ".png"
+                If btnN7.BackgroundImage IsNot Nothing Then btnN7.BackgroundImage.Dispose()
                 Try
                     btnN7.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -136,6 +148,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "8"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "8bco" & ".png"
+                If btnN8.BackgroundImage IsNot Nothing Then btnN8.BackgroundImage.Dispose()
                 Try
                     btnN8.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception
@@ -145,6 +158,7 @@ Partial Public Class frmPos_Ordenar_K
             Case "9"
 
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\" & "9bco" & ".png"
+                If btnN9.BackgroundImage IsNot Nothing Then btnN9.BackgroundImage.Dispose()
                 Try
                     btnN9.BackgroundImage = Image.FromFile(strImg)
                 Catch ex As Exception

@@ -24,6 +24,7 @@ Partial Public Class frmPos_Ordenar_K
         ' Only lines with aVod "V" and aMod "0" are listed, and a PLU starting with 889 is left
         ' out.
         strCdxC = "SELECT * FROM vwCdx WHERE aVod = " & PreparaStr("V") & " AND aMod = " & PreparaStr("0") & " AND NOT SUBSTRING(aPlu, 1, 3) = " & PreparaStr("889") & " ORDER BY aCve" 'Cancelaciones
+        davCdxC = Nothing
         Exhibe_CdxC()
         modDataView = davCdxC
         Crear_Pdf17()
@@ -32,6 +33,7 @@ Partial Public Class frmPos_Ordenar_K
     Private Sub Carga_CortesiasYdescuentos()
         ' Only payment lines whose PLU starts with "94" are listed.
         strCdxC = "SELECT * FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("94") & "ORDER BY aCon"
+        davCdxC = Nothing
         Exhibe_CdxC()
         modDataView = davCdxC                                        'Apunta en el DataViews
 
@@ -41,6 +43,7 @@ Partial Public Class frmPos_Ordenar_K
 
     Private Sub Carga_Correcciones()
         strCdxC = "SELECT * FROM vwCor "
+        davCdxC = Nothing
         Exhibe_CdxC()
         modDataView = davCdxC                                        'Apunta en el DataViews
 
@@ -49,8 +52,9 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
 
     Private Sub Crear_Pdf16()
+        Dim rptDoc As cyrAudDsc = Nothing
         Try
-            Dim rptDoc As New cyrAudDsc
+            rptDoc = New cyrAudDsc
 
             strRepPos = "16_CortesiasDescuentos"
 
@@ -69,16 +73,21 @@ Partial Public Class frmPos_Ordenar_K
 
             rptDoc.PrintOptions.PrinterName = mNomImpNot                                        'Selección de impresora
             rptDoc.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)    'Ruta de destino del reporte
-            rptDoc.Close()
-            rptDoc.Dispose()
         Catch excError As Exception
-
+            strMsgLog = "Crear_Pdf: " & strRepPos & " - " & excError.ToString
+            Grabar_ErrLog()
+        Finally
+            If Not rptDoc Is Nothing Then
+                rptDoc.Close()
+                rptDoc.Dispose()
+            End If
         End Try
     End Sub
 
     Private Sub Crear_Pdf17()
+        Dim rptDoc As cyrAudCan = Nothing
         Try
-            Dim rptDoc As New cyrAudCan
+            rptDoc = New cyrAudCan
             strRepPos = "17_Cancelaciones"
 
             ' Same folder rule as Crear_Pdf16, with file name 17_Cancelaciones.pdf.
@@ -97,16 +106,21 @@ Partial Public Class frmPos_Ordenar_K
             rptDoc.SetParameterValue("FechaVenta", "Ventas del día " & mdatFecVta.ToShortDateString)
             rptDoc.PrintOptions.PrinterName = mNomImpNot                                        'Selección de impresora
             rptDoc.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)    'Ruta de destino del reporte
-            rptDoc.Close()
-            rptDoc.Dispose()
         Catch excError As Exception
-
+            strMsgLog = "Crear_Pdf: " & strRepPos & " - " & excError.ToString
+            Grabar_ErrLog()
+        Finally
+            If Not rptDoc Is Nothing Then
+                rptDoc.Close()
+                rptDoc.Dispose()
+            End If
         End Try
     End Sub
 
     Private Sub Crear_Pdf47()
+        Dim rptDoc As cyrCor = Nothing
         Try
-            Dim rptDoc As New cyrCor
+            rptDoc = New cyrCor
             strRepPos = "47_Correcciones"
 
             ' Same folder rule as Crear_Pdf16, with file name 47_Correcciones.pdf.
@@ -121,16 +135,21 @@ Partial Public Class frmPos_Ordenar_K
             rptDoc.SetParameterValue("FechaVenta", "Ventas del día " & mdatFecVta.ToShortDateString)
             rptDoc.PrintOptions.PrinterName = mNomImpNot                                        'Selección de impresora
             rptDoc.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)    'Ruta de destino del reporte
-            rptDoc.Close()
-            rptDoc.Dispose()
         Catch excError As Exception
-
+            strMsgLog = "Crear_Pdf: " & strRepPos & " - " & excError.ToString
+            Grabar_ErrLog()
+        Finally
+            If Not rptDoc Is Nothing Then
+                rptDoc.Close()
+                rptDoc.Dispose()
+            End If
         End Try
     End Sub
 
     ''' <summary>
     ''' Runs the query held in strCdxC and leaves the result in davCdxC. If the query fails, davCdxC
-    ''' keeps the view from the previous call, so the caller reports the old rows.
+    ''' keeps what it held before the call; the report loaders clear it first, so no old rows are
+    ''' reported.
     ''' </summary>
     Private Sub Exhibe_CdxC()
         Try

@@ -47,7 +47,7 @@ Partial Public Class frmPos_Ordenar_K
                     ' Mid is 1-based, so this keeps characters 11-49, 100-106, 108-111 and 118-121
                     ' of the employee vector: 39+7+4+4 = 54 characters.
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
-                Catch ex As Exception : strVecEmp = StrDup(200, "0") : End Try
+                Catch ex As Exception : strVecEmp = StrDup(200, "0") : strVecRep = StrDup(54, "0") : End Try
                 Try : strEmail1 = dr1!aEmail.trim
                 Catch ex As Exception : strEmail1 = "" : End Try
             Catch ex As Exception
@@ -55,7 +55,7 @@ Partial Public Class frmPos_Ordenar_K
             ' Rows without an e-mail address are skipped.
             If strEmail1 <> "" Then
                 bolInter = False : modNombreEmpresa = mNomEmp
-                If strVecRep <> StrDup(100, "0") Then
+                If strVecRep <> StrDup(54, "0") Then
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
                 End If

@@ -8,7 +8,7 @@ Partial Public Class frmPos_Ordenar_K
 	Private Sub Cancelar_Plu()
 		Cursor.Current = Cursors.WaitCursor
 		' Nothing happens when no row is selected.
-		If grdCdx.CurrentCell.RowIndex <> -1 Then
+		If grdCdx.CurrentCell IsNot Nothing AndAlso grdCdx.CurrentCell.RowIndex <> -1 Then
 
 			intCR = grdCdx.CurrentCell.RowIndex
 
@@ -62,22 +62,13 @@ Partial Public Class frmPos_Ordenar_K
 						btnImprimir.Enabled = False
 					End If
 
+					intV = intCR
 					Try
 						grdCdx.Rows(intV).Cells("MotCanc").Value = mMotCanc
 					Catch ex As Exception
 					End Try
 
 					bolNvoReg = True
-					Void_Plu()
-					' strVodX is a form field. It is saved before the total recalculation and
-					' restored afterwards, so the value read from the selected row survives the
-					' call.
-					strVodXA = strVodX
-					Calcular_TotalNota()
-					strVodX = strVodXA
-					GroupBox1.Visible = False
-
-					intV = intCR
 					Void_Plu()
 					' The loops index grdCdx rows but are bounded by davCdx.Count. Grid rows and
 					' view rows must stay in the same order and number.
@@ -93,6 +84,13 @@ Partial Public Class frmPos_Ordenar_K
 							Exit For
 						End If
 					Next
+					' strVodX is a form field. It is saved before the total recalculation and
+					' restored afterwards, so the value read from the selected row survives the
+					' call.
+					strVodXA = strVodX
+					Calcular_TotalNota()
+					strVodX = strVodXA
+					GroupBox1.Visible = False
 					Asignar_colorAmarillo()
 					intNumAlerta(1) = 1
 

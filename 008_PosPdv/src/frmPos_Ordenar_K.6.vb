@@ -396,14 +396,26 @@ Siguiente:
         cnnBDTkn.Close()
         cnnBDTkn.Dispose()
 
+        ' The delete runs here, not through Actualiza_datos, which only logs a failure: a failed
+        ' delete must stop the cancellation before the account is closed with its payments.
         Try
             strIns = "DELETE PdvPag WHERE PdvPag_Ptr = " & PreparaStr(mPtr)
+            cnnBDCta.ConnectionString = modstrcnnBDPdv
+            cnnBDCta.Open()
             dapIns.DeleteCommand = New SqlClient.SqlCommand(strIns, cnnBDCta)
-            strDatos = strIns
-            Actualiza_datos()
+            dapIns.DeleteCommand.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Registrar_CancelacionCuenta: " & strIns & " - " & ex.ToString
+            Grabar_ErrLog()
+            mMsg1 = "No se pudieron borrar los pagos"
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
+            Exit Sub
         Finally
             dapIns.Dispose()
+            cnnBDCta.Close()
+            cnnBDCta.Dispose()
         End Try
 
         Borrar_Cta()

@@ -20,7 +20,7 @@ Partial Public Class frmPos_Ordenar_K
         cnnBDSum.Open()
         strSum = "SELECT SUM(aSub) FROM vwCdx WHERE aPtr = " & PreparaStr(mPtr) & " AND NOT aVod = " & PreparaStr("V")
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
-        ' SUM returns NULL when no rows match, which becomes 0; a failed query also yields 0.
+        ' SUM returns NULL when no rows match, which becomes 0; a failed query is raised to the caller.
         Try
             Dim r As Object
             r = cmdSum.ExecuteScalar
@@ -31,6 +31,9 @@ Partial Public Class frmPos_Ordenar_K
             End If
         Catch ex As Exception
             decTot = 0
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+            Throw
         End Try
         cnnBDSum.Close()
         cnnBDSum.Dispose()
@@ -163,12 +166,13 @@ Partial Public Class frmPos_Ordenar_K
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
         Catch ex As Exception
+            Throw
         Finally
             dapCdx.Dispose()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
-        ' This loop still runs if the read failed; davCdx then keeps whatever view it held before.
+        ' A failed read is raised to the caller, so this loop runs only after a successful read.
         For intI = 0 To davCdx.Count - 1
             ' Asignar_Iva works on the shared intI, so it must be called inside this loop after
             ' intI is set.
@@ -221,6 +225,7 @@ Partial Public Class frmPos_Ordenar_K
             davCdx2 = New DataView
             davCdx2 = dasCdx2.Tables("tabCdx2").DefaultView
         Catch ex As Exception
+            Throw
         Finally
             dapCdx2.Dispose()
             cnnBDCdx2.Close()
@@ -298,9 +303,8 @@ Partial Public Class frmPos_Ordenar_K
             End If
         Else
             mdecSub = 0
-            ' The loop bound comes from modDataView but rows are read from davCdx; any row whose
-            ' aExt cannot be read or added is skipped.
-            For intI = 0 To modDataView.Count - 1
+            ' Any row whose aExt cannot be read or added is skipped.
+            For intI = 0 To davCdx.Count - 1
                 Try
                     mdecSub = mdecSub + davCdx(intI)("aExt")
                 Catch ex As Exception

@@ -111,9 +111,9 @@ Partial Public Class frmPos_Ordenar_K
                 strNomLX = ""
             End Try
             Try
-                ' mVecPlu is one shared value, not the row's own, so this zeroes either every row
-                ' or none. Asignar_colorAmarillo overwrites mVecPlu with the last row it reads.
-                If Mid(mVecPlu, 10, 1) = "1" Then
+                ' Each row is tested against its own Vec flags. A row whose Vec cannot be read
+                ' keeps its quantity.
+                If Mid(grdCdx.Rows(intI).Cells("Vec").Value, 10, 1) = "1" Then
                     grdCdx.Rows(intI).Cells("Canx").Value = 0
                 End If
             Catch ex As Exception

@@ -823,13 +823,13 @@ Public Class frmPos_PluAbierto
         Call Habilitar_Botones()
         btnBarra.Enabled = False
 
-        btnCan.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
+        Call Asignar_ImagenSel(btnCan, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
         btnCan.ForeColor = Color.White
 
-        btnNom.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnNom, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnNom.ForeColor = Color.Black
 
-        btnImp.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnImp, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnImp.ForeColor = Color.Black
 
         txtCan.Enabled = True
@@ -849,13 +849,13 @@ Public Class frmPos_PluAbierto
         Call Habilitar_Botones()
         btnBarra.Enabled = True
 
-        btnCan.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnCan, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnCan.ForeColor = Color.Black
 
-        btnNom.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
+        Call Asignar_ImagenSel(btnNom, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
         btnNom.ForeColor = Color.White
 
-        btnImp.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnImp, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnImp.ForeColor = Color.Black
 
         txtCan.Enabled = False
@@ -872,19 +872,25 @@ Public Class frmPos_PluAbierto
         Call Habilitar_Botones()
         btnBarra.Enabled = False
 
-        btnCan.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnCan, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnCan.ForeColor = Color.Black
 
-        btnNom.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
+        Call Asignar_ImagenSel(btnNom, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\59.bmp")
         btnNom.ForeColor = Color.Black
 
-        btnImp.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
+        Call Asignar_ImagenSel(btnImp, Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Cuadrados\40.bmp")
         btnImp.ForeColor = Color.White
 
         txtCan.Enabled = False
         txtNom.Enabled = False
         txtUni.Enabled = True
         txtUni.Focus()
+    End Sub
+
+    Private Sub Asignar_ImagenSel(ByVal btnX As Button, ByVal strArc As String)
+        Dim imgAnt As Image = btnX.BackgroundImage
+        btnX.BackgroundImage = Image.FromFile(strArc)
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
     End Sub
 
     Private Sub Cargar_Numeros()

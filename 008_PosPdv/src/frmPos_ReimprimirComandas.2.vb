@@ -378,7 +378,7 @@ Partial Public Class frmPos_ReimprimirComandas
     ''' <summary>
     ''' Loads the source header for intPtr into davCta2. The view stays usable after the adapter and
     ''' DataSet are disposed, because Fill has already copied the rows into memory. If the query
-    ''' fails, a message is shown and davCta2 keeps whatever it held before.
+    ''' fails, a message is shown and davCta2 is cleared.
     ''' </summary>
     Private Sub Exhibe_Cta2()
         Try
@@ -395,6 +395,7 @@ Partial Public Class frmPos_ReimprimirComandas
             End If
 
         Catch ex As Exception
+            davCta2 = Nothing
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCta2.Dispose()

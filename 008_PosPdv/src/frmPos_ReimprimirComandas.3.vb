@@ -262,6 +262,7 @@ Partial Public Class frmPos_ReimprimirComandas
             davCdx = dasCdx.Tables("tabCdx").DefaultView
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx.Dispose()
             cnnBDCdx.Close()

@@ -84,6 +84,11 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 End Try
 
                 Try
+                    grdCta.CurrentCell = grdCta.Rows(intNot).Cells(grdCta.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+                Catch ex As Exception
+                End Try
+
+                Try
                     grdCta.Rows(intNot).Selected = True
                 Catch ex As Exception
                 End Try
@@ -98,6 +103,10 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             Next
             bolTodo = False
 
+            Try
+                grdCta.CurrentCell = grdCta.Rows(0).Cells(grdCta.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+            Catch ex As Exception
+            End Try
             Try
                 grdCta.Rows(0).Selected = True
             Catch ex As Exception
@@ -552,10 +561,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                         bolInter = True
                         Mail.Attachments.Dispose()
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
 
                 End If
+                Mail.Dispose()
+                dSmtp.Dispose()
 
             Catch ex As Exception
 

@@ -158,7 +158,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 Try
                     If Mid(strPluX, 1, 2) = "95" Then
                         Try
-                            strNomLX = "Cer xxxx" & Mid(mNumCert, Len(mNumCert.Trim) - 3)
+                            strNomLX = "Cer xxxx" & Mid(mNumCert, Math.Max(1, Len(mNumCert.Trim) - 3))
                         Catch ex As Exception
                         End Try
                         davPag(intI).Item("aNom") = strNomLX
@@ -204,7 +204,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             lblProp.Text = Format(0, "#,##0.00").ToString
             lblTot.Text = Format(0, "#,##0.00").ToString
             lblLin.Text = "0"
-            lblCan.Text = Format(intTem, "#,##0.00").ToString
+            lblCan.Text = Format(0, "##0").ToString
             lblPagos.Text = Format(0, "#,##0.00").ToString
             lblCambio.Text = Format(0, "#,##0.00").ToString
             lblPagado.Text = Format(0, "#,##0.00").ToString
@@ -267,7 +267,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
 
         'Exhibe la suma de la cuenta
         lblCan.Text = Format(intTem, "#,##0.00").ToString
-        strSum = "SELECT SUM(aCan) FROM vwCdx WHERE aPtr = " + PreparaStr(intPtr)
+        strSum = "SELECT SUM(aCan) FROM vwCdx WHERE aPtr = " + PreparaStr(intPtr) + " AND NOT aVod = " + PreparaStr("V")
         cmdSum = New SqlCommand(strSum, cnnBDSum)
         Try
             intTem = cmdSum.ExecuteScalar()

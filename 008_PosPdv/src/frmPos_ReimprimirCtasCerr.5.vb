@@ -102,6 +102,15 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             reader.Close()
 
         Catch ex As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch
+                End Try
+            End If
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
             Throw ex
         End Try
     End Sub
@@ -412,6 +421,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             Actualiza_datos()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString())
         End Try
 
     End Sub

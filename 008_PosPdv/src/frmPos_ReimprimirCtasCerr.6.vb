@@ -265,14 +265,17 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             cnnBDPag2.Dispose()
         End Try
     End Sub
+    Private bolDatosOk As Boolean = False
     ''' <summary>
-    ''' Errors are shown to the user and swallowed, so callers cannot tell whether the statement was
-    ''' applied.
+    ''' Errors are shown to the user and swallowed; bolDatosOk tells callers whether the statement
+    ''' was applied.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolDatosOk = False
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
+            bolDatosOk = True
         Catch Exc As Exception
             MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -307,6 +310,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                     Else
                         strNomC = mNomPlu
                     End If
+                    Dim bolOk As Boolean = False
                     Try
                         strCta = "UPDATE PdvPag SET PdvPag_Plu = " & PreparaStr(mPlu) _
                             & " ,PdvPag_NomL = " & PreparaStr(mNomPlu) _
@@ -319,9 +323,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                         strPlu2 = mPlu
                         strNo2 = mNomPlu
                         Actualiza_datos()
+                        bolOk = bolDatosOk
                         ' Must run before cnnBDCta is closed, because the audit insert uses the
                         ' same open connection.
-                        Grabar_AudApm()
+                        If bolOk Then
+                            Grabar_AudApm()
+                        End If
                     Catch ex As Exception
                     End Try
                     cnnBDCta.Close()
@@ -329,8 +336,10 @@ Partial Public Class frmPos_ReimprimirCtasCerr
 
                     ' Assumes the selected grid row is still the one that intPtrPag was taken
                     ' from.
-                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
-                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                    If bolOk Then
+                        grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
+                        grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                    End If
                     Beep()
                 End If
             End If
@@ -414,6 +423,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
                 Catch ex As Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
                 Try
                     strEmail1 = dr1("aEmail").trim
@@ -428,7 +438,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             If strEmail1 <> "" Then
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep <> StrDup(100, "0") Then
+                If strVecRep <> StrDup(Len(strVecRep), "0") Then
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
                 End If

@@ -67,9 +67,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 If bolEmail Then
                     Try
                         clienteDeTelegram.Send(mensaje)
-                        mensaje.Attachments.Dispose()
                         bolInter = True
                     Catch ex As Exception
+                    Finally
+                        mensaje.Attachments.Dispose()
+                        mensaje.Dispose()
+                        clienteDeTelegram.Dispose()
                     End Try
                 End If
             Catch ex As Exception
@@ -103,9 +106,9 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         ' No WHERE clause, so every row of vwCtaCer goes into the report.
         strCdxC = "SELECT * FROM vwCtaCer "
         ' Exhibe_CdxC must fill davCdxC before it is handed to modDataView, which Crear_Pdf49
-        ' reads. If the query fails, davCdxC keeps its earlier value, or Nothing, and ToTable
-        ' throws.
+        ' reads. If the query fails, davCdxC is Nothing and no PDF is created.
         Exhibe_CdxC()
+        If davCdxC Is Nothing Then Exit Sub
         modDataView = davCdxC
         Crear_Pdf49()
     End Sub
@@ -123,9 +126,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Report49.SetParameterValue("Terminal", "t" + mPos + "  L" + mLoc)
         Report49.SetParameterValue("Sucursal", mNomSuc)
         Report49.PrintOptions.PrinterName = mNomImpNot
-        Report49.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)
-        Report49.Close()
-        Report49.Dispose()
+        Try
+            Report49.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)
+        Finally
+            Report49.Close()
+            Report49.Dispose()
+        End Try
     End Sub
     Private Sub Exhibe_CdxC()
         Try
@@ -140,6 +146,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 davCdxC = dasCdxC.Tables("tabCdxC").DefaultView()
             End If
         Catch ex As Exception
+            davCdxC = Nothing
         Finally
             dapCdxC.Dispose() : dasCdxC.Dispose()
             cnnBDCdxC.Close() : cnnBDCdxC.Dispose()

@@ -186,9 +186,9 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                         If Mid(mVecPos, 6, 1) = "1" Then
                             Select Case Mid(mVecPos, 66, 1)
                                 Case "1"
-                                    mPropInc = "Tip Included       " + Format(decPro929, "##0.00").ToString
+                                    mPropInc = "Tip Included       " + Format(mdecPro, "##0.00").ToString
                                 Case Else
-                                    mPropInc = "Propina Incluida   " + Format(decPro929, "##0.00").ToString
+                                    mPropInc = "Propina Incluida   " + Format(mdecPro, "##0.00").ToString
                             End Select
                         Else
                             mPropInc = ""

@@ -190,9 +190,9 @@ Partial Public Class frmPos_ReportesPos
 
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
-        ' This sums prefix-92 payments for this waiter and cashier. With no rows SUM yields NULL,
+        ' This sums prefix-92 payments for this waiter and, if one was given, cashier. With no rows SUM yields NULL,
         ' the Decimal conversion throws, and decTotTar falls back to 0.
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("92") & " AND aAbr = @aAbr AND aCaj = @aCaj"
+        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("92") & " AND aAbr = @aAbr" & If(mtipRep = 1, " AND aCaj = @aCaj", "")
         cmdSum = New SqlCommand(strSum, cnnBDSum)
         ' Nothing is coalesced to "" so the parameter is always sent with a value.
         cmdSum.Parameters.AddWithValue("@aAbr", If(mCaj, ""))

@@ -277,6 +277,7 @@ Partial Public Class frmPos_ReportesPos
         'Se llena el gridven con los datos de la tabla Cdx
         'de un caj/dep dado por pantalla
         If davCdx.Count > 0 Then
+            Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv
             cnnBDSum.Open()
             cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -368,11 +369,13 @@ Partial Public Class frmPos_ReportesPos
                 End Try
             Next intI
             ' The connections are closed here, after the loop. An error raised before this point
-            ' leaves them open.
+            ' still closes them on its way out.
+            Finally
             cnnBDSum.Close()
             cnnBDSum.Dispose()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
+            End Try
         End If
     End Sub
     ''' <summary>

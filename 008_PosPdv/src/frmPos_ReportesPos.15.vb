@@ -202,6 +202,8 @@ Partial Public Class frmPos_ReportesPos
                     End Select
 
                     Cargar_Skus()
+                    ' A failed load was shown by Cargar_Skus and left a view with no table.
+                    If davCdx.Table Is Nothing Then Exit Sub
 
                     bolExi = True
 

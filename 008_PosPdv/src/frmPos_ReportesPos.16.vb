@@ -596,6 +596,8 @@ Partial Public Class frmPos_ReportesPos
                 End If
 
                 Cargar_Skus()
+                ' A failed load was shown by Cargar_Skus and left a view with no table.
+                If davCdx.Table Is Nothing Then Exit Sub
                 bolExi = False
                 Cargar_Existencia2()
                 davCdx.RowFilter = "aInv > 0 "

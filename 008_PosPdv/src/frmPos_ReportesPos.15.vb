@@ -275,6 +275,8 @@ Partial Public Class frmPos_ReportesPos
 
         mSuc = mSuc
 
+        ' Actualiza_datosOpe shows only the first failed write of this run.
+        bolError = False
         Borrar_CuantVta()
 
         bolExi = True

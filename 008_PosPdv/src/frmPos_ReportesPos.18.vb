@@ -233,10 +233,13 @@ Partial Public Class frmPos_ReportesPos
     Private Sub Actualiza_datosOpe()
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
-            ' Errors are swallowed, so a failed insert, update or delete leaves no trace for the
-            ' caller.
+            ' The first failed insert, update or delete of a run is shown to the user; none is
+            ' passed on to the caller. The writes run once per ingredient, so later failures of
+            ' the same run are not shown again.
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            If Not bolError Then System.Windows.Forms.MessageBox.Show(ex.Message)
+            bolError = True
         Finally
             cmdDatos.Dispose()
         End Try
@@ -262,7 +265,7 @@ Partial Public Class frmPos_ReportesPos
                                 strClaveBas = strClaveIns
                                 decCanBas = davInsRec(intJ).Item("aVol")
                                 Try
-                                    decPorDsp = dr2("aPde")
+                                    decPorDsp = davInsRec(intJ).Item("aPde")
                                 Catch ex As Exception
                                     decPorDsp = 0
                                 End Try
@@ -340,6 +343,8 @@ Partial Public Class frmPos_ReportesPos
                 davInsRec = dasInsRec.Tables("tabInsRec").DefaultView
             End If
         Catch ex As Exception
+            datInsRec = New DataTable
+            davInsRec = datInsRec.DefaultView
         Finally
             dapInsRec.Dispose()
             dasInsRec.Dispose()
@@ -423,6 +428,8 @@ Partial Public Class frmPos_ReportesPos
                 davInsBas = dasInsBas.Tables("tabInsBas").DefaultView
             End If
         Catch ex As Exception
+            datInsBas = New DataTable
+            davInsBas = datInsBas.DefaultView
         Finally
             dapInsBas.Dispose()
             dasInsBas.Dispose()

@@ -236,6 +236,7 @@ Partial Public Class frmPos_ReportesPos
 
     Private Sub Cargar_CompVta()
         'Conectar ventas actuales y encoger Ventas del año anterior....
+        Try
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
 
@@ -257,7 +258,7 @@ Partial Public Class frmPos_ReportesPos
                     ' instead of a query. Weeks and months follow the same rule for week 1 and
                     ' January.
                     If intDia > 1 Then
-                        strFechaG = Format(mdatFecVta, "yyyyMMdd").ToString
+                        strFechaG = Format(mdatFecVta.AddDays(-1), "yyyyMMdd").ToString
                         strSum = "SELECT SUM(avtImp) FROM vwAnvVtaTot WHERE avtFecha = " & PreparaStr(strFechaG)
                         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSumA)
                         Try
@@ -273,10 +274,10 @@ Partial Public Class frmPos_ReportesPos
 
                     ' The HAVING clause drops voided ('V') and 'f' groups. A NULL in PdvCdx_Vod or
                     ' PdvCdx_Fwd also makes the NOT test unknown, so those groups are dropped as
-                    ' well. ExecuteScalar keeps only the first column of the first group.
-                    strSum = "SELECT SUM(PdvCdx_Sub) AS aSub, PdvCdx_Fwd, PdvCdx_Vod FROM   PdvCdx " & _
+                    ' well. The outer SUM adds up the remaining groups into one value.
+                    strSum = "SELECT SUM(aSub) FROM (SELECT SUM(PdvCdx_Sub) AS aSub, PdvCdx_Fwd, PdvCdx_Vod FROM   PdvCdx " & _
                                 " GROUP BY PdvCdx_Fwd, PdvCdx_Vod " & _
-                                "HAVING (NOT (PdvCdx_Vod = 'V')) AND (NOT (PdvCdx_Fwd = 'f'))"
+                                "HAVING (NOT (PdvCdx_Vod = 'V')) AND (NOT (PdvCdx_Fwd = 'f'))) AS tSub"
 
                     cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
                     Try
@@ -418,11 +419,13 @@ Partial Public Class frmPos_ReportesPos
 
             End Select
         Next
+        Finally
         cnnBDSum.Close()
         cnnBDSum.Dispose()
 
         cnnBDSumA.Close()
         cnnBDSumA.Dispose()
+        End Try
     End Sub
 
     Private Sub Exhibe_Vtas()

@@ -458,7 +458,11 @@ Partial Public Class frmPos_ReportesPos
         strCtaX = "SELECT * FROM vwCta WHERE aStaAbi = " & PreparaStr("0") & " ORDER BY aCta"
 
         'Exhibir tabla de saldos y cuentas...
+        ' A failed read is shown once by the reading routine, which sets bolError; the batch then
+        ' stops instead of printing stale or empty tickets.
+        bolError = False
         Exhibe_CtasImp()
+        If bolError Then Exit Sub
 
         ' Confirmation shows how many tickets davCta holds before anything is printed.
         Respuesta = MessageBox.Show("Desea imprimir " & davCta.Count.ToString & " tickets ?." & vbCr & vbCr & "Confirmar...", "Auditoria: Imprimir todos los tickets...", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
@@ -519,11 +523,13 @@ Partial Public Class frmPos_ReportesPos
                 strNot = "SELECT * FROM vwCdx WHERE aPtr = " & PreparaStr(mPtr) & " AND NOT SUBSTRING(aPlu, 1, 1) = " & PreparaStr("9") & " ORDER BY aCve"
 
                 Leer_Nota()
+                If bolError Then Exit For
 
                 ' The line count is taken before Inicializar_VistaNota and then copied into davCdx
                 ' row by row. A line that fails to copy is skipped without affecting the count.
                 mdecPlus = davNot.Count
                 Inicializar_VistaNota()
+                If bolError Then Exit For
 
                 For intT = 0 To davNot.Count - 1
                     Try

@@ -18,6 +18,8 @@ Partial Public Class frmPos_ReportesPos
             davNot = New DataView
             davNot = dasNot.Tables("tabNot").DefaultView
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             dapNot.Dispose()
             cnnBDNot.Close()
@@ -41,6 +43,8 @@ Partial Public Class frmPos_ReportesPos
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             dapCdx.Dispose()
             cnnBDCdx.Close()
@@ -61,6 +65,8 @@ Partial Public Class frmPos_ReportesPos
                 davCta = dasCta.Tables("tabCta").DefaultView
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             dapCta.Dispose()
             dasCta.Dispose()
@@ -203,6 +209,7 @@ Partial Public Class frmPos_ReportesPos
         ' figures stay unset.
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
+        Try
         ' The MIN and MAX folio queries below use this same exclusion list. Keep all three in
         ' step.
         strSum = "SELECT COUNT(PdvCta_Cta) FROM PdvCta " &
@@ -389,8 +396,8 @@ Partial Public Class frmPos_ReportesPos
         For intI = 0 To davCla.Count - 1
             Try
                 davCla.Item(intI).Item("aDes") = davCla.Item(intI).Item("aDes").ToUpper
-                ' View rows are numbered from 0 and read decSubCla by the same index.
-                davCla.Item(intI).Item("aSub") = decSubCla(intI)
+                ' View rows are numbered from 0 and read decSubCla from slot 1 onward.
+                davCla.Item(intI).Item("aSub") = decSubCla(intI + 1)
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
@@ -497,8 +504,10 @@ Partial Public Class frmPos_ReportesPos
             mintFolMod = 0
         End Try
 
-        cnnBDSum.Close()
-        cnnBDSum.Dispose()
+        Finally
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+        End Try
 
     End Sub
 

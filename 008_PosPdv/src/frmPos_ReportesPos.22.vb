@@ -112,18 +112,29 @@ Partial Public Class frmPos_ReportesPos
         If Not File.Exists(strDestino) Then
             Beep()
             MessageBox.Show("No existe la venta", "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Cursor.Current = Cursors.Default
+            GroupBox1.Enabled = True
+            btnInsFec.Enabled = True
             Exit Sub
         End If
 
-        Descompacta_Bk()
+        Try
+            Descompacta_Bk()
 
-        ' Pooling is off so closed connections do not stay open on the server and keep the
-        ' database in use, which would block sp_detach_db. Exhibe_Empleados reads the managers
-        ' through this string, so it points at the restored day.
-        modstrcnnBDPdv = "Data Source=" & mInstLoc & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=BDPdv" & strFechaBK & ";POOLING=FALSE"
+            ' Pooling is off so closed connections do not stay open on the server and keep the
+            ' database in use, which would block sp_detach_db. Exhibe_Empleados reads the managers
+            ' through this string, so it points at the restored day.
+            modstrcnnBDPdv = "Data Source=" & mInstLoc & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=BDPdv" & strFechaBK & ";POOLING=FALSE"
 
-        Asignar_conexion()
-        Adjuntar_BD()
+            Asignar_conexion()
+            Adjuntar_BD()
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            GroupBox1.Enabled = True
+            btnInsFec.Enabled = True
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         Cursor.Current = Cursors.Default
         GroupBox1.Enabled = True
@@ -165,8 +176,7 @@ Partial Public Class frmPos_ReportesPos
 
         cnnBD.ConnectionString = strCnnBDm
 
-        ' Attach errors end in the empty Catch with no message; the connection is still closed and
-        ' disposed afterwards.
+        ' Attach errors are passed on to the caller; the connection is closed in Finally.
         Try 'Adjuntar BD
 
             cnnBD.Open()
@@ -175,8 +185,10 @@ Partial Public Class frmPos_ReportesPos
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
+            cnnBD.Close()
         End Try
 
         cmdDatos.Dispose()
@@ -201,6 +213,7 @@ Partial Public Class frmPos_ReportesPos
             ZipForge1.ExtractFiles("*.LDF")
 
         Catch ex As Exception
+            Throw
         Finally
             ' Closing in Finally releases the zip even when opening or extracting fails.
             ZipForge1.CloseArchive()
@@ -348,9 +361,8 @@ Partial Public Class frmPos_ReportesPos
 
                     Exhibe_Empleados()
 
-                    ' Each address is added to the same message before its send, so the To list
-                    ' grows with every manager found and the message is sent once per manager with
-                    ' an address.
+                    ' The To list is cleared before each address is added, so the message is sent
+                    ' once to each manager with an address.
                     For intI = 0 To davEmp.Count - 1
                         Try
                             'Recupera email de gerente general
@@ -361,11 +373,11 @@ Partial Public Class frmPos_ReportesPos
 
 
                         If strEmail1 <> "" Then
+                            .To.Clear()
                             .To.Add(strEmail1)
                             If bolEmail Then
                                 Try
                                     SmtpServer.Send(msgMail)
-                                    msgMail.Attachments.Dispose()
 
                                     bolInter = True
                                 Catch ex As Exception
@@ -383,6 +395,8 @@ Partial Public Class frmPos_ReportesPos
             Catch ex As Exception
                 strMsgLog = "2.ERROR AL ENVIAR CORREO Attachments.Add(strAdj) - " & ex.ToString
                 Grabar_ErrLog()
+            Finally
+                If msgMail IsNot Nothing Then msgMail.Dispose()
             End Try
 
         Catch ex As Exception
@@ -414,7 +428,7 @@ Partial Public Class frmPos_ReportesPos
             Dim swLog As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv" & "\Bitacora_Pos" & mPos & ".log", True)
             ' The month is written as letters and upper-cased so the log lines read the same in
             ' every culture.
-            swLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swLog.Close()
         Catch ex As Exception
         End Try

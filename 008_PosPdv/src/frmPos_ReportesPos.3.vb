@@ -668,7 +668,7 @@ Partial Public Class frmPos_ReportesPos
         ' filter on PdvCta_Abr. Any other value leaves strSum as set by the step before.
         Select Case intInd
             Case 0
-                ' The subtotal leaves out Cancel rows, but the tax query below keeps them. Neither
+                ' The subtotal and the tax query below both leave out Cancel rows. Neither
                 ' one leaves out Certif rows.
                 strSum = "SELECT SUM(PdvCta_Sub) FROM PdvCta WHERE NOT (PdvCta_FolTxt = 'EntEfe' OR PdvCta_FolTxt = 'SalEfe' OR PdvCta_FolTxt = 'Antici'  OR PdvCta_FolTxt = 'Cancel')"
             Case 1
@@ -683,9 +683,9 @@ Partial Public Class frmPos_ReportesPos
 
         Select Case intInd
             Case 0
-                strSum = "SELECT SUM(PdvCta_Iva) FROM PdvCta WHERE NOT (PdvCta_FolTxt = 'EntEfe' OR PdvCta_FolTxt = 'SalEfe' OR PdvCta_FolTxt = 'Antici')"
+                strSum = "SELECT SUM(PdvCta_Iva) FROM PdvCta WHERE NOT (PdvCta_FolTxt = 'EntEfe' OR PdvCta_FolTxt = 'SalEfe' OR PdvCta_FolTxt = 'Antici'  OR PdvCta_FolTxt = 'Cancel')"
             Case 1
-                strSum = "SELECT SUM(PdvCta_Iva) FROM PdvCta WHERE NOT (PdvCta_FolTxt = 'EntEfe' OR PdvCta_FolTxt = 'SalEfe' OR PdvCta_FolTxt = 'Antici') AND PdvCta_Abr = " & PreparaStr(mCaj)
+                strSum = "SELECT SUM(PdvCta_Iva) FROM PdvCta WHERE NOT (PdvCta_FolTxt = 'EntEfe' OR PdvCta_FolTxt = 'SalEfe' OR PdvCta_FolTxt = 'Antici'  OR PdvCta_FolTxt = 'Cancel') AND PdvCta_Abr = " & PreparaStr(mCaj)
         End Select
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Try

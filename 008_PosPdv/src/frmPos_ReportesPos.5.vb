@@ -682,6 +682,7 @@ Partial Public Class frmPos_ReportesPos
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapPag.Dispose()
             cnnBDPag.Close()
@@ -722,6 +723,7 @@ Partial Public Class frmPos_ReportesPos
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapPagD.Dispose()
             cnnBDPagD.Close()

@@ -67,7 +67,7 @@ Partial Public Class frmPos_ReportesPos
                 ' si esta vacia la tabla 
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
         Finally
             dapEys.Dispose()
             cnnBDEys.Close()
@@ -120,7 +120,7 @@ Partial Public Class frmPos_ReportesPos
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()

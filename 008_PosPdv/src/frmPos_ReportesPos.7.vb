@@ -145,14 +145,14 @@ Partial Public Class frmPos_ReportesPos
                                 ' sale and its return that net to 0.
                                 davCdx.RowFilter = "aCan > 0"
                                 Call Reasignar_NombreLargo()
+                                ' These lines are inside the Else, so the report window opens
+                                ' only for a valid terminal.
+                                Call Verificar_ImporteCero()
+                                modDataView = davCdx
+                                Dim oFrm1 As New frmPos_ImpReportes
+                                oFrm1.ShowDialog()
+                                oFrm1.Dispose()
                             End If
-                            ' These lines are outside the If, so they run after an invalid
-                            ' terminal message as well and still open the report window.
-                            Call Verificar_ImporteCero()
-                            modDataView = davCdx
-                            Dim oFrm1 As New frmPos_ImpReportes
-                            oFrm1.ShowDialog()
-                            oFrm1.Dispose()
                     End Select
                 End If
 
@@ -282,7 +282,7 @@ Partial Public Class frmPos_ReportesPos
                     Try
                         ' Hides cashiers with no positive total. The Try keeps a filter error from
                         ' stopping the report.
-                        davCdx.RowFilter = "aTot > 0"
+                        davCdx.RowFilter = If(mNumPos > 0, davCdx.RowFilter & " AND ", "") & "aTot > 0"
                     Catch ex As Exception
 
                     End Try

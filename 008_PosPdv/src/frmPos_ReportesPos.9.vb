@@ -261,6 +261,7 @@ Partial Public Class frmPos_ReportesPos
 
         strSum = "SELECT SUM(aIva) AS aIva, aStaEsEfe FROM  vwCta " & _
                  "WHERE aStaAbi = " & PreparaStr("1") & _
+                 " AND (aFolTxt IS NULL OR aFolTxt <> " & PreparaStr("Cancel") & ") " & _
                  "GROUP BY aStaEsEfe " & _
                  "HAVING aStaEsEfe = " & PreparaStr("0")
         cmdSum = New SqlCommand(strSum, cnnBDSum)
@@ -276,8 +277,8 @@ Partial Public Class frmPos_ReportesPos
         End Try
 
         ' Collected total is open non-cash-flagged subtotal minus the cancelled part, plus tax.
-        ' For example, 1000 - 150 + 160 = 1010. The tax query is not narrowed by aFolTxt, so it
-        ' includes the tax of cancelled checks.
+        ' For example, 1000 - 150 + 160 = 1010. The tax query leaves out checks whose aFolTxt is
+        ' 'Cancel', so it excludes the tax of cancelled checks.
         mdecTotCob = mdecTotCob - decCtaCanc + mdecIva
 
         ' Unlike the other sums, this one reads detail lines in vwCdx with aStaAbi '0'. None of

@@ -189,6 +189,7 @@ Partial Public Class frmPos_Transferencias
         ' on it.
         cnnBDCtaF.ConnectionString = modstrcnnBDPdv
         cnnBDCtaF.Open()
+        Try
 
         ' Taken once, so every PdvTfp row and the PdvTfc row of this transfer carry the same time.
         strHor = Now.ToString("HH:mm")
@@ -233,8 +234,10 @@ Partial Public Class frmPos_Transferencias
 
         Beep()
 
-        cnnBDCtaF.Close()
-        cnnBDCtaF.Dispose()
+        Finally
+            cnnBDCtaF.Close()
+            cnnBDCtaF.Dispose()
+        End Try
 
         If intSel = 0 Then
             Iniciar_GridNota1()

@@ -11,7 +11,7 @@ Partial Public Class frmPos_Transferencias
                     strCve = strCve
                 Else
                     ' Numeric account codes are padded to six digits, e.g. 42 becomes 000042.
-                    strCve = StrDup(6 - Len(strCve), "0") & strCve
+                    strCve = StrDup(Math.Max(0, 6 - Len(strCve)), "0") & strCve
                 End If
                 txtCve.Text = strCve
                 mCta2 = strCve
@@ -178,7 +178,7 @@ Partial Public Class frmPos_Transferencias
                 fraAlfa.Visible = False
             Case True 'TECLEANDO EMPLEADO
                 ' Pads the employee number to four digits, e.g. 7 becomes 0007.
-                strCve = StrDup(4 - Len(strCve), "0") & strCve 'RELLENAR CON CEROS HASTA COMPLETAR
+                strCve = StrDup(Math.Max(0, 4 - Len(strCve)), "0") & strCve 'RELLENAR CON CEROS HASTA COMPLETAR
                 txtCve.Text = strCve
                 mAbr2 = strCve
                 If mAbr2 = "" Then
@@ -375,6 +375,7 @@ Partial Public Class frmPos_Transferencias
                 grdCta.DataSource = davCtaF
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             dapCtaF.Dispose()
@@ -558,6 +559,7 @@ Partial Public Class frmPos_Transferencias
             davVwCdxF = New DataView
             davVwCdxF = dasVwCdxF.Tables("tabVwCdxF").DefaultView
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             dapVwCdxF.Dispose()
@@ -578,6 +580,7 @@ Partial Public Class frmPos_Transferencias
             davVwCdxD = New DataView
             davVwCdxD = dasVwCdxD.Tables("tabVwCdxD").DefaultView
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             dapVwCdxD.Dispose()

@@ -234,6 +234,11 @@ Partial Public Class frmPos_Transferencias
 
         Beep()
 
+        Catch ex As Exception
+            ' A failed statement stops the transfer here; the rows written before it stay.
+            mMsg1Aut = "ERROR"
+            mMsg1 = "No se transfirió la cuenta " & mCta & ": " & ex.Message
+            Exhibe_Msg()
         Finally
             cnnBDCtaF.Close()
             cnnBDCtaF.Dispose()

@@ -186,7 +186,14 @@ Partial Public Class frmPos_Transferencias
                     mMsg1 = "Debe ingresar un número de empleado"
                     Exhibe_Msg()
                 Else
-                    Leer_Emp()
+                    Try
+                        Leer_Emp()
+                    Catch ex As Exception
+                        mMsg1Aut = "ERROR"
+                        mMsg1 = "No se leyó el empleado " & mAbr2 & ": " & ex.Message
+                        Exhibe_Msg()
+                        Exit Select
+                    End Try
                     If bolExisteEmp = False Then
                         mMsg1Aut = "NO  AUTORIZADO"
                         mMsg1 = "Número de empleado inválido."

@@ -165,13 +165,14 @@ Partial Public Class frmPos_Transferencias
 
         Try
             ' This version opens, uses and disposes its own connection for one statement in
-            ' strDatos. strDatos must be set before the call. Any exception is swallowed, so the
-            ' caller cannot tell whether the update ran.
+            ' strDatos. strDatos must be set before the call. Any exception is passed on to the
+            ' caller, so a failed update is reported.
             cnnBDCtaF.ConnectionString = modstrcnnBDPdv
             cnnBDCtaF.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCtaF)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCtaF.Close()
@@ -184,11 +185,12 @@ Partial Public Class frmPos_Transferencias
 
         Try
             ' This version neither opens nor closes cnnBDCtaF, so the caller must already have it
-            ' open. This lets several statements share one connection. Errors are swallowed, and a
-            ' failed statement is not reported.
+            ' open. This lets several statements share one connection. Errors are passed on to the
+            ' caller, so a failed statement is reported.
             cmdDatos = New SqlCommand(strDatos, cnnBDCtaF)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try
@@ -221,6 +223,7 @@ Partial Public Class frmPos_Transferencias
                 End If
             End If
         Catch ex As Exception
+            Throw
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()

@@ -372,6 +372,7 @@ Partial Public Class frmPos_Transferencias
                                             MessageBoxDefaultButton.Button2)
         End Select
         If Respuesta = vbYes Then
+            Try
             '------------------------------------
             strCtaF = "UPDATE PdvCta SET " & _
                       "PdvCta_Abr = " & PreparaStr(strEmp2) & " " & _
@@ -451,10 +452,17 @@ Partial Public Class frmPos_Transferencias
 
             Beep()
 
+            Catch ex As Exception
+                ' A failed statement stops the shift change here; the rows written before it stay.
+                mMsg1Aut = "ERROR"
+                mMsg1 = "No se transfirieron las cuentas de " & strEmp1 & ": " & ex.Message
+                Exhibe_Msg()
+            Finally
             cnnBDCtaF.Close()
             cnnBDCtaF.Dispose()
             cnnBDCdxP.Close()
             cnnBDCdxP.Dispose()
+            End Try
             '-------------------------------
 
             '---------------------------------------

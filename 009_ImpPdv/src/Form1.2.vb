@@ -197,6 +197,7 @@ Partial Public Class Form1
       cnnBDCdx2.ConnectionString = modstrcnnBDPdv
       cnnBDCdx2.Open()
 
+      Try
       For intC = 0 To davCta.Count - 1
 
          'Leer datos de empresa para cada nota
@@ -359,6 +360,7 @@ Partial Public Class Form1
 
       Next
 
+      Finally
       cnnBDCdx2.Close()
       cnnBDCdx2.Dispose()
 
@@ -372,6 +374,7 @@ Partial Public Class Form1
          cnnBDCta.Close()
          cnnBDCta.Dispose()
       End If
+      End Try
 
    End Sub
 

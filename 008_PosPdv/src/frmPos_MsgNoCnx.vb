@@ -328,7 +328,7 @@ Public Class frmPos_MsgNoCnx
             strColor = Color.Empty
         Else
             Try
-                ' An unknown name leaves the selection unchanged or empty, and an empty one makes
+                ' An unknown name leaves the selection empty, and an empty one makes
                 ' the next line fail to Color.Empty.
                 cmbWebColor.SelectedIndex = -1
                 cmbWebColor.SelectedItem = strImgX

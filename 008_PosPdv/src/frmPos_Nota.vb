@@ -51,7 +51,13 @@ Public Class frmPos_Nota
         End If
     End Sub
     Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
+        For intK As Integer = 0 To intB3.Length - 1
+            If intB3(intK) IsNot Nothing AndAlso intB3(intK).BackgroundImage IsNot Nothing Then
+                Dim imgBtn As System.Drawing.Image = intB3(intK).BackgroundImage
+                intB3(intK).BackgroundImage = Nothing
+                imgBtn.Dispose()
+            End If
+        Next
     End Sub
 
     Private Sub btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn1.Click

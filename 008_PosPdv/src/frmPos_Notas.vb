@@ -266,13 +266,17 @@ Public Class frmPos_Notas
 
         '***********************************************
 
-        Verificar_Cuenta()
+        Try
+            Verificar_Cuenta()
+        Catch ex As Exception
+            cnnBDSum.Close()
+        End Try
         '************************************************************
 
         strCta = "UPDATE PdvCta SET PdvCta_Sta = @Sta" & _
-                        " WHERE aPtr = @Ptr"
+                        " WHERE PdvCta_Con = @Ptr"
         ' This update runs whether or not Verificar_Cuenta deleted the account. It matches on
-        ' aPtr, while Actualizar_Not and Elimina_CtaVacia match on PdvCta_Con.
+        ' PdvCta_Con, like Actualizar_Not and Elimina_CtaVacia.
         dapCta.UpdateCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
         strDatos = strCta
         Actualiza_datos(PreparaPar("@Sta", "0"), PreparaPar("@Ptr", mPtr))
@@ -302,8 +306,9 @@ Public Class frmPos_Notas
     Private Sub Verificar_Cuenta()
         '***********************************************
         cnnBDSum.ConnectionString = modstrcnnBDPdv
-        ' This Open is outside any Try. A connection failure propagates out of btnSalir_Click
-        ' before the status update and the close.
+        ' This Open and the item counts below are outside any Try. A failure propagates to
+        ' btnSalir_Click, which closes the connection and still runs the status update and the
+        ' close.
         cnnBDSum.Open()
         strSum = "SELECT COUNT(aCon) FROM vwCta WHERE aCon = @Con" & _
                             " AND aCta = @Cta" & _

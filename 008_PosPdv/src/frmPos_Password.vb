@@ -361,6 +361,17 @@ Public Class frmPos_Password
             PreparaStr = "'" & strValor.Trim & "'"
         End If
     End Function
+    Private Sub frmPos_Password_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The keypad images loaded by Asignar_BotonPanTeclado are released here, so their files are
+        ' not kept locked after the form closes.
+        For intK As Integer = 0 To intB3.Length - 1
+            If intB3(intK) IsNot Nothing AndAlso intB3(intK).BackgroundImage IsNot Nothing Then
+                Dim imgBtn As System.Drawing.Image = intB3(intK).BackgroundImage
+                intB3(intK).BackgroundImage = Nothing
+                imgBtn.Dispose()
+            End If
+        Next
+    End Sub
     Private Sub Combo_Colores()
         BindWebColors()
     End Sub

@@ -233,6 +233,14 @@ Public Class frmPos_Personas
         End If
 
         Actualizar_Per()
+        If bolErrDatos Then
+            mMsg1 = "Error al guardar personas"
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
+            txtCve.Focus()
+            Exit Sub
+        End If
 
         ' The timer is stopped before closing so no tick reaches the labels of a closing form.
         Timer1.Enabled = False
@@ -267,20 +275,23 @@ Public Class frmPos_Personas
 
     Dim strDatos As String
     Dim cmdDatos As New SqlClient.SqlCommand
+    Dim bolErrDatos As Boolean
 
     ''' <summary>
     ''' This opens the shared cnnBDCta, runs strDatos and closes it again. The connection string is
-    ''' set before every Open. Any exception is swallowed, so callers get no sign that the statement
-    ''' did not run.
+    ''' set before every Open. Any exception is swallowed, and bolErrDatos is set so callers can tell
+    ''' that the statement did not run.
     ''' </summary>
     Private Sub Actualiza_datos()
 
+        bolErrDatos = False
         Try
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -341,8 +352,12 @@ Public Class frmPos_Personas
 
         ' This must run before the status update below, because it may delete the order row that
         ' the update targets.
-        Verificar_Cuenta()
-        strCta = "UPDATE PdvCta SET PdvCta_Sta = " & PreparaStr("0") & "WHERE aPtr = " & PreparaStr(CStr(mPtr))
+        Try
+            Verificar_Cuenta()
+        Catch ex As Exception
+            cnnBDSum.Close()
+        End Try
+        strCta = "UPDATE PdvCta SET PdvCta_Sta = " & PreparaStr("0") & " WHERE PdvCta_Con = " & PreparaStr(CStr(mPtr))
         dapCta.UpdateCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
         strDatos = strCta
         Actualiza_datos()
@@ -368,7 +383,8 @@ Public Class frmPos_Personas
 
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         ' Open and the polling ExecuteScalar calls sit outside any Try, so a database failure here
-        ' propagates to the exit click handler.
+        ' propagates to the exit click handler, which closes the connection and goes on with the
+        ' exit.
         cnnBDSum.Open()
 
         Dim sngresultado As Object

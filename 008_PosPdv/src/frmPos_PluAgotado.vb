@@ -133,7 +133,8 @@ Public Class frmPos_PluAgotado
     End Sub
 
     Private Sub grdPlu_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPlu.CellClick
-        If grdPlu.CurrentRow.Index = -1 Then
+        ' A click on a column header (row -1) only sorts. A touch on a row toggles the item.
+        If e.RowIndex = -1 Then
             Exit Sub
         End If
         strPlu = davPlu.Item(grdPlu.CurrentRow.Index).Item("aCve").ToString.Trim
@@ -142,7 +143,8 @@ Public Class frmPos_PluAgotado
         Double_Clic()
     End Sub
     Private Sub grdPlu_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPlu.CellDoubleClick
-        Double_Clic()
+        ' The first click of a double click has already toggled the item in CellClick. Toggling
+        ' again here would put it back, so a double click toggles it once, like a single touch.
     End Sub
 
     Private Sub Double_Clic()
@@ -180,8 +182,8 @@ Public Class frmPos_PluAgotado
                 ' does not change, and the whole string is written back by Actualizar_Plu.
                 Mid(strVecPlu, 5, 1) = "1"
                 Actualizar_Plu()
-                ' Asignar_Plu reloads the grid with no filter, and Ejecuta_Proceso then reapplies
-                ' the current search text.
+                ' Asignar_Plu reloads the grid and reapplies the current sort and search text, and
+                ' Ejecuta_Proceso then refreshes the count.
                 Asignar_Plu()
                 Ejecuta_Proceso()
                 grdPlu.CurrentRow.Selected = False
@@ -252,8 +254,9 @@ Public Class frmPos_PluAgotado
     Private Sub Ejecuta_Proceso()
 
         ' Example: typing PAN gives (aNomL LIKE '*PAN*'), a contains-match. Empty text clears the
-        ' filter and shows all rows.
-        strFilNombre = "(aNomL LIKE '*" & txtCve.Text & "*')"
+        ' filter and shows all rows. Quotes are doubled and the wildcard characters are dropped,
+        ' so O'NEIL gives (aNomL LIKE '*O''NEIL*').
+        strFilNombre = "(aNomL LIKE '*" & txtCve.Text.Replace("'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
         strFiltro = ""
         If txtCve.Text <> "" Then
             strFiltro = strFilNombre
@@ -320,11 +323,22 @@ Public Class frmPos_PluAgotado
         cnnBDPlu2.Dispose()
     End Sub
     Private Sub Asignar_Plu()
-        ' The row index is taken before Exhibe_grid rebinds the grid. The same index is then
-        ' selected in the reloaded view, and strPlu and strVecPlu are read again from it.
+        ' The key, sort and row index are taken before Exhibe_grid rebinds the grid. The sort and
+        ' search are reapplied, the row with the same key is selected in the reloaded view, and
+        ' strPlu and strVecPlu are read again from it.
         intReg = grdPlu.CurrentRow.Index  '032413
+        Dim strClave As String = davPlu.Item(intReg).Item("aCve").ToString.Trim
+        Dim strOrden As String = davPlu.Sort
         Exhibe_grid()
         Cargar_Grid()
+        davPlu.Sort = strOrden
+        Ejecuta_Proceso()
+        For intZ = 0 To davPlu.Count - 1
+            If davPlu.Item(intZ).Item("aCve").ToString.Trim = strClave Then
+                intReg = intZ
+                Exit For
+            End If
+        Next
         grdPlu.Rows(intReg).Selected = True
         grdPlu.CurrentCell = grdPlu.Rows(intReg).Cells(0)
 

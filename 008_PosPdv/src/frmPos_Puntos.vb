@@ -147,11 +147,12 @@ Public Class frmPos_Puntos
         Select Case e.KeyChar
             Case ChrW(13)
                 Try
-                    ' A swiped track ends in "?". Its card key is taken from characters 14 to 17.
-                    ' An empty box makes Substring(-1) throw, and the empty Catch turns Enter on
-                    ' an empty box into no action.
+                    ' A swiped track ends in "?". Its card key is taken from characters 14 to 17,
+                    ' and a shorter track gives a shorter or empty key. An empty box makes
+                    ' Substring(-1) throw, and the empty Catch turns Enter on an empty box into no
+                    ' action.
                     If txtCveTar.Text.Substring(txtCveTar.Text.Length - 1) = "?" Then
-                        strCveTar = txtCveTar.Text.Substring(13, 4)
+                        strCveTar = Mid(txtCveTar.Text, 14, 4)
                         strBanda = txtCveTar.Text
                     Else
                         strCveTar = txtCveTar.Text
@@ -243,6 +244,7 @@ Public Class frmPos_Puntos
                 Beep()
                 strCveTar = ""
                 txtCveTar.Text = ""
+                strCve = ""
                 mTarjPun = strNumTarj
                 ' Card rules apply only when flag 65 of mVecPdv is "1". The card must be 16
                 ' characters, the licence must be 6 characters, character 8 must equal the
@@ -624,7 +626,7 @@ Public Class frmPos_Puntos
             Try
                 cmdPun.Dispose()
                 dapPun.Dispose()
-                darPun.Close()
+                If darPun IsNot Nothing Then darPun.Close()
                 cnnBDPun.Close()
                 cnnBDPun.Dispose()
             Catch ex As Exception
@@ -658,7 +660,7 @@ Public Class frmPos_Puntos
             Try
                 cmdPun.Dispose()
                 dapPun.Dispose()
-                darPun.Close()
+                If darPun IsNot Nothing Then darPun.Close()
                 cnnBDPun.Close()
                 cnnBDPun.Dispose()
             Catch ex As Exception

@@ -58,6 +58,7 @@ Public Class frmPos_Redireccionar
     Dim intBtn, intExhTxt, intLet As Integer
     Dim strTxt, strAdj, strImgX As String
     Dim strColor As Color
+    Dim bErrDatos As Boolean
 
     Private Sub frmPdv_ActualizarTablas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Exhibe_Grid()
@@ -94,12 +95,17 @@ Public Class frmPos_Redireccionar
         cnnBDPdv.ConnectionString = modstrcnnBDPdv
         cnnBDPdv.Open()
         ' The update runs before the log insert, and both use this open connection, since
-        ' Actualiza_datos never opens it.
+        ' Actualiza_datos never opens it. The log row is written only when the update ran.
+        bErrDatos = False
         Actualizar_Imp()
-        Registra_Red()
+        If Not bErrDatos Then Registra_Red()
 
         cnnBDPdv.Close()
         cnnBDPdv.Dispose()
+        If bErrDatos Then
+            MsgBox("No se pudo guardar el cambio", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Exhibe_Grid()
 
         ' Reselects the saved row by position in the reloaded view.
@@ -108,6 +114,7 @@ Public Class frmPos_Redireccionar
         strTipo = "M"
         ' Keys appear padded, e.g. "De 003 a 007".
         strActividad = "Redireccionar impresora:  De " & cmbImp.SelectedItem.ToString & " a " & cmbAlt.SelectedItem.ToString
+        Registra_seguridad()
         Beep()
     End Sub
 
@@ -117,17 +124,23 @@ Public Class frmPos_Redireccionar
     Private Sub picFlecha_Click(sender As Object, e As EventArgs) Handles picFlecha.Click
         cnnBDPdv.ConnectionString = modstrcnnBDPdv
         cnnBDPdv.Open()
+        bErrDatos = False
         Actualizar_Imp()
-        Registra_Red()
+        If Not bErrDatos Then Registra_Red()
 
         cnnBDPdv.Close()
         cnnBDPdv.Dispose()
+        If bErrDatos Then
+            MsgBox("No se pudo guardar el cambio", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Exhibe_Grid()
 
         grdImp.Select(intReg)
         ActivarInactivar_Campos(False)
         strTipo = "M"
         strActividad = "Redireccionar impresora:  De " & cmbImp.SelectedItem.ToString & " a " & cmbAlt.SelectedItem.ToString
+        Registra_seguridad()
         Beep()
     End Sub
 
@@ -160,9 +173,10 @@ Public Class frmPos_Redireccionar
 
         grdImp.Select(grdImp.CurrentRowIndex)
         intReg = grdImp.CurrentRowIndex
-        ' Matched by equality against the three-character padded strings in the list.
-        cmbImp.SelectedItem = davImp.Item(grdImp.CurrentRowIndex).Item("aCve")
-        cmbAlt.SelectedItem = davImp.Item(grdImp.CurrentRowIndex).Item("aAlt")
+        ' Padded to three characters like the list items (Cargar_Combos), then matched by
+        ' equality.
+        cmbImp.SelectedItem = davImp.Item(grdImp.CurrentRowIndex).Item("aCve").ToString.PadLeft(3, "0"c)
+        cmbAlt.SelectedItem = davImp.Item(grdImp.CurrentRowIndex).Item("aAlt").ToString.PadLeft(3, "0"c)
 
         ActivarInactivar_Campos(True)
         cmbAlt.Focus()
@@ -177,11 +191,12 @@ Public Class frmPos_Redireccionar
     End Sub
 
     Private Sub Actualiza_datos()
-        ' Any SQL error is caught and dropped, so callers cannot tell whether a row changed.
+        ' Any SQL error is caught and flagged in bErrDatos for the caller.
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As System.Exception
+            bErrDatos = True
         Finally
             cmdDatos.Dispose()
         End Try
@@ -189,7 +204,7 @@ Public Class frmPos_Redireccionar
 
     Sub Registra_seguridad()
         claRegSeg.NumeroUsuario = modClaveUsuarioAcceso
-        claRegSeg.NombreUsuario = modNombreUsuarioAcceso.Trim
+        claRegSeg.NombreUsuario = Trim(modNombreUsuarioAcceso)
         claRegSeg.Tipo = strTipo
         claRegSeg.Actividad = strActividad.Trim
         claRegSeg.Registra_Seguridad()
@@ -477,8 +492,8 @@ Public Class frmPos_Redireccionar
             End Try
             Try
                 ' Only names present in the list, which are KnownColor names, give a colour.
-                ' Otherwise the index is read from whatever is selected, and a failure leaves the
-                ' colour empty.
+                ' Otherwise nothing is selected, the lookup fails and the colour is left
+                ' empty.
                 strColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
             Catch ex As System.Exception
                 strColor = Nothing

@@ -284,4 +284,23 @@ Public Class ManagerTests
         Assert.Equal("A,A -> ,", shown)
         Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPlu WHERE PdvPlu_Cve IN ('10180', '10183') AND SUBSTRING(PdvPlu_Vec, 5, 1) = '1'")))
     End Sub
+
+    <Fact>
+    Public Sub A_click_on_a_column_header_of_the_sold_out_list_marks_no_PLU()
+        Board()
+        Dim states = Function() String.Join(",", fx.Db.Table("BDPdv", "SELECT PdvPlu_Cve, SUBSTRING(PdvPlu_Vec, 5, 1) FROM PdvPlu ORDER BY PdvPlu_Cve").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim() & "=" & Convert.ToString(r(1))))
+        Dim before = states()
+        OnUiThread(Sub()
+                       Terminal(63)
+                       Using f As New PosPdv.frmPos_PluAgotado
+                           f.Show()
+                           Application.DoEvents()
+                           ' The tooltip invites a click on a column to sort: the grid raises CellClick for the header (row -1).
+                           Dim grd = CType(f.Controls.Find("grdPlu", True)(0), DataGridView)
+                           f.GetType().GetMethod("grdPlu_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {grd, New DataGridViewCellEventArgs(1, -1)})
+                           Application.DoEvents()
+                       End Using
+                   End Sub)
+        Assert.Equal(before, states())
+    End Sub
 End Class

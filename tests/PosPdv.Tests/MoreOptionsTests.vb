@@ -124,6 +124,39 @@ Public Class MoreOptionsTests
         Assert.Equal({"1201", "01", "081", "082"}, red.Rows(0).ItemArray.Select(Function(v) CStr(v).Trim()).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub A_printer_redirection_is_written_to_the_security_log()
+        AccountsBoard(fx)
+        Printer("083", "COCINA", "083") : Printer("084", "PARRILLA", "084")
+        Exec(fx.Db, "DELETE FROM PdvSeguridad WHERE PdvSeguridad_Act LIKE @p0", "Redireccionar impresora:  De 083%")
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       Flags("mVecPdv", 35)
+                       LogIn("1202", "1", 91)
+                       ' The main screen's login names the user that the security log records.
+                       SetGlobal("modClaveUsuarioAcceso", "1202") : SetGlobal("modNombreUsuarioAcceso", "MESERO 1202")
+                       Dim tmr = Answer(seen, New Dictionary(Of String, Action(Of Form)) From {
+                           {"frmPos_MasOpcCta", Sub(f) Press(f, "btnRedImp")},
+                           {"frmPos_Redireccionar", Sub(f)
+                                                        Dim grd = Find(Of DataGrid)(f, "grdImp")
+                                                        Dim view = CType(grd.DataSource, DataView)
+                                                        grd.CurrentRowIndex = view.Cast(Of DataRowView).ToList().FindIndex(Function(r) CStr(r("aCve")).Trim() = "083")
+                                                        CallPrivateArgs(f, "grdImp_Click", grd, EventArgs.Empty)
+                                                        Find(Of ComboBox)(f, "cmbAlt").SelectedItem = "084"
+                                                        CallPrivateArgs(f, "picFlecha_Click", Find(Of PictureBox)(f, "picFlecha"), EventArgs.Empty)
+                                                        Press(f, "btnSalir")
+                                                    End Sub}})
+                       FromCuenta()
+                       tmr.Stop()
+                   End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("084", CStr(Scalar(fx.Db, "SELECT PdvImp_Alt FROM PdvImp WHERE PdvImp_Cve = @p0", "083")).Trim())
+        Dim log = fx.Db.Table("BDPdv", "SELECT PdvSeguridad_Num, PdvSeguridad_Tip, PdvSeguridad_Act FROM PdvSeguridad WHERE PdvSeguridad_Act LIKE 'Redireccionar impresora:  De 083%'")
+        Assert.Equal(1, log.Rows.Count)
+        Assert.Equal({"1202", "M", "Redireccionar impresora:  De 083 a 084"}, log.Rows(0).ItemArray.Select(Function(v) CStr(v).Trim()).ToArray())
+    End Sub
+
     Private Shared Sub CallPrivateArgs(target As Object, name As String, ParamArray args As Object())
         Dim t = target.GetType()
         Dim m = t.GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)

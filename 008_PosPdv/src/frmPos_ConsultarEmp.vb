@@ -324,7 +324,7 @@ Public Class frmPos_ConsultarEmp
         ' This is a contains match on the long name: "ANA" gives aNomL LIKE '*ANA*'. Quotes are
         ' doubled and "[", "%" and "*" dropped so the filter expression stays valid. With the default
         ' DataTable.CaseSensitive=False, upper-case keys match mixed-case names.
-        strFilNombre = "(aNomL LIKE '*" & Replace(txtCve.Text, "'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
+        strFilNombre = "(aNomL LIKE '*" & txtCve.Text.Replace("'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
         strFiltro = ""
         ' Empty text clears the filter and shows every row.
         If txtCve.Text = "" Then

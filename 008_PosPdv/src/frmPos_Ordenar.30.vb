@@ -104,6 +104,10 @@ Partial Public Class frmPos_Ordenar
                 End If
             End If
         Catch ex As Exception
+            mMsg1 = "No hay conexión a BDPdv"
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0
+            Exhibir_Mensaje()
         Finally
             If Not cmdSku Is Nothing Then cmdSku.Dispose()
             dapSku.Dispose()
@@ -143,6 +147,8 @@ Partial Public Class frmPos_Ordenar
                 davCdxN = dasCdxN.Tables("tabCdxN").DefaultView
             End If
         Catch ex As Exception
+            strMsgLog = "Exhibe_Notas: " & strCdxN & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             dapCdxN.Dispose()
             cnnBDCdxN.Close()
@@ -339,6 +345,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDTkn)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosTkn: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -407,6 +415,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datos: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -419,6 +429,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDWeb)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosWeb: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -465,6 +477,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCta: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDCta.Close()
@@ -477,6 +491,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCta2: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -489,6 +505,8 @@ Partial Public Class frmPos_Ordenar
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosPlu: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv.Close()

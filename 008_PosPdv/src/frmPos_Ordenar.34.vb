@@ -66,85 +66,88 @@ Partial Public Class frmPos_Ordenar
         'Ejecutará el cursor de arena
         Cursor.Current = Cursors.WaitCursor
 
-        'Toma las cadenas de conexión y se conecta
-        cnnBDOpe.ConnectionString = modstrcnnBDOpe
-        cnnBDOpe.Open()
-        cnnBDPdv.ConnectionString = modstrcnnBDPdv
-        cnnBDPdv.Open()
-
-        ' Leer_Ins needs cnnBDOpe already open. It must run before the sums, because they filter
-        ' on strCveIns.
-        Leer_Ins()
-        Asignar_Filtros()
-
-        'Inicial
-        strSum = "SELECT SUM(OpeIfi_00) FROM OpeIfi WHERE OpeIfi_Cve = " & PreparaStr(mAlm & strCveIns)
-        cmdSum = New SqlCommand(strSum, cnnBDOpe)
-        Dim objI As Object
         Try
-            objI = cmdSum.ExecuteScalar
-            If IsDBNull(objI) Then
+            'Toma las cadenas de conexión y se conecta
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            cnnBDOpe.Open()
+            cnnBDPdv.ConnectionString = modstrcnnBDPdv
+            cnnBDPdv.Open()
+
+            ' Leer_Ins needs cnnBDOpe already open. It must run before the sums, because they filter
+            ' on strCveIns.
+            Leer_Ins()
+            Asignar_Filtros()
+
+            'Inicial
+            strSum = "SELECT SUM(OpeIfi_00) FROM OpeIfi WHERE OpeIfi_Cve = " & PreparaStr(mAlm & strCveIns)
+            cmdSum = New SqlCommand(strSum, cnnBDOpe)
+            Dim objI As Object
+            Try
+                objI = cmdSum.ExecuteScalar
+                If IsDBNull(objI) Then
+                    decIni = 0
+                Else : decIni = objI
+                End If
+            Catch ex As Exception
                 decIni = 0
-            Else : decIni = objI
-            End If
-        Catch ex As Exception
-            decIni = 0
-        End Try
-        cmdSum.Dispose()
+            End Try
+            cmdSum.Dispose()
 
-        'Entradas
-        strSum = "SELECT SUM(aCan) FROM vwMov WHERE aIns = " & PreparaStr(strCveIns) & " AND " & strFilEnt & " AND aAlo = " & PreparaStr(mAlm)
-        cmdSum = New SqlCommand(strSum, cnnBDOpe)
-        Dim objE As Object
-        Try
-            objE = cmdSum.ExecuteScalar
-            If IsDBNull(objE) Then
+            'Entradas
+            strSum = "SELECT SUM(aCan) FROM vwMov WHERE aIns = " & PreparaStr(strCveIns) & " AND " & strFilEnt & " AND aAlo = " & PreparaStr(mAlm)
+            cmdSum = New SqlCommand(strSum, cnnBDOpe)
+            Dim objE As Object
+            Try
+                objE = cmdSum.ExecuteScalar
+                If IsDBNull(objE) Then
+                    decEnt = 0
+                Else : decEnt = objE
+                End If
+            Catch ex As Exception
                 decEnt = 0
-            Else : decEnt = objE
-            End If
-        Catch ex As Exception
-            decEnt = 0
-        End Try
-        cmdSum.Dispose()
+            End Try
+            cmdSum.Dispose()
 
-        'Salidas
-        strSum = "SELECT SUM(aCan) FROM vwMov WHERE aIns = " & PreparaStr(strCveIns) & " AND " & strFilSal & " AND aAlo = " & PreparaStr(mAlm)
-        cmdSum = New SqlCommand(strSum, cnnBDOpe)
-        Dim objS As Object
-        Try
-            objS = cmdSum.ExecuteScalar
-            If IsDBNull(objS) Then
+            'Salidas
+            strSum = "SELECT SUM(aCan) FROM vwMov WHERE aIns = " & PreparaStr(strCveIns) & " AND " & strFilSal & " AND aAlo = " & PreparaStr(mAlm)
+            cmdSum = New SqlCommand(strSum, cnnBDOpe)
+            Dim objS As Object
+            Try
+                objS = cmdSum.ExecuteScalar
+                If IsDBNull(objS) Then
+                    decSal = 0
+                Else : decSal = objS
+                End If
+            Catch ex As Exception
                 decSal = 0
-            Else : decSal = objS
-            End If
-        Catch ex As Exception
-            decSal = 0
-        End Try
-        cmdSum.Dispose()
+            End Try
+            cmdSum.Dispose()
 
-        'Ventas
-        strSum = "SELECT SUM(aCan) FROM vwCdx WHERE aSku = " & PreparaStr(mNum) & " AND aLoc = " & PreparaStr(mLoc) & " AND NOT aVod = " & PreparaStr("V")
-        cmdSum = New SqlCommand(strSum, cnnBDPdv)
-        Dim objV As Object
-        Try
-            objV = cmdSum.ExecuteScalar
-            If IsDBNull(objV) Then
+            'Ventas
+            strSum = "SELECT SUM(aCan) FROM vwCdx WHERE aSku = " & PreparaStr(mNum) & " AND aLoc = " & PreparaStr(mLoc) & " AND NOT aVod = " & PreparaStr("V")
+            cmdSum = New SqlCommand(strSum, cnnBDPdv)
+            Dim objV As Object
+            Try
+                objV = cmdSum.ExecuteScalar
+                If IsDBNull(objV) Then
+                    decVta = 0
+                Else : decVta = objV
+                End If
+            Catch ex As Exception
                 decVta = 0
-            Else : decVta = objV
-            End If
-        Catch ex As Exception
-            decVta = 0
+            End Try
+            cmdSum.Dispose()
+
+            'Calculando Existencia
+            decExi = decIni + decEnt - decSal - decVta
+
+        Finally
+            cnnBDOpe.Close()
+            cnnBDOpe.Dispose()
+            cnnBDPdv.Close()
+            cnnBDPdv.Dispose()
+            Cursor.Current = Cursors.Default
         End Try
-        cmdSum.Dispose()
-
-        'Calculando Existencia
-        decExi = decIni + decEnt - decSal - decVta
-
-        cnnBDOpe.Close()
-        cnnBDOpe.Dispose()
-        cnnBDPdv.Close()
-        cnnBDPdv.Dispose()
-        Cursor.Current = Cursors.Default
 
     End Sub
 
@@ -264,6 +267,7 @@ Partial Public Class frmPos_Ordenar
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
                 Catch ex As Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
                 Try
                     strEmail1 = dr1.Item("aEmail").trim
@@ -398,6 +402,8 @@ Partial Public Class frmPos_Ordenar
                     Catch ex As Exception
                     End Try
                 End If
+                mnsSmtp.Dispose()
+                cliente1.Dispose()
             Catch ex As Exception
             End Try
 
@@ -464,10 +470,12 @@ Partial Public Class frmPos_Ordenar
     End Sub
 
     Private Sub Crear_Pdf16()
+        Dim rpt As cyrAudDsc = Nothing
         Try
-            Dim rpt As cyrAudDsc = New cyrAudDsc
+            rpt = New cyrAudDsc
             strRepPos = "16_CortesiasDescuentos"
             strPath1 = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Pdf\Reps\" & strRepPos & ".pdf"
+            If System.IO.File.Exists(strPath1) Then System.IO.File.Delete(strPath1)
 
             datTabla = modDataView.ToTable
             datTabla = modDataView.ToTable
@@ -485,9 +493,12 @@ Partial Public Class frmPos_Ordenar
             ' this exact path.
             rpt.ExportToDisk(ExportFormatType.PortableDocFormat, strPath1)
 
-            rpt.Close()
-            rpt.Dispose()
         Catch ex As Exception
+        Finally
+            If rpt IsNot Nothing Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
         End Try
     End Sub
 #End Region

@@ -13,13 +13,15 @@ Partial Public Class frmPos_Ordenar
 #Region "Reportes"
 
     Private Sub Crear_Pdf17()
+        Dim rep17 As cyrAudCan = Nothing
         Try
-            Dim rep17 As New cyrAudCan
+            rep17 = New cyrAudCan
             strRepPos = "17_Cancelaciones"
             ' The first two characters of the current directory give the drive, so with "C:\Pos"
             ' as the current directory the file is
             ' "C:\SybeDex\Pdv\Pdf\Reps\17_Cancelaciones.pdf".
             strPath1 = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Pdf\Reps\" + strRepPos + ".pdf"
+            If System.IO.File.Exists(strPath1) Then System.IO.File.Delete(strPath1)
 
             ' The MotCan subreport reads the cancellation view and the main report reads
             ' modDataView; ToTable takes a snapshot of each view as it is filtered now.
@@ -36,18 +38,24 @@ Partial Public Class frmPos_Ordenar
 
             rep17.PrintOptions.PrinterName = mNomImpNot
             rep17.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, strPath1)
-
-            rep17.Close()
-            rep17.Dispose()
         Catch ex As Exception
+            strMsgLog = "No se generó el reporte 17_Cancelaciones  " + ex.Message
+            Grabar_ErrLog()
+        Finally
+            If Not rep17 Is Nothing Then
+                rep17.Close()
+                rep17.Dispose()
+            End If
         End Try
     End Sub
 
     Private Sub Crear_Pdf47()
+        Dim rep47 As cyrCor = Nothing
         Try
-            Dim rep47 As New cyrCor
+            rep47 = New cyrCor
             strRepPos = "47_Correcciones"
             strPath1 = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Pdf\Reps\" + strRepPos + ".pdf"
+            If System.IO.File.Exists(strPath1) Then System.IO.File.Delete(strPath1)
 
             datTabla = modDataView.ToTable
             rep47.SetDataSource(datTabla)
@@ -59,10 +67,14 @@ Partial Public Class frmPos_Ordenar
             rep47.SetParameterValue("FechaVenta", "Ventas del día " + mdatFecVta.ToShortDateString)
             rep47.PrintOptions.PrinterName = mNomImpNot
             rep47.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, strPath1)
-
-            rep47.Close()
-            rep47.Dispose()
         Catch ex As Exception
+            strMsgLog = "No se generó el reporte 47_Correcciones  " + ex.Message
+            Grabar_ErrLog()
+        Finally
+            If Not rep47 Is Nothing Then
+                rep47.Close()
+                rep47.Dispose()
+            End If
         End Try
     End Sub
 #End Region
@@ -83,7 +95,8 @@ Partial Public Class frmPos_Ordenar
                 davCdxC = dasCdxC.Tables("tabCdxC").DefaultView
             End If
         Catch ex As Exception
-
+            strMsgLog = "Exhibe_CdxC: " & strCdxC & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             dapCdxC.Dispose()
             dasCdxC.Dispose()
@@ -107,10 +120,11 @@ Partial Public Class frmPos_Ordenar
             If mintBtnRes = 1 Then
                 Try
                     Try
-                        ' If aCon is null or not numeric, intCon keeps whatever value it held from
-                        ' an earlier click, and Borrar_Pago deletes by that value.
+                        ' A payment not yet stored has no aCon. intCon is then 0, which no stored
+                        ' payment has, so Borrar_Pago never deletes by an earlier click's value.
                         intCon = CInt(davCdx2(grdCdx2.CurrentRowIndex)("aCon"))
                     Catch ex As Exception
+                        intCon = 0
                     End Try
                     strStaEnv = CStr(davCdx2(grdCdx2.CurrentRowIndex)("aStaEnv"))
                     strPluX = CStr(davCdx2(grdCdx2.CurrentRowIndex)("aPlu"))

@@ -169,6 +169,7 @@ Partial Public Class frmPos_Ordenar
 
             ' The old image is cleared first so that a failed FromFile below leaves no stale
             ' picture.
+            If intB2(intBtnT).BackgroundImage IsNot Nothing Then intB2(intBtnT).BackgroundImage.Dispose()
             intB2(intBtnT).BackgroundImage = Nothing
 
         Catch ex As Exception

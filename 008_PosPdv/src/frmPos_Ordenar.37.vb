@@ -64,6 +64,7 @@ Partial Public Class frmPos_Ordenar
                 davDatos = dasDatos.Tables("tabCdx").DefaultView
             End If
         Catch ex As Exception
+            davDatos = New DataView(New DataTable("tabCdx"))
         Finally
             dapDatos.Dispose()
             dasDatos.Dispose()
@@ -99,7 +100,8 @@ Partial Public Class frmPos_Ordenar
         End If
         Try
             ' The INSERT has no column list, so the order of these 22 values must match the column
-            ' order of WebCdx. A failure here is swallowed and the line is not written.
+            ' order of WebCdx. A failed insert is logged by Actualiza_datosWeb and the line is not
+            ' written.
             strDatos = "INSERT INTO WebCdx VALUES (" & PreparaStr(strPtr) & "," & PreparaStr(strFolCta) & _
                    "," & PreparaStr(strFechaG) & "," & PreparaStr(strPlu) & "," & PreparaStr(strNol) & "," & _
                    PreparaStr(decCan) & "," & PreparaStr(decUni) & "," & PreparaStr(decUniNet) & "," & _
@@ -156,6 +158,7 @@ Partial Public Class frmPos_Ordenar
     ''' </summary>
     Private Sub Asignar_BotonPanOrd()
         Try
+            If Me.intB2(intBtnT).BackgroundImage IsNot Nothing Then Me.intB2(intBtnT).BackgroundImage.Dispose()
             Me.intB2(intBtnT).BackgroundImage = Nothing
         Catch ex As Exception
 

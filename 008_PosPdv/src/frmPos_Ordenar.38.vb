@@ -513,13 +513,13 @@ Partial Public Class frmPos_Ordenar
             decCanX = 1
         End Try
         Try
-            decUniX = CInt(grdCdx.Rows(intCR).Cells("Uni2").Value)
+            decUniX = CDec(grdCdx.Rows(intCR).Cells("Uni2").Value)
         Catch ex As Exception
             decUniX = 0
         End Try
 
         Try
-            decExtX = CInt(grdCdx.Rows(intCR).Cells("Ext2").Value)
+            decExtX = CDec(grdCdx.Rows(intCR).Cells("Ext2").Value)
         Catch ex As Exception
             decExtX = 0
         End Try
@@ -545,9 +545,7 @@ Partial Public Class frmPos_Ordenar
             End Try
         Catch ex As Exception
         Finally
-            If Not cmdEnv Is Nothing Then cmdEnv.Dispose()
-            dapEnv.Dispose()
-            If Not darEnv Is Nothing Then darEnv.Close()
+            cmdSum.Dispose()
         End Try
     End Sub
 

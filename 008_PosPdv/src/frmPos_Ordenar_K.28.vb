@@ -429,7 +429,7 @@ Partial Public Class frmPos_Ordenar_K
             End If
         End If
         ' Obtiene el precio para los Eps del producto
-        If (decCan = 0 And decCanEp2 = 0 And decCanEp3 = 0) Then
+        If (decCanEp1 = 0 And decCanEp2 = 0 And decCanEp3 = 0) Then
             ' No hacer nada
         Else
             ' Tiers are tested highest first, so the largest tier reached wins. For example, with

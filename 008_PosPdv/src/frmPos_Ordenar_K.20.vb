@@ -25,7 +25,11 @@ Partial Public Class frmPos_Ordenar_K
                         Case "1"
                             decPorIva = 16
                     End Select
-                    decSubX = mdecTotNota
+                    Try
+                        decSubX = grdCdx.Rows(intI).Cells("Ext2").Value
+                    Catch ex As Exception
+                        decSubX = 0
+                    End Try
                     ' decPorDsc is negative when dec94 is positive, so the line total shrinks: 100
                     ' with decPorDsc -0.1 gives 90, taxed at 16% to 14.4.
                     decSubX = decSubX * (1 + decPorDsc)
@@ -162,6 +166,8 @@ Partial Public Class frmPos_Ordenar_K
         End If
         If Mid(mVecPos, 118, 1) = "1" Then
             If mEmail <> "" Then
+                ' The mail reports both movements, so the earned points go back into decCar.
+                decCar = decPunPorAcu
                 Enviar_EmailPun()
             End If
         End If
@@ -224,10 +230,8 @@ Partial Public Class frmPos_Ordenar_K
         End Try
     End Sub
     Private Sub Calcular_Plus()
-        If davCdx.Count > 0 Then
-            ' With no rows, mdecPlus keeps its previous value.
-            mdecPlus = 0
-        End If
+        ' mdecPlus starts from zero on every call, including when there are no rows.
+        mdecPlus = 0
         For intS = 1 To 8
             decTotSup(intS) = 0
         Next
@@ -281,10 +285,13 @@ Partial Public Class frmPos_Ordenar_K
             cnnBDFol.ConnectionString = modstrcnnBDPdv
             cnnBDFol.Open()
             cmdFol = New SqlClient.SqlCommand(strFol, cnnBDFol)
-            ' This runs whatever query is in strFol. On failure intFolio keeps its previous value.
+            ' This runs whatever query is in strFol. On failure intFolio is 0, never the previous
+            ' folio, and the error is logged.
             intFolio = cmdFol.ExecuteScalar
         Catch ex As Exception
-
+            intFolio = 0
+            strMsgLog = "Genera_Folio: " & strFol & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdFol.Dispose()
             cnnBDFol.Close()
@@ -311,7 +318,9 @@ Partial Public Class frmPos_Ordenar_K
                 End If
             End If
         Catch ex As Exception
-
+            intFolio = 0
+            strMsgLog = "Leer_UltFolio: " & strFol & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()

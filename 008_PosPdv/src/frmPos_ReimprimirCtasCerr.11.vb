@@ -27,9 +27,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             intSum = intSum + intK * Val(Mid(strCven, intI, 1))
         Next intI
         strSuma = intSum.ToString.Trim
-        ' The sum is at most 6*9*1 + 6*9*3 = 216, so it has at most three digits. Example: 47
-        ' gives 4*10+10 = 50, digit 3. Example: 123 gives 130, digit 7.
+        ' The sum is at most 6*9*1 + 6*9*3 = 216, so it has at most three digits. Example: 7
+        ' gives 10, digit 3. Example: 47 gives 4*10+10 = 50, digit 3. Example: 123 gives 130,
+        ' digit 7.
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = Val(Mid(strSuma, 1, 1)) * 10 + 10
             Case 3
@@ -74,11 +77,15 @@ Partial Public Class frmPos_ReimprimirCtasCerr
 
         Catch ex As Exception
         Finally
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
     Private Sub Crear_CodigoDeBarra()
         Dim br As iTextSharp.text.pdf.Barcode128
+        ' The old file is deleted before rendering, so a failure leaves no file rather than a
+        ' stale image.
+        Try : FileSystem.Kill("C:\SierraDocs\Pdv\CodBar.jpg") : Catch ex As Exception : End Try
         Try
             br = New iTextSharp.text.pdf.Barcode128
             br.BarHeight = 40
@@ -95,9 +102,6 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 oGraphic = Graphics.FromImage(oImagen)
                 oGraphic.FillRectangle(New SolidBrush(Color.White), 0, 0, cb.Width, cb.Height)
                 oGraphic.DrawImage(cb, 0, 0)
-                ' Here the delete runs only after the barcode has rendered, so a failure before
-                ' this point keeps the previous file.
-                Try : FileSystem.Kill("C:\SierraDocs\Pdv\CodBar.jpg") : Catch ex As Exception : End Try
                 oImagen.Save("C:\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
             Catch ex As Exception
             End Try
@@ -170,9 +174,8 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             End If
         Else
             mdecSub = 0
-            ' The bound is modDataView.Count while the rows come from davCdx. Indexes that davCdx
-            ' cannot supply are caught and skipped.
-            For intI = 0 To modDataView.Count - 1
+            ' A row whose aExt cannot be added is skipped.
+            For intI = 0 To davCdx.Count - 1
                 Try
                     mdecSub = mdecSub + davCdx(intI)("aExt")
                 Catch ex As Exception

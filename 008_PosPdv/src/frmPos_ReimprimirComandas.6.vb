@@ -178,6 +178,8 @@ Partial Public Class frmPos_ReimprimirComandas
 
                     End Try
                 End If
+                email.Dispose()
+                cliSMTP.Dispose()
 
             Catch ex As Exception
 

@@ -463,6 +463,9 @@ acMul:
         ' 123 gives 130 and digit 7.
         strSuma = intSum.ToString.Trim()
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
+                Exit Select
             Case 2
                 intSup = (Val(Mid(strSuma, 1, 1)) * 10) + 10
                 Exit Select

@@ -1522,6 +1522,8 @@ Public Class frmPos_DuplicadoNotas
 
         'Calculando el digito verificador
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = (Val(Mid(strSuma, 1, 1)) * 10) + 10
             Case 3

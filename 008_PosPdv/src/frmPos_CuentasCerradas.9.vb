@@ -161,9 +161,9 @@ Partial Public Class frmPos_CuentasCerradas
                         If Mid(mVecPos, 6, 1) = "1" Then
 
                             If Mid(mVecPos, 66, 1) = "1" Then
-                                mPropInc = "Tip Included       " & Format(decPro929, "##0.00").ToString
+                                mPropInc = "Tip Included       " & Format(mdecPro, "##0.00").ToString
                             Else
-                                mPropInc = "Propina Incluida   " & Format(decPro929, "##0.00").ToString
+                                mPropInc = "Propina Incluida   " & Format(mdecPro, "##0.00").ToString
                             End If
                         Else
                             mPropInc = ""

@@ -77,6 +77,38 @@ Public Class ClosedAccountTests
     End Sub
 
     <Fact>
+    Public Sub A_duplicate_of_an_account_with_a_tip_prints_that_tip_as_included()
+        Dim ptr = ClosedAccount("000615", 615, "10615", "TACOS CON PROPINA")
+        Exec(fx.Db, "UPDATE PdvCta SET PdvCta_Pro = 15.00 WHERE PdvCta_Con = @p0", ptr)
+        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+        Dim since = DateTime.Now.AddSeconds(-1)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTASPROP")
+                       SetGlobal("mOpc", 5)
+                       ' Flag 6 of the terminal prints the included-tip line.
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(5) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
+                       Dim seen As New List(Of String)
+                       Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                       Using frm As New PosPdv.frmPos_ReimprimirCtasCerr
+                           frm.Show()
+                           Application.DoEvents()
+                           Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                           Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000615")
+                           grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                           CType(frm.Controls.Find("btnImprimir", True)(0), Button).PerformClick()
+                           frm.Close()
+                       End Using
+                       t1.Stop() : t2.Stop()
+                   End Sub)
+        Dim jobs = Spooled(fx, "NOTASPROP", since)
+        Assert.Single(jobs)
+        Assert.Contains("TACOS CON PROPINA", jobs(0))
+        Assert.Contains("PropinaInc = Propina Incluida   15.00", jobs(0))
+    End Sub
+
+    <Fact>
     Public Sub A_closed_ticket_is_cancelled_into_the_Cer_tables_and_the_alert_is_mailed()
         Dim ptr = ClosedAccount("000612", 612, "10612", "POZOLE CANCELADO")
         Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")

@@ -109,6 +109,39 @@ Public Class ClosedAccountTests
     End Sub
 
     <Fact>
+    Public Sub Printing_all_duplicates_gives_each_ticket_its_own_precomputed_totals()
+        ' With flag 62 the ticket's subtotal comes from the account's precomputed columns (aSubCalc).
+        Dim ptrA = ClosedAccount("000616", 616, "10616", "SOPA TOTAL CIENTO DIEZ")
+        Exec(fx.Db, "UPDATE PdvCta SET PdvCta_SubCalc = 110.00, PdvCta_DscCalc = 0, PdvCta_IvaCalc = 0, PdvCta_IepsCalc = 0 WHERE PdvCta_Con = @p0", ptrA)
+        Dim ptrB = ClosedAccount("000617", 617, "10617", "CALDO TOTAL DOSCIENTOS")
+        Exec(fx.Db, "UPDATE PdvCta SET PdvCta_SubCalc = 220.00, PdvCta_DscCalc = 0, PdvCta_IvaCalc = 0, PdvCta_IepsCalc = 0 WHERE PdvCta_Con = @p0", ptrB)
+        Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+        Dim since = DateTime.Now.AddSeconds(-1)
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTASTODAS")
+                       SetGlobal("mOpc", 5)
+                       Dim vecPos = CStr(GetGlobal("mVecPos")).ToCharArray() : vecPos(61) = "1"c
+                       SetGlobal("mVecPos", New String(vecPos))
+                       Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                       Using frm As New PosPdv.frmPos_ReimprimirCtasCerr
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btnImpTod", True)(0), Button).PerformClick()
+                           frm.Close()
+                       End Using
+                       t1.Stop() : t2.Stop()
+                   End Sub)
+        Assert.Equal({"Verifique impresora.", "Fin de proceso"}, seen)
+        Dim jobs = Spooled(fx, "NOTASTODAS", since)
+        Dim ticketA = jobs.Single(Function(j) j.Contains("SOPA TOTAL CIENTO DIEZ"))
+        Dim ticketB = jobs.Single(Function(j) j.Contains("CALDO TOTAL DOSCIENTOS"))
+        Assert.Matches("(?m)^\s*Subtotal = 110(\.0+)?\s*$", ticketA)
+        Assert.Matches("(?m)^\s*Subtotal = 220(\.0+)?\s*$", ticketB)
+    End Sub
+
+    <Fact>
     Public Sub A_closed_ticket_is_cancelled_into_the_Cer_tables_and_the_alert_is_mailed()
         Dim ptr = ClosedAccount("000612", 612, "10612", "POZOLE CANCELADO")
         Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")

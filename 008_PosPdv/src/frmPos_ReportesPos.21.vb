@@ -485,9 +485,9 @@ Partial Public Class frmPos_ReportesPos
 
     Private Sub Borrar_Bd()
         Try
-            ' Kill below uses a relative pattern, so it acts on the directory this ChDir sets. A
-            ' failed ChDir is ignored, and the new current directory stays in effect for the whole
-            ' process.
+            ' Kill below names the transfer folder in its pattern, so it does not rely on this
+            ' ChDir. A failed ChDir is ignored, and the new current directory stays in effect for
+            ' the whole process.
             ChDir(strPathTrfPdv)
         Catch ex As Exception
         End Try
@@ -498,7 +498,7 @@ Partial Public Class frmPos_ReportesPos
         Try
             ' Kill raises an error when no file matches. It is caught, so an empty folder is not a
             ' failure.
-            Kill("*.zip")
+            Kill(strPathTrfPdv & "\*.zip")
         Catch ex As Exception
 
         End Try

@@ -48,7 +48,7 @@ Public Class frmPos_ReportesPosAnt
     Private strZip As String
     Private strPathBk As String
     Private strMiPc As String
-    Private intDia As Integer
+    Private dtmFec As Date
     Private bolErr As Boolean
 
     Private intB7(2) As Button
@@ -75,7 +75,7 @@ Public Class frmPos_ReportesPosAnt
             strPF = Environment.GetEnvironmentVariable("programfiles")
         End If
 
-        intDia = Today.Day
+        dtmFec = Today
 
         Verificar_Carpeta()
         ' Mid(CurDir(), 1, 2) keeps only the drive, e.g. "C:" from "C:\Apps\Pdv". Every path in
@@ -93,7 +93,7 @@ Public Class frmPos_ReportesPosAnt
         ' Counts report names, not extracted files. With the list in Cargar_Reportes this shows
         ' 33.
         lblReg.Text = davTkt.Count.ToString
-        ' Setting yesterday fires dtpFec_ValueChanged. Its day always differs from intDia, so
+        ' Setting yesterday fires dtpFec_ValueChanged. Its date always differs from dtmFec, so
         ' yesterday's backup is copied and extracted during load.
         dtpFec.Value = dtpFec.Value.Date.AddDays(-1)       'dia anterior
         dtpFec.MaxDate = dtpFec.Value
@@ -111,10 +111,9 @@ Public Class frmPos_ReportesPosAnt
     End Sub
     Private Sub dtpFec_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFec.ValueChanged
 
-        ' Reloads only when the day of the month differs from the last one loaded. intDia starts
-        ' as today's day, so the first move to yesterday always triggers a load. Picking the same
-        ' day number in another month does not reload.
-        If dtpFec.Value.Day <> intDia Then
+        ' Reloads only when the date differs from the last one loaded. dtmFec starts as today, so
+        ' the first move to yesterday always triggers a load.
+        If dtpFec.Value.Date <> dtmFec Then
 
             'variables de respaldo
             strSistema = "Punto de Venta"
@@ -158,7 +157,7 @@ Public Class frmPos_ReportesPosAnt
 
             ' Recorded even when the copy failed, so choosing the same date again does not retry
             ' until another day is picked.
-            intDia = dtpFec.Value.Day
+            dtmFec = dtpFec.Value.Date
         End If
 
     End Sub
@@ -289,6 +288,7 @@ Public Class frmPos_ReportesPosAnt
                 p.Close()
                 p = Nothing
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
 
         Catch ex As Exception
@@ -312,10 +312,13 @@ Public Class frmPos_ReportesPosAnt
             Dim yPos As Single
 
             Dim PDF_NUM_PAGES As Integer = 0
+            Dim fs As FileStream = Nothing
 
+            Try
             reader = New PdfReader(sourceFile)
             pageSize = reader.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
             image = iTextSharp.text.Image.GetInstance(watermarkImage)
 
             ' Scales only when the image is larger than the page on either side, keeping its
@@ -339,8 +342,16 @@ Public Class frmPos_ReportesPosAnt
                 content.AddImage(image)
             Next
 
-            stamper.Close()
-            reader.Close()
+            Finally
+                ' Closing the stamper also closes fs; fs is closed by itself only when the stamper
+                ' was never made.
+                If stamper IsNot Nothing Then
+                    stamper.Close()
+                ElseIf fs IsNot Nothing Then
+                    fs.Close()
+                End If
+                If reader IsNot Nothing Then reader.Close()
+            End Try
 
         Catch ex As Exception
             Throw ex

@@ -19,7 +19,7 @@ Partial Public Class frmPos_AltaArqueo
     ''' Uses cnnBDSum without opening it, so the caller must have it open.
     ''' </summary>
     Private Sub Calcular_CobPes()
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPlu = " & PreparaStr("91101") & " AND aOrd = " & PreparaStr(mCaj)
+        strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPlu = " & PreparaStr("91101") & " AND aCaj = " & PreparaStr(mCaj)
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Try
             Dim mResp As Object
@@ -154,9 +154,6 @@ Partial Public Class frmPos_AltaArqueo
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Calcular_decCobDoX()
         'Tarjetas de Reposición ==============================
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("98") & " AND aCaj = " & PreparaStr(mCaj)
-        cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
-        Calcular_decCobDoX()
         strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("98") & " AND aCaj = " & PreparaStr(mCaj)
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Calcular_decCobDoX()

@@ -140,4 +140,56 @@ Public Class ReportTests
             Environment.SetEnvironmentVariable("programfiles", fx.Work)
         End Try
     End Sub
+
+    ''' <summary>The employee flags that enable report button n of frmPos_ReportesPos (Load reads 11 to 49, then 100 to 109).</summary>
+    Private Shared Function ReportButtons(ParamArray buttons As Integer()) As String
+        Dim vec = StrDup(200, "0").ToCharArray()
+        For Each n In buttons
+            vec(If(n <= 39, 10 + n, 60 + n) - 1) = "1"c
+        Next
+        Return New String(vec)
+    End Function
+
+    <Fact>
+    Public Sub Report_7_by_cashier_for_one_terminal_lists_that_terminal_only()
+        ' Terminals 07 and 08, each with a sale by its own cashier.
+        For Each t In {({"07", "7071", "CAJERO TERMINAL SIETE"}), ({"08", "7081", "CAJERO TERMINAL OCHO"})}
+            If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = @p0", t(0))) = 0 Then
+                Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_Loc) VALUES (@p0, @p1, '1')", t(0), "TERMINAL " & t(0))
+            End If
+            Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES (@p0, @p1, 'CAJERO', '0', '8', @p2, '')", t(1), t(2), StrDup(200, "0"))
+            Exec(fx.Db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi, PdvCdx_Fwd) VALUES (0, '13:00', GETDATE(), @p0, '000977', 1, 1, 120.00, 120.00, '0', '10101', 0, @p1, @p1, '1', 'PLATILLO', 'PLATILLO', '1', '0')", t(0), t(1))
+        Next
+        Dim since = DateTime.Now.AddSeconds(-1)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTAS07")
+                       SetGlobal("mVecEmp", ReportButtons(7))
+                       ' "Por terminal y cajero" in the option dialog, then terminal 07 on the keypad.
+                       Dim tmr As New System.Windows.Forms.Timer With {.Interval = 250}
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    Select Case f.GetType().Name
+                                                        Case "frmPos_AsignarVtaPos"
+                                                            CType(f.Controls.Find("btnAudCtaAbi", True)(0), Button).PerformClick()
+                                                        Case "frmPos_AsignarCajero"
+                                                            For Each b In {"btn0", "btn7", "btnEnter"}
+                                                                CType(f.Controls.Find(b, True)(0), Button).PerformClick()
+                                                            Next
+                                                    End Select
+                                                Next
+                                            End Sub
+                       tmr.Start()
+                       Using frm As New PosPdv.frmPos_ReportesPos
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btn07", True)(0), Button).PerformClick()
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Dim jobs = Spooled(fx, "NOTAS07", since)
+        Assert.Single(jobs)
+        Assert.Contains("CAJERO TERMINAL SIETE", jobs(0))
+        Assert.DoesNotContain("CAJERO TERMINAL OCHO", jobs(0))
+    End Sub
 End Class

@@ -192,4 +192,46 @@ Public Class ReportTests
         Assert.Contains("CAJERO TERMINAL SIETE", jobs(0))
         Assert.DoesNotContain("CAJERO TERMINAL OCHO", jobs(0))
     End Sub
+
+    <Fact>
+    Public Sub Report_41_counts_the_documents_collected_once()
+        ' Cashier 7981 collected a 100.00 voucher (prefix 98) and declared it in the cash count.
+        Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Email) VALUES ('7981', 'CAJERA VALES', 'CAJERA', '0', '8', @p0, '')", StrDup(200, "0"))
+        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_Cam, PdvCta_Pro, PdvCta_Caj, PdvCta_Tip, PdvCta_StaAbi) VALUES ('13:00', GETDATE(), '01', '000981', 1, 1, '7981', 100.00, 0, 0, '7981', 1, '1')")
+        Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = '000981'"))
+        Exec(fx.Db, "INSERT INTO PdvPag (PdvPag_Ptr, PdvPag_Hor, PdvPag_Fec, PdvPag_Pos, PdvPag_Cta, PdvPag_Not, PdvPag_Abr, PdvPag_Ord, PdvPag_Plu, PdvPag_NomL, PdvPag_Imp, PdvPag_Pro) VALUES (@p0, '13:00', GETDATE(), '01', '000981', 1, '7981', '7981', '98101', 'VALE', 100.00, 0)", ptr)
+        Exec(fx.Db, "INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('98101', '3', '7981', 1, 'VALE', 100.00, 100.00)")
+        Dim since = DateTime.Now.AddSeconds(-1)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTAS41B")
+                       SetGlobal("mVecEmp", ReportButtons(41))
+                       ' The cashier 7981 on the keypad.
+                       Dim tmr As New System.Windows.Forms.Timer With {.Interval = 250}
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    If f.GetType().Name = "frmPos_AsignarCajero" Then
+                                                        For Each b In {"btn7", "btn9", "btn8", "btn1", "btnEnter"}
+                                                            CType(f.Controls.Find(b, True)(0), Button).PerformClick()
+                                                        Next
+                                                    End If
+                                                Next
+                                            End Sub
+                       tmr.Start()
+                       Using frm As New PosPdv.frmPos_ReportesPos
+                           frm.Show()
+                           Application.DoEvents()
+                           CType(frm.Controls.Find("btn41", True)(0), Button).PerformClick()
+                       End Using
+                       tmr.Stop()
+                   End Sub)
+        Dim jobs = Spooled(fx, "NOTAS41B", since)
+        Assert.Single(jobs)
+        Assert.Contains("Report: cyrArqCaj", jobs(0))
+        ' The documents section: the voucher declared, its total, and no difference against the 100.00 collected.
+        Dim docs = jobs(0).Substring(jobs(0).IndexOf("Subreport: Documentos"))
+        If docs.IndexOf("Subreport:", 1) > 0 Then docs = docs.Substring(0, docs.IndexOf("Subreport:", 1))
+        Assert.Contains("DOCUMENTOS", docs)
+        Assert.DoesNotContain("Diferencia", docs.Substring("Subreport: Documentos".Length))
+    End Sub
 End Class

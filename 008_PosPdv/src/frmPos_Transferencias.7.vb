@@ -140,8 +140,8 @@ Partial Public Class frmPos_Transferencias
 
     Private Sub Actualiza_datosCta()
 
-        ' Runs whatever SQL is in strDatos. Failures are discarded and rows affected are not
-        ' checked, so the caller cannot tell whether the update ran.
+        ' Runs whatever SQL is in strDatos. A failure is shown to the user; rows affected are not
+        ' checked.
         Try
             cnnBDCta.ConnectionString = modstrcnnBDPdv
             cnnBDCta.Open()
@@ -149,6 +149,10 @@ Partial Public Class frmPos_Transferencias
             cmdDatos.ExecuteNonQuery()
             Return
         Catch myerror As Exception
+            mMsg1Aut = "ERROR"
+            mMsg1 = "No se actualizó la cuenta: " & myerror.Message
+            mintMsgAut = 0
+            Exhibir_Mensaje()
             Return
         Finally
             cmdDatos.Dispose()
@@ -657,7 +661,9 @@ Partial Public Class frmPos_Transferencias
         ' The old image and colour are cleared first so settings from an earlier tab do not carry
         ' over.
         Try
+            Dim imgAnt As System.Drawing.Image = intB3(intBtn).BackgroundImage
             intB3(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch myerror As Exception
         End Try
         Try

@@ -60,7 +60,9 @@ Partial Public Class frmPos_Transferencias
         ' colNul is Color.Empty, which puts the button back on its default back color.
         Dim colNul As Color
         Try
+            Dim imgAnt As Image = intB7(intBtn).BackgroundImage
             intB7(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
         Try
@@ -230,7 +232,9 @@ Partial Public Class frmPos_Transferencias
     Private Sub Exhibe_BtnRep()
         Dim colNul As Color
         Try
+            Dim imgAnt As Image = btn(intI).BackgroundImage
             btn(intI).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
         Try

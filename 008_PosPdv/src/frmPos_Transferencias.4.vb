@@ -545,6 +545,7 @@ Partial Public Class frmPos_Transferencias
             davCdxF = dasCdxF.Tables("tabCdxF").DefaultView
             grdCdxF.DataSource = davCdxF
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         Finally
             dapCdxF.Dispose()

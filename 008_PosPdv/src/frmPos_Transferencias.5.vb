@@ -69,7 +69,7 @@ Partial Public Class frmPos_Transferencias
     End Sub
     Private Sub Exhibir_Nota1()
         Try
-            ' Any failure below is swallowed. Because the DataSet is cleared first, a failed Fill
+            ' Any failure below is shown to the user. Because the DataSet is cleared first, a failed Fill
             ' leaves the grid showing an order with no lines.
             dasCdxF.Clear()
             ' Finally closes and disposes the connection on every call, so the connection string
@@ -82,6 +82,7 @@ Partial Public Class frmPos_Transferencias
             davCdxF = dasCdxF.Tables("tabCdxF").DefaultView
             grdCdxF.DataSource = davCdxF
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             dapCdxF.Dispose()
             cnnBDCdxF.Close()
@@ -100,6 +101,7 @@ Partial Public Class frmPos_Transferencias
             davCdxD = dasCdxD.Tables("tabCdxD").DefaultView
             grdCdxD.DataSource = davCdxD
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             dapCdxD.Dispose()
             cnnBDCdxD.Close()

@@ -316,7 +316,7 @@ Partial Public Class frmPos_Reservaciones
 
     ''' <summary>
     ''' Runs strDatos on cnnBDPlu2, so strDatos must be set and the connection open before the call.
-    ''' A failing statement is caught here and the caller carries on to refresh the grid.
+    ''' A failing statement is caught and shown here, and the caller carries on to refresh the grid.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray prmDatos() As SqlParameter)
         Try
@@ -324,6 +324,9 @@ Partial Public Class frmPos_Reservaciones
             cmdDatos.Parameters.AddRange(prmDatos)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            mMsg1 = "No se pudo actualizar la mesa " & strCta & ": " & exc.Message
+            mMsg1Aut = "NO  AUTORIZADO"
+            mintMsgAut = 0 : Exhibir_Mensaje()
         Finally
             cmdDatos.Dispose()
         End Try

@@ -138,10 +138,11 @@ Public Class frmPos_Reservas
         ' Runs even when the query failed, so the count and the Si/No loop then work on whatever
         ' view davRsv last held.
         lblReg.Text = davRsv.Count.ToString
-        ' Rewrites aSta in the bound view from "1" to "Si" and anything else to "No". From here on
-        ' the grid and the detail box show this text, not the stored code.
+        ' Rewrites aSta in the bound view from "1" (or an already rewritten "Si") to "Si" and
+        ' anything else to "No". From here on the grid and the detail box show this text, not the
+        ' stored code.
         For intI = 0 To davRsv.Count - 1
-            If davRsv.Item(intI).Item("aSta") = "1" Then
+            If davRsv.Item(intI).Item("aSta") = "1" OrElse davRsv.Item(intI).Item("aSta") = "Si" Then
                 davRsv.Item(intI).Item("aSta") = "Si"
             Else
                 davRsv.Item(intI).Item("aSta") = "No"
@@ -199,13 +200,13 @@ Public Class frmPos_Reservas
 
     ''' <summary>
     ''' CellContentClick fires only when the cell's text is clicked. A failing conversion, such as a
-    ''' null date or amount, stops the filling and leaves the remaining boxes with their earlier
-    ''' text.
+    ''' null date or amount, stops the filling and leaves the remaining boxes empty.
     ''' </summary>
     Private Sub grdRsv_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdRsv.CellContentClick
         If grdRsv.CurrentRow Is Nothing OrElse grdRsv.CurrentRow.Index = -1 Then
         Else
             Try
+                Inicializar_Campos()
                 txtCve.Text = davRsv.Item(grdRsv.CurrentRow.Index).Item("aCon").ToString.Trim
                 TxtFec.Text = CDate(davRsv.Item(grdRsv.CurrentRow.Index).Item("aFec")).ToShortDateString
                 txtFev.Text = CDate(davRsv.Item(grdRsv.CurrentRow.Index).Item("aFev")).ToShortDateString

@@ -53,7 +53,9 @@ Partial Public Class frmPos_SepararNotas
         ' when the new value fails to load.
         Dim RCOLOR As System.Drawing.Color = Nothing
         Try
+            Dim imgAnt As System.Drawing.Image = intB3(intBtn).BackgroundImage
             intB3(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Catch ex As Exception
         End Try
         Try

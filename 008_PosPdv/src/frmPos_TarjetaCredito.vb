@@ -163,6 +163,7 @@ Public Class frmPos_TarjetaCredito
             Me.Close()
         Catch ex As Exception
             Beep()
+            cnnBDTar.Close()
             MessageBox.Show("Error tarjeta", "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Inicializar_Campos()
             txtCve.Focus()

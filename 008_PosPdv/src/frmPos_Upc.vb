@@ -490,9 +490,8 @@ Public Class frmPos_Upc
 
     ''' <summary>
     ''' Matching is by exact item text, so aImg must spell a KnownColor name as the enum does, such
-    ''' as LightGray. Setting SelectedItem to a name not in the list leaves the previous selection
-    ''' in place, so strColor repeats the last matched colour. Only when nothing was ever selected
-    ''' does Items(-1) throw, which gives Nothing.
+    ''' as LightGray. The selection is cleared first, so a name not in the list leaves
+    ''' SelectedIndex at -1 and Items(-1) throws, which gives Nothing.
     ''' </summary>
     Private Sub Leer_Color()
         ' A String compared to Nothing is also true for "", so an empty aImg yields Color.Empty

@@ -161,7 +161,7 @@ Public Class frmPos_Usuario
             ' More than three characters, not starting with ";" or "%", submits automatically: the
             ' sent Enter reaches txtCve_KeyDown, which calls Proceso_Enter. Focus comes first
             ' because SendKeys types into the focused control. Errors here are ignored.
-            If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+            If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                 txtCve.Focus()
                 SendKeys.Send("{ENTER}")
             End If

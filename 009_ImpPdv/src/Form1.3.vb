@@ -257,9 +257,14 @@ Partial Public Class Form1
         Catch ex As Exception
             strEnvCta = ""
         End Try
-        ' Runs even when no open account row was found. In that case the WHERE clause matches
-        ' nothing and intFolio keeps whatever value it already had.
-        Call Actualizar_EnvCta()
+        ' Runs only when an open account row was read. If no row is read or the update fails,
+        ' the envelope code becomes "".
+        If bolExiste Then
+            Call Actualizar_EnvCta()
+        End If
+        If Not bolExiste Then
+            strEnvCta = ""
+        End If
         cnnBDSum.Close()
         cnnBDSum.Dispose()
 
@@ -314,10 +319,12 @@ Partial Public Class Form1
                 cmdDatos = New SqlCommand(strSum, cnnBDSum)
                 cmdDatos.ExecuteNonQuery()
             Catch ex As Exception
+                bolExiste = False
             Finally
                 cmdDatos.Dispose()
             End Try
         Catch ex As Exception
+            bolExiste = False
         End Try
 
 

@@ -374,6 +374,28 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub A_waiter_number_keyed_with_a_digit_too_many_is_refused_and_the_move_goes_on()
+        Waiter("1771", "1") : Waiter("1779", "9")
+        Dim ptr = Account("000375", "1771", "0", "10101")
+        Dim seen As New List(Of String)
+        Dim moved As Boolean
+        OnUiThread(Sub()
+                       LogIn("1779", "9")
+                       Screen(seen, Sub(frm)
+                                        Pick(frm, "000375")
+                                        Keys(frm, "376")
+                                        ' Five digits where the number has four.
+                                        Keys(frm, "17712")
+                                        Keys(frm, "1771")
+                                        moved = Arrow(frm)
+                                    End Sub)
+                   End Sub)
+        Assert.Equal({"Número de empleado inválido."}, seen.ToArray())
+        Assert.True(moved)
+        Assert.Equal("000376/1771", Str("SELECT PdvCta_Cta + '/' + PdvCta_Abr FROM PdvCta WHERE PdvCta_Con = @p0", ptr))
+    End Sub
+
+    <Fact>
     Public Sub A_waiter_moves_a_table_to_a_free_one_on_the_map()
         Waiter("1781", "1")
         For Each mes In {"381", "382"}

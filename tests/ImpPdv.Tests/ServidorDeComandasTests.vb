@@ -189,6 +189,26 @@ Public Class ServidorDeComandasTests
     End Sub
 
     <Fact>
+    Public Sub An_order_whose_account_is_no_longer_open_prints_no_envelope_number()
+        ' The first order's account is open, its last envelope 6: the order goes out as envelope 7.
+        Dim ptr = OpenAccount("E5")
+        fx.Exec("UPDATE PdvCta SET PdvCta_Env = 6 WHERE PdvCta_Con = @p0", ptr)
+        QueueOrder(520, "E5", "10001", 1, "TACOS AL PASTOR", ".")
+        ' The second's account was paid and closed before the order printed.
+        QueueOrder(521, "F6", "10001", 2, "TACOS AL PASTOR", ".")
+        Dim before = fx.Printed("COCINA").Count
+
+        UnaPasada()
+
+        Dim cocina = fx.Printed("COCINA").Skip(before).ToList()
+        Assert.Equal(2, cocina.Count)
+        Dim envelope = Function(job As String) job.Split({vbCrLf, vbLf}, StringSplitOptions.None).First(Function(l) l.Trim().StartsWith("Td04 =")).Trim()
+        Assert.Equal("Td04 = 007", envelope(cocina(0)))
+        Assert.Equal("Td04 =", envelope(cocina(1)))
+        Assert.Equal(7, CInt(fx.Db.Scalar("BDPdv", "SELECT PdvCta_Env FROM PdvCta WHERE PdvCta_Con = " & ptr)))
+    End Sub
+
+    <Fact>
     Public Sub Voided_lines_are_printed_as_cancelled_before_the_new_ones()
         QueueOrder(510, "C3", "10001", 1, "TACOS AL PASTOR", "V", "10001", 3, "TACOS AL PASTOR", ".")
         Dim before = fx.Printed("COCINA").Count

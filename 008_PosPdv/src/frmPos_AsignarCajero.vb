@@ -409,7 +409,7 @@ Public Class frmPos_AsignarCajero
                     Case 0
                         ' And does not short-circuit, so Substring(0, 1) runs even on an empty box
                         ' and throws. The Catch below turns that into no submit.
-                        If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+                        If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                             txtCve.Focus()
                             ' SendKeys posts Enter to the focused box, so submission goes through
                             ' the KeyPress Enter branch rather than calling Proceso_Enter
@@ -417,7 +417,7 @@ Public Class frmPos_AsignarCajero
                             SendKeys.Send("{ENTER}")
                         End If
                     Case 1
-                        If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+                        If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                             txtCve.Focus()
                             SendKeys.Send("{ENTER}")
                         End If
@@ -437,12 +437,12 @@ Public Class frmPos_AsignarCajero
                             SendKeys.Send("{ENTER}")
                         End If
                     Case 10
-                        If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+                        If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                             txtCve.Focus()
                             SendKeys.Send("{ENTER}")
                         End If
                     Case 11
-                        If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+                        If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                             txtCve.Focus()
                             SendKeys.Send("{ENTER}")
                         End If

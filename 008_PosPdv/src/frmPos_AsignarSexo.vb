@@ -229,7 +229,7 @@ Public Class frmPos_AsignarSexo
     Private Sub txtCve_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCve.TextChanged
         Try
             'Para los botones con macro
-            If txtCve.TextLength > 3 And Not txtCve.Text.Substring(0, 1) = ";" And Not txtCve.Text.Substring(0, 1) = "%" Then
+            If txtCve.TextLength > 3 AndAlso Not txtCve.Text.Substring(0, 1) = ";" AndAlso Not txtCve.Text.Substring(0, 1) = "%" Then
                 txtCve.Focus()
                 Windows.Forms.SendKeys.Send("{ENTER}")
             End If

@@ -206,7 +206,7 @@ Public Class frmPos_AsignarSilla
         Try
             ' VB's And does not short-circuit, so Substring runs even on empty text and throws;
             ' the Catch swallows that, which also skips Cursor_AlFinal for that change.
-            If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then
+            If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then
                 txtCve.Focus()
                 System.Windows.Forms.SendKeys.Send("{ENTER}")
             End If

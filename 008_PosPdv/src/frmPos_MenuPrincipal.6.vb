@@ -690,7 +690,7 @@ Partial Public Class frmPos_MenuPrincipal
             ' More than three characters not starting with ";" or "%" count as a finished scan.
             ' For example, "1234" sends Enter at the fourth character. Input starting with ";" or
             ' "%" waits for the trailing "?" and a real Enter.
-            If txtCve.TextLength > 3 And txtCve.Text.Substring(0, 1) <> ";" And txtCve.Text.Substring(0, 1) <> "%" Then 'Identificar cuando se termina el código en digitalizado
+            If txtCve.TextLength > 3 AndAlso txtCve.Text.Substring(0, 1) <> ";" AndAlso txtCve.Text.Substring(0, 1) <> "%" Then 'Identificar cuando se termina el código en digitalizado
                 txtCve.Focus()
                 mEmp = txtCve.Text
                 If txtCve.Text = "" Then

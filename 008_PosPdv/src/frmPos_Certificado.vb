@@ -709,9 +709,11 @@ Public Class frmPos_Certificado
             intI = intI + 1
         Loop While intI <= 15
         strSuma = intSum.ToString.Trim
-        ' With 15 digits weighted at most 3 the sum is at most 261, so only two- and three-digit
+        ' With 15 digits weighted at most 3 the sum is at most 261, so sums of one to three digits
         ' sums are handled; intSup is the next multiple of ten strictly above the sum.
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = CInt(Val(Mid(strSuma, 1, 1)) * 10 + 10)
             Case 3

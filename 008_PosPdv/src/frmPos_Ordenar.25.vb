@@ -501,6 +501,8 @@ Partial Public Class frmPos_Ordenar
         ' and digit 4. The sum cannot exceed 216, so it is never longer than 3 characters.
         strSuma = intSum.ToString.Trim
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = (Val(Mid(strSuma, 1, 1)) * 10) + 10
             Case 3

@@ -236,9 +236,11 @@ Partial Public Class frmPos_Ordenar_K
         Next intI
 
         strSuma = intSum.ToString.Trim
-        ' The highest possible sum is 6*9 + 6*27 = 216, so only two- and three-digit sums are
+        ' The highest possible sum is 6*9 + 6*27 = 216, so sums of one to three digits are
         ' handled here.
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = (Val(Mid(strSuma, 1, 1)) * 10) + 10
             Case 3

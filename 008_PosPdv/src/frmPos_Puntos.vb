@@ -692,6 +692,8 @@ Public Class frmPos_Puntos
         ' 10. For example, 47 gives 50 and 123 gives 130.
         strSuma = intSum.ToString.Trim
         Select Case Len(strSuma)
+            Case Is = 1
+                intSup = 10
             Case Is = 2
                 intSup = Val(Mid(strSuma, 1, 1)) * 10 + 10
             Case Is = 3

@@ -48,6 +48,7 @@ Partial Public Class frmPos_ReimprimirComandas
         ' + 20 + 10 = 130 and DV 7. A sum that is already a multiple of 10, such as 50, gives 60
         ' and DV 10, which is then written as 0.
         Select Case Len(strSuma)
+            Case 1 : intSup = 10
 
             Case 2 : intSup = Val(Mid(strSuma, 1, 1)) * 10 + 10
 

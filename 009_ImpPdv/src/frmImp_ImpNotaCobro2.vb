@@ -982,6 +982,8 @@ Public Class frmImp_ImpNotaCobro2
         ' Worked numbers: sum 47 gives intSup 50 and digit 3; sum 123 gives 130 and digit 7; sum
         ' 50 gives 60, so 10, which becomes 0.
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 intSup = (Val(Mid(strSuma, 1, 1)) * 10) + 10
             Case 3

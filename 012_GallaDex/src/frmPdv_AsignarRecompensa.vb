@@ -122,6 +122,7 @@ Public Class frmPdv_AsignarRecompensa
         Next
         Dim strSuma As String = intSum.ToString.Trim
         Select Case Len(strSuma)
+            Case 1 : intSup = 10
             Case 2 : intSup = ((Val(Mid(strSuma, 1, 1)) * 10) + 10)
             Case 3 : intSup = ((Val(Mid(strSuma, 1, 1)) * 100) + (Val(Mid(strSuma, 2, 1)) * 10) + 10)
         End Select

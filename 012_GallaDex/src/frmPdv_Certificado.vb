@@ -482,6 +482,8 @@ Public Class frmPdv_Certificado
         Next intI
         strSuma = intSum.ToString.Trim
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 ' The sum is rounded up to the next multiple of ten, for example 47 gives 50 and a
                 ' digit of 3. An exact multiple such as 40 gives 50 and then 10, which becomes 0

@@ -36,6 +36,8 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         strSuma = intSum.ToString.Trim
 
         Select Case Len(strSuma)
+            Case 1
+                intSup = 10
             Case 2
                 ' intSup is the next multiple of ten strictly above the sum: a sum of 47 gives 50,
                 ' and a sum of 50 gives 60.

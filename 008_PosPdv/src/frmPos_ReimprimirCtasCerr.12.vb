@@ -445,7 +445,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
     End Sub
 
     ''' <summary>
-    ''' The ChDir comes first because Kill("*.zip") is relative to the current directory; it deletes
+    ''' Kill names the TrfPdv folder in its pattern, so it does not rely on the ChDir; it deletes
     ''' every zip in TrfPdv, including the copied backup. Each step ignores its own error, so a
     ''' missing folder does not stop the next step.
     ''' </summary>
@@ -459,7 +459,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Catch ex As Exception
         End Try
         Try
-            FileSystem.Kill("*.zip")
+            FileSystem.Kill(strPathTrfPdv & "\*.zip")
         Catch ex As Exception
         End Try
     End Sub

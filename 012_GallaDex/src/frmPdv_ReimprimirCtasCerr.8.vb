@@ -211,7 +211,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Beep()
     End Sub
     ''' <summary>
-    ''' ChDir makes the transfer folder current, which Kill("*.zip") in Borrar_Bd relies on.
+    ''' ChDir makes the transfer folder current.
     ''' </summary>
     Private Sub Descompacta_Bk()
         ChDir(strPathTrfPdv)
@@ -324,7 +324,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End Try
 
         Try
-            Kill("*.zip")
+            Kill(strPathTrfPdv & "\*.zip")
         Catch ex As Exception
         End Try
 

@@ -392,9 +392,9 @@ Partial Public Class frmPdv_ReportesPos
         Catch ex As Exception
         End Try
         Try
-            ' Kill uses a relative pattern, so it acts on the folder made current by the ChDir
+            ' Kill names the transfer folder in its pattern, so it does not rely on the ChDir
             ' above.
-            Kill("*.zip")
+            Kill(strPathTrfPdv & "\*.zip")
         Catch ex As Exception
         End Try
 

@@ -303,10 +303,7 @@ Partial Public Class frmPdv_ReportesPos
         Leer_NomAlm()
     End Sub
     Private Sub CargarPlus_CuantificarInsumos()
-        ' AND binds tighter than OR in this HAVING clause, so the final condition alone admits
-        ' every PLU whose first two characters are not 89, whatever its void, forward or modifier
-        ' flags.
-        strPlus = "SELECT PdvCdx.PdvCdx_Pos AS aPos, PdvCdx.PdvCdx_Plu AS aPlu, SUM(PdvCdx.PdvCdx_Can) AS aCan, PdvCdx.PdvCdx_Vod AS aVod, PdvCdx.PdvCdx_Fwd AS aFwd, PdvPlu_1.PdvPlu_Mod AS aMod,  PdvCdx.PdvCdx_Loc AS aLoc FROM   PdvPlu AS PdvPlu_1 INNER JOIN PdvCdx ON PdvPlu_1.PdvPlu_Cve = PdvCdx.PdvCdx_Plu GROUP BY PdvCdx.PdvCdx_Pos, PdvCdx.PdvCdx_Plu, SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2), PdvCdx.PdvCdx_Vod, PdvCdx.PdvCdx_Fwd, PdvPlu_1.PdvPlu_Mod, PdvCdx.PdvCdx_Loc HAVING  (NOT (SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2) = '88')) AND (NOT (PdvCdx.PdvCdx_Vod = 'V')) AND (NOT (PdvCdx.PdvCdx_Fwd = 'f')) AND (NOT (PdvPlu_1.PdvPlu_Mod = '1')) OR (NOT (SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2) = '89'))"
+        strPlus = "SELECT PdvCdx.PdvCdx_Pos AS aPos, PdvCdx.PdvCdx_Plu AS aPlu, SUM(PdvCdx.PdvCdx_Can) AS aCan, PdvCdx.PdvCdx_Vod AS aVod, PdvCdx.PdvCdx_Fwd AS aFwd, PdvPlu_1.PdvPlu_Mod AS aMod,  PdvCdx.PdvCdx_Loc AS aLoc FROM   PdvPlu AS PdvPlu_1 INNER JOIN PdvCdx ON PdvPlu_1.PdvPlu_Cve = PdvCdx.PdvCdx_Plu GROUP BY PdvCdx.PdvCdx_Pos, PdvCdx.PdvCdx_Plu, SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2), PdvCdx.PdvCdx_Vod, PdvCdx.PdvCdx_Fwd, PdvPlu_1.PdvPlu_Mod, PdvCdx.PdvCdx_Loc HAVING  (NOT (SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2) = '88')) AND (NOT (PdvCdx.PdvCdx_Vod = 'V')) AND (NOT (PdvCdx.PdvCdx_Fwd = 'f')) AND (NOT (PdvPlu_1.PdvPlu_Mod = '1')) AND (NOT (SUBSTRING(PdvCdx.PdvCdx_Plu, 1, 2) = '89'))"
         Cargar_PlusVendidos()
         cnnBDOpe.ConnectionString = modstrcnnBDOpe
         ' Leer_Vec through Cuantificar_Vta run while cnnBDOpe is open. The connection is closed

@@ -2036,7 +2036,7 @@ Partial Public Class frmPdv_ReportesPos
     ''' Uses cnnBDSum without opening it, so the caller must have it open.
     ''' </summary>
     Private Sub Calcular_CobPes()
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPlu = " & PreparaStr("91101") & " AND aOrd = " & PreparaStr(mCaj)
+        strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPlu = " & PreparaStr("91101") & " AND aCaj = " & PreparaStr(mCaj)
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Try
             Dim mResp As Object
@@ -2111,9 +2111,6 @@ Partial Public Class frmPdv_ReportesPos
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Calcular_decCobDoX()
         'Tarjetas de Reposición ==============================
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("98") & " AND aCaj = " & PreparaStr(mCaj)
-        cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
-        Calcular_decCobDoX()
         strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " & PreparaStr("98") & " AND aCaj = " & PreparaStr(mCaj)
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Calcular_decCobDoX()

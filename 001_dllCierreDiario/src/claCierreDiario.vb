@@ -473,9 +473,8 @@ Public Class claCierreDiario
         ' Se escribe al final del archivo, si no existe lo crea
         Dim objMyFile As System.IO.StreamWriter
         objMyFile = My.Computer.FileSystem.OpenTextFileWriter("c:\SierraDocs\Pdv\Svr.log", True)
-        ' The text is passed as a composite format with False as its only argument, so a brace in
-        ' strMsgLog makes WriteLine throw. hh is the 12-hour clock and no AM/PM marker is written.
-        objMyFile.WriteLine(Format(Now, "dd-MMM-yyyy  hh:mm:ss  ").ToUpper & strMsgLog, False)
+        ' hh is the 12-hour clock and no AM/PM marker is written.
+        objMyFile.WriteLine(Format(Now, "dd-MMM-yyyy  hh:mm:ss  ").ToUpper & strMsgLog)
         objMyFile.Close()
     End Sub
     ''' <summary>

@@ -289,7 +289,7 @@ Public Class Form1
                 Catch ex As Exception
                 End Try
                 strLinea = modSvrSql & "|" & mImpSvr
-                objStreamWriter.WriteLine(strLinea, False)
+                objStreamWriter.WriteLine(strLinea)
 
                 objStreamWriter.Close()
 

@@ -454,7 +454,7 @@ Partial Public Class frmPos_Ordenar_K
                 ' Appends "form milliseconds" lines to a file on the current drive; the first two
                 ' characters of CurDir() are the drive, e.g. "D:".
                 objEscritor = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
-                objEscritor.WriteLine(strLinea, False)
+                objEscritor.WriteLine(strLinea)
                 objEscritor.Close()
             Catch ex As Exception
 

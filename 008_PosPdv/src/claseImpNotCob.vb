@@ -409,7 +409,7 @@ Public Class claseImpNotCob
         Try
             Dim mLog As System.IO.StreamWriter
             mLog = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\JalsanixDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Aud.log", True)
-            mLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            mLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             mLog.Close()
         Catch ex As Exception
         End Try

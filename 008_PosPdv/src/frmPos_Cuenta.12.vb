@@ -427,7 +427,7 @@ Partial Public Class frmPos_Cuenta
                 ' Appends to a file on the drive of the current directory. For example, "D:" gives
                 ' "D:\SybeDex\Pdv\AudTieB.txt". A failed write is ignored.
                 Dim wri As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
-                wri.WriteLine(strLinea, False)
+                wri.WriteLine(strLinea)
                 wri.Close()
             Catch ex As Exception
             End Try

@@ -714,7 +714,7 @@ acMul:
     Private Sub Grabar_ErrLog()
         Try
             Dim escritor As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" + mPos + ".log", True)
-            escritor.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper + strMsgLog, False)
+            escritor.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper + strMsgLog)
             escritor.Close()
         Catch ex As Exception
         End Try

@@ -393,7 +393,7 @@ Partial Public Class frmPos_MenuPrincipal
 
         Try
             Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_SvrPdv.log", True)
-            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & " BalSvr " & strMsgLog, False)
+            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & " BalSvr " & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
         End Try
@@ -496,7 +496,7 @@ Partial Public Class frmPos_MenuPrincipal
 
         Try
             Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
-            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
         End Try

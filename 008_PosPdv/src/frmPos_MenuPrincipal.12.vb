@@ -434,7 +434,7 @@ Partial Public Class frmPos_MenuPrincipal
             strLinea = "Acceso    " & intStw.ToString
             Try
                 Dim w As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
-                w.WriteLine(strLinea, False)
+                w.WriteLine(strLinea)
                 w.Close()
             Catch ex As Exception
 

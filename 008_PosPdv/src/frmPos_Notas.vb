@@ -399,7 +399,7 @@ Public Class frmPos_Notas
     Private Sub Grabar_ErrLog()
         Try
             Dim sw As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
-            sw.WriteLine(Format(Now(), "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            sw.WriteLine(Format(Now(), "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             sw.Close()
         Catch exlog As Exception
         End Try

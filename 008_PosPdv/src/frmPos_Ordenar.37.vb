@@ -492,7 +492,7 @@ Partial Public Class frmPos_Ordenar
                 ' A line such as "strForma 153" is appended to AudTieB.txt on the drive of the
                 ' current directory, for example "D:" when the current directory is "D:\Pos".
                 Dim escribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\" & "AudTieB.txt", True)
-                escribir.WriteLine(strLinea, False)
+                escribir.WriteLine(strLinea)
                 escribir.Close()
             Catch ex As Exception
 

@@ -18,7 +18,7 @@ Partial Public Class frmPos_Ordenar
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
 
             ' The timestamp is uppercased so the month abbreviation is written in capitals.
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try
@@ -475,7 +475,7 @@ Partial Public Class frmPos_Ordenar
 
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Cobro.log", True)
 
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try
@@ -1150,7 +1150,7 @@ Partial Public Class frmPos_Ordenar
 
             swAll = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Imprime.log", True)
 
-            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
         Catch ex As Exception : End Try
@@ -3013,7 +3013,7 @@ BtnIso:
     Private Sub Grabar_ErrLogCxc()
         Try
             Dim swCxc As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Cxc" & mPos & ".log", True)
-            swCxc.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            swCxc.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swCxc.Close()
         Catch ex As Exception : End Try
     End Sub

@@ -477,7 +477,7 @@ Public Class frmPos_Personas
         Try
             Dim objWriter As IO.StreamWriter
             objWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
-            objWriter.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")).ToUpper & strmsgLog, False)
+            objWriter.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")).ToUpper & strmsgLog)
             objWriter.Close()
         Catch ex As Exception
         End Try

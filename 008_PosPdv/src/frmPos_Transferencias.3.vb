@@ -294,7 +294,7 @@ Partial Public Class frmPos_Transferencias
             ' D:\SierraDocs\Bitacoras\Pdv\Bitacora_Pos3.log. Errors are swallowed, so logging
             ' never stops a transfer.
             ErrLog = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) + "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
-            ErrLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            ErrLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             ErrLog.Close()
 
         Catch ex As Exception

@@ -527,7 +527,7 @@ Partial Public Class Form1
     Private Sub Grabar_ErrLog()
         Try
             Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_ImpPdv.log", True)
-            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
         End Try

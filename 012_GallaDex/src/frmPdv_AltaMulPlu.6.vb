@@ -749,7 +749,7 @@ Partial Public Class frmPdv_AltaMulPlu
             ' characters (e.g. "C:"). The file is opened in append mode.
             MyStreamF = My.Computer.FileSystem.OpenTextFileWriter(Mid$(CurDir(), 1, 2) & "\NovaDocs\Pdv\TablerosErr.log", True)
             ' The timestamp is upper-cased, so the month abbreviation appears in capitals.
-            MyStreamF.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            MyStreamF.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             MyStreamF.Close()
         Catch ex As Exception
         End Try

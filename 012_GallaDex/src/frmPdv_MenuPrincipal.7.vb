@@ -409,7 +409,7 @@ Partial Public Class frmPdv_MenuPrincipal
     Private Sub Grabar_SvrLog()
         Try
             Dim spwLog As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((Mid(CurDir, 1, 2)) & "\SybeDex\Bitacoras\Pdv\Bitacora_Cuenta.log", True)
-            spwLog.WriteLine(strMsgLog, False)
+            spwLog.WriteLine(strMsgLog)
             spwLog.Close()
         Catch ex As Exception
         End Try

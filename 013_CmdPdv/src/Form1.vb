@@ -456,7 +456,7 @@ Public Class Form1
             ' Errors are appended to a single log file on the current drive, one timestamped line
             ' each.
             objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Bitacora_CmdEle.log", True)
-            objStreamWriter.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+            objStreamWriter.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objStreamWriter.Close()
         Catch ex As Exception
         End Try

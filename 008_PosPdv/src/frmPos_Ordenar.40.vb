@@ -602,6 +602,7 @@ Partial Public Class frmPos_Ordenar
                 For intT = 0 To davCdx.Count - 1
                     Try
                         intSup = Mid$(davCdx.Item(intT).Item("aPlu").Trim, 1, 1)
+                        If intSup < 1 Then intSup = 1
                     Catch ex As Exception
                         intSup = 1
                     End Try
@@ -2534,7 +2535,7 @@ BtnIso:
                 intSum = oSum
             End If
         Catch ex As Exception
-            intSum = 0
+            intSum = -1
         End Try
 
         strSum = "SELECT COUNT(aCve) FROM vwCdx WHERE aPtr = " & PreparaStr(intPtr) & " " & _
@@ -2551,8 +2552,8 @@ BtnIso:
         Catch ex As Exception
             intCanX = 0
         End Try
-        ' Both counts falling back to zero also compare equal, so an account with no lines, or
-        ' with a failed count, is closed as cancelled.
+        ' Both counts being zero also compare equal, so an account with no lines is closed as
+        ' cancelled. A failed first count never compares equal.
         If intSum = intCanX Then
             ' Actualizar_Cuenta2 takes no argument, so each statement is staged in strCta before
             ' the call: close the account as "Cancel", close its lines, then delete its payments.
@@ -3688,8 +3689,9 @@ EstaFinCmbCub:
                     Catch ex As Exception
                         strReoX = "0"
                     End Try
-                    If strReoX = "1" AndAlso Not strVodX = "V" Then
+                    If strReoX = "1" Then
                         Asignar_ValoresNota()
+                        If strVodX = "V" Then Continue For
                         If Mid$(strVecPlu, 22, 1) = "1" Then    '----Combomacro 10
 
                             mMsg1 = "No autorizado para combo macros"

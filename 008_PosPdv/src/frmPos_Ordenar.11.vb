@@ -185,9 +185,9 @@ Partial Public Class frmPos_Ordenar
             Cursor.Current = Cursors.Default
         Else
             If bolCmbMac Or bolCmbCub Then
-                ' Inside a combo, a key that is not five characters long is registered and
-                ' counted, and no board navigation happens.
-                If Len(strPluX) <> 5 Then
+                ' Inside a combo, a non-empty key that is not five characters long is registered
+                ' and counted, and no board navigation happens.
+                If Len(strPluX) <> 5 And strPluX <> "" Then
                     Registrar_EnGrid2() 'Exhibe el plu de regreso en el grid.
                     Verificar_intPluCub()
                     Exit Sub

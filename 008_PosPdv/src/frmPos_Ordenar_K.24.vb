@@ -315,9 +315,9 @@ Partial Public Class frmPos_Ordenar_K
             strFol = "EXEC dbo.sp_FolioEnv " & PreparaStr(mCta)
             Genera_Folio()
             Try
-                ' Pads the folio to three digits, so 7 becomes "007". At 1000 or more, StrDup gets
-                ' a negative count and throws, so the folio is left empty.
-                strEnvCta = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                ' Pads the folio to three digits, so 7 becomes "007". A folio of 1000 or more is
+                ' kept whole.
+                strEnvCta = intFolio.ToString.Trim.PadLeft(3, "0"c)
             Catch ex As Exception
                 strEnvCta = ""
             End Try
@@ -361,7 +361,7 @@ Partial Public Class frmPos_Ordenar_K
                                 strFol = "EXEC dbo.sp_FolioImp " & PreparaStr(mImp)
                                 Genera_Folio()
                                 Try
-                                    strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                                    strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                                 Catch ex As Exception
                                     strEnvImp = ""
                                 End Try
@@ -448,7 +448,7 @@ Partial Public Class frmPos_Ordenar_K
                         strFol = "EXEC dbo.sp_FolioImp " & PreparaStr(mImp)
                         Genera_Folio()
                         Try
-                            strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                            strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                         Catch ex As Exception
                             strEnvImp = ""
                         End Try
@@ -532,11 +532,12 @@ Partial Public Class frmPos_Ordenar_K
             cnnBDSum.Open()
             Leer_EnvCta()
             Try
-                strEnvCta = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                strEnvCta = intFolio.ToString.Trim.PadLeft(3, "0"c)
             Catch ex As Exception
                 strEnvCta = ""
             End Try
-            Actualizar_EnvCta()
+            ' A failed read leaves bolExiste False and intFolio stale, so no folio is written.
+            If bolExiste Then Actualizar_EnvCta()
             cnnBDSum.Close()
             cnnBDSum.Dispose()
 
@@ -583,6 +584,8 @@ Partial Public Class frmPos_Ordenar_K
             End If
 
         Catch ex As System.Exception
+            strMsgLog = "Leer_EnvCta: " & strSum & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdSum.Dispose()
             dapSum.Dispose()

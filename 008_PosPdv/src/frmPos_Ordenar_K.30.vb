@@ -317,6 +317,7 @@ Partial Public Class frmPos_Ordenar_K
             Dim oImg As Image = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\CodBar.jpg")
             Dim oConter As New ImageConverter
             Dim arrbytImagen As Byte() = oConter.ConvertTo(oImg, GetType(System.Byte()))
+            oImg.Dispose()
 
 
             ' A row is added only when mCodBar holds a code. Otherwise the report gets an empty
@@ -343,6 +344,7 @@ Partial Public Class frmPos_Ordenar_K
             Dim oImg As Image = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\CodBarQ.jpg")
             Dim oConter As New ImageConverter
             Dim arrbytImagen As Byte() = oConter.ConvertTo(oImg, GetType(System.Byte()))
+            oImg.Dispose()
 
 
             If Not mCodBarQ = "" Then
@@ -368,6 +370,7 @@ Partial Public Class frmPos_Ordenar_K
             Dim oImg As Image = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\CodBarW.jpg")
             Dim oConter As New ImageConverter
             Dim arrbytImagen As Byte() = oConter.ConvertTo(oImg, GetType(System.Byte()))
+            oImg.Dispose()
 
 
             If Not mCodBarW = "" Then

@@ -434,12 +434,13 @@ Partial Public Class frmPos_Ordenar_K
     Private Sub ReAsignar_Impresoras()
         intDia = Now.DayOfWeek - 1
         strHorNow = Format(Now, "HH:mm").ToString
-        ' Each schedule row whose aImp1 is a known printer and whose start time aHor has passed
-        ' replaces strImpX with aImp2. Later matching rows overwrite earlier ones, so the last
-        ' such row in view order wins.
+        Dim strImpOrg As String = strImpX
+        ' Each schedule row whose aImp1 is a known printer equal to the line's printer and whose
+        ' start time aHor has passed replaces strImpX with aImp2. Later matching rows overwrite
+        ' earlier ones, so the last such row in view order wins.
         For intJ = 0 To mdavImp.Count - 1
             For intI = 0 To mdavPrg.Count - 1
-                If mdavImp.Item(intJ).Item("aCve") = mdavPrg.Item(intI).Item("aImp1") Then
+                If mdavImp.Item(intJ).Item("aCve") = mdavPrg.Item(intI).Item("aImp1") AndAlso strImpOrg = mdavPrg.Item(intI).Item("aImp1") Then
                     ' This is a plain string comparison, which orders times correctly only because
                     ' "HH:mm" is fixed width and 24-hour, e.g. "09:30" < "14:00".
                     If strHorNow >= mdavPrg.Item(intI).Item("aHor") Then

@@ -14,8 +14,7 @@ Partial Public Class frmPos_Ordenar_K
 #End Region
 
     ''' <summary>
-    ''' Requires cnnBDCta to be opened by the caller. Errors are swallowed, so a failed statement
-    ''' goes unnoticed.
+    ''' Requires cnnBDCta to be opened by the caller. Errors are written to the error log.
     ''' </summary>
     Private Sub Actualiza_datosCta2()
         Try
@@ -23,6 +22,9 @@ Partial Public Class frmPos_Ordenar_K
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCta2: " & strDatos
+            strMsgLog = strMsgLog & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try
@@ -290,6 +292,13 @@ Partial Public Class frmPos_Ordenar_K
             decSubCalc = 0
             decIvaCalc = 0
 
+            If bolRegCtaErr Then
+                cnnBDCta.Close()
+                cnnBDCta.Dispose()
+                mCta = mCta2
+                Exit Sub
+            End If
+
             ' strNomCX switches from the short code used in PdvCta to the long name for the cardex
             ' line, then back to the short code for the payment.
             Select Case intTipEs
@@ -315,6 +324,12 @@ Partial Public Class frmPos_Ordenar_K
                 davCdxT2 = dasCdxT2.Tables("tabCdxT2").DefaultView
 
             Catch ex As Exception
+                strMsgLog = "Imprimir_EntSalEfectivo: " & strCdxT2
+                strMsgLog = strMsgLog & " - " & ex.ToString
+                Grabar_ErrLog()
+                If davCdxT IsNot Nothing AndAlso davCdxT.Table IsNot Nothing Then
+                    davCdxT2 = davCdxT.Table.Clone().DefaultView
+                End If
             Finally
                 dapCdxT2.Dispose()
                 cnnBDCdxT.Close()
@@ -342,6 +357,9 @@ Partial Public Class frmPos_Ordenar_K
                 r2("aExt") = mdecTotCam
                 r2.EndEdit()
             Catch ex As Exception
+                strMsgLog = "Imprimir_EntSalEfectivo: " & strPluX
+                strMsgLog = strMsgLog & " - " & ex.ToString
+                Grabar_ErrLog()
             End Try
             modDataView2 = davCdxT2
 
@@ -483,10 +501,13 @@ Partial Public Class frmPos_Ordenar_K
         End Try
     End Sub
 
+    Private bolRegCtaErr As Boolean
+
     Private Sub Registrar_Cuenta()
         ' Zeroed so this row never stores a tax or discount computed for another account.
         decIepsCalc = 0
         decDscCalcCta = 0
+        bolRegCtaErr = False
         Try
             ' Positional INSERT: the values must follow the column order of PdvCta exactly. Adding
             ' or reordering a column shifts every value after it.
@@ -558,6 +579,7 @@ Partial Public Class frmPos_Ordenar_K
             Leer_Ptr()
 
         Catch ex As Exception
+            bolRegCtaErr = True
             strMsgLog = "Registrar_Cuenta: " & strCta
             strMsgLog = strMsgLog & " - " & ex.ToString
             Grabar_ErrLog()

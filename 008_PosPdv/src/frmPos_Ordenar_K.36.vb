@@ -122,11 +122,17 @@ Partial Public Class frmPos_Ordenar_K
 
         Cursor.Current = Cursors.WaitCursor
         ' Both connection strings are set on every call because the same connection fields are
-        ' closed and disposed at the end. An Open failure here is not caught.
+        ' closed and disposed at the end. An Open failure here still reaches the caller.
         cnnBDOpe.ConnectionString = modstrcnnBDOpe
         cnnBDOpe.Open()
         cnnBDPdv.ConnectionString = modstrcnnBDPdv
-        cnnBDPdv.Open()
+        Try
+            cnnBDPdv.Open()
+        Catch ex As System.Exception
+            cnnBDOpe.Close()
+            Cursor.Current = Cursors.Default
+            Throw
+        End Try
 
         ' Both calls must come first. Leer_Ins needs cnnBDOpe open and sets strCveIns, and
         ' Asignar_Filtros builds strFilEnt and strFilSal used by the next queries.
@@ -314,6 +320,7 @@ Partial Public Class frmPos_Ordenar_K
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
                 Catch ex As System.Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
 
                 Try
@@ -330,7 +337,7 @@ Partial Public Class frmPos_Ordenar_K
             Else
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep = StrDup(100, "0") Then
+                If strVecRep = StrDup(54, "0") Then
                 Else
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
@@ -442,6 +449,9 @@ Partial Public Class frmPos_Ordenar_K
                         ' bolInter stays False unless the mail was actually sent.
                         bolInter = True
                     Catch ex As System.Exception
+                    Finally
+                        email.Dispose()
+                        smtp.Dispose()
                     End Try
                 End If
             Catch ex As System.Exception

@@ -340,6 +340,7 @@ Partial Public Class frmPos_Ordenar_K
                 davPag = dasPag.Tables("tabPag").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapPag.Dispose()
             dasPag.Dispose()

@@ -425,6 +425,7 @@ Partial Public Class frmPos_Ordenar_K
 
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\1.png"
 
+        If btnN1.BackgroundImage IsNot Nothing Then btnN1.BackgroundImage.Dispose()
         Try
             btnN1.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -441,6 +442,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "2"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\2.png"
 
+        If btnN2.BackgroundImage IsNot Nothing Then btnN2.BackgroundImage.Dispose()
         Try
             btnN2.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -456,6 +458,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "3"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\3.png"
 
+        If btnN3.BackgroundImage IsNot Nothing Then btnN3.BackgroundImage.Dispose()
         Try
             btnN3.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -471,6 +474,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "4"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\4.png"
 
+        If btnN4.BackgroundImage IsNot Nothing Then btnN4.BackgroundImage.Dispose()
         Try
             btnN4.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -486,6 +490,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "5"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\5.png"
 
+        If btnN5.BackgroundImage IsNot Nothing Then btnN5.BackgroundImage.Dispose()
         Try
             btnN5.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -501,6 +506,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "6"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\6.png"
 
+        If btnN6.BackgroundImage IsNot Nothing Then btnN6.BackgroundImage.Dispose()
         Try
             btnN6.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -516,6 +522,7 @@ Partial Public Class frmPos_Ordenar_K
         mNota = "7"
         strImg = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\BaseSistema\7.png"
 
+        If btnN7.BackgroundImage IsNot Nothing Then btnN7.BackgroundImage.Dispose()
         Try
             btnN7.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception

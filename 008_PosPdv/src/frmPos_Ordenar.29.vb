@@ -321,11 +321,13 @@ Partial Public Class frmPos_Ordenar
 	Private Sub ReAsignar_Impresoras()
 		intDia = CInt(Now.DayOfWeek) - 1
 		strHorNow = Format(Now, "HH:mm").ToString
+		Dim strImpOrg As String = strImpX
 		' There is no Exit For, so strImpX ends as the aImp2 of the last schedule row in loop
-		' order whose hour has been reached. When no row matches, strImpX is left unchanged.
+		' order whose aImp1 is the line's own printer and whose hour has been reached. When no
+		' row matches, strImpX is left unchanged.
 		For intJ = 0 To mdavImp.Count - 1
 			For intI = 0 To mdavPrg.Count - 1
-				If mdavImp(intJ)("aCve") = mdavPrg(intI)("aImp1") Then
+				If mdavImp(intJ)("aCve") = mdavPrg(intI)("aImp1") AndAlso strImpOrg = mdavPrg(intI)("aImp1") Then
 					' The "HH:mm" strings are zero-padded 24-hour times, so string order matches
 					' time order. For example, "09:30" >= "09:00" is true.
 					If strHorNow >= mdavPrg(intI)("aHor") Then

@@ -225,9 +225,9 @@ Partial Public Class frmPos_Ordenar
             strFol = "EXEC dbo.sp_FolioEnv " & PreparaStr(mCta)
             Genera_Folio()
             Try
-                ' Pads the folio to three digits, so 7 becomes "007". At 1000 or more, StrDup gets
-                ' a negative count and throws, so the folio is left empty.
-                strEnvCta = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                ' Pads the folio to three digits, so 7 becomes "007". A folio of 1000 or more is
+                ' kept whole.
+                strEnvCta = intFolio.ToString.Trim.PadLeft(3, "0"c)
             Catch ex As Exception
                 strEnvCta = ""
             End Try
@@ -271,7 +271,7 @@ Partial Public Class frmPos_Ordenar
                                 strFol = "EXEC dbo.sp_FolioImp " & PreparaStr(mImp)
                                 Genera_Folio()
                                 Try
-                                    strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                                    strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                                 Catch ex As Exception
                                     strEnvImp = ""
                                 End Try
@@ -2324,7 +2324,7 @@ BtnIso:
                         strFol = "EXEC dbo.sp_FolioImp " & PreparaStr(mImp)
                         Genera_Folio()
                         Try
-                            strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                            strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                         Catch ex As Exception
                             strEnvImp = ""
                         End Try
@@ -2373,11 +2373,12 @@ BtnIso:
             cnnBDSum.Open()
             Leer_EnvCta()
             Try
-                strEnvCta = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                strEnvCta = intFolio.ToString.Trim.PadLeft(3, "0"c)
             Catch ex As Exception
                 strEnvCta = ""
             End Try
-            Actualizar_EnvCta()
+            ' A failed read leaves bolExiste False and intFolio stale, so no folio is written.
+            If bolExiste Then Actualizar_EnvCta()
             cnnBDSum.Close()
             cnnBDSum.Dispose()
 
@@ -2673,9 +2674,8 @@ BtnIso:
                             Genera_Folio()              'Obtiene folio nuevo
                             Try
                                 ' Pads the folio to three digits, so 7 becomes "007" and 42
-                                ' becomes "042". A folio of four or more digits makes the StrDup
-                                ' count negative, StrDup throws, and the folio becomes empty.
-                                strEnvImp = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                                ' becomes "042". A folio of four or more digits is kept whole.
+                                strEnvImp = intFolio.ToString.Trim.PadLeft(3, "0"c)
                             Catch ex As Exception
                                 strEnvImp = ""
                             End Try
@@ -2759,6 +2759,8 @@ BtnIso:
             End If
 
         Catch ex As System.Exception
+            strMsgLog = "Leer_EnvCta: " & strSum & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdSum.Dispose()
             dapSum.Dispose()
@@ -2845,7 +2847,10 @@ BtnIso:
                         decCan = 0
                     End Try
                     ' Drops the fraction, so 2.75 gives two tickets labelled "1 / 2" and "2 / 2".
-                    ' Any quantity below 1 prints no ticket.
+                    ' A quantity above 0 and below 1 prints one ticket.
+                    If decCan > 0 AndAlso decCan < 1 Then
+                        decCan = 1
+                    End If
                     decCan = Fix(decCan)
                     Try
                         intCan = System.Convert.ToInt32(decCan)

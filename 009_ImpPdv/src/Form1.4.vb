@@ -659,7 +659,7 @@ Partial Public Class Form1
                         strFol = "EXEC dbo.sp_FolioImp " & PreparaStr(mImp)
                         Genera_Folio()
                         Try
-                            mstrEnv = StrDup(3 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
+                            mstrEnv = intFolio.ToString.Trim.PadLeft(3, "0"c)
                         Catch ex As Exception
                             mstrEnv = ""
                         End Try

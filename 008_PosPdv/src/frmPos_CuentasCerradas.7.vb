@@ -275,7 +275,7 @@ Partial Public Class frmPos_CuentasCerradas
             Else
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep = StrDup(100, "0") Then
+                If strVecRep = StrDup(54, "0") Then
                 Else
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim

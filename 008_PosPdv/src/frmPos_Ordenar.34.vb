@@ -282,7 +282,7 @@ Partial Public Class frmPos_Ordenar
                 'Enviar Pdf de la alerta
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep <> StrDup(100, "0") Then
+                If strVecRep <> StrDup(54, "0") Then
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
                 End If

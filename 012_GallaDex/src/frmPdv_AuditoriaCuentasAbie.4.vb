@@ -342,6 +342,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                     strVecRep = Mid(strVecEmp, 11, 39) + Mid(strVecEmp, 100, 7) + Mid(strVecEmp, 108, 4) + Mid(strVecEmp, 118, 4)
                 Catch ex As Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
 
                 Try
@@ -360,7 +361,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
 
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep <> StrDup(100, "0") Then
+                If strVecRep <> StrDup(54, "0") Then
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
                 End If

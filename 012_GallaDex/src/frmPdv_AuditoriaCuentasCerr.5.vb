@@ -46,6 +46,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                     strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
                 Catch ex As Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(54, "0")
                 End Try
 
                 Try : strEmail1 = dr1("aEmail").trim : Catch ex As Exception : strEmail1 = ""
@@ -60,7 +61,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             Else
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If strVecRep = StrDup(100, "0") Then
+                If strVecRep = StrDup(54, "0") Then
                 Else
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim

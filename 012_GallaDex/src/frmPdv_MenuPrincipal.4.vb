@@ -99,6 +99,7 @@ Partial Public Class frmPdv_MenuPrincipal
                             & Mid(strVecEmp, 130, 1)
                 Catch ex As System.Exception
                     strVecEmp = StrDup(200, "0")
+                    strVecRep = StrDup(55, "0")
                 End Try
 
                 mMetVec = strVecRep
@@ -117,7 +118,7 @@ Partial Public Class frmPdv_MenuPrincipal
                 If strVector = "" Then
                     strVector = strNumEmp
                 Else
-                    If strVecRep <> StrDup(100, "0") Then
+                    If strVecRep <> StrDup(55, "0") Then
                         strVector = strVector & "," & strNumEmp
                     End If
                 End If
@@ -128,7 +129,7 @@ Partial Public Class frmPdv_MenuPrincipal
                     modNombreEmpresa = ""
                 End Try
 
-                If strVecRep <> StrDup(100, "0") Then
+                If strVecRep <> StrDup(55, "0") Then
                     Enviar_Email_Pos()
                     mMsgEmi = mMsgEmi.Trim
                     ' bolInter is True only after a successful Send. A contact for whom no PDF

@@ -313,6 +313,7 @@ End Sub
                 strVecRep = Mid(strVecEmp, 11, 39) & Mid(strVecEmp, 100, 7) & Mid(strVecEmp, 108, 4) & Mid(strVecEmp, 118, 4)
             Catch exc As Exception
                 strVecEmp = StrDup(200, "0")
+                strVecRep = StrDup(54, "0")
             End Try
             Try
                 strEmail1 = dr1("aEmail").trim
@@ -324,7 +325,7 @@ End Sub
             If Not strEmail1 = "" Then
                 bolInter = False
                 modNombreEmpresa = mNomEmp
-                If Not strVecRep = StrDup(100, "0") Then
+                If Not strVecRep = StrDup(54, "0") Then
                     Enviar_EmailAlerta()
                     mMsgEmi = mMsgEmi.Trim
                 End If

@@ -373,6 +373,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "1"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "1.png"
+        If btnN1.BackgroundImage IsNot Nothing Then btnN1.BackgroundImage.Dispose()
         Try
             btnN1.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -386,6 +387,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "2"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "2.png"
+        If btnN2.BackgroundImage IsNot Nothing Then btnN2.BackgroundImage.Dispose()
         Try
             btnN2.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -399,6 +401,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "3"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "3.png"
+        If btnN3.BackgroundImage IsNot Nothing Then btnN3.BackgroundImage.Dispose()
         Try
             btnN3.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -412,6 +415,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "4"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "4.png"
+        If btnN4.BackgroundImage IsNot Nothing Then btnN4.BackgroundImage.Dispose()
         Try
             btnN4.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -425,6 +429,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "5"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "5.png"
+        If btnN5.BackgroundImage IsNot Nothing Then btnN5.BackgroundImage.Dispose()
         Try
             btnN5.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -438,6 +443,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "6"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "6.png"
+        If btnN6.BackgroundImage IsNot Nothing Then btnN6.BackgroundImage.Dispose()
         Try
             btnN6.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -451,6 +457,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "7"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "7.png"
+        If btnN7.BackgroundImage IsNot Nothing Then btnN7.BackgroundImage.Dispose()
         Try
             btnN7.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -464,6 +471,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "8"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "8.png"
+        If btnN8.BackgroundImage IsNot Nothing Then btnN8.BackgroundImage.Dispose()
         Try
             btnN8.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception
@@ -477,6 +485,7 @@ Partial Public Class frmPos_Ordenar
         Inicializar_Boton()
         mNota = "9"
         strImg = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Botones\Base\BaseSistema\" + "9.png"
+        If btnN9.BackgroundImage IsNot Nothing Then btnN9.BackgroundImage.Dispose()
         Try
             btnN9.BackgroundImage = Image.FromFile(strImg)
         Catch ex As Exception

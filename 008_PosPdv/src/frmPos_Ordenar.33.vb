@@ -12,6 +12,7 @@ Partial Public Class frmPos_Ordenar
                 ' The first two characters of CurDir() are its drive, e.g. "C:", so the image is
                 ' looked up on the drive of the current directory.
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\1bco.png"
+                If btnN1.BackgroundImage IsNot Nothing Then btnN1.BackgroundImage.Dispose()
                 Try
                     btnN1.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -21,6 +22,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "2"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\2bco.png"
+                If btnN2.BackgroundImage IsNot Nothing Then btnN2.BackgroundImage.Dispose()
                 Try
                     btnN2.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -28,6 +30,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "3"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\3bco.png"
+                If btnN3.BackgroundImage IsNot Nothing Then btnN3.BackgroundImage.Dispose()
                 Try
                     btnN3.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -35,6 +38,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "4"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\4bco.png"
+                If btnN4.BackgroundImage IsNot Nothing Then btnN4.BackgroundImage.Dispose()
                 Try
                     btnN4.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -42,6 +46,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "5"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\5bco.png"
+                If btnN5.BackgroundImage IsNot Nothing Then btnN5.BackgroundImage.Dispose()
                 Try
                     btnN5.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -49,6 +54,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "6"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\6bco.png"
+                If btnN6.BackgroundImage IsNot Nothing Then btnN6.BackgroundImage.Dispose()
                 Try
                     btnN6.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -56,6 +62,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "7"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\7bco.png"
+                If btnN7.BackgroundImage IsNot Nothing Then btnN7.BackgroundImage.Dispose()
                 Try
                     btnN7.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -63,6 +70,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "8"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\8bco.png"
+                If btnN8.BackgroundImage IsNot Nothing Then btnN8.BackgroundImage.Dispose()
                 Try
                     btnN8.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception
@@ -70,6 +78,7 @@ Partial Public Class frmPos_Ordenar
                 End Try
             Case "9"
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\9bco.png"
+                If btnN9.BackgroundImage IsNot Nothing Then btnN9.BackgroundImage.Dispose()
                 Try
                     btnN9.BackgroundImage = Image.FromFile(strImg)
                 Catch eX As Exception

@@ -697,10 +697,13 @@ Partial Public Class frmPos_Ordenar
 
     End Sub
 
+    Private bolRegCtaErr As Boolean
+
     Private Sub Registrar_Cuenta()
         ' Zeroed so this row never stores a tax or discount computed for another account.
         decIepsCalc = 0
         decDscCalcCta = 0
+        bolRegCtaErr = False
         Try
             ' Positional INSERT: the values must follow the column order of PdvCta exactly. Adding
             ' or reordering a column shifts every value after it.
@@ -772,6 +775,7 @@ Partial Public Class frmPos_Ordenar
             Leer_Ptr()
 
         Catch ex As Exception
+            bolRegCtaErr = True
             strMsgLog = "Registrar_Cuenta: " & strCta
             strMsgLog = strMsgLog & " - " & ex.ToString
             Grabar_ErrLog()
@@ -937,6 +941,13 @@ Partial Public Class frmPos_Ordenar
             ' carried into a later account row.
             decSubCalc = 0
             decIvaCalc = 0
+
+            If bolRegCtaErr Then
+                cnnBDCta.Close()
+                cnnBDCta.Dispose()
+                mCta = mCta2
+                Exit Sub
+            End If
 
             ' strNomCX switches from the short code used in PdvCta to the long name for the cardex
             ' line, then back to the short code for the payment.

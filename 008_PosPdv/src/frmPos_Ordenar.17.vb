@@ -222,11 +222,11 @@ Partial Public Class frmPos_Ordenar
             End If
         End If
         ' Only the last four characters of the certificate go on the long name. For example,
-        ' "12345678" gives "Cer xxxx5678". A number shorter than four characters makes Mid raise,
-        ' and the previous long name stays. The short name keeps the full number.
+        ' "12345678" gives "Cer xxxx5678". A number shorter than four characters goes on whole.
+        ' The short name keeps the full number.
         If Mid(strPluX, 1, 2) = "95" Then
             Try
-                strNomLX = "Cer xxxx" & Mid(mNumCert, Len(mNumCert.Trim) - 3)
+                strNomLX = "Cer xxxx" & Mid(mNumCert, Math.Max(1, Len(mNumCert.Trim) - 3))
             Catch ex As Exception
 
             End Try

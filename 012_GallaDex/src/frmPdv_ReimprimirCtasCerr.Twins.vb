@@ -339,7 +339,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
                 Try
                     If Mid(strPluX, 1, 2) = "95" Then
                         Try
-                            strNomLX = "Cer xxxx" & Mid(mNumCert, Len(mNumCert.Trim) - 3)
+                            strNomLX = "Cer xxxx" & Mid(mNumCert, Math.Max(1, Len(mNumCert.Trim) - 3))
                         Catch ex As Exception
                         End Try
                         davPag(intI).Item("aNom") = strNomLX

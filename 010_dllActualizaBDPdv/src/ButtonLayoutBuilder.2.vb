@@ -604,7 +604,7 @@ Partial Public Class claActBDPdv
                 Actualiza_BDPdv()
 
                 '3. Vista de pagos para el corte
-                strVersion = "CREATE VIEW vwPagCer2 AS SELECT PdvPag.PdvPag_Con AS aCon, PdvPag.PdvPag_Ptr AS aPtr, PdvPag.PdvPag_Hor AS aHor, PdvPag.PdvPag_Fec AS aFec, PdvPag.PdvPag_Pos AS aPos, PdvPag.PdvPag_Cta AS aCta, PdvPag.PdvPag_Not AS aNot, PdvPag.PdvPag_StaEnv AS aStaEnv, PdvPag.PdvPag_Abr AS aAbr, PdvPag.PdvPag_Ord AS aOrd, PdvPag.PdvPag_Loc AS aLoc, PdvPag.PdvPag_Plu AS aPlu, PdvPag.PdvPag_NomL AS aNomL, PdvPag.PdvPag_NomC AS aNomC, PdvPag.PdvPag_Imp AS aImp, PdvPag.PdvPag_Pro AS aPro, PdvPag.PdvPag_Tca AS aTca, PdvPag.PdvPag_Nota AS aNota, PdvPag.PdvPag_Ext AS aExt FROM  PdvPag CROSS JOIN PdvCta"
+                strVersion = "CREATE VIEW vwPagCer2 AS SELECT PdvPagCer.PdvPag_Con AS aCon, PdvPagCer.PdvPag_Ptr AS aPtr, PdvPagCer.PdvPag_Hor AS aHor, PdvPagCer.PdvPag_Fec AS aFec, PdvPagCer.PdvPag_Pos AS aPos, PdvPagCer.PdvPag_Cta AS aCta, PdvPagCer.PdvPag_Not AS aNot, PdvPagCer.PdvPag_StaEnv AS aStaEnv, PdvPagCer.PdvPag_Abr AS aAbr, PdvPagCer.PdvPag_Ord AS aOrd, PdvPagCer.PdvPag_Loc AS aLoc, PdvPagCer.PdvPag_Plu AS aPlu, PdvPagCer.PdvPag_NomL AS aNomL, PdvPagCer.PdvPag_NomC AS aNomC, PdvPagCer.PdvPag_Imp AS aImp, PdvPagCer.PdvPag_Pro AS aPro, PdvPagCer.PdvPag_Tca AS aTca, PdvPagCer.PdvPag_Nota AS aNota, PdvPagCer.PdvPag_Ext AS aExt FROM  PdvPagCer"
                 Actualiza_BDPdv()
 
                 'Crear campos para calcular la propina en el corte de cierre en la tabla parametricas (Jul 2022)

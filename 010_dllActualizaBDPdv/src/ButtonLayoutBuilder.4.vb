@@ -324,7 +324,7 @@ Partial Public Class claActBDPdv
         intTab = 3
         intBtn = 12
         strTxt = "Corregir"
-        strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\BaseSistema\Corregir.png"
+        strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Corregir.png"
         Alta_TabBas()
         _buttonSize = 18
         intTab = 3
@@ -462,7 +462,7 @@ Partial Public Class claActBDPdv
         intTab = 5
         intBtn = 9
         strTxt = "Alta de reservaciones"
-        strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\Base\BaseSistema\AltaDeReservaciones.png"
+        strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\AltaDeReservaciones.png"
         Alta_TabBas()
         _buttonSize = 5
         intTab = 5

@@ -214,6 +214,7 @@ Public Class tiempoAire_m3rcurio
                                 Catch ex As Exception
                                     mError = False
                                     mTextOpeErr = ex.Message
+                                    client.Abort()
                                 End Try
                             End Using
                         Catch ex As Exception
@@ -253,6 +254,7 @@ Public Class tiempoAire_m3rcurio
                                 Catch ex As Exception
                                     mError = False
                                     mTextOpeErr = ex.Message
+                                    client.Abort()
                                 End Try
                             End Using
                         Catch ex As Exception

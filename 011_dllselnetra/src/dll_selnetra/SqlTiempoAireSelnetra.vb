@@ -327,9 +327,9 @@ Public Class SqlTiempoAireSelnetra
     ''' False.
     ''' </summary>
     Public Function RevisarBDTAire() As Boolean
+        Dim sqlCnnMaster As New SqlConnection()
+        Dim sqlCmdMaster As New SqlCommand()
         Try
-            Dim sqlCnnMaster As New SqlConnection()
-            Dim sqlCmdMaster As New SqlCommand()
             Dim sqlCnnMasterTemp As SqlConnection = New SqlConnection()
             sqlCnnMasterTemp.ConnectionString = modStrCnnBDMaster
             sqlCnnMaster = sqlCnnMasterTemp
@@ -350,6 +350,9 @@ Public Class SqlTiempoAireSelnetra
             Exit Try
         Catch ex As Exception
             RevisarBDTAire = False
+        Finally
+            sqlCmdMaster.Dispose()
+            sqlCnnMaster.Dispose()
         End Try
     End Function
     Public Function RevisarYCrearBDTAire() As Boolean

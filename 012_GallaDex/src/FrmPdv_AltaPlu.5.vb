@@ -116,9 +116,9 @@ Partial Public Class frmPdv_AltaPlu
     End Sub
     Private Sub txtTab_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTab.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtTab.Text) = txtTab.MaxLength Then
-                ' Left-pads with zeros to three characters, for example "7" becomes "007". It only
-                ' runs when the text already fills MaxLength.
+            If Len(txtTab.Text) > 0 Then
+                ' Left-pads with zeros to three characters, for example "7" becomes "007". It
+                ' runs whenever the text is not empty.
                 txtTab.Text = StrDup(3 - Len(txtTab.Text), "0") & txtTab.Text
             Else
                 txtTab.Focus()
@@ -512,6 +512,7 @@ Partial Public Class frmPdv_AltaPlu
                     Try
                         ' A missing or empty path throws, and the button is left without an image.
                         ' Image.FromFile keeps the file open while the image is in use.
+                        If Me.btnImg.BackgroundImage IsNot Nothing Then Me.btnImg.BackgroundImage.Dispose()
                         Me.btnImg.BackgroundImage = Image.FromFile(strAdj)
                     Catch sib20
                         Me.btnImg.BackgroundImage = Nothing
@@ -604,6 +605,7 @@ Partial Public Class frmPdv_AltaPlu
             ' connection.
             Exit Sub
         Catch exc13
+            MessageBox.Show(exc13.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()

@@ -129,7 +129,7 @@ Public Class frmPdv_ConsultarMsgErr
         If chkFec.Checked = False Then
             ' Quotes are doubled for the RowFilter syntax, and the asterisks make it a contains
             ' match on the message. Empty text clears the filter and shows every row.
-            strFilNombre = ("(aMsg LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')")
+            strFilNombre = ("(aMsg LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')")
             strFiltro = ""
             If txtNombre.Text <> "" Then
                 strFiltro = strFilNombre
@@ -147,8 +147,8 @@ Public Class frmPdv_ConsultarMsgErr
     End Sub
 
     Private Sub Asigna_campos()
-        mCvePlu = davPlu.Item(grdPlu.CurrentRowIndex)("aCve").ToString.Trim
-        mNomPlu = davPlu.Item(grdPlu.CurrentRowIndex)("aNomL").ToString.Trim
+        mCvePlu = davPlu.Item(grdPlu.CurrentRowIndex)("aCon").ToString.Trim
+        mNomPlu = davPlu.Item(grdPlu.CurrentRowIndex)("aMsg").ToString.Trim
     End Sub
 
     Private Sub Tool_tips()
@@ -200,6 +200,19 @@ Public Class frmPdv_ConsultarMsgErr
         End If
         strValor = Replace(strValor, "'", "''")
         Return "'" & strValor.Trim & "'"
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            Select Case c
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
     End Function
 
     Public Sub Registra_seguridad()

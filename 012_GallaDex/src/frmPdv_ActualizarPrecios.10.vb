@@ -213,15 +213,15 @@ Partial Public Class frmPdv_ActualizarPrecios
     End Sub
 
     ''' <summary>
-    ''' Runs strDatos on cnnBDPluS, which must already be open. A failing statement is dropped
-    ''' without a log line or an error count.
+    ''' Runs strDatos on cnnBDPluS, the branch's BDOpe that received the new supply, which must
+    ''' already be open. A failing statement adds to intErr without a log line.
     ''' </summary>
     Private Sub Actualiza_datosOpe()
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDPluS)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-
+            intErr += 1
         Finally
             cmdDatos.Dispose()
         End Try
@@ -557,7 +557,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             dapPrv.SelectCommand = New SqlCommand(strPrv, cnnBDPrv)
 
             dasPrv = New DataSet
-            ' On failure davPrv keeps whatever it held before.
+            ' On failure davPrv is left empty and intErr is increased.
             dapPrv.Fill(dasPrv, "tabPrv")
             datPrv = dasPrv.Tables("tabPrv")
 
@@ -567,11 +567,13 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch ex As Exception
+            davPrv = New DataView
+            intErr += 1
         Finally
             dapPrv.Dispose()
             ' Disposing the DataSet does not empty its tables, so davPrv still reaches the rows
             ' loaded here.
-            dasPrv.Dispose()
+            If Not dasPrv Is Nothing Then dasPrv.Dispose()
             cnnBDPrv.Close()
             cnnBDPrv.Dispose()
         End Try

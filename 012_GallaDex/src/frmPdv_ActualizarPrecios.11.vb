@@ -77,9 +77,9 @@ Partial Public Class frmPdv_ActualizarPrecios
             strCur = ""
         End Try
         Try
-            ' Goes through Decimal, so the text is the number's form rather than the raw cell. For
-            ' example "007" becomes "7" and "1.50" becomes "1.5".
-            strVec = CStr(CDec(davPrv(intPrv).Item("aSel")))
+            ' Taken as the cell text, so leading zeros and the full length are kept. For example
+            ' "007" stays "007".
+            strVec = CStr(davPrv(intPrv).Item("aSel")).Trim
         Catch ex As Exception
             ' The fallback is a string of 100 zeros.
             strVec = StrDup(100, "0")
@@ -277,6 +277,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE CLIENTES..."
         Actualizar_Linea()
 
+        Try
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
         cnnBDPlu.Open()
         For intSuc = 0 To davLoc.Count - 1
@@ -327,7 +328,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     cnnBDPluS.ConnectionString = strcnnBDPdv
                     cnnBDPluS.Open()
                     Carga_Cli()
-                    intMax = davPluS.Count
+                    intMax = davPlu.Count
                     Parametros_ProgressBar()
                     ' Walks the head-office customers and pushes each one to the current branch.
                     For intPlu = 0 To davPlu.Count - 1
@@ -396,6 +397,13 @@ Partial Public Class frmPdv_ActualizarPrecios
         strActividad = "Actualizar clientes en sucursales:  " & strMsg
         Registra_seguridad()
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPluS.Close()
+            Finalizar_Proceso()
+        End Try
     End Sub
 
 End Class

@@ -9,6 +9,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' File number 1 stays open until Finalizar_Proceso calls FileClose(1). Every exit path
         ' below goes through it. Output mode replaces the previous log.
         FileOpen(1, strArch, OpenMode.Output)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE PRECIOS..."
         Actualizar_Linea()
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -56,8 +57,10 @@ Partial Public Class frmPdv_ActualizarPrecios
                     ' These two connections are closed in Finalizar_Proceso only while chkActTab
                     ' is still checked. The checkbox must not change state during the run.
                     If chkActTab.Checked Then
+                        cnnBDTbtSuc.Close()
                         cnnBDTbtSuc.ConnectionString = strcnnBDPdv
                         cnnBDTbtSuc.Open()
+                        cnnBDTbcSuc.Close()
                         cnnBDTbcSuc.ConnectionString = strcnnBDPdv
                         cnnBDTbcSuc.Open()
                     End If
@@ -205,9 +208,8 @@ Partial Public Class frmPdv_ActualizarPrecios
                 Finalizar_Proceso()
                 Exit Sub
             End If
-        Next
-        ' This runs once, after the branch loop, so it writes through cnnBDTbtSuc and strcnnBDPdv
-        ' as the last processed branch left them.
+        ' This runs once per branch, after its items, so it writes through cnnBDTbtSuc and
+        ' strcnnBDPdv as this branch set them.
         If chkActTab.Checked Then
             ' Mid is 1-based. A value shorter than 147 characters returns "", which takes the
             ' per-board path below.
@@ -276,6 +278,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 PBar.Visible = False
             End If
         End If
+        Next
         strMsg = intAltas.ToString & " Altas y " & intModif.ToString & " modificaciones"
         If chkActTab.Checked Then
             strMsg = strMsg & ". Se solicitó actualizar tableros."
@@ -284,6 +287,13 @@ Partial Public Class frmPdv_ActualizarPrecios
         strActividad = "Actualizar precios y plus en sucursales:  " & strMsg
         Registra_seguridad()
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPluS.Close()
+            Finalizar_Proceso()
+        End Try
     End Sub
     ''' <summary>
     ''' Inserts every head-office button row. Rows are not checked for existence, so it relies on

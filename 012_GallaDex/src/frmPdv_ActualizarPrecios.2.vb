@@ -130,12 +130,18 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch ex As Exception
             End Try
 
+            Try
             Cargar_Plus()
 
             If chkActTab.Checked Then
                 Cargar_TbtCed()
                 Cargar_TbcCed()
             End If
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                Habilitar_Botones()
+                Exit Sub
+            End Try
             ' intMax is reassigned between the two calls; afterwards it holds the branch count,
             ' not the PLU count.
             intMax = davPlu.Count

@@ -19,10 +19,10 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davPlu = dasPlu.Tables("tabPlu").DefaultView
             End If
         Catch ex As Exception
-
+            Throw
         Finally
             ' The view taken from the table is still used after the DataSet is disposed here.
-            ' Errors are swallowed, so on failure davPlu keeps whatever it held before.
+            ' Errors are passed on to the caller, so a failed load is not used as if it worked.
             dapPlu.Dispose()
             dasPlu.Dispose()
             cnnBDPlu.Close()
@@ -44,6 +44,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davTbtCed = dasTbtCed.Tables("tabTbtCed").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapTbtCed.Dispose()
             dasTbtCed.Dispose()
@@ -71,6 +72,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davTbcCed = dasTbcCed.Tables("tabTbcCed").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapTbcCed.Dispose()
             dasTbcCed.Dispose()
@@ -95,6 +97,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davPluS = dasPluS.Tables("tabPluS").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapPluS.Dispose()
             dasPluS.Dispose()
@@ -113,6 +116,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davTbtSuc = dasTbtSuc.Tables("tabTbtSuc").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapTbtSuc.Dispose()
             dasTbtSuc.Dispose()
@@ -158,9 +162,9 @@ Partial Public Class frmPdv_ActualizarPrecios
     Private Sub Existe_TbtEnSuc()
         bolExisteTab = False
         For intK = 0 To davTbtSuc.Count - 1
-            ' There is no Trim here, unlike Existe_PluEnSuc, so a branch key with padding spaces
-            ' will not match strCve.
-            If davTbtSuc.Item(intK).Item("aCve") = strCve Then
+            ' The branch key is trimmed, as in Existe_PluEnSuc, so padding spaces do not stop a
+            ' match with strCve.
+            If davTbtSuc.Item(intK).Item("aCve").ToString.Trim = strCve Then
                 bolExisteTab = True
                 Exit For
             End If

@@ -17,11 +17,14 @@ Partial Public Class frmPdv_ActualizarPrecios
 
     'Actualiza datos.
     Private Sub Actualiza_datosAgr()
-        ' Unlike Actualiza_datosPrv, a failed statement here is neither counted nor logged.
+        ' Like Actualiza_datosPrv, a failed statement here is counted and logged.
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDAgrS)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            intErr = intErr + 1
+            strLinea = "      Error: al actualizar " + exc.Message
+            Actualizar_Linea()
         Finally 'Liberar recursos
             cmdDatos.Dispose()
         End Try
@@ -65,7 +68,7 @@ Partial Public Class frmPdv_ActualizarPrecios
       Optional ByVal DataSource As String = "") As String
 
         ' Returns "" on success, otherwise the exception text to show.
-        If cnnBDPluS.State = ConnectionState.Open Then
+        If cnnBDPdv.State = ConnectionState.Open Then
 
             Return ""
         Else
@@ -298,7 +301,6 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' Respuesta holds a DialogResult; it matches MsgBoxResult.Yes because both Yes values
         ' equal 6.
         If Respuesta = MsgBoxResult.Yes Then
-            Inhabilitar_Botones()
             ' Counters are reset before the worker starts because it accumulates into these same
             ' fields.
             intErr = 0
@@ -324,6 +326,10 @@ Partial Public Class frmPdv_ActualizarPrecios
             If chkActHue.Checked = True Then
                 Cargar_FrgCed()
             End If
+            If davEmp Is Nothing OrElse (chkActHue.Checked = True AndAlso davFgrCed Is Nothing) Then
+                Exit Sub
+            End If
+            Inhabilitar_Botones()
             ' Each setup routine reads intMax when it is called, so intMax must be reassigned
             ' between them: first the employee count for PBar, then the branch count for pBar1.
             intMax = davEmp.Count()
@@ -362,8 +368,11 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch exc As Exception
+            davEmp = Nothing
+            MessageBox.Show(exc.Message, "Error...", _
+            MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
-            ' Errors are swallowed; on failure davEmp keeps its previous value. The connection is
+            ' Errors are shown and davEmp is cleared on failure. The connection is
             ' closed on every path.
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -397,8 +406,11 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch exc As Exception
+            davFgrCed = Nothing
+            MessageBox.Show(exc.Message, "Error...", _
+            MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
-            ' Errors are swallowed; on failure davFgrCed keeps its previous value. The connection
+            ' Errors are shown and davFgrCed is cleared on failure. The connection
             ' is closed on every path.
             dapFgrCed.Dispose()
             dasFgrCed.Dispose()

@@ -104,7 +104,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                                 ' when bolExisteEmp is True.
                                 Case strArgument                        'EXISTE
                                     bolalta = False
-                                    strEmp = "UPDATE PdvEmp SET PdvEmp_NomL = " & PreparaStr(strNomL) & " ,PdvEmp_NomC = " & PreparaStr(strNomC) & " ,PdvEmp_Aut = " & PreparaStr(strAut) & " ,PdvEmp_Vec = " & PreparaStr(strVecEmp) & " ,PdvEmp_Psw = " & PreparaStr(strPsw) & " ,PdvEmp_Email = " & PreparaStr(strEmail) & " ,PdvEmp_MaxEfe = " & PreparaStr(decMaxEfe) & " ,PdvEmp_VecEmpPos = " & PreparaStr(strVecEmpPos) & " ,PdvEmp_MaxCta = " & PreparaStr(intMaxCta) & " WHERE PdvEmp_Cve = " & PreparaStr(strCve)
+                                    strEmp = "UPDATE PdvEmp SET PdvEmp_NomL = " & PreparaStr(strNomL) & " ,PdvEmp_NomC = " & PreparaStr(strNomC) & " ,PdvEmp_Aut = " & PreparaStr(strAut) & " ,PdvEmp_Vec = " & PreparaStr(strVecEmp) & " ,PdvEmp_Psw = " & PreparaStr(strPsw) & " ,PdvEmp_Email = " & PreparaStr(strEmail) & " ,PdvEmp_MaxEfe = " & PreparaStr(decMaxEfe) & " ,PdvEmp_VecEmpPos = " & PreparaStr(strVecEmpPos) & " ,PdvEmp_MaxCta = " & PreparaStr(decMaxCta) & " WHERE PdvEmp_Cve = " & PreparaStr(strCve)
                                     dapEmp.UpdateCommand = New SqlCommand(strEmp, cnnBDEmpS)
                                     ' strDatos and bolalta are set here so they are current when
                                     ' Actualiza_datos2Emp runs, since that call takes no
@@ -116,7 +116,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                                     ' There is no column list, so the 15 values are matched to
                                     ' PdvEmp by position. The order must follow the table's column
                                     ' order exactly.
-                                    strEmp = "INSERT INTO PdvEmp VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strNomL) & "," & PreparaStr(strNomC) & "," & PreparaStr("0") & "," & PreparaStr(strAut) & "," & PreparaStr(strVecEmp) & "," & PreparaStr(strPsw) & "," & PreparaStr(0) & "," & PreparaStr("0") & "," & PreparaStr(strEmail) & "," & PreparaStr(decMaxEfe) & "," & PreparaStr(0) & "," & PreparaStr(strVecEmpPos) & "," & PreparaStr(intMaxCta) & "," & PreparaStr("") & ")"
+                                    strEmp = "INSERT INTO PdvEmp VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strNomL) & "," & PreparaStr(strNomC) & "," & PreparaStr("0") & "," & PreparaStr(strAut) & "," & PreparaStr(strVecEmp) & "," & PreparaStr(strPsw) & "," & PreparaStr(0) & "," & PreparaStr("0") & "," & PreparaStr(strEmail) & "," & PreparaStr(decMaxEfe) & "," & PreparaStr(0) & "," & PreparaStr(strVecEmpPos) & "," & PreparaStr(decMaxCta) & "," & PreparaStr("") & ")"
                                     dapEmp.InsertCommand = New SqlCommand(strEmp, cnnBDEmpS)
                                     strDatos = strEmp
                                     Actualiza_datos2Emp()
@@ -188,7 +188,13 @@ Partial Public Class frmPdv_ActualizarPrecios
                                             Else
                                                 cmdDatos.Parameters.Add("@f10", SqlDbType.Image).Value = f10
                                             End If
-                                            cmdDatos.ExecuteNonQuery()
+                                            Try
+                                                cmdDatos.ExecuteNonQuery()
+                                            Catch ex As Exception
+                                                strLinea = "      Error: Huellas no actualizadas... " + strSuc + " " + strCve + " " + ex.Message
+                                                Actualizar_Linea()
+                                                intErr = intErr + 1
+                                            End Try
                                             cmdDatos.Dispose()
                                         Case Else                               'NO EXISTE
                                             bolalta = True
@@ -244,7 +250,13 @@ Partial Public Class frmPdv_ActualizarPrecios
                                             Else
                                                 cmdDatos.Parameters.Add("@f10", SqlDbType.Image).Value = f10
                                             End If
-                                            cmdDatos.ExecuteNonQuery()
+                                            Try
+                                                cmdDatos.ExecuteNonQuery()
+                                            Catch ex As Exception
+                                                strLinea = "      Error: Huellas no actualizadas... " + strSuc + " " + strCve + " " + ex.Message
+                                                Actualizar_Linea()
+                                                intErr = intErr + 1
+                                            End Try
                                             cmdDatos.Dispose()
                                     End Select
                                 End If

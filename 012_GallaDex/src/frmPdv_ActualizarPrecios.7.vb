@@ -26,10 +26,15 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch exc As Exception
+            davEmpS = New DataTable("tabEmpS").DefaultView
+            datEmpS = davEmpS.Table
+            intErr = intErr + 1
+            strLinea = "      Error: al cargar empleados " & strSuc & " " & exc.Message
+            Actualizar_Linea()
 
         Finally
             dapEmpS.Dispose()
-            dasEmpS.Dispose()
+            If dasEmpS IsNot Nothing Then dasEmpS.Dispose()
 
         End Try
 
@@ -52,10 +57,15 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch exc As Exception
+            davFgrSuc = New DataTable("tabFgrSuc").DefaultView
+            datFgrSuc = davFgrSuc.Table
+            intErr = intErr + 1
+            strLinea = "      Error: al cargar huellas " & strSuc & " " & exc.Message
+            Actualizar_Linea()
 
         Finally
             dapFgrSuc.Dispose()
-            dasFgrSuc.Dispose()
+            If dasFgrSuc IsNot Nothing Then dasFgrSuc.Dispose()
 
         End Try
 
@@ -324,10 +334,9 @@ Partial Public Class frmPdv_ActualizarPrecios
                 'Se agrego condición si la sucursal esta en la misma instancia (Servidor mPdv)
                 If mSvrOpe = strUrl Then
                     Mismo_Servidor()
-                    ' Mismo_Servidor handles a branch that shares the mSvrOpe instance, and the
-                    ' Sub returns right after it. Later branches in davLoc are not processed, and
-                    ' FileClose, the security log and Finalizar_Proceso below are not reached on
-                    ' this path.
+                    ' Mismo_Servidor ends the run for a branch that shares the mSvrOpe instance: it
+                    ' closes log file 1 and the central connections, and file 2 is closed here.
+                    FileClose(2)
                     Exit Sub
                 Else
                     ' Only an empty string from PruebaConexion_BDOpe is taken as a reachable

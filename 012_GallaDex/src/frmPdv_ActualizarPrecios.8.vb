@@ -131,8 +131,8 @@ Partial Public Class frmPdv_ActualizarPrecios
         Actualiza_datos2()
     End Sub
     ''' <summary>
-    ''' strInsS must already hold the statement, and cnnBDPluS must be open. Errors are ignored, so
-    ''' a failed delete is not reported.
+    ''' strInsS must already hold the statement, and cnnBDPluS must be open. A failed delete is
+    ''' written to the log and sets bolError.
     ''' </summary>
     Private Sub Borrar_TablaSuc()
         Try
@@ -140,6 +140,10 @@ Partial Public Class frmPdv_ActualizarPrecios
             cmdInsS = New SqlClient.SqlCommand(strInsS, cnnBDPluS)
             cmdInsS.ExecuteNonQuery()
         Catch er As Exception
+            intErr = intErr + 1
+            strLinea = "      Error: al borrar tabla sucursal " & strInsS & " - " & er.Message.ToString
+            Actualizar_Linea()
+            bolError = True
         Finally
             dapInsS.Dispose()
         End Try
@@ -270,11 +274,15 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davIns = dasIns.Tables("tabIns").DefaultView
             End If
         Catch er As Exception
+            intErr = intErr + 1
+            davIns = New DataView
+            MessageBox.Show("Error: al cargar insumos de matriz - " & er.Message.ToString, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            bolError = True
         Finally
             dapIns.Dispose()
             ' Disposing the DataSet does not clear its tables, so davIns still reads the loaded
             ' rows after this.
-            dasIns.Dispose()
+            If Not (dasIns Is Nothing) Then dasIns.Dispose()
             cnnBDIns.Close()
             cnnBDIns.Dispose()
         End Try

@@ -50,6 +50,15 @@ Partial Public Class frmPdv_ActualizarPrecios
                     ' Reloads davPluS with this branch's items. Existe_SkuEnSuc searches this
                     ' view, so the load must happen before the item loop.
                     Cargar_Skus()
+                    If davPluS Is Nothing Then
+                        strLinea = "      Error: No se pudieron leer los SKUs de la sucursal  " & strSuc & " " & strDes
+                        Actualizar_Linea()
+                        intErr = intErr + 1
+                        cnnBDPluS.Close()
+                        cnnBDPluS.Dispose()
+                        Finalizar_Proceso()
+                        Exit Sub
+                    End If
                     ' intMax must be set before Parametros_ProgressBar, which sizes the per-branch
                     ' bar from it.
                     intMax = davPlu.Count
@@ -62,10 +71,10 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                         Leer_Sku()
                         Existe_SkuEnSuc()
-                        ' The version check compares strings character by character, not as
-                        ' numbers. Newer branches take this path and also get PdvSku_PreT as a
+                        ' The version check compares each numeric part of the version as a
+                        ' number. Newer branches take this path and also get PdvSku_PreT as a
                         ' sixteenth value. Other branches jump to vs1 and get fifteen values.
-                        If mVer > "1.4.5.10720" Then ' NUEVA VERSION PARA DECLARAR DIFERENTES PRECIOS PARA EMPAQUES 1, 2 Y 3
+                        If mVer <> "" AndAlso New Version(mVer) > New Version("1.4.5.10720") Then ' NUEVA VERSION PARA DECLARAR DIFERENTES PRECIOS PARA EMPAQUES 1, 2 Y 3
                             Select Case bolExistePlu
                                 Case False
                                     bolalta = True
@@ -187,8 +196,8 @@ vs1:
 #Region "Procedimientos"
 
     ''' <summary>
-    ''' Loads the central items into davPlu. Any error is swallowed, leaving davPlu as it was before
-    ''' the call. The connection string is set again on every call because the connection is
+    ''' Loads the central items into davPlu. Any error is shown in a message and leaves davPlu empty, not
+    ''' as it was before the call. The connection string is set again on every call because the connection is
     ''' disposed in Finally.
     ''' </summary>
     Private Sub Cargar_Sku()
@@ -208,6 +217,8 @@ vs1:
             End If
 
         Catch ex As Exception
+            Me.davPlu = New DataView
+            MessageBox.Show(ex.Message, "Error al leer SKUs...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlu.Dispose()
             dasPlu.Dispose()
@@ -243,7 +254,7 @@ vs1:
 
     ''' <summary>
     ''' Uses cnnBDPluS, which the caller has already opened, and leaves it open. The caller owns it
-    ''' and closes it after the item loop. On error davPluS is left as it was.
+    ''' and closes it after the item loop. On error davPluS is set to Nothing.
     ''' </summary>
     Private Sub Cargar_Skus()
         Try
@@ -260,6 +271,7 @@ vs1:
             End If
 
         Catch ex As Exception
+            Me.davPluS = Nothing
         Finally
             dapPluS.Dispose()
             dasPluS.Dispose()

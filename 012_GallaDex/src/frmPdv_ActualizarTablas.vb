@@ -192,7 +192,7 @@ Public Class frmPdv_ActualizarTablas
                         End Try
                         ' Only keys of exactly five characters after trimming are updated.
                         If Len(strPluX) = 5 Then
-                            If Mid(strPluX, 1, 9) <> "9" Then
+                            If Mid(strPluX, 1, 1) <> "9" Then
                                 Actualizar_Tabla()
                             End If
                         End If
@@ -214,7 +214,7 @@ Public Class frmPdv_ActualizarTablas
                                 strPluX = ""
                             End Try
                             If Len(strPluX) = 5 Then
-                                If Mid(strPluX, 1, 9) <> "9" Then
+                                If Mid(strPluX, 1, 1) <> "9" Then
                                     Actualizar_Tabla()
                                 End If
                             End If
@@ -666,9 +666,9 @@ Public Class frmPdv_ActualizarTablas
                 intMax = intKont
                 Parametros_ProgressBar()
                 '//Graba Pdv
-                FileOpen(1, strArch, OpenMode.Input)
                 cnnBDPdv.ConnectionString = modstrcnnBDPdv
                 cnnBDPdv.Open()
+                FileOpen(1, strArch, OpenMode.Input)
                 While (Not EOF(1))
                     PBar1.PerformStep()
                     strLinea = LineInput(1)

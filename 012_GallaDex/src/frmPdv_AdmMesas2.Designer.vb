@@ -150,7 +150,7 @@ Partial Class frmPdv_AdmMesas2
         Me.btnSec5.Name = "btnSec5"
         Me.btnSec5.Size = New System.Drawing.Size(120, 65)
         Me.btnSec5.TabIndex = 105
-        Me.btnSec5.Text = "Sección 4"
+        Me.btnSec5.Text = "Sección 5"
         Me.btnSec5.UseVisualStyleBackColor = False
         '
         'Label1

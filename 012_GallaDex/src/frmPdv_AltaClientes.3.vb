@@ -3,6 +3,8 @@ Imports System.Data.SqlClient
 Partial Public Class frmPdv_AltaClientes
     Inherits System.Windows.Forms.Form
 
+    Private bolActualizaOk As Boolean
+
 
     ''' <summary>
     ''' Loads the customer whose code is in txtCve into the form. Each control's value is also
@@ -290,6 +292,10 @@ Partial Public Class frmPdv_AltaClientes
         strTelSeg = ""
         strCelSeg = ""
         mVecCli = StrDup(100, "0")
+        strVecSeg = ""
+        strNipSeg = ""
+        strCveCiuSeg = ""
+        strNumSeg = ""
         strLin1Seg = ""
         strLin2Seg = ""
         strLin3Seg = ""
@@ -324,12 +330,14 @@ Partial Public Class frmPdv_AltaClientes
             strDatos = strCli
             Actualiza_datos()
 
-            strMsg = txtCve.Text + " " + txtNom.Text
-            strTipo = "B"
-            strActividad = "Baja Cliente: " + strMsg
-            ' Actualiza_datos reports errors with its own message box and returns no status, so
-            ' this entry is written after it returns either way.
-            Registra_seguridad()
+            If bolActualizaOk Then
+                strMsg = txtCve.Text + " " + txtNom.Text
+                strTipo = "B"
+                strActividad = "Baja Cliente: " + strMsg
+                ' Actualiza_datos reports errors with its own message box, so this entry is
+                ' written only when the statement ran.
+                Registra_seguridad()
+            End If
             Beep()
         End If
         ' Runs after both Yes and No, which also reloads the grid.
@@ -341,11 +349,13 @@ Partial Public Class frmPdv_AltaClientes
     ''' callers must already have cnnBDCli open.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             cnnBDCli.ConnectionString = modstrcnnBDPdv
             cnnBDCli.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCli)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

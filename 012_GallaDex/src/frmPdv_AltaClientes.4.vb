@@ -249,6 +249,8 @@ Partial Public Class frmPdv_AltaClientes
         End Try
         If intReg > 1 Then
             intMax = intReg - 1
+        Else
+            intMax = 0
         End If
     End Sub
     
@@ -298,6 +300,7 @@ Partial Public Class frmPdv_AltaClientes
         strVecCli = StrDup(100, "0")
         Cursor.Current = Cursors.WaitCursor
         FileOpen(1, strTxt, OpenMode.Input) 'Archivo original
+        Try
         FileOpen(2, strArch, OpenMode.Output)
         cnnBDCli.ConnectionString = modstrcnnBDPdv
         cnnBDCli.Open()
@@ -311,6 +314,7 @@ Partial Public Class frmPdv_AltaClientes
                 strTel = ""
             End Try
             If Not IsNumeric(strTel) Then
+                strNom = If(astrLinea.Length > 2, astrLinea(2).Trim, "")
                 Crear_ArchivoTxt()
                 intKont += 1 : intErr += 1
             Else
@@ -349,15 +353,18 @@ Partial Public Class frmPdv_AltaClientes
                 End If
             End If
         Loop
+        Finally
         cnnBDCli.Close() : cnnBDCli.Dispose()
         FileClose(1) 'Archivo original
         FileClose(2) 'Archivo de resultados
+        End Try
         Cursor.Current = Cursors.Default
     End Sub
 
     Private Sub Grabar_ClienteTel()
         Leer_Cli()
         If bolExiste = False Then
+            strVecCli = StrDup(100, "0")
             strFechaG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
             Try
                 strLin1 = Mid(strUbi, 1, 38)
@@ -404,7 +411,7 @@ Partial Public Class frmPdv_AltaClientes
             If darCli.HasRows Then
                 If darCli.Read() Then
                     Try
-                        strVecCli = darCli.GetString(1).Trim
+                        strVecCli = darCli.GetString(9).Trim
                     Catch Err As Exception
                         strVecCli = StrDup(100, "0")
                     End Try

@@ -287,8 +287,9 @@ Partial Public Class frmPdv_AltaClientes
             End If
 
         Catch ex As Exception
+            MessageBox.Show("Error al grabar cliente: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' Any exception ends this save without a message; the adapter is disposed either way.
+            ' Any exception ends this save with a message; the adapter is disposed either way.
             dapCli.Dispose()
         End Try
 

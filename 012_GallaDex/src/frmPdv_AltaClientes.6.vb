@@ -364,9 +364,12 @@ Partial Public Class frmPdv_AltaClientes
             If Not dasCli2 Is Nothing Then
                 davCli2 = New DataView
                 davCli2 = (dasCli2.Tables("tabCli2").DefaultView)
+                davCli2.Sort = "aCve"
             End If
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            strCve = "FFFFF"
+            Exit Sub
         Finally
             dapCli2.Dispose()
             dasCli2.Dispose()
@@ -387,7 +390,7 @@ Partial Public Class frmPdv_AltaClientes
         strCve = "FFFFF"
     End Sub
     Private Sub Verificar_Disp()
-        bolNvaCve = False
+        bolNvaCve = True
         ' intJ is a class field separate from intI, because this loop runs inside the loop over
         ' intI in Busca_Disponible.
         For intJ = 0 To davCli2.Count - 1
@@ -409,7 +412,7 @@ Partial Public Class frmPdv_AltaClientes
                 bolNvaCve = True
                 Exit For
             Else
-                bolNvaCve = False
+                bolNvaCve = True
             End If
         Next
     End Sub

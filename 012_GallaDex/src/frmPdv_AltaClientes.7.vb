@@ -262,8 +262,8 @@ Partial Public Class frmPdv_AltaClientes
 
         Try
 
-            ' Any error, including a failed connection, is ignored here and leaves bolExiCliRfc
-            ' False, as if the client were not found.
+            ' Any error, including a failed connection, is shown in a message and leaves
+            ' bolExiCliRfc False, as if the client were not found.
             bolExiCliRfc = False
 
             cnnBDCli.ConnectionString = modstrcnnBDRfc
@@ -294,6 +294,7 @@ Partial Public Class frmPdv_AltaClientes
             End If 'rows
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
@@ -534,7 +535,7 @@ Partial Public Class frmPdv_AltaClientes
                         Try
                             strNom = darCli.GetString(2).Trim
                         Catch ex As Exception
-                            txtNom.Text = ""
+                            strNom = ""
                         End Try
                     End If
 

@@ -3,6 +3,8 @@ Imports System.Data.SqlClient
 Partial Public Class frmPdv_AltaEmpleados
     Inherits System.Windows.Forms.Form
 
+    Private bolFalloDatos As Boolean
+
     Private Sub Leer_Empleado()
         Try
             bolExisteEmp = False
@@ -169,6 +171,7 @@ Partial Public Class frmPdv_AltaEmpleados
                 dapEmp.UpdateCommand = New SqlCommand(strEmp, cnnBDEmp)
                 strDatos = strEmp
                 Actualiza_datos()
+                If bolFalloDatos Then Exit Try
                 Verificar_CambiosSeg()
                 If bolCamSeg Then
                     Asignar_VecSeg()
@@ -184,6 +187,10 @@ Partial Public Class frmPdv_AltaEmpleados
                 dapEmp.InsertCommand = New SqlCommand(strEmp, cnnBDEmp)
                 strDatos = strEmp
                 Actualiza_datos()
+                If bolFalloDatos Then
+                    bolExisteEmp = False
+                    Exit Try
+                End If
                 Asignar_VecSeg()
                 If strMsg = "" Then
                     strMsg = strCveEmp & " " & cmbAut.SelectedItem & " " & txtNomL.Text
@@ -211,6 +218,10 @@ Partial Public Class frmPdv_AltaEmpleados
             dapEmp.DeleteCommand = New SqlCommand(strEmp, cnnBDEmp)
             strDatos = strEmp
             Actualiza_datos()
+            If bolFalloDatos Then
+                Inicializar_Campos()
+                Exit Sub
+            End If
             strEmp = "DELETE PdvFgr WHERE PdvFgr_Cve = " & PreparaStr(strCveEmp)
             dapEmp.DeleteCommand = New SqlCommand(strEmp, cnnBDEmp)
             strDatos = strEmp
@@ -225,12 +236,14 @@ Partial Public Class frmPdv_AltaEmpleados
     End Sub
 
     Private Sub Actualiza_datos()
+        bolFalloDatos = False
         Try
             cnnBDEmp.ConnectionString = modstrcnnBDPdv
             cnnBDEmp.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDEmp)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolFalloDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -4,6 +4,7 @@ Partial Public Class frmPdv_AltaEmpleados
 
     Private Sub cmbAut_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbAut.SelectedIndexChanged
         'Autorizaciones
+        strAut = Mid(cmbAut.SelectedItem.ToString, 1, 1)
         Select Case cmbAut.SelectedIndex
 
             Case 0
@@ -177,8 +178,7 @@ Partial Public Class frmPdv_AltaEmpleados
                 chkOpc(7).Checked = True
         End Select
         ' Taken from the first character of the item text, not from SelectedIndex.
-        ' Inhabilitar_Reps reads strAut, so calls made earlier in this handler still see the
-        ' previous value.
+        ' Inhabilitar_Reps reads strAut, so it is also set before the role cases above.
         strAut = Mid(cmbAut.SelectedItem.ToString, 1, 1)
         Verifica_Opc27()
     End Sub

@@ -175,6 +175,7 @@ Partial Public Class frmPdv_AltaEmpleados
         ElseIf Len(strCveEmp) < 4 Then
             strCveEmp = StrDup(4 - Len(strCveEmp), " ") & strCveEmp
         End If
+        strLinea2 = strLinea2 & strCveEmp
         Try
             strLinea2 = strLinea2 & strNomL & StrDup(80 - Len(strNomL), " ")
         Catch ex As Exception
@@ -215,6 +216,7 @@ Partial Public Class frmPdv_AltaEmpleados
         intLinea = 0 : intKont = 0 : intErr = 0 : intNvo = 0
         strVecEmp = StrDup(100, "0")
         Cursor.Current = Cursors.WaitCursor
+        Try
         FileOpen(1, strTxt, OpenMode.Input) 'archivo de entrada
         FileOpen(2, strArch, OpenMode.Output) 'archivo de salida
         cnnBDEmp.ConnectionString = modstrcnnBDPdv
@@ -247,7 +249,7 @@ Partial Public Class frmPdv_AltaEmpleados
                     Catch ex As Exception
                         strNomC = ""
                     End Try
-                    If Len(strNomC) > 80 Then
+                    If Len(strNomC) > 40 Then
                         strNomC = Mid(strNomC, 1, 40)
                     End If
                     Try
@@ -264,9 +266,11 @@ Partial Public Class frmPdv_AltaEmpleados
                 End If
             End If
         Loop
+        Finally
         cnnBDEmp.Close()
         cnnBDEmp.Dispose()
         FileClose(1) : FileClose(2)
+        End Try
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub Grabar_Empleado()

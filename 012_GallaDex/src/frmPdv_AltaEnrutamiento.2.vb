@@ -376,15 +376,19 @@ Partial Public Class frmPdv_AltaEnrutamiento
                 ' loop.
                 bolSta = False
                 If chkNoBorrar.Checked = False Then
-                    ' A failed delete is ignored and the copy still runs, adding to whatever the
-                    ' target already has.
+                    ' A failed delete stops the copy, so nothing is added to the target's
+                    ' existing routing.
                     Try
                         strRef = "DELETE PdvRef WHERE PdvRef_Pos = " &
                                  PreparaStr(txtPos2.Text)
                         dapPos.DeleteCommand = New SqlCommand(strRef, cnnBDPdv)
                         strDatos = strRef
-                        Actualiza_datos2()
+                        dapPos.DeleteCommand.ExecuteNonQuery()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        bolSta = True : cnnBDPdv.Close() : cnnBDPdv.Dispose()
+                        cnnBDRef.Close() : cnnBDRef.Dispose()
+                        Exit Sub
                     End Try
                 End If
                 intMax = davRef2.Count : Parametros_ProgressBar()
@@ -493,6 +497,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
                 davRef2 = New DataView() : davRef2 = dasRef2.Tables("tabRef2").DefaultView
             End If
         Catch ex As Exception
+            davRef2 = New DataView()
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapRef2.Dispose() : dasRef2.Dispose() : cnnBDRef2.Close() : cnnBDRef2.Dispose()

@@ -117,6 +117,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
                         If strMod = "1" Then
                             Beep()
                             ErrorProv.SetError(txtPlu, "Es modificador")
+                            cnnBDRef.Close()
                             Exit Sub
                         Else
                             ErrorProv.SetError(txtPlu, "")
@@ -203,6 +204,8 @@ Partial Public Class frmPdv_AltaEnrutamiento
                                     Next
                                 End If
                             End If
+                            cnnBDPdv.Close()
+                            cnnBDRef.Close()
                         Else
                             Beep()
                             Respuesta = MessageBox.Show("Desea dar de alta el enrutamiento de todos los plus" & vbCr &
@@ -253,14 +256,16 @@ Partial Public Class frmPdv_AltaEnrutamiento
                             cnnBDPdv.Dispose()
                             cnnBDRef.Close()
                             cnnBDRef.Dispose()
+                            If Respuesta = MsgBoxResult.Yes Then
                             strMsg = "Pos:" & txtPos.Text & _
                                      "  Plu:" & txtPlu.Text & _
                                      "  Imp:" & txtImp.Text & _
                                      "  Imp2:  Sta:" & strSta
                             strTipo = "P"
-                            strActividad = "Actualización automática Tabla de Referencia:  " & davPlus.Count.ToString & " Plus  " & _
+                            strActividad = "Actualización automática Tabla de Referencia:  1 Plus  " & _
                                             strMsg
                             Registra_seguridad()
+                            End If
                             Proceso_cancelar()
                             Beep()
                         End If
@@ -271,6 +276,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
             Verificar_Borrar()
             txtPos.Focus()
         Catch ex As Exception
+            cnnBDPdv.Close()
+            cnnBDRef.Close()
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
     ''' <summary>
@@ -415,6 +423,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
         modDataView = davCdx
         Dim frmPdv_ImpReportes As New frmPdv_ImpReportes
         frmPdv_ImpReportes.ShowDialog()
+        frmPdv_ImpReportes.Dispose()
         Cursor.Current = Cursors.Default
         Verificar_Borrar()
     End Sub

@@ -210,6 +210,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
             ' Pads to three digits, for example "7" becomes "007". A code longer than three
             ' characters gives StrDup a negative count, which raises an exception.
             txtImp.Text = StrDup(3 - Len(txtImp.Text), "0") & txtImp.Text
+            strImpX = txtImp.Text
+            Leer_Impresora()
+            bolExisteImp = bolExiste
             If bolExisteImp = False Then
                 Return False
             End If
@@ -226,6 +229,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor2
         If Len(txtImp2.Text) <> Nothing Then
             txtImp2.Text = StrDup(3 - Len(txtImp2.Text), "0") & txtImp2.Text
+            strImpX = txtImp2.Text
+            Leer_Impresora()
+            bolExisteImp = bolExiste
             If bolExisteImp = False Then
                 lblImp2.Text = ""
                 Return False
@@ -236,6 +242,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor adicional
         If Len(txtImpA1.Text) <> Nothing Then
             txtImpA1.Text = StrDup(3 - Len(txtImpA1.Text), "0") & txtImpA1.Text
+            strImpX = txtImpA1.Text
+            strImpSel = strImpX
+            Leer_Impresora()
             If bolExiste = False Then
                 Return False
             End If
@@ -245,6 +254,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor adicional
         If Len(txtImpA2.Text) <> Nothing Then
             txtImpA2.Text = StrDup(3 - Len(txtImpA2.Text), "0") & txtImpA2.Text
+            strImpX = txtImpA2.Text
+            strImpSel = strImpX
+            Leer_Impresora()
             If bolExiste = False Then
                 Return False
             End If
@@ -254,6 +266,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor adicional
         If Len(txtImpA3.Text) <> Nothing Then
             txtImpA3.Text = StrDup(3 - Len(txtImpA3.Text), "0") & txtImpA3.Text
+            strImpX = txtImpA3.Text
+            strImpSel = strImpX
+            Leer_Impresora()
             If bolExiste = False Then
                 Return False
             End If
@@ -263,6 +278,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor adicional
         If Len(txtImpA4.Text) <> Nothing Then
             txtImpA4.Text = StrDup(3 - Len(txtImpA4.Text), "0") & txtImpA4.Text
+            strImpX = txtImpA4.Text
+            strImpSel = strImpX
+            Leer_Impresora()
             If bolExiste = False Then
                 Return False
             End If
@@ -272,6 +290,9 @@ Partial Public Class frmPdv_AltaEnrutamiento
         'validar impresor adicional
         If Len(txtImpA5.Text) <> Nothing Then
             txtImpA5.Text = StrDup(3 - Len(txtImpA5.Text), "0") & txtImpA5.Text
+            strImpX = txtImpA5.Text
+            strImpSel = strImpX
+            Leer_Impresora()
             If bolExiste = False Then
                 Return False
             End If

@@ -95,7 +95,6 @@ Partial Public Class frmPdv_AltaEstPre
 
                 ' Activa los botones ...
                 Me.GuardarToolStripButton.Enabled = True
-                Me.BorrarToolStripButton.Enabled = True
 
                 ' Desactiva la clave
                 Me.txtCve.Enabled = False

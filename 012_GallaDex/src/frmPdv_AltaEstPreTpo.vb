@@ -221,12 +221,13 @@ Public Class frmPdv_AltaEstPreTpo
         ActivarInactivar_Campos(False)
         ' Nuevo sets bolNvo to False before clearing cmbTpo. The clearing event then flips it back
         ' to True, so the next pick enables the fields. If the selection is already -1, no event
-        ' fires and bolNvo stays False.
+        ' fires, so bolNvo is set to True after the clearing.
         bolNvo = False
         Try
             cmbTpo.SelectedIndex = -1
         Catch ex As Exception
         End Try
+        bolNvo = True
         cmbTpo.Enabled = True
         dgvPos.ClearSelection()
         Cursor.Current = Cursors.Default
@@ -265,7 +266,9 @@ Public Class frmPdv_AltaEstPreTpo
                         strDiaX = "1"
                     End Try
                     Leer_Hor()
-                    Borrar_Registro()
+                    If bolExisteReg Then
+                        Borrar_Registro()
+                    End If
                 Next
             Else
                 ' A single-day delete uses the intCon left by the last click on dgvHor.
@@ -321,6 +324,12 @@ Public Class frmPdv_AltaEstPreTpo
             Else
                 CortarToolStripButton.Enabled = False
                 chkDup.Visible = False
+                ' Registro inválido 
+                Beep()
+                ErrorProv.SetError(txtCve, "La terminal " & strCvePos & " no existe...")
+                txtCve.Text = ""
+                txtCve.Focus()
+                Exit Sub
             End If
             GuardarToolStripButton.Enabled = True
             CortarToolStripButton.Enabled = True

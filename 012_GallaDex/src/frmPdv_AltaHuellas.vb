@@ -67,7 +67,14 @@ Public Class frmPdv_AltaHuellas
         If grdPlu.CurrentRow IsNot Nothing AndAlso grdPlu.SelectedCells.Count > 0 AndAlso grdPlu.CurrentRow.Index <> -1 Then
             lblNumero.Text = grdPlu.SelectedCells(0).Value
             ' Loads the fingers already on file so the control shows them as enrolled.
-            EnrollmentControl.EnrolledFingerMask = checkFingers(grdPlu.SelectedCells(0).Value)
+            Try
+                EnrollmentControl.EnrolledFingerMask = checkFingers(grdPlu.SelectedCells(0).Value)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                lblNumero.Text = "0000"
+                EnrollmentControl.Enabled = False
+                Exit Sub
+            End Try
             EnrollmentControl.Enabled = True
             strNum = grdPlu.SelectedCells(0).Value
             lblFP.Text = "0"
@@ -122,7 +129,7 @@ Public Class frmPdv_AltaHuellas
             br = New BinaryReader(ms)
             blobDataTemplate = br.ReadBytes(CInt(ms.Length))
             '
-            Dim cnnBDPdv As New SqlConnection(modstrcnnBDPdv)          '  Conectar
+            Using cnnBDPdv As New SqlConnection(modstrcnnBDPdv)          '  Conectar
             cnnBDPdv.Open()
             '
             Dim cmd As SqlCommand = New SqlCommand("SELECT * FROM PdvFgr WHERE PdvFgr_Cve=@Cve", cnnBDPdv)
@@ -146,10 +153,14 @@ Public Class frmPdv_AltaHuellas
             End If
             '
             cnnBDPdv.Close()
+            End Using
             ' The grid is released only after the template has been saved.
             grdPlu.Enabled = True
             '
         Catch ex As Exception
+            EventHandlerStatus = DPFP.Gui.EventHandlerStatus.Failure
+            grdPlu.Enabled = True
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -189,6 +200,9 @@ Public Class frmPdv_AltaHuellas
             grdPlu.Enabled = True
             '
         Catch ex As Exception
+            EventHandlerStatus = DPFP.Gui.EventHandlerStatus.Failure
+            grdPlu.Enabled = True
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -205,7 +219,7 @@ Public Class frmPdv_AltaHuellas
         Array.Clear(finger, 0, finger.Count)   ' Inicializar
         '
         Try
-            Dim cnnBDPdv As New SqlConnection(modstrcnnBDPdv)
+            Using cnnBDPdv As New SqlConnection(modstrcnnBDPdv)
             cnnBDPdv.Open()
             '
             Dim cmdm As SqlCommand = New SqlCommand("SELECT * FROM PdvFgr WHERE PdvFgr_Cve=@Cve", cnnBDPdv)
@@ -227,8 +241,10 @@ Public Class frmPdv_AltaHuellas
             '
             dr.Close()
             cnnBDPdv.Close()
+            End Using
             '
         Catch ex As Exception
+            Throw
         End Try
         '
         If registered = True Then '   True

@@ -90,6 +90,7 @@ Partial Public Class frmPdv_AltaMulPlu
             Kill(strPathCatalogoPluErr)
         Catch ex As Exception
         End Try
+        Try
         FileOpen(3, strPathCatalogoPluErr, OpenMode.Output)
         FileOpen(2, strTxt, OpenMode.Input)
         strMsg = "REGISTROS  CON  ERROR"
@@ -264,6 +265,7 @@ Partial Public Class frmPdv_AltaMulPlu
                 End If
             End If
         End While
+        Finally
         cnnBDPlu2.Close()
         cnnBDPlu2.Dispose()
         cnnBDPdv.Close()
@@ -271,6 +273,7 @@ Partial Public Class frmPdv_AltaMulPlu
         Cursor.Current = Cursors.Default
         FileClose(2)
         FileClose(3)
+        End Try
         ' An audit entry is written only when at least one item was added. It reads, for example,
         ' "Alta de plus: 3 de 10 plus", where the total is the line count from Calcular_registros.
         If intAlt > 0 Then

@@ -85,15 +85,15 @@ Partial Public Class frmPdv_AltaMulPlu
                        & PreparaStr(strPluX) & "," _
                        & PreparaStr(strNomLx) & "," _
                        & PreparaStr(strNomCx) & "," _
-                       & PreparaStr(decPre1) & "," _
+                       & PreparaStr(decPre1.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
                        & PreparaStr("") & "," _
                        & PreparaStr(strModX) & "," _
-                       & PreparaStr(decPre2) & "," _
-                       & PreparaStr(decPre3) & "," _
-                       & PreparaStr(decPre4) & "," _
-                       & PreparaStr(decPre5) & "," _
-                       & PreparaStr(decPre6) & "," _
-                       & PreparaStr(decPre7) & "," _
+                       & PreparaStr(decPre2.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
+                       & PreparaStr(decPre3.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
+                       & PreparaStr(decPre4.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
+                       & PreparaStr(decPre5.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
+                       & PreparaStr(decPre6.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
+                       & PreparaStr(decPre7.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," _
                        & PreparaStr(0) & "," _
                        & PreparaStr(0) & "," _
                        & PreparaStr(strVecPlu) & "," _
@@ -129,6 +129,7 @@ Partial Public Class frmPdv_AltaMulPlu
                 ' way.
                 Actualiza_datos()
 
+                strMsg = ""
                 If strMsg = "" Then
                     strMsg = strPluX & " " & strNomLx
                 End If
@@ -495,6 +496,7 @@ Partial Public Class frmPdv_AltaMulPlu
     Private Sub ConsultarTablsDeIvaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarTablsDeIvaToolStripMenuItem.Click
         Dim frmPdv_ConsultarIvas As New frmPdv_ConsultarIvas
         frmPdv_ConsultarIvas.ShowDialog()
+        frmPdv_ConsultarIvas.Dispose()
 
         If mTabIva = "" Then
             txtTabIva.Focus()
@@ -512,6 +514,7 @@ Partial Public Class frmPdv_AltaMulPlu
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         Dim frmPdv_ConsultarIvas As New frmPdv_ConsultarIvas
         frmPdv_ConsultarIvas.ShowDialog()
+        frmPdv_ConsultarIvas.Dispose()
 
         If mTabIva = "" Then
             txtTabIva2.Focus()

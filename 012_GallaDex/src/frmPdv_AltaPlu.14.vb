@@ -94,6 +94,7 @@ Partial Public Class frmPdv_AltaPlu
                 Beep()
                 strMsg = "El plu " & strCvePlu & " del tablero " & strCveTab & " es combo"
                 ErrorProv.SetError(txtNomL, strMsg)
+                bolStaCmbCub = True
                 Exit Sub
             End If
             If Mid(strVecPlu, 40, 1) = "1" Then
@@ -164,6 +165,7 @@ Partial Public Class frmPdv_AltaPlu
                 Beep()
                 strMsg = "El plu " & strCvePlu & " del tablero " & strCveTab & " es combo"
                 ErrorProv.SetError(txtNomL, strMsg)
+                bolStaCmbCub = True
                 Exit Sub
             End If
             If Mid(strVecPlu, 40, 1) = "1" Then
@@ -191,6 +193,7 @@ Partial Public Class frmPdv_AltaPlu
                 If Not bolExistePlu2 Then
                     Beep()
                     strMsg = "No existe el plu " & strPluX
+                    bolStaCmbCub = True
                     Exit Sub
                 End If
             End If
@@ -384,11 +387,11 @@ Partial Public Class frmPdv_AltaPlu
         chkSolImp.Checked = False
         chkDscPre1.Checked = False
         chkMonExt.Checked = False
-        chkPagWeb.Enabled = False
-        chkPagApp.Enabled = False
-        chkCmbMacAut.Enabled = False
-        chkMacPaq.Enabled = False
-        chkAsigPreEnCM.Enabled = False
+        chkPagWeb.Checked = False
+        chkPagApp.Checked = False
+        chkCmbMacAut.Checked = False
+        chkMacPaq.Checked = False
+        chkAsigPreEnCM.Checked = False
         chkTieAir.Checked = False
         chkLun.Checked = False
         chkMar.Checked = False
@@ -634,7 +637,7 @@ Partial Public Class frmPdv_AltaPlu
         btnAdi.Visible = False
         chkHabPreMod.Enabled = False
         chkSolProp.Checked = False
-        chkSolCom.Enabled = False
+        chkSolCom.Checked = False
         chkMod.Enabled = False
         chkNotDup.Checked = False
         chkVel.Checked = False
@@ -659,11 +662,11 @@ Partial Public Class frmPdv_AltaPlu
         chkSolImp.Checked = False
         chkDscPre1.Checked = False
         chkMonExt.Checked = False
-        chkPagWeb.Enabled = False
-        chkPagApp.Enabled = False
-        chkCmbMacAut.Enabled = False
-        chkMacPaq.Enabled = False
-        chkAsigPreEnCM.Enabled = False
+        chkPagWeb.Checked = False
+        chkPagApp.Checked = False
+        chkCmbMacAut.Checked = False
+        chkMacPaq.Checked = False
+        chkAsigPreEnCM.Checked = False
         chkCombo.Enabled = False
         ActivarInactivar_combos(False)
         ErrorProv.SetError(txtCve, "")

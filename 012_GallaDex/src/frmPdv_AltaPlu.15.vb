@@ -392,7 +392,8 @@ Partial Public Class frmPdv_AltaPlu
                 grdPlu.Enabled = True
                 GuardarToolStripButton.Enabled = True
                 CortarToolStripButton.Enabled = True
-                txtNomL.Enabled = False
+                ' The long name is locked again only where a combo locks it, with its combo button on.
+                txtNomL.Enabled = Not ComboToolStripButton1.Enabled
                 bolExistePlu = True
                 txtNomL.Focus()
 

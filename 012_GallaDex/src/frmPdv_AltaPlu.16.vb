@@ -21,6 +21,7 @@ Partial Public Class frmPdv_AltaPlu
 
         End Try
 
+        Try
         FileOpen(3, strPathCatalogoPluErr, OpenMode.Output)
         FileOpen(2, strTxt, OpenMode.Input)
 
@@ -104,7 +105,7 @@ Partial Public Class frmPdv_AltaPlu
                 GoTo Ultimo
             End If
 
-            If strCvePlu < "1" Or strCvePlu > "99999" Then
+            If strCvePlu < "1" Or strCvePlu > "99999" Or Len(strCvePlu) > 5 Then
                 strMsg = "<1 o >99999:"
                 Asignar_Mensaje()
                 GoTo Ultimo
@@ -144,7 +145,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Verifica_Modx()
 
-            If bolExistePlu = False Then
+            If bolExistePlu2 = False Then
 
                 'registra dat
 
@@ -164,40 +165,39 @@ Partial Public Class frmPdv_AltaPlu
 
                 dapPlu2.InsertCommand = New SqlCommand(strPlu2, cnnBDPlu2)
                 strDatos = strPlu2
-                Actualiza_datos2()
-                intAlt = intAlt + 1
+                If Actualiza_datos2() Then
+                    intAlt = intAlt + 1
+                Else
+                    strMsg = "Error BD :"
+                    Asignar_Mensaje()
+                End If
 
             Else
 
                 'Actualiza datos
                 strPlu = "UPDATE PdvPlu SET PdvPlu_NomL = " & PreparaStr(strNomL) & " ,PdvPlu_NomC = " & PreparaStr(strNomC) _
                                & " ,PdvPlu_Mod = " & PreparaStr(strModX) _
-                               & " ,PdvPlu_Pre1 = " & PreparaStr(CStr(decPre1)) _
-                               & " ,PdvPlu_Pre2 = " & PreparaStr(CStr(decPre2)) _
-                               & " ,PdvPlu_Pre3 = " & PreparaStr(CStr(decPre3)) _
-                               & " ,PdvPlu_Pre4 = " & PreparaStr(CStr(decPre4)) _
-                               & " ,PdvPlu_Pre5 = " & PreparaStr(CStr(decPre5)) _
+                               & " ,PdvPlu_Pre1 = " & PreparaStr(CStr(decP1)) _
+                               & " ,PdvPlu_Pre2 = " & PreparaStr(CStr(decP2)) _
+                               & " ,PdvPlu_Pre3 = " & PreparaStr(CStr(decP3)) _
+                               & " ,PdvPlu_Pre4 = " & PreparaStr(CStr(decP4)) _
+                               & " ,PdvPlu_Pre5 = " & PreparaStr(CStr(decP5)) _
                                & " ,PdvPlu_TabIva = " & PreparaStr(strTabIva) _
-                               & " ,PdvPlu_Adi1 = " & PreparaStr(CStr(decAdi1)) _
-                               & " ,PdvPlu_Adi2 = " & PreparaStr(CStr(decAdi2)) _
-                               & " ,PdvPlu_Adi3 = " & PreparaStr(CStr(decAdi3)) _
-                               & " ,PdvPlu_Adi4 = " & PreparaStr(CStr(decAdi4)) _
-                               & " ,PdvPlu_Adi5 = " & PreparaStr(CStr(decAdi5)) _
-                               & " ,PdvPlu_Adi6 = " & PreparaStr(CStr(decAdi6)) _
-                               & " ,PdvPlu_Adi7 = " & PreparaStr(CStr(decAdi7)) _
-                               & " ,PdvPlu_Adi8 = " & PreparaStr(CStr(decAdi8)) _
-                               & " ,PdvPlu_Adi9 = " & PreparaStr(CStr(decAdi9)) _
-                               & " WHERE PdvPlu_Cve = " & PreparaStr(txtCve.Text)
+                               & " WHERE PdvPlu_Cve = " & PreparaStr(strCvePlu)
 
                 dapPlu.UpdateCommand = New SqlCommand(strPlu, cnnBDPlu)
                 strDatos = strPlu
-                Actualiza_datos2()
+                If Not Actualiza_datos2() Then
+                    strMsg = "Error BD :"
+                    Asignar_Mensaje()
+                End If
 
             End If
 
 Ultimo:
         Loop
 
+        Finally
         cnnBDPdv.Close()
         cnnBDPdv.Dispose()
 
@@ -208,6 +208,7 @@ Ultimo:
 
         FileClose(2)
         FileClose(3)
+        End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
         If intAlt > 0 Then
@@ -250,16 +251,18 @@ Ultimo:
 
     End Sub
 
-    Private Sub Actualiza_datos2()
+    Private Function Actualiza_datos2() As Boolean
 
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Return False
         Finally
             cmdDatos.Dispose()
         End Try
-    End Sub
+        Return True
+    End Function
 
 #End Region
 

@@ -77,6 +77,10 @@ Partial Public Class frmPdv_AltaPlu
 
             End Select
 
+            If Not blnPlusCargado Then
+                Exit Sub
+            End If
+
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
 
@@ -89,13 +93,13 @@ Partial Public Class frmPdv_AltaPlu
                 Try
                     ' A null column fails the string conversion and is caught as "". TrimEnd drops
                     ' trailing blanks before the name is transformed and saved.
-                    strNomL = UCase(davPlus.Item(intI)("aNomL")).TrimEnd
+                    strNomL = CStr(davPlus.Item(intI)("aNomL")).TrimEnd
                 Catch ex As Exception
                     strNomL = ""
                 End Try
 
                 Try
-                    strNomC = UCase(davPlus.Item(intI)("aNomC")).TrimEnd
+                    strNomC = CStr(davPlus.Item(intI)("aNomC")).TrimEnd
                 Catch ex As Exception
                     strNomC = ""
                 End Try
@@ -171,7 +175,10 @@ Partial Public Class frmPdv_AltaPlu
 
     End Sub
 
+    Private blnPlusCargado As Boolean
+
     Private Sub Exhibe_Plus()
+        blnPlusCargado = False
         Try
             cnnBDPlus.ConnectionString = modstrcnnBDPdv
             cnnBDPlus.Open()
@@ -181,6 +188,7 @@ Partial Public Class frmPdv_AltaPlu
 
             dapPlus.Fill(dasPlus, "tabPlus")
             datPlus = dasPlus.Tables("tabPlus")
+            blnPlusCargado = True
 
             If Not dasPlus Is Nothing Then
                 'Creamos un DataView 
@@ -192,8 +200,8 @@ Partial Public Class frmPdv_AltaPlu
             End If
 
         Catch exc As Exception
-            ' On failure the error is only shown. davPlus keeps whatever it held before, and the
-            ' caller still loops over it.
+            ' On failure the error is only shown. davPlus keeps whatever it held before, and
+            ' blnPlusCargado stays False so btnOk_Click stops before updating.
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlus.Dispose()

@@ -200,6 +200,7 @@ Partial Public Class frmPdv_AltaPlu
                     Try
                         strVecPlu = davPlu(intI)("aVec")
                     Catch excp As Exception
+                        Continue For
                     End Try
                     For intJ = 1 To 9
                         Select Case intJ
@@ -243,7 +244,7 @@ Partial Public Class frmPdv_AltaPlu
 
 
         Try
-            davPlu(intJ)("aVec") = strVecPlu
+            davPlu(intI)("aVec") = strVecPlu
         Catch excc As Exception
         End Try
 
@@ -449,11 +450,11 @@ Partial Public Class frmPdv_AltaPlu
 
     Private Sub txtadi1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAdi1.LostFocus
         Try
-            decAdi2 = txtAdi2.Text
+            decAdi1 = txtAdi1.Text
         Catch ex As Exception
-            decAdi2 = 0
+            decAdi1 = 0
         End Try
-        txtAdi2.Text = Format(decAdi2, "##0.00")
+        txtAdi1.Text = Format(decAdi1, "##0.00")
 
     End Sub
 

@@ -19,6 +19,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim frmPdv_AltaCmb As New frmPdv_AltaCmbMacCan
             frmPdv_AltaCmb.ShowDialog()
+            frmPdv_AltaCmb.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -34,6 +35,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim frmPdv_AltaCmb As New frmPdv_AltaCmbMac
             frmPdv_AltaCmb.ShowDialog()
+            frmPdv_AltaCmb.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -50,6 +52,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim fmrPdvAltaCmbMacPaq As New frmPdv_AltaCmbMacPaq
             fmrPdvAltaCmbMacPaq.ShowDialog()
+            fmrPdvAltaCmbMacPaq.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -66,6 +69,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim fmrPdvAltaCmbMacPaq As New frmPdv_AltaCmbMacPaq
             fmrPdvAltaCmbMacPaq.ShowDialog()
+            fmrPdvAltaCmbMacPaq.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -81,6 +85,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim frmPdv_AltaCmb As New frmPdv_AltaCmbCub
             frmPdv_AltaCmb.ShowDialog()
+            frmPdv_AltaCmb.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -96,6 +101,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim frmPdv_AltaCmb As New frmPdv_AltaCmbCubPro
             frmPdv_AltaCmb.ShowDialog()
+            frmPdv_AltaCmb.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -111,6 +117,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Dim frmPdv_AltaCmb As New frmPdv_AltaCmbCubProDsc
             frmPdv_AltaCmb.ShowDialog()
+            frmPdv_AltaCmb.Dispose()
             Cursor.Current = Cursors.Default
             txtNomL.Text = mForCmb
             Exit Sub
@@ -273,13 +280,14 @@ Partial Public Class frmPdv_AltaPlu
             modDataView = davPlu
             Dim frmreportes As New frmPdv_ImpReportes
             frmreportes.ShowDialog()
+            frmreportes.Dispose()
 
             strTipo = "R"
             strActividad = "Reporte de plus  " + lblReg.Text + "  " + chkNoHoy.Text
 
             Registra_seguridad()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub

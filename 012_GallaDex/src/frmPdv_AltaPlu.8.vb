@@ -473,6 +473,7 @@ Partial Public Class frmPdv_AltaPlu
             dapPlu.DeleteCommand = New SqlCommand(strPlu, cnnBDPlu)
             strDatos = strPlu
             Actualiza_datos()
+            If bolErrorDatos Then Exit Sub
             ' The security log records the deleted key with type "B".
             strMsg = txtCve.Text
             strTipo = "B"
@@ -483,12 +484,15 @@ Partial Public Class frmPdv_AltaPlu
 
     End Sub
 
+    Private bolErrorDatos As Boolean = False
+
     ''' <summary>
     ''' Runs the SQL text in strDatos, so strDatos must be set before the call. Errors are shown in
-    ''' a message box and not passed on, so callers cannot tell success from failure.
+    ''' a message box and not passed on; bolErrorDatos is set to True when the statement fails.
     ''' </summary>
     Private Sub Actualiza_datos()
 
+        bolErrorDatos = False
         Try
             ' The connection string is set again before every Open because the Finally block
             ' disposes the connection at the end of each call.
@@ -499,6 +503,7 @@ Partial Public Class frmPdv_AltaPlu
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolErrorDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Leaving from the Catch block still runs the Finally block.
             Exit Sub

@@ -201,7 +201,7 @@ Partial Public Class frmPdv_AltaPos
                                 & "," & PreparaStr(txtTabIni.Text) _
                                 & "," & PreparaStr("0") _
                                 & "," & PreparaStr(mVecPos) _
-                                & "," & PreparaStr(1) _
+                                & "," & PreparaStr(txtLoc.Text) _
                                 & "," & PreparaStr(txtNomCom.Text) _
                                 & "," & PreparaStr(txtTabPag.Text) _
                                 & "," & PreparaStr(txtUrl.Text) _
@@ -214,7 +214,7 @@ Partial Public Class frmPdv_AltaPos
                                 & "," & PreparaStr(cmbBascula.SelectedIndex) _
                                 & "," & PreparaStr(decLimCta) _
                                 & "," & PreparaStr("") _
-                                & "," & PreparaStr("") _
+                                & "," & PreparaStr(strPropInc) _
                                 & "," & PreparaStr(intTpo) _
                                 & "," & PreparaStr(strProp) _
                                 & ")"

@@ -8,6 +8,7 @@ Partial Public Class frmPdv_AltaPos
     'Adaptador para el catálogo de posiciones 
     'Adaptador para el catálogo de tableros
     'Varibles de seguridad
+    Private bolErrorActualiza As Boolean = False
 
 #Region "Procesos del alta de las posiciones del POS "
     ''' <summary>
@@ -30,6 +31,7 @@ Partial Public Class frmPdv_AltaPos
 
             'Actualizar la base de datos
             Actualiza_datos()
+            If bolErrorActualiza Then Exit Sub
 
             ' Actualizar la relacion de puntos de venta en la base de datos del PdvPrv
             strPos = "DELETE PdvPep WHERE PdvPep_Pos = " & PreparaStr(strCvePos)
@@ -40,13 +42,12 @@ Partial Public Class frmPdv_AltaPos
             strMsg = strCvePos
             strTipo = "B"  'Baja
             strActividad = "Borrar Pos  " & strMsg
-            ' The deletion is logged even when a statement above failed, because Actualiza_datos
-            ' reports errors only on screen.
+            ' The deletion is logged only when the PdvPos delete above succeeded.
             Registra_seguridad()
             Beep()
         End If
         ' Runs whether or not the user confirmed, so the screen returns to key entry in both
-        ' cases.
+        ' cases; a failed PdvPos delete leaves the terminal on screen.
         Inicializar_Campos()
 
     End Sub
@@ -56,6 +57,7 @@ Partial Public Class frmPdv_AltaPos
     ''' must set strDatos first. Each call opens and closes its own connection.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolErrorActualiza = False
         Try
             'Actualizar la base de datos
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
@@ -66,9 +68,10 @@ Partial Public Class frmPdv_AltaPos
             cmdDatos = New Data.SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch E As Exception
-            ' Errors are only shown in a message box and not rethrown, so the caller cannot tell a
-            ' failed statement from a successful one and goes on with its next step.
+            ' Errors are shown in a message box and not rethrown; bolErrorActualiza tells the
+            ' caller that the statement failed.
             MessageBox.Show(E.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolErrorActualiza = True
         Finally
             If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv.Close()

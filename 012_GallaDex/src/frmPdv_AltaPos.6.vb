@@ -515,7 +515,7 @@ Partial Public Class frmPdv_AltaPos
                 bolCamSeg = True
             End If
             If Mid(mVecPos, 103, 1) <> Mid(strVecSeg, 103, 1) Then
-                strMsg = strMsg + " cExInfoAm" + Mid(mVecPos, 103, 1)
+                strMsg = strMsg + " cExInfoAm:" + Mid(mVecPos, 103, 1)
                 bolCamSeg = True
             End If
             If Mid(mVecPos, 104, 1) <> Mid(strVecSeg, 104, 1) Then

@@ -393,6 +393,11 @@ Partial Public Class frmPdv_AltaPos
             bolCamSeg = True
         End If
 
+        'Menu 60
+        If Mid(mVecPos, 60, 1) <> Mid(strVecSeg, 60, 1) Then
+            bolCamSeg = True
+        End If
+
         'Menu 61
         If Mid(mVecPos, 61, 1) <> Mid(strVecSeg, 61, 1) Then
             bolCamSeg = True
@@ -653,6 +658,14 @@ Partial Public Class frmPdv_AltaPos
             bolCamSeg = True
         End If
 
+        If Mid(mVecPos, 125, 1) <> Mid(strVecSeg, 125, 1) Then
+            bolCamSeg = True
+        End If
+
+        If Mid(mVecPos, 126, 1) <> Mid(strVecSeg, 126, 1) Then
+            bolCamSeg = True
+        End If
+
         ' A new menu option needs its own check with its position number. Otherwise, changing that
         ' option will not raise the flag.
         If Mid(mVecPos, 127, 1) <> Mid(strVecSeg, 127, 1) Then
@@ -672,6 +685,10 @@ Partial Public Class frmPdv_AltaPos
         End If
 
         If Mid(mVecPos, 131, 1) <> Mid(strVecSeg, 131, 1) Then
+            bolCamSeg = True
+        End If
+
+        If Mid(mVecPos, 132, 1) <> Mid(strVecSeg, 132, 1) Then
             bolCamSeg = True
         End If
 

@@ -81,7 +81,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
         ' field disabled.
         If Len(txtCve.Text.Trim) <> 5 Then
             Habilitar_False()
-            txtNomL.Focus()
+            grdPlu.Focus()
             Exit Sub
         End If
 
@@ -289,7 +289,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
 
             ' Automatic run: save the current row's count, then move to the next row and load its
             ' code. The save must come before the row index changes so the count goes to the item
-            ' it was entered for. On the last row nothing is saved and the run ends with a
+            ' it was entered for. On the last row the count is saved and the run ends with a
             ' message.
             If grdPlu.CurrentRowIndex <> davPlu.Count - 1 Then
                 Try
@@ -315,6 +315,14 @@ Partial Public Class frmPdv_AltaPrecioTemp
                     End Try
                 End If
             Else
+                Try
+                    strPluX = davPlu.Item(grdPlu.CurrentRowIndex).Item("aCve").ToString.Trim
+                Catch ex As Exception
+                    strPluX = ""
+                End Try
+                If Len(strPluX) = 5 Then
+                    Proceso_grabar()
+                End If
                 Beep()
                 MessageBox.Show("Fin de lista...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If

@@ -534,7 +534,7 @@ Partial Public Class frmPdv_AltaSku
 				decCanEp2 = 0
 			End Try
 			txtCanEp2.Text = Format(decCanEp2, "##0")
-			txtPreEp1.Focus()
+			txtPreEp2.Focus()
 		End If
 		
 	End Sub

@@ -44,8 +44,9 @@ Partial Public Class frmPdv_AltaSku
         Try
             ' Characters 99-100 of the 100-character vector hold the IEPS code. If the vector is
             ' shorter than 99 characters, Mid returns an empty string instead of throwing, so
-            ' strIeps becomes "" rather than "00".
+            ' an empty result falls back to "00".
             strIeps = Mid(strVecSku, 99, 2)
+            If strIeps = "" Then strIeps = "00"
         Catch ex As Exception
             strIeps = "00"
         End Try
@@ -387,6 +388,7 @@ Partial Public Class frmPdv_AltaSku
             strClave = "0" & strCveIns
             If strClave <> "000000" Then
                 Call Existe_Ins()
+                If strClave = "" Then Exit For
                 If Not bolExisteIns Then
                     bolEspacioDisp = True
                     Exit Sub
@@ -404,11 +406,13 @@ Partial Public Class frmPdv_AltaSku
             cmdIns = New SqlCommand(strIns, cnnBDIns)
             dapIns.SelectCommand = New SqlCommand(strIns, cnnBDIns)
             darIns = cmdIns.ExecuteReader()
-            ' Any row counts as taken. If the query fails, bolExisteIns stays False and the key is
-            ' treated as free.
+            ' Any row counts as taken. If the query fails, the key is treated as taken and
+            ' strClave is cleared so that the search stops.
             If darIns.HasRows Then bolExisteIns = True
 
         Catch ex As Exception
+            bolExisteIns = True
+            strClave = ""
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdIns.Dispose()

@@ -81,6 +81,7 @@ Partial Public Class frmPdv_AltaSku
             strActividad = "Reporte de Upc / Sku"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -149,6 +150,8 @@ Partial Public Class frmPdv_AltaSku
                     decPre = CType(arrDatos(1), Decimal)
                 Catch ex As Exception
                     decPre = 0
+                    ' An empty price is a Sku that had none (read as 0); an unreadable one is left as it is.
+                    If UBound(arrDatos) >= 1 AndAlso arrDatos(1).Trim <> "" Then strCveSku = ""
                 End Try
                 If strCveSku <> "" Then
                     strSku = "UPDATE PdvSku SET PdvSku_Pre = " & PreparaStr(CStr(decPre)) & " WHERE PdvSku_Cve = " & PreparaStr(strCveSku)

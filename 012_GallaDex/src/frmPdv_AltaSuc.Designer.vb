@@ -130,7 +130,7 @@ Partial Class frmPdv_AltaSuc
         Me.txtPsw.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtPsw.Size = New System.Drawing.Size(70, 20)
         Me.txtPsw.TabIndex = 4
-        Me.txtPsw.Text = "COMEDOR"
+        Me.txtPsw.Text = ""
         Me.ToolTip1.SetToolTip(Me.txtPsw, "Descripción de sucrsal")
         '
         'txtLic

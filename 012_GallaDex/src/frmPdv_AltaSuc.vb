@@ -35,6 +35,7 @@ Public Class frmPdv_AltaSuc
 
     Dim Respuesta As Object
     Dim bolExiste As Boolean
+    Dim bolErrorDatos As Boolean
 
     Dim intI, intK, intSum As Integer
     Dim strCveBtn, strPanX, strLocX, strBtnX, strPluX, strImgX, strTxtX, strMsg As String
@@ -384,9 +385,10 @@ Public Class frmPdv_AltaSuc
                     " WHERE PdvSuc_Cve = " + PreparaStr(txtCve.Text)
                 dapLoc.UpdateCommand = New SqlCommand(strLoc, cnnBDPdv)
                 strDatos = strLoc
-                ' Actualiza_datos catches its own errors, so the audit entry below is written
-                ' whether or not the statement succeeded.
+                ' Actualiza_datos catches its own errors and sets bolErrorDatos, so the audit entry
+                ' below is written only when the statement succeeded.
                 Actualiza_datos()
+                If bolErrorDatos Then Exit Sub
                 strMsg = txtCve.Text + "  " + strDes + "  " + strUrl
                 strTipo = "M"
                 strActividad = "Modificación Sucursal:  " + strMsg
@@ -401,6 +403,7 @@ Public Class frmPdv_AltaSuc
                 dapLoc.InsertCommand = New SqlCommand(strLoc, cnnBDPdv)
                 strDatos = strLoc
                 Actualiza_datos()
+                If bolErrorDatos Then bolExiste = False : Exit Sub
                 strMsg = txtCve.Text + "  " + strDes + "  " + strUrl + "  " + strLic
                 strTipo = "A"
                 strActividad = "Alta Sucursal:  " + strMsg
@@ -436,6 +439,7 @@ Salida:
             dapLoc.DeleteCommand = New SqlCommand(strLoc, cnnBDLoc)
             strDatos = strLoc
             Actualiza_datos()
+            If bolErrorDatos Then Exit Sub
             strMsg = txtCve.Text + "  " + txtDes.Text
             strTipo = "B"
             strActividad = "Borrar Sucursal:  " + strMsg
@@ -448,6 +452,7 @@ Salida:
     End Sub
 
     Private Sub Actualiza_datos()
+        bolErrorDatos = False
         Try
             ' The connection is disposed at the end of every call, so its connection string is set
             ' again before each Open.
@@ -457,6 +462,7 @@ Salida:
             cmdDatos.ExecuteNonQuery()
 
         Catch eUpdate As Exception
+            bolErrorDatos = True
             MessageBox.Show(eUpdate.Message.ToString(), "Error", _
             MessageBoxButtons.OK, MessageBoxIcon.Error)
 

@@ -323,6 +323,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
     Public Shared Sub AddWatermarkImage(ByVal sourceFile As String, ByVal outputFile As String, ByVal watermarkImage As String)
         Dim reader As iTextSharp.text.pdf.PdfReader = Nothing
         Dim stamper As iTextSharp.text.pdf.PdfStamper = Nothing
+        Dim fsSalida As System.IO.FileStream = Nothing
         Dim imgWatermark As iTextSharp.text.Image = Nothing
         Dim over As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim r As iTextSharp.text.Rectangle = Nothing
@@ -335,7 +336,8 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
             ' on every page.
             r = reader.GetPageSizeWithRotation(1) ' Get the page size
             ' Create the stamper and the watermark images
-            stamper = New iTextSharp.text.pdf.PdfStamper(reader, New System.IO.FileStream(outputFile, IO.FileMode.Create))
+            fsSalida = New System.IO.FileStream(outputFile, IO.FileMode.Create)
+            stamper = New iTextSharp.text.pdf.PdfStamper(reader, fsSalida)
             imgWatermark = iTextSharp.text.Image.GetInstance(watermarkImage)
             ' Ensure that the watermark doesn't run off the page
             If imgWatermark.Width > r.Width OrElse imgWatermark.Height > r.Height Then
@@ -364,6 +366,14 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
             stamper.Close()
             reader.Close()
         Catch ex As Exception
+            If Not stamper Is Nothing Then
+                Try
+                    stamper.Close()
+                Catch exCierre As Exception
+                End Try
+            End If
+            If Not fsSalida Is Nothing Then fsSalida.Close()
+            If Not reader Is Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub

@@ -178,17 +178,22 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         ' Grabar_Cta, Registrar_Cardex and the deletes build their commands on this connection, so
         ' it has to be open before them.
         cnnBDCta.ConnectionString = modstrcnnBDPdv
-        cnnBDCta.Open()
-        Grabar_Cta() 'SE GRABA PARA MANTENER UNA  BITACORA
-        Leer_Ptr()
-        Registrar_Cardex() 'BITACORA
-        Registar_Pago() 'BITACORA
-        'SE BORRA LA CUENTA
-        strCta = "DELETE PdvCta WHERE PdvCta_Con = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
-        strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
-        strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
-        cnnBDCta.Close()
-        cnnBDCta.Dispose()
+        Try
+            cnnBDCta.Open()
+            Grabar_Cta() 'SE GRABA PARA MANTENER UNA  BITACORA
+            intPtrNvo = 0
+            Leer_Ptr()
+            If intPtrNvo = 0 Then Throw New InvalidOperationException("No se encontró la cuenta en la tabla de cierres: " & strFolTxt)
+            Registrar_Cardex() 'BITACORA
+            Registar_Pago() 'BITACORA
+            'SE BORRA LA CUENTA
+            strCta = "DELETE PdvCta WHERE PdvCta_Con = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
+            strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
+            strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " & PreparaStr(intPtr) : dapCta.DeleteCommand = New SqlCommand(strCta, cnnBDCta) : strDatos = strCta : Actualiza_datos()
+        Finally
+            cnnBDCta.Close()
+            cnnBDCta.Dispose()
+        End Try
     End Sub
 
     Private Sub Grabar_Cta()
@@ -202,6 +207,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
             strDatos = strCta
             Actualiza_datos()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

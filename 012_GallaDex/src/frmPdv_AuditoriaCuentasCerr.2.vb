@@ -81,7 +81,11 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         Catch ex As Exception
             mstrFolio = ""
         End Try
-        intFolio = CInt(mstrFolio)
+        Try
+            intFolio = CInt(mstrFolio)
+        Catch ex As Exception
+            intFolio = 0
+        End Try
         Try
             strFolTxt = CStr(grdCta.Rows(grdCta.CurrentCell.RowIndex).Cells("FolTxt").Value.Trim)
         Catch ex As Exception

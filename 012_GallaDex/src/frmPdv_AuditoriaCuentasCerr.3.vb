@@ -340,6 +340,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         Dim stamper As iTextSharp.text.pdf.PdfStamper = Nothing
         Dim content As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim pageRectangle As iTextSharp.text.Rectangle = Nothing
+        Dim outputStream As FileStream = Nothing
 
         Dim totalPagesInPdf As Integer = 0
         Dim positionX As Single = 0.0F
@@ -352,8 +353,8 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             ' Rotation is taken into account, so a landscape first page gives the wider width.
             pageRectangle = reader.GetPageSizeWithRotation(1)
 
-            stamper = New PdfStamper(reader, New FileStream( _
-               outputFile, FileMode.Create))
+            outputStream = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, outputStream)
 
             imageToAdd = iTextSharp.text.Image.GetInstance(watermarkImage)
 
@@ -390,6 +391,14 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             reader.Close()
 
         Catch ex As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch
+                End Try
+            End If
+            If reader IsNot Nothing Then reader.Close()
+            If outputStream IsNot Nothing Then outputStream.Close()
             Throw ex
         End Try
     End Sub
@@ -612,8 +621,19 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         cnnBDCta.ConnectionString = modstrcnnBDPdv
         cnnBDCta.Open()
 
-        Grabar_Cta()
-        Leer_Ptr()
+        Try
+            Grabar_Cta()
+            ' A failed INSERT is only reported by Actualiza_datos, so the archived row is looked
+            ' for: without it nothing is copied or deleted.
+            intPtrNvo = 0
+            Leer_Ptr()
+            If intPtrNvo = 0 Then Throw New InvalidOperationException("No se encontró la cuenta en la tabla de cierres: " & strFolTxt)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cnnBDCta.Close()
+            cnnBDCta.Dispose()
+            Exit Sub
+        End Try
         Registrar_Cardex()
         Registar_Pago()
 
@@ -693,6 +713,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             strDatos = strCta
             Actualiza_datos()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

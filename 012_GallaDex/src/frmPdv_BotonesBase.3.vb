@@ -194,6 +194,7 @@ Partial Public Class frmPdv_BotonesBase
         strAdj = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Azul1.png"
         btn0215.Text = "0"
         btn0215.Font = New Font(strFuente, 16, FontStyle.Bold)
+        btn0215.ForeColor = Color.White
         Cargar_boton0()
         'Botón 1
         strAdj = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Azul1.png"
@@ -472,7 +473,9 @@ Partial Public Class frmPdv_BotonesBase
                 ' the preview below falls back to no image.
                 strAdjBtn = strAdj
                 Try
-                    btnImg.BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                    Using imgTmp As System.Drawing.Image = System.Drawing.Image.FromFile(strAdj)
+                        btnImg.BackgroundImage = New System.Drawing.Bitmap(imgTmp)
+                    End Using
                 Catch ex As Exception
                     btnImg.BackgroundImage = Nothing
                 End Try

@@ -21,7 +21,9 @@ Partial Public Class frmPdv_BotonesBase
                 Try
                     ' Clears both image and colour first so nothing from the previous style
                     ' survives if a later step fails.
+                    Dim imgAnt As System.Drawing.Image = intB1(intBtn).BackgroundImage
                     intB1(intBtn).BackgroundImage = Nothing
+                    If imgAnt IsNot Nothing Then imgAnt.Dispose()
                     intB1(intBtn).BackColor = System.Drawing.Color.Empty
                 Catch excepcion As Exception
                 End Try
@@ -34,10 +36,10 @@ Partial Public Class frmPdv_BotonesBase
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select
-                    ' A value beginning with "C:\" is loaded as a background image file. Every
-                    ' other value, including a path on another drive, is passed to Leer_strColor
-                    ' as a colour name through strImgX.
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    ' A value beginning with a drive letter and ":\" is loaded as a background
+                    ' image file. Every other value is passed to Leer_strColor as a colour name
+                    ' through strImgX.
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Try
                             intB1(intBtn).BackgroundImage = Nothing
                         Catch excepcion As Exception
@@ -109,7 +111,9 @@ Partial Public Class frmPdv_BotonesBase
             ' Same steps as screen 0, using intB2 and strTo2.
             Case 1
                 Try
+                    Dim imgAnt As System.Drawing.Image = intB2(intBtn).BackgroundImage
                     intB2(intBtn).BackgroundImage = Nothing
+                    If imgAnt IsNot Nothing Then imgAnt.Dispose()
                     intB2(intBtn).BackColor = System.Drawing.Color.Empty
                 Catch excepcion As Exception
                 End Try
@@ -119,7 +123,7 @@ Partial Public Class frmPdv_BotonesBase
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Try
                             intB2(intBtn).BackgroundImage = Nothing
                         Catch excepcion As Exception
@@ -175,7 +179,9 @@ Partial Public Class frmPdv_BotonesBase
             ' Same steps as screen 0, using intB3 and strTo3.
             Case 2
                 Try
+                    Dim imgAnt As System.Drawing.Image = intB3(intBtn).BackgroundImage
                     intB3(intBtn).BackgroundImage = Nothing
+                    If imgAnt IsNot Nothing Then imgAnt.Dispose()
                     intB3(intBtn).BackColor = System.Drawing.Color.Empty
                 Catch excepcion As Exception
                 End Try
@@ -185,7 +191,7 @@ Partial Public Class frmPdv_BotonesBase
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Try
                             intB3(intBtn).BackgroundImage = Nothing
                         Catch excepcion As Exception

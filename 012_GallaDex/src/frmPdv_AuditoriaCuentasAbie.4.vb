@@ -16,6 +16,8 @@ Imports System.Net.Mail
 Partial Public Class frmPdv_AuditoriaCuentasAbie
     Inherits System.Windows.Forms.Form
 
+    Private bolActOk As Boolean
+    Private strErrEnv As String
 
 
 #Region "Registar_Pago"
@@ -194,13 +196,15 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
     End Sub
     ''' <summary>
     ''' Executes strDatos, not the adapter's Insert or Update command. Any failure is shown to the
-    ''' user and not raised, so callers carry on to their next step.
+    ''' user and not raised, so callers carry on to their next step; bolActOk says whether it ran.
     ''' </summary>
     Private Sub Actualiza_datos()
 
+        bolActOk = False
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
+            bolActOk = True
 
         Catch excepcion As Exception
             MessageBox.Show(excepcion.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -256,8 +260,9 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                 strPlu2 = mPlu
                 strNo2 = mNomPlu
                 Actualiza_datos()
-                Grabar_AudApm()
+                If bolActOk Then Grabar_AudApm()
             Catch excepcion As Exception
+                MessageBox.Show(excepcion.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cnnBDCta.Close()
             cnnBDCta.Dispose()
@@ -309,6 +314,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         ' The PDF is exported before the loop because every email attaches the same file from
         ' disk.
         Carga_Cancelaciones()
+        If davCdxC Is Nothing Then Exit Sub
 
         'En curso.. 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -321,8 +327,13 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                     + " ORDER BY aCve"
 
         Exhibir_Emp()
+        If davEmp Is Nothing Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
 
-
+        ' A failed send is shown once, after the loop.
+        strErrEnv = ""
         'Poner el email de la empresa
         For intI = 0 To davEmp.Count - 1
             Try
@@ -369,6 +380,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         Next intI
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        If strErrEnv <> "" Then MessageBox.Show(strErrEnv, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
     Private Sub Enviar_EmailAlerta()
@@ -448,6 +460,11 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                         bolInter = True
 
                     Catch ex As Exception
+                        strErrEnv = ex.Message
+                    Finally
+                        ' Disposing the message also releases the attached PDF.
+                        correo.Dispose()
+                        cliente.Dispose()
                     End Try
 
                 End If
@@ -486,6 +503,8 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davEmp = Nothing
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -504,6 +523,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         strCdxC = "SELECT * FROM vwCtaCer "
 
         Exhibe_CdxC()
+        If davCdxC Is Nothing Then Exit Sub
 
         ' Crear_Pdf49 reads the data from modDataView, so it is assigned here first.
         modDataView = davCdxC
@@ -521,6 +541,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         strRepPos = "49_FoliosCancelados"
 
         datTabla = modDataView.ToTable()
+        Reporte.SetDataSource(datTabla)
 
         ' These parameter names must exist in the cyrAudCtaCer report, or setting them fails.
         Reporte.SetParameterValue("NombreEmpresa", mNomEmp)
@@ -554,6 +575,8 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
                 davCdxC = dasCdxC.Tables("tabCdxC").DefaultView
             End If
         Catch excepcion As Exception
+            MessageBox.Show(excepcion.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davCdxC = Nothing
         Finally
             dapCdxC.Dispose()
             dasCdxC.Dispose()

@@ -367,18 +367,21 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
 #End Region
 
 #Region "Grabar datos de la nueva cuenta (PdvCta)"
+    Private blnDatosOk As Boolean
     ''' <summary>
     ''' Runs on cnnBDCta, which the caller must already have opened. Errors are shown and not
-    ''' rethrown, so a failed row does not stop a copy loop.
+    ''' rethrown, so a failed row does not stop a copy loop; blnDatosOk says whether it ran.
     ''' </summary>
     Private Sub Actualiza_datos()
         '---------------------------------------------------------------------
         '---------------      G r a b a r    D a t o s    ---------------
         '------------------------      P d v    C t a    -----------------
         '---------------------------------------------------------------------
+        blnDatosOk = False
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
             cmdDatos.ExecuteNonQuery()
+            blnDatosOk = True
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -448,6 +451,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                     Else
                         strNomC = mNomPlu
                     End If
+                    Dim blnPagoOk As Boolean = False
                     Try
                         '---------------------------------------------------------------------
                         '---        G r a b a     C a b e c e r a    D e l     P a g o     ---
@@ -465,17 +469,20 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                         strPlu2 = mPlu
                         strNo2 = mNomPlu
                         Actualiza_datos()
+                        blnPagoOk = blnDatosOk
                         ' Must run before cnnBDCta is closed below, since the audit insert goes
-                        ' through the same connection.
-                        Grabar_AudApm()
+                        ' through the same connection; only a change that was saved is logged.
+                        If blnPagoOk Then Grabar_AudApm()
                     Catch exc As Exception
                     End Try
                     cnnBDCta.Close()
                     cnnBDCta.Dispose()
-                    ' The grid is set even if the UPDATE failed, since Actualiza_datos reports
-                    ' errors itself and does not rethrow.
-                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
-                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                    ' The grid is set only when the UPDATE succeeded; Actualiza_datos has already
+                    ' shown the error otherwise.
+                    If blnPagoOk Then
+                        grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
+                        grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                    End If
                     Beep()
                 End If
             End If

@@ -3,7 +3,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
     Inherits System.Windows.Forms.Form
 
 #Region " Declaraciones "
-
+    Private strErrEnv As String
 #End Region
 
 #Region " Procedimientos "
@@ -17,6 +17,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         ' The PDF is exported once, before the loop, and every employee's email attaches that same
         ' file.
         Carga_Cancelaciones()
+        If davCdxC Is Nothing Then Exit Sub
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -26,6 +27,12 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         strEmpX = "SELECT * FROM vwEmp  WHERE aAut = " & PreparaStr("7") & " OR aAut = " & PreparaStr("9") & " ORDER BY aCve"
 
         Exhibir_Emp()
+        If davEmp Is Nothing Then
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
+        ' A failed send is shown once, after the loop.
+        strErrEnv = ""
         ' Rows are read by index from the table, which matches the view because the fresh default
         ' view has no filter or sort.
         For intI = 0 To davEmp.Count - 1
@@ -69,13 +76,14 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             End If
         Next
         Cursor.Current = Cursors.Default
+        If strErrEnv <> "" Then MessageBox.Show(strErrEnv, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Sub Enviar_EmailAlerta()
         Cursor.Current = Cursors.WaitCursor
         Try
-            Dim objSmtpCliente As System.Net.Mail.SmtpClient
-            Dim objMsgMensaje As System.Net.Mail.MailMessage
+            Dim objSmtpCliente As System.Net.Mail.SmtpClient = Nothing
+            Dim objMsgMensaje As System.Net.Mail.MailMessage = Nothing
 
             bolInter = False
             modNombreEmpresa = mNomEmp
@@ -97,7 +105,6 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                 objSmtpCliente.Host = mSvrSmtp
                 objSmtpCliente.EnableSsl = bolSsl
 
-                objMsgMensaje = New System.Net.Mail.MailMessage
                 With objMsgMensaje
 
                     .From = New System.Net.Mail.MailAddress(mDeEmi)
@@ -134,12 +141,16 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                         objMsgMensaje.Attachments.Dispose()
                         bolInter = True
                     Catch ex As Exception
-
+                        strErrEnv = ex.Message
                     End Try
                 End If
 
             Catch ex As Exception
 
+            Finally
+                ' Disposing the message also releases the attached PDF.
+                If objMsgMensaje IsNot Nothing Then objMsgMensaje.Dispose()
+                If objSmtpCliente IsNot Nothing Then objSmtpCliente.Dispose()
             End Try
         Catch ex As Exception
 
@@ -161,6 +172,8 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davEmp = Nothing
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -173,6 +186,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
 
         strCdxC = "SELECT * FROM vwCtaCer "
         Exhibe_CdxC()
+        If davCdxC Is Nothing Then Exit Sub
         ' Crear_Pdf49 reads the cancelled-receipt rows through modDataView, so this must be set
         ' before it runs.
         modDataView = davCdxC
@@ -194,6 +208,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
         strRepPos = "49_FoliosCancelados"
         datTabla = modDataView.ToTable
         With rptCueCer
+            .SetDataSource(datTabla)
             .SetParameterValue("NombreEmpresa", mNomEmp)
             .SetParameterValue("Titulo", "49  FOLIOS  CANCELADOS")
             .SetParameterValue("Tarjeta", mEmp & " " & mNomEmpL)
@@ -232,6 +247,8 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davCdxC = Nothing
         Finally
             ' Cerra conexión con la base de datos.
             dapCdxC.Dispose()

@@ -113,12 +113,14 @@ Public Class frmPdv_BorrarSeguridad
     Private Sub Actualiza_datos()
         Try
             ' The connection string is assigned before every Open because the same connection
-            ' object is reused by each call.
+            ' object is reused by each call. bolError says whether the statement failed.
+            bolError = False
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As System.Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -213,6 +215,8 @@ Public Class frmPdv_BorrarSeguridad
                     dapSeguridad.DeleteCommand = New SqlClient.SqlCommand(strSeguridad, cnnBDPdv)
                     strDatos = strSeguridad
                     Call Actualiza_datos()
+                    ' A failed delete was shown; nothing is logged and the button stays on for a retry.
+                    If bolError Then Exit Sub
 
                     'Verifica que este vacio el archivo de seguridad
                     Call Verifica_Seguridad()

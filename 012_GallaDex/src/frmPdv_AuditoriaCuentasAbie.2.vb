@@ -67,8 +67,12 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
         Catch ex As Exception
             mstrFolio = ""
         End Try
-        ' The folio is read as text and converted implicitly, so the Fol cell must hold a number.
-        intFolio = mstrFolio
+        ' The folio is read as text; an empty or non-numeric one gives 0.
+        Try
+            intFolio = CInt(mstrFolio)
+        Catch ex As Exception
+            intFolio = 0
+        End Try
         Try
             ' An empty or DBNull cell makes Trim throw, and each field then falls back to its
             ' default: empty text, 1 people, 0 amount or the current time.

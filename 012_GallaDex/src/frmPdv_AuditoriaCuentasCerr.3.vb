@@ -628,34 +628,31 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
             intPtrNvo = 0
             Leer_Ptr()
             If intPtrNvo = 0 Then Throw New InvalidOperationException("No se encontró la cuenta en la tabla de cierres: " & strFolTxt)
+            Registrar_Cardex()
+            Registar_Pago()
+
+            ' The check, its items and its payments are removed in three statements keyed on the same
+            ' intPtr value.
+            strCta = "DELETE PdvCta WHERE PdvCta_Con = " + PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
+            strDatos = strCta
+            Actualiza_datos()
+
+            strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " + PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
+            strDatos = strCta
+            Actualiza_datos()
+
+            strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " + PreparaStr(intPtr)
+            dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
+            strDatos = strCta
+            Actualiza_datos()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
             cnnBDCta.Close()
             cnnBDCta.Dispose()
-            Exit Sub
         End Try
-        Registrar_Cardex()
-        Registar_Pago()
-
-        ' The check, its items and its payments are removed in three statements keyed on the same
-        ' intPtr value.
-        strCta = "DELETE PdvCta WHERE PdvCta_Con = " + PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
-        strDatos = strCta
-        Actualiza_datos()
-
-        strCta = "DELETE PdvCdx WHERE PdvCdx_Ptr = " + PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
-        strDatos = strCta
-        Actualiza_datos()
-
-        strCta = "DELETE PdvPag WHERE PdvPag_Ptr = " + PreparaStr(intPtr)
-        dapCta.DeleteCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
-        strDatos = strCta
-        Actualiza_datos()
-
-        cnnBDCta.Close()
-        cnnBDCta.Dispose()
     End Sub
 
     Private Sub Grabar_Cta()

@@ -172,9 +172,8 @@ Public Class frmPdv_AltaTabPre
                 MessageBox.Show("Valor permitido sólo de 1 a 9", "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtTabPre.Focus()
             Else
-                ' Enter here saves at once, without the printer lookup that the Save button does
-                ' first.
-                Proceso_grabar()
+                ' Enter here goes through the Save button, with its printer lookup first.
+                GuardarToolStripButton_Click(sender, e)
             End If
         End If
     End Sub
@@ -338,6 +337,7 @@ Public Class frmPdv_AltaTabPre
         Try
             ' A missing or unreadable image file leaves the preview without a background instead
             ' of raising an error.
+            If btnImg.BackgroundImage IsNot Nothing Then btnImg.BackgroundImage.Dispose()
             btnImg.BackgroundImage = Image.FromFile(strAdj)
         Catch ex As Exception
             btnImg.BackgroundImage = Nothing
@@ -435,8 +435,8 @@ Public Class frmPdv_AltaTabPre
             strMsg = lblCve.Text & " " & txtDes.Text & "  Tabla " & txtTabPre.Text
             strTipo = "M"
             strActividad = "Modificación tabla de precios tipo:  " & strMsg
-            ' Actualiza_datos shows and absorbs its own errors, so this audit entry is written
-            ' even when the UPDATE raised one.
+            ' Actualiza_datos passes its errors on to the Catch below, so this audit entry is
+            ' written only when the UPDATE succeeded.
             Registra_seguridad()
             Beep()
         Catch ex As Exception
@@ -457,8 +457,6 @@ Public Class frmPdv_AltaTabPre
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDTpo)
             cmdDatos.Parameters.AddRange(parDatos)
             cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDTpo.Close()

@@ -38,6 +38,7 @@ Public Class frmPdv_AltaTablaIeps
     Dim cmdDatos As New SqlCommand
     Dim Respuesta As Object
     Dim bolExiste As Boolean
+    Dim bolGrabado As Boolean
 
     Dim intI, intK, intSum As Integer
     Dim strCveBtn As String
@@ -181,7 +182,7 @@ Public Class frmPdv_AltaTablaIeps
             BDPdv = modstrcnnBDPdv
             cnnBDRef.ConnectionString = BDPdv
             cnnBDRef.Open()
-            strRef = "SELECT * FROM PdvPlu WHERE PdvPlu_TabIva = " & PreparaStr(strTabX)
+            strRef = "SELECT * FROM PdvPlu WHERE SUBSTRING(PdvPlu_Vec, 99, 2) = " & PreparaStr(strTabX)
 
             cmdRef = New SqlCommand(strRef, cnnBDRef)
             dapRef.SelectCommand = New SqlCommand(strRef, cnnBDRef)
@@ -194,6 +195,7 @@ Public Class frmPdv_AltaTablaIeps
                 End If
             End If
         Catch ex As Exception
+            bolExiste = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdRef.Dispose()
@@ -211,7 +213,7 @@ Public Class frmPdv_AltaTablaIeps
             BDPdv = modstrcnnBDPdv
             cnnBDRef.ConnectionString = BDPdv
             cnnBDRef.Open()
-            strRef = "SELECT * FROM PdvSku WHERE PdvSku_TabIva = " & PreparaStr(strTabX)
+            strRef = "SELECT * FROM PdvSku WHERE SUBSTRING(PdvSku_Vec, 99, 2) = " & PreparaStr(strTabX)
 
             cmdRef = New SqlCommand(strRef, cnnBDRef)
             dapRef.SelectCommand = New SqlCommand(strRef, cnnBDRef)
@@ -224,6 +226,7 @@ Public Class frmPdv_AltaTablaIeps
                 End If
             End If
         Catch ex As Exception
+            bolExiste = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdRef.Dispose()
@@ -337,7 +340,7 @@ Public Class frmPdv_AltaTablaIeps
                 ' text.
                 strTipo = "M"
                 strActividad = "Modificación tabla de ieps:  " & strMsg
-                Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
                 Beep()
             Else
                 bolExiste = True
@@ -351,7 +354,7 @@ Public Class frmPdv_AltaTablaIeps
                 strMsg = txtCve.Text & "  " & Format(decPor, "#0.00") & "%"
                 strTipo = "A"
                 strActividad = "Alta tabla de ieps:  " & strMsg
-                Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
                 Beep()
             End If
         Catch ex As Exception
@@ -380,7 +383,7 @@ Public Class frmPdv_AltaTablaIeps
             strMsg = txtCve.Text & "  " & Format(decPor, "#0.00") & "%"
             strTipo = "B"
             strActividad = "Borrar tabla de ieps:  " & strMsg
-            Registra_seguridad()
+            If bolGrabado Then Registra_seguridad()
             Beep()
         End If
 
@@ -391,15 +394,17 @@ Public Class frmPdv_AltaTablaIeps
     Private Sub Actualiza_datos()
         Dim BDPdv As String
 
+        bolGrabado = False
         Try
             BDPdv = modstrcnnBDPdv
             cnnBDIva.ConnectionString = BDPdv
             cnnBDIva.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDIva)
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
 
             ' The GoTo leaves the Try, but Finally still closes the connection. Errors are only
-            ' shown, not rethrown, so callers go on to write the security log either way.
+            ' shown, not rethrown; bolGrabado tells callers whether to write the security log.
             GoTo Salida
 
         Catch ex As Exception

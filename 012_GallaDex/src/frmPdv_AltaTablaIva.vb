@@ -35,6 +35,7 @@ Public Class frmPdv_AltaTablaIva
     '--- varibles de trabajo
     Dim Respuesta
     Dim bolExiste As Boolean
+    Dim bolGrabado As Boolean
     Dim intI, intK, intSum As Integer
     Dim strCveBtn, strMsg, strTabX As String
     ''' <summary>
@@ -164,6 +165,7 @@ Public Class frmPdv_AltaTablaIva
                 End If
             End If
         Catch ex As Exception
+            bolExiste = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdRef.Dispose()
@@ -190,6 +192,7 @@ Public Class frmPdv_AltaTablaIva
                 End If
             End If
         Catch ex As Exception
+            bolExiste = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdRef.Dispose()
@@ -267,10 +270,16 @@ Public Class frmPdv_AltaTablaIva
 
     Private Sub Proceso_grabar()
         Try
-            ' Text that CDec cannot parse under the current culture is saved as 0.
+            ' Text that CDec cannot parse under the current culture is not saved; an empty box is
+            ' saved as 0.
             decPor = CDec(txtPor.Text)
         Catch ex As Exception
             decPor = 0
+            If txtPor.Text.Trim <> "" Then
+                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txtPor.Focus()
+                Exit Sub
+            End If
         End Try
 
         Try
@@ -289,7 +298,7 @@ Public Class frmPdv_AltaTablaIva
                 ' The audit type codes are M for change, A for add and B for delete.
                 strTipo = "M"
                 strActividad = "Modificación tabla de iva:  " & strMsg
-                Call Registra_seguridad()
+                If bolGrabado Then Call Registra_seguridad()
                 Beep()
             Else
                 ' The row is treated as existing from here on, so a repeated save without a new
@@ -307,7 +316,7 @@ Public Class frmPdv_AltaTablaIva
                 strMsg = txtCve.Text & "  " & Format(decPor, "#0.00") & "%"
                 strTipo = "A"
                 strActividad = "Alta tabla de iva:  " & strMsg
-                Call Registra_seguridad()
+                If bolGrabado Then Call Registra_seguridad()
                 Beep()
             End If
         Catch ex As Exception
@@ -335,13 +344,14 @@ Public Class frmPdv_AltaTablaIva
             strMsg = txtCve.Text & "  " & Format(decPor, "#0.00") & "%"
             strTipo = "B"
             strActividad = "Borrar tabla de iva:  " & strMsg
-            Call Registra_seguridad()
+            If bolGrabado Then Call Registra_seguridad()
             Beep()
         End If
         Call Inicializar_Campos()
     End Sub
 
     Private Sub Actualiza_datos()
+        bolGrabado = False
         Try
             cnnBDIva.ConnectionString = modstrcnnBDPdv
             cnnBDIva.Open()
@@ -349,8 +359,9 @@ Public Class frmPdv_AltaTablaIva
             ' prmDatos is reused between calls, so each caller must assign its own array before
             ' calling this.
             If prmDatos IsNot Nothing Then cmdDatos.Parameters.AddRange(prmDatos)
-            ' Failures are shown and not rethrown, so callers carry on as if the write succeeded.
+            ' Failures are shown, not rethrown; bolGrabado tells callers whether the write succeeded.
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

@@ -225,6 +225,7 @@ Public Class frmPdv_AltaTableros
             bolExiste = False
             txtDes.Text = ""
             strDes = ""
+            strNoTec = "0"
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             ' The description is read by ordinal 1 and the flag by ordinal 4. This depends on the
@@ -586,21 +587,24 @@ Public Class frmPdv_AltaTableros
         intI = 1
         ' Each line fills row intI, starting at row 1, with up to ten fields in columns 1 to 10. A
         ' missing field raises on strReg(intJ) and is caught and stored as "". Fields past the
-        ' tenth are ignored.
+        ' tenth and lines past the tenth are ignored.
         FileOpen(2, strTxt, OpenMode.Input)
-        While Not EOF(2)
-            strLinea = LineInput(2)
-            Dim strReg() As String = Split(strLinea, ",")
-            For intJ = 0 To 9
-                Try
-                    strPluTab(intI, intJ + 1) = strReg(intJ)
-                Catch ex As Exception
-                    strPluTab(intI, intJ + 1) = ""
-                End Try
-            Next
-            intI = intI + 1
-        End While
-        FileClose(2)
+        Try
+            While intI <= 10 AndAlso Not EOF(2)
+                strLinea = LineInput(2)
+                Dim strReg() As String = Split(strLinea, ",")
+                For intJ = 0 To 9
+                    Try
+                        strPluTab(intI, intJ + 1) = strReg(intJ)
+                    Catch ex As Exception
+                        strPluTab(intI, intJ + 1) = ""
+                    End Try
+                Next
+                intI = intI + 1
+            End While
+        Finally
+            FileClose(2)
+        End Try
 
         strTab = "INSERT INTO PdvTbt VALUES (" _
             & PreparaStr(strTabX) & "," _

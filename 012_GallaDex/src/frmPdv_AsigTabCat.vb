@@ -120,12 +120,6 @@ Public Class frmPdv_AsigTabCat
 
         End Try
 
-        ' File number 1 is shared with Actualizar_Linea. It stays open until FileClose(1) after
-        ' the loop.
-        FileOpen(1, strArch, OpenMode.Output)
-        strLinea = "ERRORES EN EL PROCESO DE BAJA MULTIPLE DE PLUS. PLUS NO BORRADOS...  " + strCvePlu
-        Actualizar_Linea()
-
         ' Matches every 5-character code whose first Len(strCvePlu) characters equal the prefix.
         ' For example, "311" selects 31100 to 31199. LEN is compared with the quoted '5', which
         ' SQL Server converts to the integer 5.
@@ -151,6 +145,12 @@ Public Class frmPdv_AsigTabCat
         cnnBDSum.Open()
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
         cnnBDPlu.Open()
+
+        ' Opened after the connections, so a failed open leaves no file open. File number 1 is
+        ' shared with Actualizar_Linea and stays open until FileClose(1) after the loop.
+        FileOpen(1, strArch, OpenMode.Output)
+        strLinea = "ERRORES EN EL PROCESO DE BAJA MULTIPLE DE PLUS. PLUS NO BORRADOS...  " + strCvePlu
+        Actualizar_Linea()
 
         intErr = 0 : intKont = 0
         ' Each of the three checks is logged on its own line. intErr counts reasons, not PLUs, so
@@ -253,7 +253,7 @@ Public Class frmPdv_AsigTabCat
             cnnBDPlus.Dispose()
         End Try
 
-        For intZ = 0 To davPlu.Count - 1
+        For intZ = 0 To davPlus.Count - 1
             Try
                 If Mid(davPlus(intZ)("aVec"), 22, 1) = "1" Then
                     davPlus(intZ)("aNomL") = davPlus(intZ)("aNomC")
@@ -841,6 +841,7 @@ Public Class frmPdv_AsigTabCat
 
             frmRep = New frmPdv_ImpReportes
             frmRep.ShowDialog()
+            frmRep.Dispose()
 
         Catch ex As Exception
 

@@ -39,12 +39,13 @@ Public Class frmPdv_AsignarMesas
 
     Dim strDatos As String
     Dim cmdDatos As New SqlCommand
+    Dim bolErrDatos As Boolean
 
     Dim Respuesta As Object
     ''' <summary>
     ''' This flag is shared. Leer_Zona sets it for the typed zone and Proceso_grabar reads it to
-    ''' choose between UPDATE and INSERT. Grabar_Mesa reuses it for its duplicate check and always
-    ''' leaves it True.
+    ''' choose between UPDATE and INSERT. Grabar_Mesa reuses it for its duplicate check and then
+    ''' restores the value it had.
     ''' </summary>
     Dim bolExiste As Boolean
     Dim intI As Integer
@@ -312,7 +313,7 @@ Public Class frmPdv_AsignarMesas
                 strMsg = txtCve.Text & " " & txtDes.Text
                 strTipo = "M"
                 strActividad = "Modificación zona:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then Registra_seguridad()
                 Beep()
             Else
                 ' Marked as existing before the INSERT, so a second save of the same key without a
@@ -326,7 +327,7 @@ Public Class frmPdv_AsignarMesas
                 strMsg = txtCve.Text & " " & txtDes.Text
                 strTipo = "A"
                 strActividad = "Alta zona:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then Registra_seguridad()
                 Beep()
             End If
         Catch expExc As Exception
@@ -357,12 +358,12 @@ Public Class frmPdv_AsignarMesas
             strMot = "DELETE PdvZonCdx WHERE PdvZonCdx_Zon = " & PreparaStr(txtCve.Text)
             dapMot.DeleteCommand = New SqlClient.SqlCommand(strMot, cnnBDMot)
             strDatos = strMot
-            Actualiza_datos()
+            If Not bolErrDatos Then Actualiza_datos()
 
             strMsg = txtCve.Text & " " & txtDes.Text
             strTipo = "B"
             strActividad = "Borrar zona:  " & strMsg
-            Registra_seguridad()
+            If Not bolErrDatos Then Registra_seguridad()
 
             Beep()
         End If
@@ -371,15 +372,17 @@ Public Class frmPdv_AsignarMesas
     End Sub
     ''' <summary>
     ''' Runs whatever strDatos holds, so callers must set it first. Errors are shown in a message
-    ''' box and not rethrown, so callers go on to write the audit entry either way.
+    ''' box and not rethrown; bolErrDatos is set so callers can skip the audit entry.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolErrDatos = False
         Try
             cnnBDMot.ConnectionString = modstrcnnBDPdv
             cnnBDMot.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDMot)
             cmdDatos.ExecuteNonQuery()
         Catch expExc As Exception
+            bolErrDatos = True
             MessageBox.Show(expExc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -470,7 +473,7 @@ Public Class frmPdv_AsignarMesas
         strMsg = "Zona " & strCveZon & " " & " Mesa " & strCveMes
         strTipo = "B"
         strActividad = "Borra mesa:  " & strMsg
-        Registra_seguridad()
+        If Not bolErrDatos Then Registra_seguridad()
         Beep()
         If strCveZon = "" Then
         Else
@@ -481,8 +484,8 @@ Public Class frmPdv_AsignarMesas
     Private Sub txtMesa_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMesa.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' Left-pads to the six-digit MaxLength, e.g. "12" becomes "000012". An empty box
-            ' becomes "000000", so the empty check in Grabar_Mesa never fires from this box.
-            txtMesa.Text = StrDup(6 - Len(txtMesa.Text), "0") & txtMesa.Text
+            ' stays empty, so the empty check in Grabar_Mesa rejects it.
+            If Len(txtMesa.Text) > 0 Then txtMesa.Text = StrDup(6 - Len(txtMesa.Text), "0") & txtMesa.Text
             strCveMes = txtMesa.Text
             Grabar_Mesa()
         End If
@@ -499,6 +502,7 @@ Public Class frmPdv_AsignarMesas
             Exit Sub
         End If
 
+        Dim bolZona As Boolean = bolExiste
         bolExiste = False
         ' The duplicate check only covers the tables loaded for the current zone. The same table
         ' in another zone is not detected here.
@@ -529,7 +533,7 @@ Public Class frmPdv_AsignarMesas
                 strMsg = "Zona " & strCveZon & " " & " Mesa " & strCveMes
                 strTipo = "A"
                 strActividad = "Asignar mesa:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then Registra_seguridad()
 
                 If strCveZon = "" Then
                 Else
@@ -550,6 +554,7 @@ Public Class frmPdv_AsignarMesas
         Finally
             dapMot.Dispose()
         End Try
+        bolExiste = bolZona
         Exit Sub
     End Sub
 

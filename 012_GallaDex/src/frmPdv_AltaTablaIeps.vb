@@ -312,10 +312,15 @@ Public Class frmPdv_AltaTablaIeps
 
     Private Sub Proceso_grabar()
         Try
-            ' A percentage that cannot be converted, including an empty box, is saved as 0.
+            ' A percentage that cannot be converted is not saved; an empty box is saved as 0.
             decPor = CDec(txtPor.Text)
         Catch ex As Exception
             decPor = 0
+            If txtPor.Text.Trim <> "" Then
+                MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txtPor.Focus()
+                Exit Sub
+            End If
         End Try
 
         Try

@@ -58,6 +58,7 @@ Public Class frmPdv_AltaTableros
     Dim Respuesta
     Dim bolExiste As Boolean
     Dim bolExistePlu As Boolean
+    Dim bolErrDatos As Boolean
     Dim intI As Integer
     Dim intK As Integer
     Dim intJ As Integer
@@ -324,7 +325,7 @@ Public Class frmPdv_AltaTableros
                 End Try
                 strTipo = "M"
                 strActividad = "Modificación Tablero:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then Registra_seguridad()
                 Beep()
             Else
                 ' After saving a new board it counts as existing, so a second save in the same
@@ -348,7 +349,7 @@ Public Class frmPdv_AltaTableros
                 End Try
                 strTipo = "A"
                 strActividad = "Alta tablero:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then Registra_seguridad()
                 Beep()
             End If
         Catch ex As Exception
@@ -426,7 +427,7 @@ Public Class frmPdv_AltaTableros
             strTab = "DELETE PdvTbc WHERE PdvTbc_Tab = " & PreparaStr(txtCve.Text)
             dapTab.DeleteCommand = New SqlCommand(strTab, cnnBDTab)
             strDatos = strTab
-            Actualiza_datos()
+            If Not bolErrDatos Then Actualiza_datos()
             strMsg = txtCve.Text
             Try
                 strMsg = strMsg & " " & txtDes.Text.Trim
@@ -434,7 +435,7 @@ Public Class frmPdv_AltaTableros
             End Try
             strTipo = "B"
             strActividad = "Borrar tablero:  " & strMsg
-            Registra_seguridad()
+            If Not bolErrDatos Then Registra_seguridad()
             Beep()
         End If
 
@@ -461,16 +462,18 @@ Public Class frmPdv_AltaTableros
     End Function
 
     ''' <summary>
-    ''' Opens and closes its own connection for each statement. Errors are shown and swallowed, so
-    ''' callers go on to log the activity whether or not the statement ran.
+    ''' Opens and closes its own connection for each statement. Errors are shown and swallowed;
+    ''' bolErrDatos is set so callers can skip logging the activity.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolErrDatos = False
         Try
             cnnBDTab.ConnectionString = modstrcnnBDPdv
             cnnBDTab.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDTab)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -615,6 +618,7 @@ Public Class frmPdv_AltaTableros
         dapTab.InsertCommand = New SqlCommand(strTab, cnnBDPdv)
         strDatos = strTab
         Actualiza_datos()
+        If bolErrDatos Then intErr = 1 : Exit Sub
         ' Grabar_Cardex takes the board key from txtCve. Setting it here also fires the
         ' TextChanged lookup, because bLoad is already False.
         txtCve.Text = strTabX
@@ -959,8 +963,8 @@ Public Class frmPdv_AltaTableros
                 If Respuesta = MsgBoxResult.Yes Then
                     Registrar_Tablero()
                     Beep()
-                    ' intErr is 1 only when the board already existed, and in that case nothing
-                    ' was written.
+                    ' intErr is 1 when the board already existed or its row could not be written,
+                    ' and in that case nothing was written.
                     If intErr = 0 Then
                         strMsg = "Alta de tabero: " & strTabX
                         strTipo = "A"

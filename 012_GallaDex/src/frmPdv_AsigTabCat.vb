@@ -20,7 +20,7 @@ Public Class frmPdv_AsigTabCat
     Private decPre1, decPre2, decPre3, decPre4, decPre5, decPre6, decPre7, decPre8, decPre9 As Decimal
     Private intBtn, intI, intSum, intErr, intKont, intZ As Integer
     Private bLoad As Boolean = True, Respuesta As Object, intAut, intJ As Integer, intMaxOpc As Integer = 1, ctrlMenu(1) As ToolStripMenuItem
-    Private bolExiste, bolErr, bolStaErr, bolExistePlu As Boolean
+    Private bolExiste, bolErr, bolStaErr, bolExistePlu, bolErrDatos As Boolean
 
     Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The 32-bit tools folder is under "programfiles(x86)" when the process reports AMD64.
@@ -468,14 +468,16 @@ Public Class frmPdv_AsigTabCat
     End Sub
 
     ''' <summary>
-    ''' cnnBDPlu must be open. Errors are shown and not rethrown, so callers still write their
-    ''' security log entry.
+    ''' cnnBDPlu must be open. Errors are shown and not rethrown; bolErrDatos is set so callers can
+    ''' skip their security log entry.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolErrDatos = False
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDPlu)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -763,7 +765,7 @@ Public Class frmPdv_AsigTabCat
         strTipo = "M"
         ' The log text names txtTab even when the board was cleared.
         strActividad = "Modifica a tablero " & txtTab.Text & " en Plus " & strMsg
-        Registra_seguridad()
+        If Not bolErrDatos Then Registra_seguridad()
 
 
         cnnBDPlu.Close()

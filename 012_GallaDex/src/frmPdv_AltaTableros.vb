@@ -59,6 +59,7 @@ Public Class frmPdv_AltaTableros
     Dim bolExiste As Boolean
     Dim bolExistePlu As Boolean
     Dim bolErrDatos As Boolean
+    Dim bolErrRef As Boolean
     Dim intI As Integer
     Dim intK As Integer
     Dim intJ As Integer
@@ -445,6 +446,7 @@ Public Class frmPdv_AltaTableros
 
     Private Function ValidaBaja() As Boolean
 
+        bolErrRef = False
         Leer_Pos()
         ' Only the first blocking terminal or PLU is named.
         If davPos.Count Then
@@ -458,7 +460,7 @@ Public Class frmPdv_AltaTableros
             MessageBox.Show("El tablero está asignado al plu " & davPlu.Item(0)("aCve"), "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
-        Return True
+        Return Not bolErrRef
     End Function
 
     ''' <summary>
@@ -846,6 +848,7 @@ Public Class frmPdv_AltaTableros
                 davPlu = dasPlu.Tables("TabPlu").DefaultView
             End If
         Catch ex As Exception
+            bolErrRef = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlu.Dispose()
@@ -874,6 +877,7 @@ Public Class frmPdv_AltaTableros
                 davPos = dasPos.Tables("TabPos").DefaultView
             End If
         Catch ex As Exception
+            bolErrRef = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPos.Dispose()

@@ -240,6 +240,23 @@ Public Class SmallCatalogueTests
     End Sub
 
     <Fact>
+    Public Sub An_ieps_table_a_plu_uses_is_not_deleted()
+        Exec(fx.Db, "DELETE PdvIeps WHERE PdvIeps_Cve = @p0", "08")
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10908")
+        Exec(fx.Db, "INSERT INTO PdvIeps (PdvIeps_Cve, PdvIeps_Porc) VALUES (@p0, @p1)", "08", 8D)
+        ' The PLU's IEPS table is characters 99-100 of its vector.
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Vec) VALUES (@p0, @p1, @p1, @p2, @p3)", "10908", "REFRESCO CON IEPS 8", 1D, StrDup(98, "0") & "08")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaTablaIeps)(fx,
+            Sub(frm)
+                Typed(frm, "txtCve", "08")
+                Click(frm, "CortarToolStripButton")
+            End Sub, confirm:=True)
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10908")
+        Assert.True(Count("SELECT COUNT(*) FROM PdvIeps WHERE PdvIeps_Cve = @p0", "08") = 1, "IEPS 08 deleted" & Said(seen))
+        Assert.Contains(seen, Function(m) m.Contains("asignada a un plu"))
+    End Sub
+
+    <Fact>
     Public Sub A_pos_message_line_is_saved_read_back_edited_copied_to_another_terminal_and_deleted()
         Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve IN ('93','94','55')")
         For Each cve In {"93", "94"}

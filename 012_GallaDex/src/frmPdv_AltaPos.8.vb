@@ -517,6 +517,8 @@ Partial Public Class frmPdv_AltaPos
             End If
 
         Catch ex1 As Exception
+            davBas = New DataView
+            MessageBox.Show(ex1.Message.ToString)
         Finally
             dapBas.Dispose()
             dasBas.Dispose()

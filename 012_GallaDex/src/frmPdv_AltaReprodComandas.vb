@@ -95,6 +95,7 @@ Public Class frmPdv_AltaReprodComandas
         ' Actualiza_datos builds its command from strDatos, not strImp.
         strDatos = strImp
         Actualiza_datos()
+        If bolError Then Exit Sub
         Try
             ' Only the first 15 characters go into the log, which covers the first three slots.
             ' Codes in slots 4 and 5 are not recorded.
@@ -543,6 +544,7 @@ Public Class frmPdv_AltaReprodComandas
 
     Private Sub Actualiza_datos()
         Try
+            bolError = False
             cnnBDImp.ConnectionString = modstrcnnBDPdv
             cnnBDImp.Open()
 
@@ -554,6 +556,7 @@ Public Class frmPdv_AltaReprodComandas
             Exit Sub
 
         Catch exc As Exception
+            bolError = True
             MessageBox.Show(exc.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

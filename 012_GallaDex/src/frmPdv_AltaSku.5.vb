@@ -4,6 +4,8 @@ Imports GallaDex.My.Resources
 Partial Public Class frmPdv_AltaSku
     Inherits System.Windows.Forms.Form
 
+    Private bolErrActualiza As Boolean
+
 #Region "Borrar Sku..."
     Private Sub Proceso_Borrar()
         Beep()
@@ -20,23 +22,27 @@ Partial Public Class frmPdv_AltaSku
             dapSku.DeleteCommand = New SqlCommand(strSku, cnnBDSku)
             strDatos = strSku
             ' Actualiza_datos runs the text in strDatos, not DeleteCommand, on cnnBDPdv. Errors
-            ' are only shown, so the steps below still run if the delete fails.
+            ' are shown, and a failed delete skips the steps below.
             Actualiza_datos()
+            If bolErrActualiza Then
+                Exit Sub
+            End If
             If mCnxBdRfc = 1 Then                             ' 2018-07-17.2
                 strSku = "DELETE RfcSku WHERE RfcSku_Cve = " & PreparaStr(txtCve.Text)
                 dapSku.DeleteCommand = New SqlCommand(strSku, cnnBDSku)
                 strDatos = strSku
                 Actualiza_datosRFC()
             End If
-            ' This must run before Registra_seguridad because it builds strMsg. strMsg is only
-            ' rebuilt when a change is detected; otherwise it keeps its earlier text.
+            ' This must run before Registra_seguridad because it builds strMsg. strMsg starts as
+            ' the code and is rebuilt when a change is detected.
+            strMsg = txtCve.Text
             Asignar_VecSeg()             '2018-10-04
             strTipo = "B"
             strActividad = "Borrar Upc / Sku:  " & strMsg     '2018-10-04
             Registra_seguridad()   '2018-09-20
             Beep()
         End If
-        ' The fields are cleared whether or not the user confirmed.
+        ' The fields are cleared whether or not the user confirmed, unless the delete failed.
         Inicializar_Campos()
     End Sub
     ''' <summary>
@@ -44,12 +50,14 @@ Partial Public Class frmPdv_AltaSku
     ''' at the end of each call.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolErrActualiza = False
         Try
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolErrActualiza = True
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -102,6 +102,25 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
+    Public Sub A_new_pos_terminal_is_saved_with_the_location_typed()
+        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve = @p0", "17")
+        Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = @p0", "171")
+        Exec(fx.Db, "DELETE PdvLoc WHERE PdvLoc_Cve = @p0", "6")
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des) VALUES (@p0, @p1)", "171", "TABLERO JARDIN")
+        Exec(fx.Db, "INSERT INTO PdvLoc (PdvLoc_Cve, PdvLoc_Des) VALUES (@p0, @p1)", "6", "JARDIN")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPos)(fx,
+            Sub(frm)
+                Typed(frm, "txtCve", "17")
+                Typed(frm, "txtDes", "CAJA JARDIN")
+                Typed(frm, "txtTabIni", "171")
+                Typed(frm, "txtLoc", "6")
+                Run(frm, "Proceso_grabar")
+            End Sub)
+        Dim strLoc = Convert.ToString(Scalar(fx.Db, "SELECT PdvPos_Loc FROM PdvPos WHERE PdvPos_Cve = @p0", "17")).Trim
+        Assert.True(strLoc = "6", "PdvPos_Loc: " & strLoc & "; messages: " & String.Join(" | ", seen))
+    End Sub
+
+    <Fact>
     Public Sub A_new_printer_is_saved_in_PdvImp()
         Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve = @p0", "005")
         Dim seen = OnScreen(Of GallaDex.frmPdv_AltaImpresoras)(fx,

@@ -520,7 +520,7 @@ Partial Public Class FrmPos_AdmMesas
         If Mid(mVecPos, 61, 1) = "1" Then
             ' If the configured style is a colour, the selected section shows DarkRed. If it is an
             ' image, a fixed highlight image is used instead.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 strAdj = "DarkRed"
                 strImgX = strAdj
                 Call Leer_Color()
@@ -565,7 +565,7 @@ Partial Public Class FrmPos_AdmMesas
         Exhibir_Mesas()
         Call Activar_ColoresAzul()
         If Mid(mVecPos, 61, 1) = "1" Then
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 strAdj = "DarkRed"
                 strImgX = strAdj
                 Call Leer_Color()
@@ -610,7 +610,7 @@ Partial Public Class FrmPos_AdmMesas
         Exhibir_Mesas()
         Call Activar_ColoresAzul()
         If Mid(mVecPos, 61, 1) = "1" Then
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 strAdj = "DarkRed"
                 strImgX = strAdj
                 Call Leer_Color()
@@ -655,7 +655,7 @@ Partial Public Class FrmPos_AdmMesas
         Exhibir_Mesas()
         Call Activar_ColoresAzul()
         If Mid(mVecPos, 61, 1) = "1" Then
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 strAdj = "DarkRed"
                 strImgX = strAdj
                 Call Leer_Color()
@@ -700,7 +700,7 @@ Partial Public Class FrmPos_AdmMesas
         Exhibir_Mesas()
         Call Activar_ColoresAzul()
         If Mid(mVecPos, 61, 1) = "1" Then
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 strAdj = "DarkRed"
                 strImgX = strAdj
                 Call Leer_Color()
@@ -1099,7 +1099,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec1.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         strImgX = strAdj
                         Call Leer_Color()
                         Try
@@ -1116,7 +1116,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec2.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         strImgX = strAdj
                         Call Leer_Color()
                         Try
@@ -1133,7 +1133,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec3.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         strImgX = strAdj
                         Call Leer_Color()
                         Try
@@ -1150,7 +1150,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec4.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         strImgX = strAdj
                         Call Leer_Color()
                         Try
@@ -1167,7 +1167,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec5.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         strImgX = strAdj
                         Call Leer_Color()
                         Try
@@ -1191,7 +1191,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec1.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Call Leer_Color()
                         Try
                             btnSec1.BackColor = strColor
@@ -1207,7 +1207,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec2.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Call Leer_Color()
                         Try
                             btnSec2.BackColor = strColor
@@ -1223,7 +1223,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec3.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Call Leer_Color()
                         Try
                             btnSec3.BackColor = strColor
@@ -1239,7 +1239,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec4.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Call Leer_Color()
                         Try
                             btnSec4.BackColor = strColor
@@ -1255,7 +1255,7 @@ Partial Public Class FrmPos_AdmMesas
                         btnSec5.BackColor = colCol
                     Catch ex As Exception
                     End Try
-                    If Mid(strAdj, 1, 3) <> "C:\" Then
+                    If Mid(strAdj, 2, 2) <> ":\" Then
                         Call Leer_Color()
                         Try
                             btnSec5.BackColor = strColor
@@ -1291,7 +1291,7 @@ Partial Public Class FrmPos_AdmMesas
                 btnSec5.BackColor = Colo
             Catch ex As Exception
             End Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Leer_Color()
                 Try
                     btnSec1.BackColor = strColor
@@ -1301,7 +1301,7 @@ Partial Public Class FrmPos_AdmMesas
             Else
                 btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             End If
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Leer_Color()
                 Try
                     btnSec2.BackColor = strColor
@@ -1311,7 +1311,7 @@ Partial Public Class FrmPos_AdmMesas
             Else
                 btnSec2.BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             End If
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Leer_Color()
                 Try
                     btnSec3.BackColor = strColor
@@ -1321,7 +1321,7 @@ Partial Public Class FrmPos_AdmMesas
             Else
                 btnSec3.BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             End If
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Leer_Color()
                 Try
                     btnSec4.BackColor = strColor
@@ -1331,7 +1331,7 @@ Partial Public Class FrmPos_AdmMesas
             Else
                 btnSec4.BackgroundImage = System.Drawing.Image.FromFile(strAdj)
             End If
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Leer_Color()
                 Try
                     btnSec5.BackColor = strColor
@@ -1602,8 +1602,8 @@ Partial Public Class FrmPos_AdmMesas
         End Try
         Try
             ' aImg holds either an image path or a colour name. Everywhere below, a value starting
-            ' with exactly "C:\" is loaded as a file. Anything else, including "c:\" or another
-            ' drive, goes through Leer_Color as a KnownColor name.
+            ' with a drive letter and ":\" is loaded as a file. Anything else goes through
+            ' Leer_Color as a KnownColor name.
             strAdj = davBas7.Item(intI)("aImg").Trim
         Catch ex As Exception
             strAdj = ""
@@ -1649,7 +1649,7 @@ Partial Public Class FrmPos_AdmMesas
             Case 1
                 btn(intI).ForeColor = Color.White
         End Select
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             Try
@@ -1694,7 +1694,7 @@ Partial Public Class FrmPos_AdmMesas
             End Select
         Catch ex As Exception
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -436,9 +436,9 @@ Public Class FrmPos_AsignarPago
         Catch ex As Exception
         End Try
         Try
-            ' An aImg value starting with "C:\" is loaded as an image file. Any other value is
-            ' taken as a color name. The test is case-sensitive, so "c:\" counts as a color name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' An aImg value starting with a drive letter and ":\" is loaded as an image file. Any
+            ' other value is taken as a color name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -561,7 +561,7 @@ Public Class FrmPos_AsignarPago
             Case 1  'Blanco
                 intB7(intBtn).ForeColor = Color.White
         End Select
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

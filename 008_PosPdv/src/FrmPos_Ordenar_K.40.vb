@@ -174,9 +174,9 @@ Partial Public Class frmPos_Ordenar_K
             End Select
         Catch ex As Exception
         End Try
-        ' A value starting with "C:\" is taken as an image file; anything else is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is taken as an image file; anything else
+        ' is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB2(intBtnT).BackgroundImage = Nothing
             Catch ex As Exception
@@ -325,7 +325,7 @@ Partial Public Class frmPos_Ordenar_K
 
         End Try
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

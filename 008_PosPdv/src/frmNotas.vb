@@ -546,9 +546,9 @@ Public Class frmNotas
 
         End Try
 
-        ' An entry starting with "C:\" is loaded as an image file. Anything else is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then 'FONDO COLOR
+        ' An entry starting with a drive letter and ":\" is loaded as an image file. Anything else
+        ' is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then 'FONDO COLOR
 
             Try
                 intB7(intBtn).BackgroundImage = Nothing

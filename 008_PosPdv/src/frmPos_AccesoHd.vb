@@ -200,9 +200,9 @@ Public Class frmPos_AccesoHd
         Catch ex As Exception
         End Try
 
-        ' An aImg value not starting with "C:\" is taken as a colour name, otherwise as an image
-        ' file path.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg value not starting with a drive letter and ":\" is taken as a colour name,
+        ' otherwise as an image file path.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

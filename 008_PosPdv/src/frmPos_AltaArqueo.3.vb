@@ -525,9 +525,9 @@ Partial Public Class frmPos_AltaArqueo
         Catch eBtn As Exception
         End Try
 
-        ' Only a value starting with "C:\" in this exact case is loaded as an image file; anything
+        ' Only a value starting with a drive letter and ":\" is loaded as an image file; anything
         ' else, including empty, goes to Leer_Color as strImgX.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch eBtn As Exception

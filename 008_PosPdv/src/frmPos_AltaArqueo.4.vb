@@ -32,9 +32,9 @@ Partial Public Class frmPos_AltaArqueo
         Catch ex As Exception
         End Try
         Try
-            ' Only values starting exactly with "C:\" are loaded as image files; anything else is
-            ' taken as a colour name and read through Leer_Color.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only values starting with a drive letter and ":\" are loaded as image files; anything
+            ' else is taken as a colour name and read through Leer_Color.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

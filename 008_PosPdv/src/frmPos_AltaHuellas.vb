@@ -405,9 +405,9 @@ Public Class frmPos_AltaHuellas
             End Select
         Catch ex As Exception
         End Try
-        ' A value starting with "C:\" is taken as an image file path; anything else is looked up
-        ' as a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is taken as an image file path; anything
+        ' else is looked up as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

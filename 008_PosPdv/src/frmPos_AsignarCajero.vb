@@ -654,9 +654,9 @@ Public Class frmPos_AsignarCajero
 
         End Try
         Try
-            ' Only values starting with "C:\" are treated as image files. Anything else, including
-            ' paths on other drives, is read as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only values starting with a drive letter and ":\" are treated as image files. Anything
+            ' else is read as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -872,7 +872,7 @@ Public Class frmPos_AsignarCajero
         Catch ex As Exception
 
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -938,7 +938,7 @@ Public Class frmPos_AsignarCajero
             Case 1
                 btn(intI).ForeColor = Color.White
         End Select
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             Try

@@ -228,10 +228,10 @@ Partial Public Class frmPos_AsignarCredito
                         ' Turning it off needs no check.
                         If Mid(mVecEmp, 116, 1) = "1" Then
                             bolImpDet = True
-                            ' A setting that does not start with "C:\" is taken as a colour name.
-                            ' Because strAdj is then overwritten with "Red" or "Green", later
-                            ' clicks stay on the colour path.
-                            If Mid(strAdj, 1, 3) <> "C:\" Then
+                            ' A setting that does not start with a drive letter and ":\" is taken
+                            ' as a colour name. Because strAdj is then overwritten with "Red" or
+                            ' "Green", later clicks stay on the colour path.
+                            If Mid(strAdj, 2, 2) <> ":\" Then
                                 strAdj = "Red"
                                 strImgX = strAdj
                                 Call Leer_Color()
@@ -262,7 +262,7 @@ Partial Public Class frmPos_AsignarCredito
 
                     Case True
                         bolImpDet = False
-                        If Mid(strAdj, 1, 3) <> "C:\" Then
+                        If Mid(strAdj, 2, 2) <> ":\" Then
                             strAdj = "Green"
                             strImgX = strAdj
                             Call Leer_Color()
@@ -468,7 +468,7 @@ Partial Public Class frmPos_AsignarCredito
 
         ' Colour names are looked up through cmbWebColor, so the combo must be filled before the
         ' buttons are loaded.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -22,9 +22,9 @@ Partial Public Class frmPos_AsignarCredito
         End Try
 
         Try
-            ' Only text starting exactly with "C:\" is loaded as an image. Any other drive, or
-            ' lowercase "c:\", takes the color branch.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only text starting with a drive letter and ":\" is loaded as an image. Anything else
+            ' takes the color branch.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -143,7 +143,7 @@ Partial Public Class frmPos_AsignarCredito
                 btn(intI).ForeColor = Color.White
         End Select
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

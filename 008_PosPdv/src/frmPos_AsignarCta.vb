@@ -343,9 +343,9 @@ Public Class frmPos_AsignarCta
         Catch ex As Exception
         End Try
         Try
-            ' A value starting with "C:\" is loaded as an image file. Anything else is taken as a
-            ' colour name.
-            If Mid$(strAdj, 1, 3) <> "C:\" Then
+            ' A value starting with a drive letter and ":\" is loaded as an image file. Anything
+            ' else is taken as a colour name.
+            If Mid$(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -202,7 +202,7 @@ Public Class frmPos_AsignarEst
                 btn(intI).ForeColor = Color.White
         End Select
         '--- ADJUNTAR IMAGEN O COLOR
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             Try
@@ -251,7 +251,7 @@ Public Class frmPos_AsignarEst
         Catch ex As Exception
         End Try
         '--- ADJUNTAR IMAGEN O COLOR
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

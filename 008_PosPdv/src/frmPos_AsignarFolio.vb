@@ -376,10 +376,9 @@ Public Class frmPos_AsignarFolio
         Catch ex As Exception
         End Try
         Try
-            ' An aImg beginning with "C:\" is loaded as an image file. Anything else, including
-            ' empty, is taken as a KnownColor name. The test is case-sensitive, so "c:\" goes the
-            ' colour way.
-            If Not Mid(strAdj, 1, 3) = "C:\" Then
+            ' An aImg beginning with a drive letter and ":\" is loaded as an image file. Anything
+            ' else, including empty, is taken as a KnownColor name.
+            If Not Mid(strAdj, 2, 2) = ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -417,9 +417,9 @@ salirEnter:
         Catch ex As Exception
         End Try
         Try
-            ' Only a value starting with "C:\" is loaded as an image file. Anything else,
-            ' including paths on other drives, is taken as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only a value starting with a drive letter and ":\" is loaded as an image file.
+            ' Anything else is taken as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

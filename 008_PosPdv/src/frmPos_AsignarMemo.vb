@@ -1094,9 +1094,10 @@ Public Class frmPos_AsignarMemo
             End Select
         Catch ex As Exception
         End Try
-        ' aImg holds either a file path or a colour name. Anything not starting with "C:\" is
-        ' looked up as a KnownColor name such as "Red"; otherwise it is loaded as an image file.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' aImg holds either a file path or a colour name. Anything not starting with a drive
+        ' letter and ":\" is looked up as a KnownColor name such as "Red"; otherwise it is loaded
+        ' as an image file.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -1332,7 +1333,7 @@ Public Class frmPos_AsignarMemo
         End Try
 
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -1460,7 +1461,7 @@ Public Class frmPos_AsignarMemo
         Catch ex As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

@@ -553,7 +553,7 @@ Public Class frmPos_AsignarNombre
         Catch ex As Exception
         End Try
         '==> Color
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -699,7 +699,7 @@ Public Class frmPos_AsignarNombre
         Catch ex As Exception
         End Try
         '==> Color
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try
@@ -863,7 +863,7 @@ Public Class frmPos_AsignarNombre
         End Try
         Try
             '==> Color
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

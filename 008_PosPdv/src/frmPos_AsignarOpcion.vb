@@ -192,9 +192,9 @@ Public Class frmPos_AsignarOpcion
         Catch myEx
         End Try
         'prepara el background si es que tiene
-        If Mid$(strAdj, 1, 3) <> "C:\" Then
-            ' Only a value starting with "C:\" is taken as an image file. Anything else, including
-            ' an empty value, is read as a KnownColor name.
+        If Mid$(strAdj, 2, 2) <> ":\" Then
+            ' Only a value starting with a drive letter and ":\" is taken as an image file. Anything
+            ' else, including an empty value, is read as a KnownColor name.
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch myEx

@@ -206,9 +206,9 @@ Public Class frmPos_AsignarOpcionEfe
         End Try
 
 
-        ' A value starting with "C:\" is loaded as an image file. Anything else is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Anything
+        ' else is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'Cargar la imagen del boton
             Try
                 intB7(intBtn).BackgroundImage = Nothing

@@ -188,9 +188,10 @@ Public Class frmPos_AsignarProp
 
         End Try
 
-        ' aImg holds either a file path starting with "C:\" or a KnownColor name. An empty or
-        ' unresolved name gives Color.Empty, which restores the default background.
-        If Mid$(strAdj, 1, 3) <> "C:\" Then
+        ' aImg holds either a file path starting with a drive letter and ":\" or a KnownColor
+        ' name. An empty or unresolved name gives Color.Empty, which restores the default
+        ' background.
+        If Mid$(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try
@@ -248,7 +249,7 @@ Public Class frmPos_AsignarProp
 
         End Try
 
-        If Mid$(strAdj, 1, 3) <> "C:\" Then
+        If Mid$(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -578,9 +578,9 @@ Public Class frmPos_AsignarPropina
         End Try
 
         Try
-            ' A value starting with "C:\" is taken as an image file path, and anything else as a
-            ' KnownColor name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value starting with a drive letter and ":\" is taken as an image file path, and
+            ' anything else as a KnownColor name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -739,7 +739,7 @@ Public Class frmPos_AsignarPropina
 
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -916,7 +916,7 @@ Public Class frmPos_AsignarPropina
                 btn(intI).ForeColor = Color.White
         End Select
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

@@ -38,9 +38,9 @@ Partial Public Class frmPos_AsignarRecompensa
         Catch ex As Exception
             e = ex
         End Try
-        ' A value starting with "C:\" is loaded as an image file; anything else is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file; anything else
+        ' is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 Dim b As Image 'System.Drawing.Image
                 intB7(intBtn).BackgroundImage = b
@@ -300,7 +300,7 @@ Partial Public Class frmPos_AsignarRecompensa
         End Try
         Try
 
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     Dim b As Image 'System.Drawing.Image
                     intB3(intBtn).BackgroundImage = b
@@ -427,7 +427,7 @@ Partial Public Class frmPos_AsignarRecompensa
         Catch ex As Exception
             e = ex
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

@@ -200,9 +200,9 @@ Public Class frmPos_AsignarRepAud
         End Select
 
         ''**************************//
-        If Mid(strAdj, 1, 3) <> "C:\" Then
-            ' A value not starting with "C:\" is taken as a colour name. An empty one gives
-            ' Color.Empty, which resets BackColor to its default.
+        If Mid(strAdj, 2, 2) <> ":\" Then
+            ' A value not starting with a drive letter and ":\" is taken as a colour name. An empty
+            ' one gives Color.Empty, which resets BackColor to its default.
             strImgX = strAdj
             Call Leer_Color()
             Try
@@ -249,7 +249,7 @@ Public Class frmPos_AsignarRepAud
         End Select
 
         ''**************************//
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

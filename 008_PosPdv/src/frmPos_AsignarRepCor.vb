@@ -211,9 +211,9 @@ Public Class frmPos_AsignarRepCor
             Case 1
                 btn(intI).ForeColor = Color.White
         End Select
-        ' A value starting with "C:\" is loaded as an image file. Any other value is looked up as
-        ' a KnownColor name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Any other
+        ' value is looked up as a KnownColor name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             'Color
@@ -265,7 +265,7 @@ Public Class frmPos_AsignarRepCor
         Catch ex As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'Imagen
             Try
                 intB7(intBtn).BackgroundImage = (Nothing)

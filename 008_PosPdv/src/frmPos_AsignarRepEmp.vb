@@ -187,9 +187,9 @@ Public Class frmPos_AsignarRepEmp
             Case 1
                 btn(intI).ForeColor = Color.White
         End Select
-        ' An aImg starting with "C:\" is loaded as an image file. Any other value is taken as a
-        ' colour name. The prefix check is case-sensitive, so "c:\" counts as a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg starting with a drive letter and ":\" is loaded as an image file. Any other
+        ' value is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             Try
@@ -232,7 +232,7 @@ Public Class frmPos_AsignarRepEmp
             End Select
         Catch ex As Exception
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

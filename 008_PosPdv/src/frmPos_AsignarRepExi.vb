@@ -215,9 +215,9 @@ Public Class frmPos_AsignarRepExi
                 btn(intI).ForeColor = Color.White
         End Select
 
-        ' Only values starting with "C:\" are loaded as image files. Anything else is taken as a
-        ' KnownColor name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' Only values starting with a drive letter and ":\" are loaded as image files. Anything
+        ' else is taken as a KnownColor name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Call Leer_Color()
             Try
@@ -263,7 +263,7 @@ Public Class frmPos_AsignarRepExi
                 intB7(intBtn).ForeColor = Color.White
         End Select
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

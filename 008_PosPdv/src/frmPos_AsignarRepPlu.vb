@@ -201,9 +201,9 @@ Public Class frmPos_AsignarRepPlu
         Catch ex As Exception
         End Try
 
-        ' A value starting with "C:\" is loaded as an image file. Anything else, including an
-        ' empty value or "c:\" in lower case, is treated as a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Anything
+        ' else, including an empty value, is treated as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try
@@ -255,7 +255,7 @@ Public Class frmPos_AsignarRepPlu
         Catch ex As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -393,10 +393,10 @@ Public Class frmPos_AsignarSexo
         Catch ex As Exception
         End Try
         Try
-            ' aImg holds either a full path beginning with the exact prefix "C:\" or a KnownColor
+            ' aImg holds either a full path beginning with a drive letter and ":\" or a KnownColor
             ' name. An empty value counts as a colour name and resolves to Color.Empty, which lets
             ' the button take its parent's background.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -534,7 +534,7 @@ Public Class frmPos_AsignarSexo
         End Select
         ' Unlike the number pad path, ForeColor, the image, the text and the font here are set
         ' outside Try blocks. intBtn must already be 1 or 2.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -374,9 +374,9 @@ Public Class frmPos_AsignarSilla
 
         End Try
         Try
-            ' Only a value starting with "C:\" in that exact case is loaded as an image file; any
+            ' Only a value starting with a drive letter and ":\" is loaded as an image file; any
             ' other value is taken as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

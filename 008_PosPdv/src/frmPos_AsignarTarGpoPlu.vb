@@ -150,9 +150,9 @@ Public Class frmPos_AsignarTarGpoPlu
             End Select
         Catch ex As Exception
         End Try
-        ' A value starting with "C:\" is loaded as an image file. Any other value is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Any other
+        ' value is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try : btn(intI).BackColor = strColor : Catch ex As Exception : btn(intI).BackColor = Nothing : End Try
@@ -184,7 +184,7 @@ Public Class frmPos_AsignarTarGpoPlu
             End Select
         Catch ex As Exception
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try : intB7(intBtn).BackgroundImage = Nothing : Catch ex As Exception : End Try
             strImgX = strAdj
             Leer_Color()

@@ -631,9 +631,9 @@ Public Class frmPos_AsignarTarjeta
             End Select
         Catch ex As Exception
         End Try
-        ' Only a path starting with "C:\", compared case-sensitively, is loaded as an image. Any
+        ' Only a path starting with a drive letter and ":\" is loaded as an image. Any
         ' other value gives a flat background in strColor.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -310,9 +310,9 @@ Public Class frmPos_AsignarTel
         Try : intB3(intBtn).BackgroundImage = Nothing : Catch ex As Exception : End Try
         Try : intB3(intBtn).BackColor = Nothing : Catch ex As Exception : End Try
         Try
-            ' An aImg starting with "C:\" is loaded as an image file. Any other value is taken as
-            ' a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' An aImg starting with a drive letter and ":\" is loaded as an image file. Any other
+            ' value is taken as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try : intB3(intBtn).BackgroundImage = Nothing : Catch ex As Exception : End Try
                 strImgX = strAdj
                 Leer_Color()

@@ -48,8 +48,9 @@ Partial Public Class frmPos_AsignarTelefono
 
         End Try
 
-        ' Only a C:\ path loads an image from disk; anything else is treated as a colour entry.
-        If Mid(strAdj, 1, 3) <> "C:\" Then 'Verifica si tiene dirección C:, sino Imagen X
+        ' Only a path starting with a drive letter and ":\" loads an image from disk; anything
+        ' else is treated as a colour entry.
+        If Mid(strAdj, 2, 2) <> ":\" Then 'Verifica si tiene dirección C:, sino Imagen X
 
             strImgX = strAdj
             Leer_Color()

@@ -287,9 +287,9 @@ Public Class frmPos_AsignarTiempo
         End Try
         '*** Exhibir Botones ***
         Try
-            ' An aImg value starting with "C:\" is loaded as an image file. Any other value is
-            ' treated as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' An aImg value starting with a drive letter and ":\" is loaded as an image file. Any
+            ' other value is treated as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 '*** Limpiar Imagen ***
                 Try
                     intB3(intBtn).BackgroundImage = Nothing

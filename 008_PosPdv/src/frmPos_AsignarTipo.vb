@@ -498,10 +498,9 @@ Public Class frmPos_AsignarTipo
         Catch ex As Exception
         End Try
         Try
-            ' A value that does not begin with exactly "C:\" is taken as a colour name, not an
-            ' image path. An image on another drive, or written as "c:\", ends up as a colour
-            ' lookup.
-            If Microsoft.VisualBasic.Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value that does not begin with a drive letter and ":\" is taken as a colour name,
+            ' not an image path.
+            If Microsoft.VisualBasic.Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB4(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -633,7 +632,7 @@ Public Class frmPos_AsignarTipo
             End Select
         Catch ex As Exception
         End Try
-        If Microsoft.VisualBasic.Mid(strAdj, 1, 3) <> "C:\" Then
+        If Microsoft.VisualBasic.Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

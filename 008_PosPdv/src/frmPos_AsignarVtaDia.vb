@@ -206,9 +206,9 @@ Public Class frmPos_AsignarVtaDia
         Catch ex As Exception
         End Try
 
-        ' An aImg starting with "C:\" is loaded as an image file. Anything else is taken as a
-        ' colour name and looked up in the hidden cmbWebColor list.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        ' An aImg starting with a drive letter and ":\" is loaded as an image file. Anything else
+        ' is taken as a colour name and looked up in the hidden cmbWebColor list.
+        If Not Mid(strAdj, 2, 2) = ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

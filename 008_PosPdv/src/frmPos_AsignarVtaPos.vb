@@ -191,9 +191,9 @@ Public Class frmPos_AsignarVtaPos
 
     End Try
 
-    ' A value not starting with "C:\" is taken as a KnownColor name, and anything else as an image
-    ' file path. The comparison is case-sensitive.
-    If Mid(strAdj, 1, 3) <> "C:\" Then
+    ' A value not starting with a drive letter and ":\" is taken as a KnownColor name, and
+    ' anything else as an image file path.
+    If Mid(strAdj, 2, 2) <> ":\" Then
       strImgX = strAdj
       Leer_Color()
       Try
@@ -249,7 +249,7 @@ Public Class frmPos_AsignarVtaPos
 
     End Try
 
-    If Mid(strAdj, 1, 3) <> "C:\" Then
+    If Mid(strAdj, 2, 2) <> ":\" Then
       Try
         intB7(intBtn).BackgroundImage = Nothing
       Catch ex As Exception

@@ -812,8 +812,9 @@ Public Class frmPos_Certificado
     End Sub
 
     ''' <summary>
-    ''' An aImg value not starting with "C:\" is read as a colour name. aLet 0 gives black text and
-    ''' 1 white; aExhTxt 0 shows the text and 1 hides it; aNorNeg 0 gives regular and 1 bold.
+    ''' An aImg value not starting with a drive letter and ":\" is read as a colour name. aLet 0
+    ''' gives black text and 1 white; aExhTxt 0 shows the text and 1 hides it; aNorNeg 0 gives
+    ''' regular and 1 bold.
     ''' </summary>
     Private Sub Asignar_BotonPan()
         Try
@@ -833,7 +834,7 @@ Public Class frmPos_Certificado
             End Select
         Catch ex As Exception
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -207,9 +207,9 @@ Public Class frmPos_Confirmar
 
         End Try
 
-        ' An aImg value starting with "C:\" is loaded as an image file. Any other value is read as
-        ' a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg value starting with a drive letter and ":\" is loaded as an image file. Any
+        ' other value is read as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

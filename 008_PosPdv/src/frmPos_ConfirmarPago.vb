@@ -162,9 +162,9 @@ Public Class frmPos_ConfirmarPago
         Catch ex As Exception
         End Try
 
-        ' A value starting with "C:\" is loaded as an image file; anything else is taken as a
-        ' color name, such as "Red".
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file; anything else
+        ' is taken as a color name, such as "Red".
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -215,7 +215,7 @@ Public Class frmPos_ConfirmarPedido
         End Try
 
         ''' Imagen del boton
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             ''''color sin formato
             Try
                 intB7(intBtn).BackgroundImage = Nothing

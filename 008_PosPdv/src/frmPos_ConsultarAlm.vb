@@ -377,13 +377,13 @@ Public Class frmPos_ConsultarAlm
         End Try
 
         ' Color de fondo en boton si no es ruta de imagen
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 Me.intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
             End Try
-            ' aImg holds either a path starting with C:\, which is loaded as an image, or any
-            ' other text, which is looked up as a colour name.
+            ' aImg holds either a path starting with a drive letter and ":\", which is loaded as an
+            ' image, or any other text, which is looked up as a colour name.
             strImgX = strAdj
             Call Leer_Color()
             Try

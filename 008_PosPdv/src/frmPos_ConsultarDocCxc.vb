@@ -351,10 +351,10 @@ Public Class frmPos_ConsultarDocCxc
         Catch ex As Exception
 
         End Try
-        ' An aImg that does not start with "C:\" is taken as a KnownColor name for the back color;
-        ' otherwise it is loaded as an image file. A failed load is swallowed and the button keeps
-        ' no image.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg that does not start with a drive letter and ":\" is taken as a KnownColor name
+        ' for the back color; otherwise it is loaded as an image file. A failed load is swallowed
+        ' and the button keeps no image.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -800,7 +800,7 @@ Public Class frmPos_ConsultarDocCxc
 
         End Try
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

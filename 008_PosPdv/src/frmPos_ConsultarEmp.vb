@@ -471,9 +471,9 @@ Public Class frmPos_ConsultarEmp
         Catch exs As Exception
         End Try
 
-        ' aImg is read as a file path only when it starts with "C:\". Anything else is taken as a
-        ' colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' aImg is read as a file path only when it starts with a drive letter and ":\". Anything
+        ' else is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'Propiedades del botón
             Try
                 intB7(intBtn).BackgroundImage = Nothing
@@ -810,7 +810,7 @@ Public Class frmPos_ConsultarEmp
                 btn(intI).ForeColor = Color.White
         End Select
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'Propiedades del botón
             strImgX = strAdj
             Leer_Color()
@@ -971,9 +971,9 @@ Public Class frmPos_ConsultarEmp
         Catch exs As Exception
         End Try
         Try
-            ' Same rule as for button 58: only a "C:\" prefix is treated as an image file, and
-            ' anything else as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Same rule as for button 58: only a drive letter and ":\" prefix is treated as an image
+            ' file, and anything else as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch exs As Exception

@@ -349,9 +349,9 @@ Public Class frmPos_ConsultarGpo
         Catch ex As Exception
         End Try
 
-        ' A value that does not start with "C:\" is read as a colour name, such as "Red".
-        ' Otherwise it is loaded as an image file.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value that does not start with a drive letter and ":\" is read as a colour name, such
+        ' as "Red". Otherwise it is loaded as an image file.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

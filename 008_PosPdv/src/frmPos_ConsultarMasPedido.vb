@@ -309,9 +309,9 @@ Public Class frmPos_ConsultarMasPedido
         Asignar_BotonPan()
     End Sub
     ''' <summary>
-    ''' Applies one table 7 row to intB7(intBtn). An aImg starting with "C:\" is loaded as a picture
-    ''' file. Any other aImg is taken as a KnownColor name. An intLet, intExhTxt or intNorNeg value
-    ''' other than 0 or 1 leaves that property unchanged.
+    ''' Applies one table 7 row to intB7(intBtn). An aImg starting with a drive letter and ":\" is
+    ''' loaded as a picture file. Any other aImg is taken as a KnownColor name. An intLet, intExhTxt
+    ''' or intNorNeg value other than 0 or 1 leaves that property unchanged.
     ''' </summary>
     Private Sub Asignar_BotonPan()
         Try
@@ -333,7 +333,7 @@ Public Class frmPos_ConsultarMasPedido
             End Select
         Catch ex As Exception
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -666,7 +666,7 @@ Public Class frmPos_ConsultarMasPedido
             Case 1
                 btn(intI).ForeColor = Color.White
         End Select
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try
@@ -817,7 +817,7 @@ Public Class frmPos_ConsultarMasPedido
         Catch ex As Exception
         End Try
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -469,9 +469,9 @@ Public Class frmPos_Consumos
         Catch ex As Exception
         End Try
 
-        ' An aImg value beginning with "C:\" is loaded as an image file. Anything else is taken as
-        ' a colour name for Leer_Color.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        ' An aImg value beginning with a drive letter and ":\" is loaded as an image file. Anything
+        ' else is taken as a colour name for Leer_Color.
+        If Not Mid(strAdj, 2, 2) = ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -433,7 +433,7 @@ Public Class frmPos_Consumos2
         Catch ex As Exception
         End Try
         'Color de fondo del botón
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -122,9 +122,9 @@ Partial Public Class frmPos_Cuenta
             Case 1
                 intB1(intBtn).ForeColor = Color.White
         End Select
-        ' A value starting with "C:\" is loaded as an image file. Anything else goes through
-        ' strImgX to Leer_Color, which supplies strColor.
-        If Not (Mid(strAdj, 1, 3) = "C:\") Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Anything else
+        ' goes through strImgX to Leer_Color, which supplies strColor.
+        If Not (Mid(strAdj, 2, 2) = ":\") Then
             Try
                 intB1(intBtn).BackgroundImage = Nothing
             Catch Ex As Exception

@@ -122,7 +122,7 @@ Partial Public Class frmPos_Cuenta
         End Try
         Try
             'Cuenta con imagen
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -354,7 +354,7 @@ Partial Public Class frmPos_Cuenta
 
         End Try
         'Cuenta con imagen
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

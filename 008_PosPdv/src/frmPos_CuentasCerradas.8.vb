@@ -133,9 +133,9 @@ Partial Public Class frmPos_CuentasCerradas
             End Select
         Catch ex As Exception
         End Try
-        ' Only a value beginning "C:\" is loaded as an image file. Anything else, including a path
-        ' on another drive, is read as a colour name.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then          ' ## Color
+        ' Only a value beginning with a drive letter and ":\" is loaded as an image file. Anything
+        ' else is read as a colour name.
+        If Not Mid(strAdj, 2, 2) = ":\" Then          ' ## Color
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

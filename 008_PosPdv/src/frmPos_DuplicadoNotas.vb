@@ -1729,9 +1729,9 @@ Public Class frmPos_DuplicadoNotas
         Catch ex As Exception
         End Try
 
-        ' An aImg value not starting with "C:\" is taken as a color name and looked up in
-        ' cmbWebColor.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg value not starting with a drive letter and ":\" is taken as a color name and
+        ' looked up in cmbWebColor.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

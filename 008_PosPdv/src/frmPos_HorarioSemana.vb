@@ -495,9 +495,9 @@ Public Class frmPos_HorarioSemana
         Catch ex As Exception
         End Try
 
-        ' A value starting with C:\ is loaded as an image file. Anything else is taken as a color
-        ' name and looked up through the hidden color combo.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Anything else
+        ' is taken as a color name and looked up through the hidden color combo.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage() = Nothing
             Catch ex As Exception

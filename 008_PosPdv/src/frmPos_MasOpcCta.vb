@@ -584,9 +584,9 @@ Fin:
 
         End Try
         Try
-            ' A value not starting with "C:\" is taken as a KnownColor name to paint. Only paths
-            ' on drive C are loaded as images.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value not starting with a drive letter and ":\" is taken as a KnownColor name to
+            ' paint. Otherwise it is loaded as an image.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 'imagen con color
                 Try
                     intB5(intBtn).BackgroundImage = Nothing

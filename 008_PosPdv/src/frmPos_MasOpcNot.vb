@@ -468,9 +468,9 @@ Public Class frmPos_MasOpcNot
         Catch ex As Exception
         End Try
         Try
-            ' An aImg value starting with "C:\" is a picture file. Anything else is taken as a
-            ' color name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' An aImg value starting with a drive letter and ":\" is a picture file. Anything else
+            ' is taken as a color name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -650,8 +650,9 @@ Public Class frmPos_MasOpcNot
         Catch ex As Exception
         End Try
 
-        ' Same rule as the keypad: a "C:\" prefix means an image file, otherwise a color name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' Same rule as the keypad: a drive letter and ":\" prefix means an image file, otherwise a
+        ' color name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -427,9 +427,9 @@ Public Class frmPos_MasOpcPer
         Catch ex As Exception
         End Try
         Try
-            ' A value not starting with "C:\" is read as a colour name, such as "Red". Otherwise
-            ' it is loaded as an image file.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value not starting with a drive letter and ":\" is read as a colour name, such as
+            ' "Red". Otherwise it is loaded as an image file.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -629,7 +629,7 @@ Public Class frmPos_MasOpcPer
         Catch ex As Exception
 
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

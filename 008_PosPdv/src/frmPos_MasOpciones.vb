@@ -763,9 +763,9 @@ Public Class frmPos_MasOpciones
     Catch ex As Exception
     End Try
     Try
-      ' A value starting with "C:\" is loaded as an image file. Anything else is treated as a
-      ' colour name, such as "Red".
-      If Mid(strAdj, 1, 3) <> "C:\" Then
+      ' A value starting with a drive letter and ":\" is loaded as an image file. Anything else
+      ' is treated as a colour name, such as "Red".
+      If Mid(strAdj, 2, 2) <> ":\" Then
         Try
           intB6(intBtn).BackgroundImage = Nothing
         Catch ex As Exception

@@ -154,9 +154,9 @@ Public Class frmPos_Mensaje
             End Select
         Catch ex As Exception
         End Try
-        ' A value starting with "C:\" is loaded as an image file; anything else is treated as a
-        ' color name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then 'Archivo de imagen para el botón
+        ' A value starting with a drive letter and ":\" is loaded as an image file; anything else
+        ' is treated as a color name.
+        If Mid(strAdj, 2, 2) <> ":\" Then 'Archivo de imagen para el botón
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -584,7 +584,7 @@ Partial Public Class frmPos_MenuPrincipal
 
         End Select
 
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        If Not Mid(strAdj, 2, 2) = ":\" Then
 
             Try
                 intB0(intBtn).BackgroundImage = Nothing

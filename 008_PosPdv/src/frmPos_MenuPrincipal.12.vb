@@ -124,10 +124,9 @@ Partial Public Class frmPos_MenuPrincipal
         End Try
 
         Try
-            ' Only a value starting with "C:\" is loaded as an image file. Any other value, such
-            ' as "Red", is treated as a colour name. The test is case-sensitive, so "c:\" goes the
-            ' colour way.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only a value starting with a drive letter and ":\" is loaded as an image file. Any
+            ' other value, such as "Red", is treated as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
 
                 Try
                     intB3(intBtn).BackgroundImage = Nothing

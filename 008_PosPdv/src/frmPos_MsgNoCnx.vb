@@ -206,9 +206,9 @@ Public Class frmPos_MsgNoCnx
         Catch ex As Exception
         End Try
 
-        ' Only values starting with "C:\" are image files. Anything else is taken as a colour
-        ' name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' Only values starting with a drive letter and ":\" are image files. Anything else is
+        ' taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -253,9 +253,9 @@ Public Class frmPos_Nota
         Catch ex As Exception
         End Try
         Try
-            ' Only values starting with "C:\" are loaded as image files. Anything else is taken as
-            ' a colour name, for example "Red".
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only values starting with a drive letter and ":\" are loaded as image files. Anything
+            ' else is taken as a colour name, for example "Red".
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing 'No se ha seleccionado imagen (path para el boton)
                 Catch ex As Exception

@@ -556,10 +556,9 @@ Public Class frmPos_Notas
 
         End Try
         Try
-            ' A value starting with "C:\" is loaded as an image file, e.g. "C:\Img\a.png".
-            ' Anything else is treated as a colour name, e.g. "Red", including paths on other
-            ' drives.
-            If Not Mid(strAdj, 1, 3) = "C:\" Then
+            ' A value starting with a drive letter and ":\" is loaded as an image file, e.g.
+            ' "C:\Img\a.png". Anything else is treated as a colour name, e.g. "Red".
+            If Not Mid(strAdj, 2, 2) = ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex1 As Exception
@@ -837,9 +836,9 @@ Public Class frmPos_Notas
             End Select
         Catch ex2 As Exception
         End Try
-        ' Same rule as the keypad: "C:\" values load an image file, and any other value is a
-        ' colour name.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        ' Same rule as the keypad: values starting with a drive letter and ":\" load an image
+        ' file, and any other value is a colour name.
+        If Not Mid(strAdj, 2, 2) = ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex1 As Exception

@@ -131,10 +131,10 @@ Partial Public Class frmPos_Ordenar
             intBtn = intBtn - 50
         End If
         If strPluX <> "" Or strCveSku <> "" Then
-            Select Case Mid(strImgX, 1, 3)
-                ' Only paths that start with "C:\" are loaded as images. Anything else falls back
-                ' to a colour from Leer_Color.
-                Case "C:\"
+            Select Case Mid(strImgX, 2, 2)
+                ' Only paths that start with a drive letter and ":\" are loaded as images. Anything
+                ' else falls back to a colour from Leer_Color.
+                Case ":\"
                     Dim imgAnt As Image = intB(intBtn).BackgroundImage
                     Try
                         intB(intBtn).BackgroundImage = Image.FromFile(strImgX)

@@ -179,9 +179,9 @@ Partial Public Class frmPos_Ordenar
         Catch ex As Exception
 
         End Try
-        ' A value in strAdj that starts with "C:\" is loaded as an image file. Any other value is
-        ' treated as a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value in strAdj that starts with a drive letter and ":\" is loaded as an image file.
+        ' Any other value is treated as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 Me.intB2(intBtnT).BackgroundImage = Nothing
             Catch ex As Exception
@@ -344,7 +344,7 @@ Partial Public Class frmPos_Ordenar
 
         End Try
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     Me.intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

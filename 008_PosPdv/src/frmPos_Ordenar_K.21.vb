@@ -116,10 +116,10 @@ Partial Public Class frmPos_Ordenar_K
             ' Brings a panel 2 number back to 1..50 so both panels use the same intB slots.
             If strPan = "2" Then intBtn = intBtn - 50
             If strPluX <> "" Or strCveSku <> "" Then
-                Select Case Mid(strImgX, 1, 3)
-                    ' Only paths starting with "C:\" are loaded as images; anything else is shown
-                    ' as a colour. A file that fails to load leaves no background.
-                    Case "C:\"
+                Select Case Mid(strImgX, 2, 2)
+                    ' Only paths starting with a drive letter and ":\" are loaded as images; anything
+                    ' else is shown as a colour. A file that fails to load leaves no background.
+                    Case ":\"
                         Try
                             If intB(intBtn).BackgroundImage IsNot Nothing Then intB(intBtn).BackgroundImage.Dispose()
                             intB(intBtn).BackgroundImage = Image.FromFile(strImgX)

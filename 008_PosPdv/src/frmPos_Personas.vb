@@ -693,9 +693,9 @@ Public Class frmPos_Personas
         Catch ex As Exception
         End Try
         Try
-            ' An aImg value that starts with "C:\" is loaded as an image file. Any other value is
-            ' treated as a colour name.
-            If Not Mid(strAdj, 1, 3) = "C:\" Then
+            ' An aImg value that starts with a drive letter and ":\" is loaded as an image file. Any
+            ' other value is treated as a colour name.
+            If Not Mid(strAdj, 2, 2) = ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -902,7 +902,7 @@ Public Class frmPos_Personas
             End Select
         Catch ex As Exception
         End Try
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        If Not Mid(strAdj, 2, 2) = ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -1297,8 +1297,8 @@ Public Class frmPos_PluAbierto
     End Sub
 
     ''' <summary>
-    ''' aImg holds either a file path, recognised only by a leading "C:\", or a colour name.
-    ''' Anything else, including a path on another drive, is looked up as a colour. An empty value
+    ''' aImg holds either a file path, recognised only by a leading drive letter and ":\", or a
+    ''' colour name. Anything else is looked up as a colour. An empty value
     ''' gives Color.Empty, which returns the button to its default background.
     ''' </summary>
     Private Sub Asignar_BotonPan()
@@ -1323,7 +1323,7 @@ Public Class frmPos_PluAbierto
         Catch ex As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
 
             '  Carga bmp
             Try
@@ -1590,7 +1590,7 @@ Public Class frmPos_PluAbierto
         Catch ex As Exception
         End Try
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 '  Carga bmp
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
@@ -1755,7 +1755,7 @@ Public Class frmPos_PluAbierto
         Catch ex As Exception
         End Try
         ' Same path-or-colour rule as Asignar_BotonPan.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'Asigna Color
             strImgX = strAdj
             Call Leer_Color()

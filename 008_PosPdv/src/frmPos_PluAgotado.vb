@@ -540,14 +540,14 @@ Public Class frmPos_PluAgotado
         Catch ex As Exception
         End Try
         ' 031521
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing ' 021123
             Catch ex As Exception
             End Try
-            ' An aImg value not starting with C:\ is taken as a colour name and looked up in
-            ' cmbWebColor. Otherwise it is loaded as an image file, and a file that cannot be
-            ' loaded leaves the button with no background image.
+            ' An aImg value not starting with a drive letter and ":\" is taken as a colour name and
+            ' looked up in cmbWebColor. Otherwise it is loaded as an image file, and a file that
+            ' cannot be loaded leaves the button with no background image.
             strImgX = strAdj ' 021123
             Leer_Color() ' 021121
             Try
@@ -869,7 +869,7 @@ Public Class frmPos_PluAgotado
                 btn(intI).ForeColor = Color.White
         End Select
         ' 061113
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj ' 021123
             Leer_Color()
             Try ' 021123
@@ -974,7 +974,7 @@ Public Class frmPos_PluAgotado
         End Try
 
         Try
-            If Mid(strAdj, 1, 3) <> "C:\" Then ' 031821
+            If Mid(strAdj, 2, 2) <> ":\" Then ' 031821
                 Try
                     intB3(intBtn).BackgroundImage = Nothing ' 021123
                 Catch ex As Exception ' 021123

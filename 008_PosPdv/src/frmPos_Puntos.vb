@@ -830,13 +830,13 @@ Public Class frmPos_Puntos
         End Try
 
         'imagen
-        If Mid$(strAdj, 1, 3) <> "C:\" Then
+        If Mid$(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
             End Try
-            ' A setting that does not start with "C:\" is treated as a KnownColor name and looked
-            ' up through cmbWebColor.
+            ' A setting that does not start with a drive letter and ":\" is treated as a KnownColor
+            ' name and looked up through cmbWebColor.
             strImgX = strAdj
             Leer_Color()
             Try
@@ -1143,7 +1143,7 @@ Public Class frmPos_Puntos
         End Try
         Try
             'imagen
-            If Mid$(strAdj, 1, 3) <> "C:\" Then
+            If Mid$(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

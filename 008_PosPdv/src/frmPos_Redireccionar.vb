@@ -348,9 +348,9 @@ Public Class frmPos_Redireccionar
         Catch ex As Exception
         End Try
 
-        ' A value starting with "C:\" is read as an image path. Anything else is treated as a
-        ' colour name. The check is case-sensitive.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        ' A value starting with a drive letter and ":\" is read as an image path. Anything else
+        ' is treated as a colour name.
+        If Not Mid(strAdj, 2, 2) = ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -327,9 +327,9 @@ Partial Public Class frmPos_ReimprimirComandas
         Catch ex As Exception
         End Try
 
-        ' A value that starts with C:\ is loaded as an image file. Any other value is treated as a
-        ' color name from the combo.
-        If Not Mid(strAdj, 1, 3) = "C:\" Then
+        ' A value that starts with a drive letter and ":\" is loaded as an image file. Any other
+        ' value is treated as a color name from the combo.
+        If Not Mid(strAdj, 2, 2) = ":\" Then
 
             'NO TIENE FOTO DE FONDO REAL LIMPIAMOS EL FONDO DEL BOTON 
             'LIMPIAMOS FONDO DEL BOTON NULO

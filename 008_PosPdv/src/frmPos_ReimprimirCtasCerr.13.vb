@@ -80,9 +80,10 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Catch ex As Exception
         End Try
 
-        ' A value starting with "C:\" is loaded as an image file; anything else is treated as a
-        ' colour name, so the colour combo must be filled before buttons are assigned.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file; anything else
+        ' is treated as a colour name, so the colour combo must be filled before buttons are
+        ' assigned.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -69,9 +69,9 @@ Partial Public Class frmPos_ReportesPos
         Catch ex As Exception
 
         End Try
-        ' Only a value starting with "C:\" is loaded as an image file. Anything else, including an
-        ' empty string, is taken as a KnownColor name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' Only a value starting with a drive letter and ":\" is loaded as an image file. Anything
+        ' else, including an empty string, is taken as a KnownColor name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -127,7 +127,7 @@ Partial Public Class frmPos_ReportesPos
                 btn(intI).ForeColor = Color.White
         End Select
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             ' strVecRep holds one character per button, read 1-based by intI. Mid rejects a start

@@ -596,9 +596,9 @@ Public Class frmPos_ReportesPosAnt
         Catch ex As Exception
         End Try
 
-        ' Only a value starting exactly with "C:\" is loaded as an image file. Anything else,
-        ' including an empty value, is taken as a color name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' Only a value starting with a drive letter and ":\" is loaded as an image file. Anything
+        ' else, including an empty value, is taken as a color name.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             'El Dir es un color
             Try
                 intB7(intBtn).BackgroundImage = Nothing

@@ -1123,9 +1123,9 @@ Partial Public Class frmPos_Reservaciones
 
         Try
 
-            ' An entry not starting with "C:\" is taken as a colour name such as "Red". Only paths
-            ' on drive C are loaded as images.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' An entry not starting with a drive letter and ":\" is taken as a colour name such as
+            ' "Red". Otherwise it is loaded as an image.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try : intB3(intBtn).BackgroundImage = Nothing : Catch exc As Exception : End Try
                 strImgX = strAdj : Leer_Color()
                 Try : intB3(intBtn).BackColor = strColor : Catch exc As Exception : End Try
@@ -1257,7 +1257,7 @@ Partial Public Class frmPos_Reservaciones
         Catch exc As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try : intB7(intBtn).BackgroundImage = Nothing : Catch exc As Exception : End Try
             strImgX = strAdj : Leer_Color()
             Try : intB7(intBtn).BackColor = strColor : Catch exc As Exception : End Try

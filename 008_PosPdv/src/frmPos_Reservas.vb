@@ -355,10 +355,10 @@ Public Class frmPos_Reservas
             End Select
         Catch exc As Exception
         End Try
-        ' An aImg value not starting with "C:\" is taken as a colour name and looked up in
-        ' cmbWebColor. Otherwise it is loaded as an image file, and a failed load leaves the
-        ' button with no image.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' An aImg value not starting with a drive letter and ":\" is taken as a colour name and
+        ' looked up in cmbWebColor. Otherwise it is loaded as an image file, and a failed load
+        ' leaves the button with no image.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch exc As Exception

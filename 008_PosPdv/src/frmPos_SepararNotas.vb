@@ -63,9 +63,9 @@ Partial Public Class frmPos_SepararNotas
         Catch ex As Exception
         End Try
         Try
-            ' A value starting with "C:\" is loaded as an image file; any other value is treated
-            ' as a colour name and looked up through the colour combo.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value starting with a drive letter and ":\" is loaded as an image file; any other
+            ' value is treated as a colour name and looked up through the colour combo.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

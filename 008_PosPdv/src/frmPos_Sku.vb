@@ -756,10 +756,9 @@ Public Class frmPos_Sku
         End Try
 
 
-        ' A value starting with exactly "C:\" is loaded as an image file. Anything else, including
-        ' a lowercase "c:\" or another drive, is taken as a colour name. Example: "Red" paints the
-        ' button Color.Red.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is loaded as an image file. Anything else
+        ' is taken as a colour name. Example: "Red" paints the button Color.Red.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -1035,7 +1034,7 @@ Public Class frmPos_Sku
 
         Try
 
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -1211,7 +1210,7 @@ Public Class frmPos_Sku
         Catch ex As Exception
         End Try
 
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

@@ -346,9 +346,9 @@ Public Class frmPos_TarjetaCredito
             End Select
         Catch ex As Exception
         End Try
-        ' Only a value starting with "C:\" is loaded as an image file; anything else, including
-        ' "c:\", is taken as a colour name.
-        If Mid(strAdj, 1, 3) <> "C:\" Then 'color
+        ' Only a value starting with a drive letter and ":\" is loaded as an image file; anything
+        ' else is taken as a colour name.
+        If Mid(strAdj, 2, 2) <> ":\" Then 'color
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -672,10 +672,10 @@ Partial Public Class frmPos_Transferencias
         End Try
         Try
 
-            ' A value starting with "C:\" (upper case, as written) is loaded as an image file;
+            ' A value starting with a drive letter and ":\" is loaded as an image file;
             ' anything else, including "", is looked up as a colour name. Image.FromFile keeps the
             ' file open while the image is in use.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch myerror As Exception

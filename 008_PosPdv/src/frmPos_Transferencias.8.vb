@@ -79,7 +79,7 @@ Partial Public Class frmPos_Transferencias
         End Select
         '--------------------------------------------------------
         '--------------------------------------------------------
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception
@@ -252,7 +252,7 @@ Partial Public Class frmPos_Transferencias
         End Try
         '--------------------------------------------------------
         '--------------------------------------------------------
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             strImgX = strAdj
             Leer_Color()
             Try

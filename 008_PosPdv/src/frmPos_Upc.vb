@@ -371,10 +371,10 @@ Public Class frmPos_Upc
 
         End Try
         Try
-            ' Only a value starting with "C:\" in that exact case is loaded as an image file;
-            ' anything else, including "c:\...", is looked up as a colour name. Image.FromFile
-            ' keeps the file locked while the image is in use.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only a value starting with a drive letter and ":\" is loaded as an image file;
+            ' anything else is looked up as a colour name. Image.FromFile keeps the file locked
+            ' while the image is in use.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception
@@ -595,7 +595,7 @@ Public Class frmPos_Upc
         Catch ex As Exception
 
         End Try
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

@@ -300,9 +300,9 @@ Public Class frmPos_Usuario
         Catch ex As Exception
         End Try
         Try
-            ' A value not starting with "C:\" is taken as a colour name, and anything else as an
-            ' image file path.
-            If Mid$(strAdj, 1, 3) <> "C:\" Then
+            ' A value not starting with a drive letter and ":\" is taken as a colour name, and
+            ' anything else as an image file path.
+            If Mid$(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB3(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -277,9 +277,9 @@ Public Class frmPdv_ConsultarAlm
             Case 1
                 intB7(intBtn).ForeColor = Color.White
         End Select
-        ' A value starting with "C:\" is taken as an image path. Anything else is taken as a
-        ' colour name. For example, "Red" removes the background image and sets BackColor to Red.
-        If Mid(strAdj, 1, 3) <> "C:\" Then
+        ' A value starting with a drive letter and ":\" is taken as an image path. Anything else
+        ' is taken as a colour name. For example, "Red" removes the background image and sets BackColor to Red.
+        If Mid(strAdj, 2, 2) <> ":\" Then
             Try
                 intB7(intBtn).BackgroundImage = Nothing
             Catch ex As Exception

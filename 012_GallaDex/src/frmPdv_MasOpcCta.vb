@@ -246,9 +246,9 @@ Public Class frmPdv_MasOpcCta
                         strAdj = cmbWebColor.SelectedItem
                     End If
             End Select
-            ' Only a value starting with "C:\" is loaded as an image file. Any other value,
-            ' including a path on another drive, is looked up as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only a value starting with a drive letter and ":\" is loaded as an image file. Any
+            ' other value is looked up as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB4(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -262,10 +262,9 @@ Public Class frmPdv_MasOpcOrd
                     End If
 
             End Select
-            ' Only values starting with "C:\" (case-sensitive) are loaded as image files.
-            ' Everything else goes to the color-name lookup, including an image path on another
-            ' drive.
-            If Not Mid(strAdj, 1, 3) = "C:\" Then
+            ' Only values starting with a drive letter and ":\" are loaded as image files.
+            ' Everything else goes to the color-name lookup.
+            If Not Mid(strAdj, 2, 2) = ":\" Then
                 'No es color
                 Try
                     intB4(intBtn).BackgroundImage = Nothing
@@ -581,7 +580,7 @@ Public Class frmPdv_MasOpcOrd
         ofd.Filter = "all files |*.*"
         If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' A color still selected in cmbWebColor replaces this path when a panel button is
-            ' clicked. The path is applied as an image only if it starts with "C:\".
+            ' clicked. The path is applied as an image only if it starts with a drive letter and ":\".
             strAdj = ofd.FileName
             strAdjBtn = strAdj
             Try

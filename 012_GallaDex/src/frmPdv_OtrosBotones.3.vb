@@ -47,10 +47,9 @@ Partial Public Class frmPdv_OtrosBotones
                     End If
             End Select
 
-            ' Only a value starting with "C:\" is loaded as an image. Anything else, such as "Red"
-            ' from the colour combo or an image path on another drive, is treated as a colour
-            ' name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' Only a value starting with a drive letter and ":\" is loaded as an image. Anything
+            ' else, such as "Red" from the colour combo, is treated as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB7(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

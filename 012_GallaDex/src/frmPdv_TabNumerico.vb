@@ -225,9 +225,9 @@ Public Class frmPdv_TabNumerico
                         strAdj = CStr(cmbWebColor.SelectedItem)
                     End If
             End Select
-            ' Only values starting with "C:\" are loaded as image files. Anything else, including
+            ' Only values starting with a drive letter and ":\" are loaded as image files. Anything else, including
             ' an empty value, goes through the colour-name lookup.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB4(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

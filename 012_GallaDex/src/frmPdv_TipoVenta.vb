@@ -236,9 +236,9 @@ Public Class frmPdv_TipoVenta
                     End If
             End Select
 
-            ' A value starting with "C:\" is loaded as an image file; anything else, including a
-            ' path on another drive or an empty string, is taken as a colour name.
-            If Mid(strAdj, 1, 3) <> "C:\" Then
+            ' A value starting with a drive letter and ":\" is loaded as an image file; anything
+            ' else, including an empty string, is taken as a colour name.
+            If Mid(strAdj, 2, 2) <> ":\" Then
                 Try
                     intB4(intBtn).BackgroundImage = Nothing
                 Catch ex As Exception

@@ -96,6 +96,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
             strActividad = "Reporte de plus - Precios temporales " & lblReg.Text
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub

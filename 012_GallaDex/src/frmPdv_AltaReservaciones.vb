@@ -1127,6 +1127,7 @@ Public Class frmPdv_AltaReservaciones
             strActividad = "Reporte de reservaciones"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub

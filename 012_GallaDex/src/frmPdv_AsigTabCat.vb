@@ -846,6 +846,7 @@ Public Class frmPdv_AsigTabCat
             frmRep.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Cursor.Current = Cursors.Default

@@ -289,6 +289,7 @@ Public Class frmPdv_ConsultarCli
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Cursor.Current = Cursors.Default

@@ -419,11 +419,12 @@ Public Class frmPdv_ConsultarEmp2
             Dim frmImp As New frmPdv_ImpReportes()
             frmImp.ShowDialog()
             ' The audit entry is written only after the report dialog closes. An exception earlier
-            ' in this block skips it, because the Catch is empty.
+            ' in this block skips it.
             strTipo = "R"
             strActividad = "Reporte de empleados"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub

@@ -176,10 +176,10 @@ Public Class frmPdv_ConsultarSuc
 			frmImp.ShowDialog()
 			strTipo = "R"
 			strActividad = "Reporte de sucursales"
-			' The print is logged only after the report dialog closes and only if nothing threw,
-			' because errors are ignored.
+			' The print is logged only after the report dialog closes and only if nothing threw.
 			Registra_seguridad()
 		Catch ex As Exception
+			MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 		Cursor.Current = Cursors.Default
 	End Sub

@@ -231,6 +231,7 @@ Partial Public Class frmPdv_ConsultarTab
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub

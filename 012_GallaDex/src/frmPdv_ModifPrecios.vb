@@ -1036,7 +1036,7 @@ Public Class frmPdv_ModifPrecios
             modRep = 3
             mFiltro = "Plus"
             ' The report gets this same view, so it prints the filtered rows with any unsaved
-            ' edits. Errors raised here, including from the report form, are ignored.
+            ' edits. Errors raised here, including from the report form, are shown.
             modDataView = davPlu
             Dim frmRC As New frmPdv_ImpReportes
             frmRC.ShowDialog()
@@ -1044,6 +1044,7 @@ Public Class frmPdv_ModifPrecios
             strActividad = "Reporte de precios"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show("No fue posible generar el reporte." & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Cursor.Current = Cursors.Default

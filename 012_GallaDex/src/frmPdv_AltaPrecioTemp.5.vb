@@ -90,6 +90,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
             modDataView = davPlu
             FrmImprimir = New frmPdv_ImpReportes()
             FrmImprimir.ShowDialog()
+            FrmImprimir.Dispose()
             ' Logging runs only after the report dialog closes, and any earlier exception skips
             ' it.
             strTipo = "R"

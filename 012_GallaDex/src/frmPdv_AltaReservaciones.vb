@@ -1123,6 +1123,7 @@ Public Class frmPdv_AltaReservaciones
             modDataView = davRsv
             Dim oForma As New frmPdv_ImpReportes
             oForma.ShowDialog()
+            oForma.Dispose()
             strTipo = "R"
             strActividad = "Reporte de reservaciones"
             Registra_seguridad()

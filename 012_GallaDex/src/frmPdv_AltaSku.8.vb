@@ -77,6 +77,7 @@ Partial Public Class frmPdv_AltaSku
             modDataView = davSku
             Dim VenRep As New frmPdv_ImpReportes
             VenRep.ShowDialog()
+            VenRep.Dispose()
             strTipo = "R"
             strActividad = "Reporte de Upc / Sku"
             Registra_seguridad()

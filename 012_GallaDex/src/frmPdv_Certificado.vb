@@ -308,6 +308,7 @@ Public Class frmPdv_Certificado
                 mtipRep = 0
                 Dim Reporte As New frmPdv_ImpReportes
                 Reporte.ShowDialog()
+                Reporte.Dispose()
 
             Case True
 
@@ -317,6 +318,7 @@ Public Class frmPdv_Certificado
                 modDataView = davCer
                 Dim Reporte As New frmPdv_ImpReportes
                 Reporte.ShowDialog()
+                Reporte.Dispose()
 
         End Select
 

@@ -281,6 +281,7 @@ Public Class frmPdv_ConsultarCli
 
             Dim objfrmPdv_ImpReportes As New frmPdv_ImpReportes
             objfrmPdv_ImpReportes.ShowDialog()
+            objfrmPdv_ImpReportes.Dispose()
 
             ' The audit entry is written only after the report dialog closes. Any exception skips
             ' it.

@@ -418,6 +418,7 @@ Public Class frmPdv_ConsultarEmp2
             modDataView = davCli
             Dim frmImp As New frmPdv_ImpReportes()
             frmImp.ShowDialog()
+            frmImp.Dispose()
             ' The audit entry is written only after the report dialog closes. An exception earlier
             ' in this block skips it.
             strTipo = "R"

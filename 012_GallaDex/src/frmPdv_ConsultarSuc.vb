@@ -174,6 +174,7 @@ Public Class frmPdv_ConsultarSuc
 			modDataView = davLoc
 			Dim frmImp As New frmPdv_ImpReportes
 			frmImp.ShowDialog()
+			frmImp.Dispose()
 			strTipo = "R"
 			strActividad = "Reporte de sucursales"
 			' The print is logged only after the report dialog closes and only if nothing threw.

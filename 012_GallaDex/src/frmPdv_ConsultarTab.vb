@@ -224,6 +224,7 @@ Partial Public Class frmPdv_ConsultarTab
             modDataView = davTab
             Dim frmRep As New frmPdv_ImpReportes
             frmRep.ShowDialog()
+            frmRep.Dispose()
 
             ' The log entry is written only after the report dialog closes without an error.
             strTipo = "R"

@@ -1040,6 +1040,7 @@ Public Class frmPdv_ModifPrecios
             modDataView = davPlu
             Dim frmRC As New frmPdv_ImpReportes
             frmRC.ShowDialog()
+            frmRC.Dispose()
             strTipo = "R"
             strActividad = "Reporte de precios"
             Registra_seguridad()

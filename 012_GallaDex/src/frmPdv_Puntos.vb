@@ -256,6 +256,7 @@ Public Class frmPdv_Puntos
             mtipRep = 2
             Dim vVentana As New frmPdv_ImpReportes
             vVentana.ShowDialog()
+            vVentana.Dispose()
         ElseIf bolImpDet = True Then
             modRep = 30
             mtipRep = 3
@@ -263,6 +264,7 @@ Public Class frmPdv_Puntos
             modDataView = davPun
             Dim vVentana As New frmPdv_ImpReportes
             vVentana.ShowDialog()
+            vVentana.Dispose()
         End If
     End Sub
 

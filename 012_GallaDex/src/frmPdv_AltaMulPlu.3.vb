@@ -10,6 +10,9 @@ Partial Public Class frmPdv_AltaMulPlu
     strVecCua = StrDup(100, "0") ' campos permitidos en 0
     Cursor.Current = Cursors.WaitCursor
     Leer_Tablero()
+    If intErr <> 0 Then
+      Exit Sub
+    End If
     If bolExiste Then
       Beep()
       MessageBox.Show("El tablero " & strTabX & " ya existe", "No autorizado...", _
@@ -150,6 +153,11 @@ Partial Public Class frmPdv_AltaMulPlu
     ' This path opens no connection. cnnBDPdv must already be open, since neither Leer_Tablero2
     ' nor Grabar_Cardex2 opens it.
     Leer_Tablero2()
+    If intErr <> 0 Then
+      strMsgLog = strTxt + "  No se pudo consultar el tablero " & strTabX
+      Grabar_ErrLog()
+      Exit Sub
+    End If
     If bolExiste Then
       intErr = 1
       ' A duplicate board goes to the error log instead of a message box, so no dialog is shown.
@@ -318,7 +326,7 @@ Partial Public Class frmPdv_AltaMulPlu
 
   Private Sub Leer_Tablero()
     Try
-      ' Set before the query, so an error or an empty result reports the board as absent.
+      ' Set before the query, so an empty result reports the board as absent; an error sets intErr.
       bolExiste = False
       cnnBDPdv.ConnectionString = modstrcnnBDPdv
       cnnBDPdv.Open()
@@ -334,6 +342,7 @@ Partial Public Class frmPdv_AltaMulPlu
       End If
       bolExiste = True
     Catch ex As Exception
+      intErr = 1
       MessageBox.Show(ex.Message.ToString)
     Finally
       cmdPdv.Dispose()
@@ -359,6 +368,7 @@ Partial Public Class frmPdv_AltaMulPlu
       End If
       bolExiste = True
     Catch ex As Exception
+      intErr = 1
       MessageBox.Show(ex.Message.ToString)
     Finally
       cmdPdv.Dispose()
@@ -377,9 +387,9 @@ Partial Public Class frmPdv_AltaMulPlu
              strCvePlu + "  " + _
              strNomL + "  " + _
              strNomC + " " + _
-             StrDup(12 - Len(decP1.ToString.Trim), " ") + Format(decP1, "##0.00").ToString + _
-             StrDup(12 - Len(decP2.ToString.Trim), " ") + Format(decP2, "##0.00").ToString + _
-             StrDup(12 - Len(decP3.ToString.Trim), " ") + Format(decP3, "##0.00").ToString
+             StrDup(12 - Len(Format(decP1, "##0.00")), " ") + Format(decP1, "##0.00").ToString + _
+             StrDup(12 - Len(Format(decP2, "##0.00")), " ") + Format(decP2, "##0.00").ToString + _
+             StrDup(12 - Len(Format(decP3, "##0.00")), " ") + Format(decP3, "##0.00").ToString
     Crear_ArchivoTxt()
     ' intErr counts the lines written to the log.
     intErr = intErr + 1

@@ -243,7 +243,7 @@ Partial Public Class frmPdv_AltaMulPlu
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aNomL") = strNomLx
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aNomC") = strNomCx
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aTabIva") = strTabIva
-                    davCdx.Item(grdCdx.CurrentRowIndex).Item("aMod") = strMod
+                    davCdx.Item(grdCdx.CurrentRowIndex).Item("aMod") = strModX
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aPre1") = decPre1
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aPre2") = decPre2
                     davCdx.Item(grdCdx.CurrentRowIndex).Item("aPre3") = decPre3
@@ -455,7 +455,7 @@ Partial Public Class frmPdv_AltaMulPlu
             Else
                 txtVal5.Text = Format((decVal5), "##0.00")
             End If
-            txtPre6.Focus()
+            txtVal6.Focus()
         End If
     End Sub
 
@@ -496,7 +496,7 @@ Partial Public Class frmPdv_AltaMulPlu
             Else
                 txtVal6.Text = Format((decVal6), "##0.00")
             End If
-            txtPre7.Focus()
+            txtVal7.Focus()
         End If
     End Sub
 
@@ -743,15 +743,16 @@ Partial Public Class frmPdv_AltaMulPlu
     End Sub
 
     Private Sub Grabar_ErrLog()
+        Dim MyStreamF As StreamWriter = Nothing
         Try
-            Dim MyStreamF As StreamWriter
             ' The log goes to the drive of the current directory, taken from its first two
             ' characters (e.g. "C:"). The file is opened in append mode.
             MyStreamF = My.Computer.FileSystem.OpenTextFileWriter(Mid$(CurDir(), 1, 2) & "\NovaDocs\Pdv\TablerosErr.log", True)
             ' The timestamp is upper-cased, so the month abbreviation appears in capitals.
             MyStreamF.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
-            MyStreamF.Close()
         Catch ex As Exception
+        Finally
+            If MyStreamF IsNot Nothing Then MyStreamF.Close()
         End Try
     End Sub
 

@@ -224,8 +224,8 @@ Partial Public Class frmPdv_AltaMulPlu
                 ' The values are positional, 38 in all. Their count and order must match the
                 ' columns of PdvPlu exactly.
                 strPlu2 = "INSERT INTO PdvPlu VALUES (" & PreparaStr(strCvePlu) & "," & PreparaStr(strNomL) & "," & PreparaStr(strNomC) & _
-                         "," & PreparaStr(decP1) & "," & PreparaStr("") & "," & PreparaStr(strModX) & _
-                         "," & PreparaStr(decP2) & "," & PreparaStr(decP3) & "," & PreparaStr(0) & _
+                         "," & PreparaStr(decP1.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr("") & "," & PreparaStr(strModX) & _
+                         "," & PreparaStr(decP2.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr(decP3.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr(0) & _
                          "," & PreparaStr(0) & "," & PreparaStr(0) & "," & PreparaStr(0) & _
                          "," & PreparaStr(0) & "," & PreparaStr(0) & "," & PreparaStr(strVecPlu) & _
                          "," & PreparaStr(0) & "," & PreparaStr(strTabIva) & "," & PreparaStr(0) & _

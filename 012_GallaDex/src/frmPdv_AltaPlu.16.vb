@@ -150,9 +150,9 @@ Partial Public Class frmPdv_AltaPlu
                 'registra dat
 
                 strPlu2 = "INSERT INTO PdvPlu VALUES (" & PreparaStr(strCvePlu) & "," & PreparaStr(strNomL) & "," & PreparaStr(strNomC) _
-                                    & "," & PreparaStr(CStr(decP1)) & "," & PreparaStr("") & "," & PreparaStr(strModX) _
-                                    & "," & PreparaStr(CStr(decP2)) & "," & PreparaStr(CStr(decP3)) & "," & PreparaStr(CStr(decP4)) _
-                                          & "," & PreparaStr(CStr(decP5)) & "," & PreparaStr(CStr(0)) & "," & PreparaStr(CStr(0)) _
+                                    & "," & PreparaStr(decP1.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr("") & "," & PreparaStr(strModX) _
+                                    & "," & PreparaStr(decP2.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr(decP3.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr(decP4.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
+                                          & "," & PreparaStr(decP5.ToString(System.Globalization.CultureInfo.InvariantCulture)) & "," & PreparaStr(CStr(0)) & "," & PreparaStr(CStr(0)) _
                                                 & "," & PreparaStr(CStr(0)) & "," & PreparaStr(CStr(0)) & "," & PreparaStr(strVecPlu) _
                                                 & "," & PreparaStr(CStr(0)) & "," & PreparaStr(strTabIva) & "," & PreparaStr(CStr(0)) _
                                                 & "," & PreparaStr(CStr(0)) & "," & PreparaStr(CStr(0)) & "," & PreparaStr(CStr(0)) _
@@ -177,11 +177,11 @@ Partial Public Class frmPdv_AltaPlu
                 'Actualiza datos
                 strPlu = "UPDATE PdvPlu SET PdvPlu_NomL = " & PreparaStr(strNomL) & " ,PdvPlu_NomC = " & PreparaStr(strNomC) _
                                & " ,PdvPlu_Mod = " & PreparaStr(strModX) _
-                               & " ,PdvPlu_Pre1 = " & PreparaStr(CStr(decP1)) _
-                               & " ,PdvPlu_Pre2 = " & PreparaStr(CStr(decP2)) _
-                               & " ,PdvPlu_Pre3 = " & PreparaStr(CStr(decP3)) _
-                               & " ,PdvPlu_Pre4 = " & PreparaStr(CStr(decP4)) _
-                               & " ,PdvPlu_Pre5 = " & PreparaStr(CStr(decP5)) _
+                               & " ,PdvPlu_Pre1 = " & PreparaStr(decP1.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
+                               & " ,PdvPlu_Pre2 = " & PreparaStr(decP2.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
+                               & " ,PdvPlu_Pre3 = " & PreparaStr(decP3.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
+                               & " ,PdvPlu_Pre4 = " & PreparaStr(decP4.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
+                               & " ,PdvPlu_Pre5 = " & PreparaStr(decP5.ToString(System.Globalization.CultureInfo.InvariantCulture)) _
                                & " ,PdvPlu_TabIva = " & PreparaStr(strTabIva) _
                                & " WHERE PdvPlu_Cve = " & PreparaStr(strCvePlu)
 

@@ -113,10 +113,10 @@ Partial Public Class frmPdv_AltaMulPlu
                 strCvePlu = ""
             End Try
             ' Both sides are strings, so this is a character-by-character comparison, not a
-            ' numeric one. "123456" sorts below "99999" and is kept, while "A1" sorts above it and
-            ' is dropped. An empty code sorts below "1", so it is skipped here without writing an
-            ' error line.
-            If strCvePlu < "1" Or strCvePlu > "99999" Then
+            ' numeric one. "123456" sorts below "99999", so the length is checked too, while "A1"
+            ' sorts above it and is dropped. An empty code sorts below "1", so it is skipped here
+            ' without writing an error line.
+            If strCvePlu < "1" Or strCvePlu > "99999" Or Len(strCvePlu) > 5 Then
                 Continue While
             End If
             Try

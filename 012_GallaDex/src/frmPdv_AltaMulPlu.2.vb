@@ -238,8 +238,7 @@ Partial Public Class frmPdv_AltaMulPlu
                          "," & PreparaStr(0) & "," & PreparaStr(0) & ")"
                 dapPlu2.InsertCommand = New SqlCommand(strPlu2, cnnBDPlu2)
                 strDatos = strPlu2
-                Actualiza_datos2()
-                intAlt = intAlt + 1
+                If Actualiza_datos2() Then intAlt = intAlt + 1
                 If strBmp <> "" Then
                     ' The image number becomes a three-digit file extension, e.g. "7" becomes
                     ' "007". Longer values are left unchanged.

@@ -361,20 +361,22 @@ Partial Public Class frmPdv_AltaMulPlu
         End Try
     End Sub
     ''' <summary>
-    ''' Uses cnnBDPdv as it is, so the caller must have opened it. Any error is dropped silently.
+    ''' Uses cnnBDPdv as it is, so the caller must have opened it. An error is not shown; the
+    ''' result is False.
     ''' </summary>
-    Private Sub Actualiza_datos2()
+    Private Function Actualiza_datos2() As Boolean
         Try
 
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            Return False
         Finally
             cmdDatos.Dispose()
         End Try
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Returns False for an empty description or one starting with a space. Checking stops at the
     ''' first failing box, so txtNomC is not flagged while txtNomL fails.

@@ -125,9 +125,8 @@ Partial Public Class frmPdv_AltaMulPlu
                 dapPlu.InsertCommand = New SqlCommand(strPlu, cnnBDPlu)
                 strDatos = strPlu
                 ' Actualiza_datos runs strDatos on its own cnnBDPdv connection. It shows its own
-                ' errors and does not rethrow them, so the audit entry below is written either
-                ' way.
-                Actualiza_datos()
+                ' errors and does not rethrow them; a row it could not save gets no audit entry.
+                If Not Actualiza_datos() Then Continue For
 
                 strMsg = ""
                 If strMsg = "" Then
@@ -344,9 +343,9 @@ Partial Public Class frmPdv_AltaMulPlu
     End Sub
     ''' <summary>
     ''' Opens, uses and disposes cnnBDPdv on every call, so the caller needs no open connection.
-    ''' Errors are shown to the user and end here.
+    ''' Errors are shown to the user and end here; the result is False.
     ''' </summary>
-    Private Sub Actualiza_datos()
+    Private Function Actualiza_datos() As Boolean
         Try
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
@@ -354,12 +353,14 @@ Partial Public Class frmPdv_AltaMulPlu
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Uses cnnBDPdv as it is, so the caller must have opened it. An error is not shown; the
     ''' result is False.

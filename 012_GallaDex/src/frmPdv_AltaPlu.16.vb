@@ -243,9 +243,9 @@ Ultimo:
         strNomL = strNomL & StrDup(Math.Max(0, 30 - Len((strNomL))), " ")
         strNomC = strNomC & StrDup(Math.Max(0, 30 - Len((strNomC))), " ")
         '--msj de registros con error
-        strMsg = strMsg & ":  " & strCvePlu & "  " & strNomL & "  " & strNomC & " " & StrDup(12 - Len(decP1.ToString.Trim), " ") & Format(decP1, "##0.00").ToString _
-            & StrDup(12 - Len(decP2.ToString.Trim), " ") & Format(decP2, "##0.00").ToString _
-            & StrDup(12 - Len(decP3.ToString.Trim), " ") & Format(decP3, "##0.00").ToString
+        strMsg = strMsg & ":  " & strCvePlu & "  " & strNomL & "  " & strNomC & " " & StrDup(12 - Len(Format(decP1, "##0.00")), " ") & Format(decP1, "##0.00").ToString _
+            & StrDup(12 - Len(Format(decP2, "##0.00")), " ") & Format(decP2, "##0.00").ToString _
+            & StrDup(12 - Len(Format(decP3, "##0.00")), " ") & Format(decP3, "##0.00").ToString
         Crear_ArchivoTxt()
         intErr = intErr + 1
 

@@ -42,6 +42,22 @@ Public Class PriceCatalogueTests
     End Sub
 
     <Fact>
+    Public Sub The_short_names_turned_to_upper_case_leave_the_long_names_as_they_are()
+        NewPlu("10301", "Taco de Canasta")
+        ' Sustituir opens the case options: short names (Cor) of the plus (not Mod) to upper case (May), confirmed.
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
+            Sub(frm)
+                Member(Of ToolStripButton)(frm, "SustituirToolStripButton1").PerformClick()
+                Member(Of RadioButton)(frm, "radMay").Checked = True
+                Member(Of RadioButton)(frm, "radCor").Checked = True
+                Member(Of CheckBox)(frm, "chkM").Checked = False
+                Member(Of Button)(frm, "btnOk").PerformClick()
+            End Sub, confirm:=True)
+        Assert.True(Str("SELECT PdvPlu_NomC FROM PdvPlu WHERE PdvPlu_Cve = @p0", "10301") = "TACO DE CA", "short name" & Said(seen))
+        Assert.Equal("Taco de Canasta", Str("SELECT PdvPlu_NomL FROM PdvPlu WHERE PdvPlu_Cve = @p0", "10301"))
+    End Sub
+
+    <Fact>
     Public Sub Temporary_prices_are_saved_apart_from_the_prices_and_reserved_or_unknown_plus_are_refused()
         NewPlu("61101", "MALTEADA DE FRESA", 40D)
         NewPlu("97001", "RESERVADO", 1D)

@@ -349,6 +349,34 @@ Public Class CatalogueTests
         Assert.Equal("YA EXISTE", CStr(t.Rows(2)(1)).Trim)
     End Sub
 
+    <Fact>
+    Public Sub The_plu_screen_import_updates_a_plu_it_has_with_the_names_and_prices_of_the_file()
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = '30002'")
+        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Mod, PdvPlu_TabIva) VALUES ('30002', 'CAFE', 'CAFE', 1, '0', '0')")
+        ' Its format: key, modifier, tax table, long name, short name, prices 1 to 5.
+        Dim file = Csv("CatalogoPlus.csv", "30002,0,0,CAFE DE OLLA,CAFE OLLA,32.50,35,,,")
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory("/j/SierraDocs/Pdv")
+        Dim seen As List(Of String)
+        Try
+            Directory.SetCurrentDirectory("/j")
+            seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
+                Sub(frm)
+                    ' What ImportarPluToolStripButton1 runs once the file is chosen and the import confirmed.
+                    SetField(frm, "strTxt", file)
+                    Run(frm, "Calcular_registros")
+                    Run(frm, "Registrar_Plus")
+                End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Pre2 FROM PdvPlu WHERE PdvPlu_Cve = '30002'")
+        Assert.True(CStr(t.Rows(0)(0)).Trim = "CAFE DE OLLA", "long name: " & CStr(t.Rows(0)(0)) & "; messages: " & String.Join(" | ", seen))
+        Assert.Equal("CAFE OLLA", CStr(t.Rows(0)(1)).Trim)
+        Assert.Equal(32.5D, CDec(t.Rows(0)(2)))
+        Assert.Equal(35D, CDec(t.Rows(0)(3)))
+    End Sub
+
     ''' <summary>Calls a routine of a screen, keeping the stack of what it threw.</summary>
     Private Shared Sub Run(target As Object, name As String)
         Dim m = target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)

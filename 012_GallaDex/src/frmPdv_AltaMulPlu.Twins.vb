@@ -67,7 +67,7 @@ Partial Public Class frmPdv_AltaMulPlu
                     strDatos = "UPDATE PdvTbc SET PdvTbc_Txt = LOWER(PdvTbc_Txt)"
                     strMsg = "Modifica a minúsculas texto botones tableros"
             End Select
-            Actualiza_datos()
+            If Not Actualiza_datos() Then Exit Sub
 
             strTipo = "P"
             strActividad = "Modificación Botones:  " + strMsg

@@ -100,8 +100,8 @@ Partial Public Class frmPdv_AltaPlu
 
     Private Sub Proceso_grabar()
 
-        ' bolDesc tells the caller whether validation passed. On failure, focus returns to the
-        ' long name and nothing is saved.
+        ' bolDesc tells the caller whether validation and the save passed. On a failed validation,
+        ' focus returns to the long name and nothing is saved.
         bolDesc = True
 
         If Not ValidaDesc() Then
@@ -222,6 +222,10 @@ Partial Public Class frmPdv_AltaPlu
                 strDatos = strPlu
 
                 Actualiza_datos()
+                If bolErrorDatos Then
+                    bolDesc = False
+                    Exit Sub
+                End If
 
                 ' The change is logged only when bolCamSeg ends up True, and then the message
                 ' built by Asignar_VecSeg is used.
@@ -245,8 +249,7 @@ Partial Public Class frmPdv_AltaPlu
 
             Else
 
-                ' This is set before the INSERT runs, so the flag stays True even if the insert
-                ' throws into the Catch below.
+                ' This is set before the INSERT runs; a failed insert puts it back to False.
                 bolExistePlu = True
 
                 ' VALUES has no column list, so this order must match PdvPlu's column order
@@ -301,6 +304,11 @@ Partial Public Class frmPdv_AltaPlu
                 strDatos = strPlu
 
                 Actualiza_datos()
+                If bolErrorDatos Then
+                    bolExistePlu = False
+                    bolDesc = False
+                    Exit Sub
+                End If
 
                 Asignar_VecSeg()
 

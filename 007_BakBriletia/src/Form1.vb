@@ -375,15 +375,17 @@ Public Class Form1
     End Function
 
     Private Sub Grabar_ErrLog()
+        Dim Log As IO.StreamWriter = Nothing
         Try
             'Abrimos el archivo de log
-            Dim Log As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Bitacora_BakEsp.log", True)
+            Log = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Bitacora_BakEsp.log", True)
             'Agregamos los datos
             Log.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper) & strMsgLog)
             'Cerramos el archivo
             Log.Close()
 
         Catch exc As Exception
+            If Log IsNot Nothing Then Log.Dispose()
 
         End Try
         Verifica_Bitacora()

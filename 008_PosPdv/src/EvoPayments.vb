@@ -2118,9 +2118,10 @@ Module EvoPayments
                 Return False
             End Try
         Else
+            Dim s As IO.StreamWriter = Nothing
             Try
                 ' A missing file is created with defaults and then read back in the same layout.
-                Dim s = New IO.StreamWriter(strDatFile, False)
+                s = New IO.StreamWriter(strDatFile, False)
                 s.WriteLine(Dns.GetHostName.ToString & "\SQLEXPRESS,1433")
                 s.WriteLine("01")
                 s.WriteLine("1071")
@@ -2129,6 +2130,7 @@ Module EvoPayments
                 s.WriteLine("30173")
                 s.Close()
             Catch ex As Exception
+                If s IsNot Nothing Then s.Dispose()
                 MsgBox(ex.Message)
                 Return False
             End Try
@@ -2178,8 +2180,9 @@ Module EvoPayments
                 Return False
             End Try
         Else
+            Dim s As IO.StreamWriter = Nothing
             Try
-                Dim s = New IO.StreamWriter(strDatFile, False)
+                s = New IO.StreamWriter(strDatFile, False)
                 s.WriteLine(Dns.GetHostName.ToString & "\SQLEXPRESS,1433")
                 s.WriteLine("05")
                 s.WriteLine("1071")
@@ -2188,6 +2191,7 @@ Module EvoPayments
                 s.WriteLine("30173")
                 s.Close()
             Catch ex As Exception
+                If s IsNot Nothing Then s.Dispose()
                 MsgBox(ex.Message)
                 Return False
             End Try

@@ -449,14 +449,15 @@ Partial Public Class frmPos_Ordenar_K
 
             strLinea = intStw.ToString
             strLinea = strForma & " " & intStw.ToString
+            Dim objEscritor As System.IO.StreamWriter = Nothing
             Try
-                Dim objEscritor As System.IO.StreamWriter
                 ' Appends "form milliseconds" lines to a file on the current drive; the first two
                 ' characters of CurDir() are the drive, e.g. "D:".
                 objEscritor = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
                 objEscritor.WriteLine(strLinea)
                 objEscritor.Close()
             Catch ex As Exception
+                If objEscritor IsNot Nothing Then objEscritor.Dispose()
 
             End Try
         End If

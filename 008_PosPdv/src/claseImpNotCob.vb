@@ -406,12 +406,13 @@ Public Class claseImpNotCob
             Kill(Mid(CurDir(), 1, 2) & "\JalsanixDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Aud.log")
         Catch ex As Exception
         End Try
+        Dim mLog As System.IO.StreamWriter = Nothing
         Try
-            Dim mLog As System.IO.StreamWriter
             mLog = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\JalsanixDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Aud.log", True)
             mLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             mLog.Close()
         Catch ex As Exception
+            If mLog IsNot Nothing Then mLog.Dispose()
         End Try
     End Sub
     Private Sub Abrir_caja()

@@ -423,13 +423,15 @@ Partial Public Class frmPos_Cuenta
             stw.Stop()
             intStw = stw.ElapsedMilliseconds
             strLinea = "Cuenta    " & intStw.ToString
+            Dim wri As StreamWriter = Nothing
             Try
                 ' Appends to a file on the drive of the current directory. For example, "D:" gives
                 ' "D:\SybeDex\Pdv\AudTieB.txt". A failed write is ignored.
-                Dim wri As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
+                wri = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
                 wri.WriteLine(strLinea)
                 wri.Close()
             Catch ex As Exception
+                If wri IsNot Nothing Then wri.Dispose()
             End Try
         End If
     End Sub

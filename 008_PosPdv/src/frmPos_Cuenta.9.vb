@@ -413,13 +413,14 @@ Partial Public Class frmPos_Cuenta
     End Sub
 
     Private Sub Grabar_ErrLog()
+        Dim mLogEnt As System.IO.StreamWriter = Nothing
         Try
-            Dim mLogEnt As System.IO.StreamWriter
             Dim mDirOfTerm As String = CurDir()
             mLogEnt = My.Computer.FileSystem.OpenTextFileWriter(Mid(mDirOfTerm, 1, 2) + "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" + mPos + ".log", True)
             mLogEnt.WriteLine(UCase(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")) + strMsgLog)
             mLogEnt.Close()
         Catch ex As Exception
+            If mLogEnt IsNot Nothing Then mLogEnt.Dispose()
         End Try
     End Sub
 

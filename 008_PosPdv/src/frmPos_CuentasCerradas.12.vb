@@ -712,11 +712,13 @@ acMul:
     ''' logging never interrupts a sale.
     ''' </summary>
     Private Sub Grabar_ErrLog()
+        Dim escritor As System.IO.StreamWriter = Nothing
         Try
-            Dim escritor As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" + mPos + ".log", True)
+            escritor = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" + mPos + ".log", True)
             escritor.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper + strMsgLog)
             escritor.Close()
         Catch ex As Exception
+            If escritor IsNot Nothing Then escritor.Dispose()
         End Try
     End Sub
 

@@ -440,8 +440,9 @@ Public Class frmPos_ImpNotaCobro
         Catch ex As Exception
         End Try
         '
+        Dim warchivo As IO.StreamWriter = Nothing
         Try
-            Dim warchivo As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter( _
+            warchivo = My.Computer.FileSystem.OpenTextFileWriter( _
                  Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" _
                  & mPos & "_Aud" & ".log", True)
             warchivo.WriteLine( _
@@ -450,6 +451,7 @@ Public Class frmPos_ImpNotaCobro
             warchivo.Close()
             Return
         Catch ex As Exception
+            If warchivo IsNot Nothing Then warchivo.Dispose()
         End Try
         '
     End Sub

@@ -517,8 +517,8 @@ ValidaCtaAuto:
 
     End Sub
     Private Sub Grabar_ErrLog()
+        Dim Archivo As System.IO.StreamWriter = Nothing
         Try
-            Dim Archivo As System.IO.StreamWriter
             ' Writes under the drive of the current directory, one file per POS. With CurDir
             ' D:\Pos and mPos 05, the file is D:\SierraDocs\Bitacoras\Pdv\Bitacora_Pos05.log.
             ' Lines are appended, and any error, such as a missing folder, is ignored.
@@ -527,6 +527,7 @@ ValidaCtaAuto:
             Archivo.Close()
 
         Catch ex As Exception
+            If Archivo IsNot Nothing Then Archivo.Dispose()
         End Try
     End Sub
     ''' <summary>

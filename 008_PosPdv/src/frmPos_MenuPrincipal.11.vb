@@ -391,11 +391,13 @@ Partial Public Class frmPos_MenuPrincipal
 
     Private Sub Grabar_SvrLog()
 
+        Dim objEscribir As StreamWriter = Nothing
         Try
-            Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_SvrPdv.log", True)
+            objEscribir = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_SvrPdv.log", True)
             objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & " BalSvr " & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
+            If objEscribir IsNot Nothing Then objEscribir.Dispose()
         End Try
 
     End Sub
@@ -494,11 +496,13 @@ Partial Public Class frmPos_MenuPrincipal
     End Sub
     Private Sub Grabar_ErrLog()
 
+        Dim objEscribir As StreamWriter = Nothing
         Try
-            Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
+            objEscribir = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
             objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
+            If objEscribir IsNot Nothing Then objEscribir.Dispose()
         End Try
 
     End Sub

@@ -431,11 +431,13 @@ Partial Public Class frmPos_MenuPrincipal
             ' Adds one line per access, such as "Acceso    152", to AudTieB.txt on the current
             ' drive.
             strLinea = "Acceso    " & intStw.ToString
+            Dim w As StreamWriter = Nothing
             Try
-                Dim w As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
+                w = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\AudTieB.txt", True)
                 w.WriteLine(strLinea)
                 w.Close()
             Catch ex As Exception
+                If w IsNot Nothing Then w.Dispose()
 
             End Try
         End If

@@ -397,11 +397,13 @@ Public Class frmPos_Notas
     ''' ignored.
     ''' </summary>
     Private Sub Grabar_ErrLog()
+        Dim sw As IO.StreamWriter = Nothing
         Try
-            Dim sw As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
+            sw = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
             sw.WriteLine(Format(Now(), "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             sw.Close()
         Catch exlog As Exception
+            If sw IsNot Nothing Then sw.Dispose()
         End Try
     End Sub
 

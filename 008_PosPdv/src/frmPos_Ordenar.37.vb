@@ -488,13 +488,15 @@ Partial Public Class frmPos_Ordenar
             intStw = stw.ElapsedMilliseconds
             strLinea = intStw.ToString
             strLinea = strForma & " " & intStw.ToString
+            Dim escribir As StreamWriter = Nothing
             Try
                 ' A line such as "strForma 153" is appended to AudTieB.txt on the drive of the
                 ' current directory, for example "D:" when the current directory is "D:\Pos".
-                Dim escribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\" & "AudTieB.txt", True)
+                escribir = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\" & "AudTieB.txt", True)
                 escribir.WriteLine(strLinea)
                 escribir.Close()
             Catch ex As Exception
+                If escribir IsNot Nothing Then escribir.Dispose()
 
             End Try
         End If

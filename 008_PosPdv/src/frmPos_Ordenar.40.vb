@@ -11,7 +11,7 @@ Partial Public Class frmPos_Ordenar
     ''' </summary>
     Private Sub Grabar_ErrLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
 
@@ -21,7 +21,9 @@ Partial Public Class frmPos_Ordenar
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 
@@ -465,7 +467,7 @@ Partial Public Class frmPos_Ordenar
     ''' </summary>
     Private Sub Grabar_CobLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
             Kill(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Cobro.log")
@@ -478,7 +480,9 @@ Partial Public Class frmPos_Ordenar
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 
@@ -1152,7 +1156,7 @@ Partial Public Class frmPos_Ordenar
     ''' </summary>
     Private Sub Grabar_ImpLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
             Kill(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Imprime.log")
@@ -1165,7 +1169,9 @@ Partial Public Class frmPos_Ordenar
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 
@@ -3028,11 +3034,14 @@ BtnIso:
     ''' (strMsgLog says which try), logged as Grabar_ErrLog does, in the receivables log of this terminal.
     ''' </summary>
     Private Sub Grabar_ErrLogCxc()
+        Dim swCxc As IO.StreamWriter = Nothing
         Try
-            Dim swCxc As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Cxc" & mPos & ".log", True)
+            swCxc = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Cxc" & mPos & ".log", True)
             swCxc.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swCxc.Close()
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swCxc IsNot Nothing Then swCxc.Dispose()
+        End Try
     End Sub
 
     ''' <summary>

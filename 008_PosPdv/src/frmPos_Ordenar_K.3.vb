@@ -571,7 +571,7 @@ Partial Public Class frmPos_Ordenar_K
     ''' </summary>
     Private Sub Grabar_ErrLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
 
@@ -581,7 +581,9 @@ Partial Public Class frmPos_Ordenar_K
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 
@@ -590,7 +592,7 @@ Partial Public Class frmPos_Ordenar_K
     ''' </summary>
     Private Sub Grabar_CobLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
             Kill(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Cobro.log")
@@ -603,7 +605,9 @@ Partial Public Class frmPos_Ordenar_K
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 
@@ -612,7 +616,7 @@ Partial Public Class frmPos_Ordenar_K
     ''' </summary>
     Private Sub Grabar_ImpLog()
 
-        Dim swAll As IO.StreamWriter
+        Dim swAll As IO.StreamWriter = Nothing
 
         Try
             Kill(Mid(CurDir(), 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_Pos" & mPos & "_Imprime.log")
@@ -625,7 +629,9 @@ Partial Public Class frmPos_Ordenar_K
             swAll.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swAll.Close()
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            If swAll IsNot Nothing Then swAll.Dispose()
+        End Try
 
     End Sub
 

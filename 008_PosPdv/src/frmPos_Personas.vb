@@ -474,12 +474,13 @@ Public Class frmPos_Personas
     ''' </summary>
     Private Sub Grabar_ErrLog()
 
+        Dim objWriter As IO.StreamWriter = Nothing
         Try
-            Dim objWriter As IO.StreamWriter
             objWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Bitacoras\Pdv\Bitacora_Pos" & mPos & ".log", True)
             objWriter.WriteLine((Format(Now, "dd-MMM-yyyy  HH:mm:ss  ")).ToUpper & strmsgLog)
             objWriter.Close()
         Catch ex As Exception
+            If objWriter IsNot Nothing Then objWriter.Dispose()
         End Try
 
     End Sub

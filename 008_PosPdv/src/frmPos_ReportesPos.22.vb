@@ -424,13 +424,15 @@ Partial Public Class frmPos_ReportesPos
     End Sub
     Private Sub Grabar_ErrLog()
 
+        Dim swLog As System.IO.StreamWriter = Nothing
         Try
-            Dim swLog As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv" & "\Bitacora_Pos" & mPos & ".log", True)
+            swLog = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv" & "\Bitacora_Pos" & mPos & ".log", True)
             ' The month is written as letters and upper-cased so the log lines read the same in
             ' every culture.
             swLog.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swLog.Close()
         Catch ex As Exception
+            If swLog IsNot Nothing Then swLog.Dispose()
         End Try
 
     End Sub

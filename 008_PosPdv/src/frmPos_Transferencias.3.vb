@@ -287,8 +287,8 @@ Partial Public Class frmPos_Transferencias
 
     Private Sub Grabar_ErrLog()
 
+        Dim ErrLog As System.IO.StreamWriter = Nothing
         Try
-            Dim ErrLog As System.IO.StreamWriter
             ' The log goes on the drive of the current directory, with one file per position,
             ' appended to. For example, current directory D:\Pos with mPos 3 writes
             ' D:\SierraDocs\Bitacoras\Pdv\Bitacora_Pos3.log. Errors are swallowed, so logging
@@ -298,6 +298,7 @@ Partial Public Class frmPos_Transferencias
             ErrLog.Close()
 
         Catch ex As Exception
+            If ErrLog IsNot Nothing Then ErrLog.Dispose()
         End Try
 
     End Sub

@@ -525,11 +525,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Grabar_ErrLog()
+        Dim objEscribir As StreamWriter = Nothing
         Try
-            Dim objEscribir As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_ImpPdv.log", True)
+            objEscribir = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Pdv\Bitacora_ImpPdv.log", True)
             objEscribir.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objEscribir.Close()
         Catch ex As Exception
+            If objEscribir IsNot Nothing Then objEscribir.Dispose()
         End Try
     End Sub
 

@@ -157,11 +157,13 @@ Partial Public Class frmPdv_AltaSku
     End Sub
 
     Private Sub Escribir_Bitacora(ByVal strLog As String)
+        Dim F As IO.StreamWriter = Nothing
         Try
-            Dim F As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\VantekDocs\Bitacoras\Pdv\" & strLog, True)
+            F = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\VantekDocs\Bitacoras\Pdv\" & strLog, True)
             F.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             F.Close()
         Catch ex As Exception
+            If F IsNot Nothing Then F.Dispose()
         End Try
     End Sub
 

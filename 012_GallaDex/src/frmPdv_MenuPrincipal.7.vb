@@ -407,11 +407,13 @@ Partial Public Class frmPdv_MenuPrincipal
     End Sub
 
     Private Sub Grabar_SvrLog()
+        Dim spwLog As IO.StreamWriter = Nothing
         Try
-            Dim spwLog As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((Mid(CurDir, 1, 2)) & "\SybeDex\Bitacoras\Pdv\Bitacora_Cuenta.log", True)
+            spwLog = My.Computer.FileSystem.OpenTextFileWriter((Mid(CurDir, 1, 2)) & "\SybeDex\Bitacoras\Pdv\Bitacora_Cuenta.log", True)
             spwLog.WriteLine(strMsgLog)
             spwLog.Close()
         Catch ex As Exception
+            If spwLog IsNot Nothing Then spwLog.Dispose()
         End Try
     End Sub
 

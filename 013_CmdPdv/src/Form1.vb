@@ -451,14 +451,15 @@ Public Class Form1
     End Sub
 
     Private Sub Grabar_ErrLog()
+        Dim objStreamWriter As System.IO.StreamWriter = Nothing
         Try
-            Dim objStreamWriter As System.IO.StreamWriter
             ' Errors are appended to a single log file on the current drive, one timestamped line
             ' each.
             objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Bitacora_CmdEle.log", True)
             objStreamWriter.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             objStreamWriter.Close()
         Catch ex As Exception
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Dispose()
         End Try
     End Sub
 

@@ -2,14 +2,15 @@ Module Subs_Functions
 
     Public Function Grabar_ErrLog(ByVal strMsgLog As String) As Boolean
 
+        Dim swBitacora As IO.StreamWriter = Nothing
         Try
-            Dim swBitacora As IO.StreamWriter
             ' Mid keeps the current drive and colon, e.g. "D:" from "D:\Ventas"; True appends.
             swBitacora = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Bitacora_CmdEle.log", True)
             swBitacora.WriteLine(Format(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
             swBitacora.Close()
 
         Catch ex As Exception
+            If swBitacora IsNot Nothing Then swBitacora.Dispose()
 
             ' Any open or write failure returns False instead of raising.
             Return False

@@ -664,6 +664,7 @@ Public Class frmPdv_AltaCmbMacPaq
         Try
             bolExiste = False
             bolExistePlu = False
+            strDes = ""
             strPlu = "SELECT * FROM PdvPlu WHERE PdvPlu_Cve = @Cve"
             cmdPlu = New SqlCommand(strPlu, cnnBDPdv)
             cmdPlu.Parameters.AddWithValue("@Cve", ValorParametro(strPluX))

@@ -166,6 +166,8 @@ Partial Public Class frmPdv_AltaEmpleados
         End Try
         If intReg > 1 Then
             intMax = intReg - 1
+        Else
+            intMax = 0
         End If
     End Sub
     Private Sub Crear_ArchivoTxt()

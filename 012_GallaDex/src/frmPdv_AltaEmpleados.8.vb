@@ -233,6 +233,7 @@ Partial Public Class frmPdv_AltaEmpleados
                 strCveEmp = ""
             End Try
             If Not IsNumeric(strCveEmp) Then
+                strNomL = If(strCampo.Length > 1, strCampo(1).Trim, "") : strNomC = If(strCampo.Length > 2, strCampo(2).Trim, "") : strAut = If(strCampo.Length > 3, strCampo(3).Trim, "")
                 Crear_ArchivoTxt() : intKont = intKont + 1 : intErr = intErr + 1
             Else
                 Try

@@ -317,6 +317,25 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
+    Public Sub A_client_imported_after_a_phone_already_registered_gets_the_zero_vector()
+        Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve IN ('5598765441','5598765442')")
+        Exec(fx.Db, "INSERT INTO PdvCli (PdvCli_Cve, PdvCli_Nom, PdvCli_Vec) VALUES (@p0, @p1, @p2)", "5598765441", "MARTA GIL", StrDup(100, "0"))
+        Dim file = Csv("Clientes.csv",
+                       "Consecutivo,Telefono,Nombre,Domicilio,Ubicacion",
+                       "1,5598765441,MARTA GIL,CALLE 7,",
+                       "2,5598765442,RAUL SOTO,CALLE 9,")
+        InstallationFolder("SierraDocs", "Pdv")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaClientes)(fx,
+            Sub(frm)
+                SetField(frm, "strTxt", file)
+                Run(frm, "Calcular_Registros")
+                Run(frm, "Registrar_Clientes")
+            End Sub)
+        Dim vec = CStr(Scalar(fx.Db, "SELECT PdvCli_Vec FROM PdvCli WHERE PdvCli_Cve = @p0", "5598765442")).Trim
+        Assert.True(vec = StrDup(100, "0"), "vector of the new client: " & vec & "; messages: " & String.Join(" | ", seen))
+    End Sub
+
+    <Fact>
     Public Sub The_bulk_plu_import_registers_new_plus_with_prices_in_hundredths()
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve IN ('20001','20002','30001')")
         Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3)", "30001", "YA EXISTE", "YA EXISTE", 1D)

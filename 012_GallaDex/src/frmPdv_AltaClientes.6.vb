@@ -282,6 +282,7 @@ Partial Public Class frmPdv_AltaClientes
         ' Actualiza_datos receives the statement through strDatos.
         strDatos = strCli
         Actualiza_datos()
+        If Not bolActualizaOk Then Exit Sub
         Asignar_VecSeg()
         ' If nothing filled strMsg, the log entry uses the key and name.
         If strMsg = "" Then
@@ -323,6 +324,7 @@ Partial Public Class frmPdv_AltaClientes
         dapCli.UpdateCommand = New SqlClient.SqlCommand(strCli, cnnBDCli)
         strDatos = strCli
         Actualiza_datos()
+        If Not bolActualizaOk Then Exit Sub
         'Buscamos cambios para actualizar en seguridad
         Verificar_CambiosSeg()
         ' An insert is always logged, but an update is logged only when a change against the

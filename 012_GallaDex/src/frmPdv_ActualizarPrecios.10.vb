@@ -17,6 +17,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         'Errores del Proceso
         FileOpen(1, strArch, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE TIPO DE CAMBIO..."
         Actualizar_Linea()
 
@@ -126,6 +127,13 @@ Partial Public Class frmPdv_ActualizarPrecios
         Registra_seguridad()
 
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPluS.Close()
+            Finalizar_Proceso()
+        End Try
 
     End Sub
 
@@ -327,6 +335,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         'Errores del Proceso
         FileOpen(1, strArch, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE PROVEEDORES..."
         Actualizar_Linea()
 
@@ -540,6 +549,13 @@ Partial Public Class frmPdv_ActualizarPrecios
         Registra_seguridad()
 
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPrvS.Close()
+            Finalizar_Proceso()
+        End Try
 
     End Sub
 

@@ -19,6 +19,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' File 1 is opened for output, which empties any earlier log. It is closed both at the
         ' early exit and at the normal end.
         FileOpen(1, strArch, OpenMode.Output)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE EMPLEADOS..."
         Actualizar_Linea()
         cnnBDEmp.ConnectionString = modstrcnnBDPdv
@@ -305,6 +306,15 @@ Partial Public Class frmPdv_ActualizarPrecios
         strActividad = "Actualizar empleados en sucursales:  " + strMsg
         Registra_seguridad()
         Habilitar_Botones()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDEmpS.Close()
+            cnnBDFgrSuc.Close()
+            cnnBDEmp.Close()
+            Finalizar_Proceso()
+        End Try
     End Sub
     ''' <summary>
     ''' Reads row intEmp of davEmp into the form fields. Every value has a default, so a missing

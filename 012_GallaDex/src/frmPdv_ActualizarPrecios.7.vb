@@ -282,6 +282,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' exists at a branch.
         FileOpen(1, strArch, OpenMode.Output)
         FileOpen(2, Mid(CurDir(), 1, 2) & "\SierraDocs\Prueba.txt", OpenMode.Output)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE INSUMOS..."
         Actualizar_Linea()
 
@@ -647,6 +648,16 @@ Partial Public Class frmPdv_ActualizarPrecios
         Registra_seguridad()
 
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            FileClose(2)
+            cnnBDPluS.Close()
+            cnnBDBas.Close()
+            cnnBDRec.Close()
+            Finalizar_Proceso()
+        End Try
 
     End Sub
 

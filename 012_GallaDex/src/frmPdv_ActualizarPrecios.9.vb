@@ -13,6 +13,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' strArch must already hold the log path. OpenMode.Output creates the file or truncates an
         ' existing one.
         FileOpen(1, strArch, OpenMode.Output)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE PRECIOS..."
         Actualizar_Linea()
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -189,6 +190,13 @@ vs1:
         strActividad = "Actualizar SKUs / UPCs en sucursales:  " & strMsg
         Registra_seguridad()
         Finalizar_Proceso()
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPluS.Close()
+            Finalizar_Proceso()
+        End Try
     End Sub
 
 #End Region

@@ -614,7 +614,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
 
         Catch ex As Exception
-
+            Throw
         Finally
             dapPrvS.Dispose()
             dasPrvS.Dispose()

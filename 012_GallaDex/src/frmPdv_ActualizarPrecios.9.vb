@@ -252,6 +252,8 @@ vs1:
             End If
 
         Catch ex As Exception
+            Me.davPlu = New DataView
+            MessageBox.Show(ex.Message, "Error al leer clientes...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlu.Dispose()
             dasPlu.Dispose()
@@ -301,6 +303,7 @@ vs1:
             End If
 
         Catch ex As Exception
+            Throw
         Finally
             dapPluS.Dispose()
             dasPluS.Dispose()

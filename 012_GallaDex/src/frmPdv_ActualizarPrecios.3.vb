@@ -423,8 +423,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         Habilitar_Botones()
     End Sub
     ''' <summary>
-    ''' A failed board or button insert is ignored. It is not added to intErr and is not written to
-    ''' the log.
+    ''' A failed board or button insert is added to intErr and written to the log with its key.
     ''' </summary>
     Private Sub Actualiza_TbtSuc()
         strDatos = strTbt
@@ -432,6 +431,9 @@ Partial Public Class frmPdv_ActualizarPrecios
             cmdDatos = New SqlCommand(strDatos, cnnBDTbtSuc)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            intErr = intErr + 1
+            strLinea = "      Error: al actualizar tablero " & strCve & " " & ex.Message
+            Actualizar_Linea()
         Finally
             cmdDatos.Dispose()
         End Try

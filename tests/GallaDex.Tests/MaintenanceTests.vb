@@ -258,6 +258,68 @@ Public Class BranchPushTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub The_board_push_writes_the_head_office_boards_to_every_branch_server()
+        SetStart(fx)
+        SetGlobal("mSvrPdv", fx.Db.Server)
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+        SetGlobal("modOpciones", StrDup(100, "1"))
+        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
+        Using norte = TestSupport.SqlStandIn.Start("BDPdv"), sur = TestSupport.SqlStandIn.Start("BDPdv")
+            For Each suc In {norte, sur}
+                Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
+            Next
+            Exec(fx.Db, "DELETE PdvSuc")
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0002', 'SUCURSAL NORTE', @p0, '')", norte.Server)
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0003', 'SUCURSAL SUR', @p0, '')", sur.Server)
+            Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = '901'")
+            Exec(fx.Db, "DELETE PdvTbc WHERE PdvTbc_Tab = '901'")
+            Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des, PdvTbt_Exh, PdvTbt_Cua, PdvTbt_Sta) VALUES ('901', 'BEBIDAS', '', '', '0')")
+            Exec(fx.Db, "INSERT INTO PdvTbc (PdvTbc_Cve, PdvTbc_Tab, PdvTbc_Btn, PdvTbc_Plu, PdvTbc_Txt, PdvTbc_Img, PdvTbc_NegBla, PdvTbc_TamLet, PdvTbc_NorNeg, PdvTbc_Mod, PdvTbc_Sku) VALUES ('901001', '901', '001', '90001', 'CAFE', '', 0, 4, 0, '0', '')")
+            Dim seen As New List(Of String)
+            Try
+                Push(seen, "btnAct", "chkActTab")
+            Finally
+                Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve = '901'")
+                Exec(fx.Db, "DELETE PdvTbc WHERE PdvTbc_Tab = '901'")
+            End Try
+
+            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
+            For Each suc In {norte, sur}
+                Assert.Equal("BEBIDAS", Convert.ToString(suc.Scalar("BDPdv", "SELECT PdvTbt_Des FROM PdvTbt WHERE PdvTbt_Cve = '901'")).Trim())
+                Assert.Equal("90001", Convert.ToString(suc.Scalar("BDPdv", "SELECT PdvTbc_Plu FROM PdvTbc WHERE PdvTbc_Cve = '901001'")).Trim())
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>Opens the screen from /i, ticks the box named, clicks the push button and waits for its "Fin de proceso...".</summary>
+    Private Shared Sub Push(seen As List(Of String), button As String, check As String)
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Try
+            Directory.SetCurrentDirectory("/i")
+            OnUiThread(Sub()
+                           Dim tmr = AnswerYes(seen)
+                           Dim frm As New GallaDex.frmPdv_ActualizarPrecios
+                           frm.Show()
+                           Application.DoEvents()
+                           If check IsNot Nothing Then Member(Of CheckBox)(frm, check).Checked = True
+                           Member(Of Button)(frm, button).PerformClick()
+                           Dim until = DateTime.Now.AddSeconds(60)
+                           While Not seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")) AndAlso DateTime.Now < until
+                               Application.DoEvents()
+                               Thread.Sleep(50)
+                           End While
+                           Application.DoEvents()
+                           tmr.Stop()
+                           frm.Close()
+                           frm.Dispose()
+                       End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+    End Sub
+
     ''' <summary>Answers Yes to the confirmation and closes the other messages (on whichever thread they show), noting them.</summary>
     Private Shared Function AnswerYes(seen As List(Of String)) As System.Windows.Forms.Timer
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}

@@ -293,6 +293,38 @@ Public Class BranchPushTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub The_employee_push_copies_each_employees_open_account_limit_to_a_branch_server()
+        SetStart(fx)
+        SetGlobal("mSvrPdv", fx.Db.Server)
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+        SetGlobal("modOpciones", StrDup(100, "1"))
+        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
+        Using suc = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
+            Exec(fx.Db, "DELETE PdvSuc")
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0002', 'SUCURSAL NORTE', @p0, '')", suc.Server)
+            Exec(fx.Db, "DELETE PdvEmp WHERE PdvEmp_Cve IN ('0901', '0902')")
+            Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw, PdvEmp_MaxEfe, PdvEmp_VecEmpPos, PdvEmp_MaxCta) VALUES ('0901', 'MESERO NUEVO', 'NUEVO', '0', '1', @p0, '1234', 0, @p1, 3)", StrDup(200, "0"), StrDup(100, "0"))
+            Exec(fx.Db, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw, PdvEmp_MaxEfe, PdvEmp_VecEmpPos, PdvEmp_MaxCta) VALUES ('0902', 'MESERO ANTIGUO', 'ANTIGUO', '0', '1', @p0, '1234', 0, @p1, 5)", StrDup(200, "0"), StrDup(100, "0"))
+            ' The branch has the second waiter with no limit yet.
+            Exec(suc, "INSERT INTO PdvEmp (PdvEmp_Cve, PdvEmp_NomL, PdvEmp_NomC, PdvEmp_Sta, PdvEmp_Aut, PdvEmp_Vec, PdvEmp_Psw, PdvEmp_MaxEfe, PdvEmp_VecEmpPos, PdvEmp_MaxCta) VALUES ('0902', 'MESERO ANTIGUO', 'ANTIGUO', '0', '1', @p0, '1234', 0, @p1, 0)", StrDup(200, "0"), StrDup(100, "0"))
+            Dim seen As New List(Of String)
+            Try
+                Push(seen, "btnActEmp", Nothing)
+            Finally
+                Exec(fx.Db, "DELETE PdvEmp WHERE PdvEmp_Cve IN ('0901', '0902')")
+            End Try
+
+            Dim t = suc.Table("BDPdv", "SELECT PdvEmp_Cve, PdvEmp_MaxCta FROM PdvEmp WHERE PdvEmp_Cve IN ('0901', '0902') ORDER BY PdvEmp_Cve")
+            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
+            Assert.Equal(2, t.Rows.Count)
+            Assert.Equal(3, CInt(t.Rows(0)(1)))
+            Assert.Equal(5, CInt(t.Rows(1)(1)))
+        End Using
+    End Sub
+
     ''' <summary>Opens the screen from /i, ticks the box named, clicks the push button and waits for its "Fin de proceso...".</summary>
     Private Shared Sub Push(seen As List(Of String), button As String, check As String)
         Dim oldDir = Directory.GetCurrentDirectory()

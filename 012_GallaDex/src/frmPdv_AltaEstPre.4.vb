@@ -227,18 +227,19 @@ Partial Public Class frmPdv_AltaEstPre
         'Armar cadena de texto de estrategia de precios...
         Cargar_strEstPre()
 
-        ' strCvePos is the terminal last looked up: the one typed in txtCve or, in copy mode, the
-        ' target found by Leer_Pos2. In copy mode the labels still show the source schedule, so
-        ' the update writes it onto the target.
+        ' The terminal is the one typed in txtCve or, in copy mode, the target typed in txtDup.
+        ' In copy mode the labels still show the source schedule, so the update writes it onto
+        ' the target.
         Try
 
             'Actualizar estr de precios del pos en tabla PdvPos...
-            strPos = "UPDATE PdvPos SET PdvPos_EstPre = '" & Replace(strEstPre, "'", "''") & "' WHERE PdvPos_Cve = " & PreparaStr(strCvePos)
+            strPos = "UPDATE PdvPos SET PdvPos_EstPre = '" & Replace(strEstPre, "'", "''") & "' WHERE PdvPos_Cve = " & PreparaStr(If(chkDup.Checked, txtDup.Text, txtCve.Text))
 
             'Proceso para salvar cambios...
             dapPos.UpdateCommand = New SqlClient.SqlCommand(strPos, cnnBDPdv)
             strDatos = strPos
             Actualiza_datos()
+            If bolFalloDatos Then Exit Sub
 
             'Registrar cambio PdvPos...
             bolCamSeg = True
@@ -390,6 +391,8 @@ Partial Public Class frmPdv_AltaEstPre
 
     End Sub
 
+    Private bolFalloDatos As Boolean
+
     ''' <summary>
     ''' Opens, closes and disposes cnnBDPdv itself, so it must not be called while a caller is using
     ''' that connection.
@@ -397,6 +400,7 @@ Partial Public Class frmPdv_AltaEstPre
     Private Sub Actualiza_datos()
 
         'Abrir tabla indicada en strDatos para alta, baja o cambio...
+        bolFalloDatos = False
         Try
 
             'Abrir conexion a BD requerido...
@@ -408,6 +412,7 @@ Partial Public Class frmPdv_AltaEstPre
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolFalloDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -447,6 +452,9 @@ Partial Public Class frmPdv_AltaEstPre
         'Quita descrip de errorProvider...
         ErrorProv.SetError(txtCve, "")
 
+        chkDup.Checked = False
+        chkDup.Visible = False
+
         'Desactivar botones...
         GuardarToolStripButton.Enabled = False
         BorrarToolStripButton.Enabled = False
@@ -456,9 +464,6 @@ Partial Public Class frmPdv_AltaEstPre
         Inicializar_Std()
 
         Inicializar_Labels()
-
-        chkDup.Checked = False
-        chkDup.Visible = False
 
     End Sub
 

@@ -116,6 +116,7 @@ Public Class frmPdv_AltaEstPun
     Private bolExisteLoc As Boolean
     Private bolCamSeg As Boolean
     Private bolExiste As Boolean
+    Private bolErrDatos As Boolean
     Private bolSem As Boolean
     Private intI As Integer 'Index para llenar los combos
     Private intK As Integer
@@ -497,11 +498,13 @@ Public Class frmPdv_AltaEstPun
             ' Opens and closes its own connection for each statement, with no transaction. Each
             ' write therefore stands on its own, and in the week loop a failing day shows a
             ' message while the loop goes on.
+            bolErrDatos = False
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -763,7 +766,7 @@ Public Class frmPdv_AltaEstPun
                         ' Grabar_Registro, show that terminal.
                         strCvePos = davPos(intPos).Item("aCve")
                     Catch ex As Exception
-                        strCve = ""
+                        Continue For
                     End Try
                     For intDia = 0 To 6
                         pbar1.PerformStep()
@@ -844,7 +847,7 @@ Public Class frmPdv_AltaEstPun
                 Call Actualiza_datos()
                 strTipo = "A"
                 strActividad = "Alta estrategia de puntos:  " & strMsg
-                Call Registra_seguridad()
+                If Not bolErrDatos Then Call Registra_seguridad()
             Case True
                 Try
                     ' Only the end time really changes here. The row is found by its start time
@@ -860,7 +863,7 @@ Public Class frmPdv_AltaEstPun
                     Actualiza_datos()
                     strTipo = "M"
                     strActividad = "Modificación estrategia de puntos:  " & strMsg
-                    Call Registra_seguridad()
+                    If Not bolErrDatos Then Call Registra_seguridad()
                     Beep()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -936,7 +939,7 @@ Public Class frmPdv_AltaEstPun
 
         strTipo = "B"
         strActividad = "Borrar estrategia de puntos: " & strMsg
-        Call Registra_seguridad()
+        If Not bolErrDatos Then Call Registra_seguridad()
         Beep()
     End Sub
 

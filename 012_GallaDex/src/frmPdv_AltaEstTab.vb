@@ -252,7 +252,7 @@ Public Class frmPdv_AltaEstTab
                             strDiaX = "1"
                         End Try
                         Leer_Hor()
-                        Borrar_Registro()
+                        If bolExisteReg Then Borrar_Registro()
                     Next
                 Case Else
                     '------------------------------------------------------------
@@ -1139,7 +1139,7 @@ Public Class frmPdv_AltaEstTab
             If Len(txtPlu.Text) = txtPlu.MaxLength Then
                 strPluX = txtPlu.Text
                 Leer_Plu()
-                If txtPlu.Text = "" Then
+                If Not bolExistePlu Then
                     Beep()
                     ErrorProv.SetError(txtCve, "Plu " & txtPlu.Text & " inválido...")
                     txtPlu.Text = ""

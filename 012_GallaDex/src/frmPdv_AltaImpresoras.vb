@@ -60,6 +60,7 @@ Public Class frmPdv_AltaImpresoras
     Dim bolExiste As Boolean
     Dim bolCamSeg As Boolean  'Indica que hubo cambiosGrab
     Dim bolExisteAlt As Boolean
+    Dim bolActOk As Boolean   'Indica que la instrucción se ejecutó
 
     Dim intI As Integer
     Dim intK As Integer
@@ -319,9 +320,9 @@ Public Class frmPdv_AltaImpresoras
 
     End Function
     ''' <summary>
-    ''' Sets bolExiste when any PdvRef row routes to strImpX, which the caller must set first. It
-    ''' reuses the flag that otherwise says the entered printer is on file, so after a delete check
-    ''' that flag no longer means that.
+    ''' Sets bolExiste when any PdvRef row routes to strImpX, which the caller must set first, or
+    ''' when the lookup fails, so that the delete is refused. It reuses the flag that otherwise says
+    ''' the entered printer is on file, so after a delete check that flag no longer means that.
     ''' </summary>
     Private Sub Leer_Enrutamiento()
         Try
@@ -345,6 +346,7 @@ Public Class frmPdv_AltaImpresoras
             End If
 
         Catch excSQL As Exception
+            bolExiste = True
             MessageBox.Show(excSQL.Message.ToString)
         Finally
             cmdRef.Dispose()
@@ -702,15 +704,15 @@ Public Class frmPdv_AltaImpresoras
                 "WHERE PdvImp_Cve = " + PreparaStr(txtCve.Text)
                 dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
                 strDatos = strImp
-                ' Actualiza_datos shows its own error and does not rethrow, so the steps below run
-                ' whether or not the statement succeeded.
+                ' Actualiza_datos shows its own error and does not rethrow; bolActOk tells whether
+                ' the statement succeeded.
                 Actualiza_datos()
 
                 ' Must run after strVec is rebuilt above, because it compares the new strVec with
                 ' the snapshot from Leer_Impresora. Asignar_VecSeg depends on the bolCamSeg it
                 ' sets.
                 Verificar_CambiosSeg()
-                If bolCamSeg = True Then
+                If bolCamSeg = True And bolActOk = True Then
                     Asignar_VecSeg()
                     'Registrar cambio
                     strTipo = "M"
@@ -739,11 +741,13 @@ Public Class frmPdv_AltaImpresoras
                 strDatos = strImp
                 Actualiza_datos()
 
-                Asignar_VecSeg()
-                'Registrar cambio
-                strTipo = "A"
-                strActividad = "Alta impresora de comandas:  " + strMsg
-                Registra_seguridad()
+                If bolActOk = True Then
+                    Asignar_VecSeg()
+                    'Registrar cambio
+                    strTipo = "A"
+                    strActividad = "Alta impresora de comandas:  " + strMsg
+                    Registra_seguridad()
+                End If
 
                 Beep()
             End If
@@ -770,11 +774,13 @@ Public Class frmPdv_AltaImpresoras
             strDatos = strImp
             Actualiza_datos()
 
-            strMsg = txtCve.Text
-            'Registrar borrado
-            strTipo = "B"
-            strActividad = "Borrar impresora de comandas:  " + strMsg + " " + txtDes.Text
-            Registra_seguridad()
+            If bolActOk = True Then
+                strMsg = txtCve.Text
+                'Registrar borrado
+                strTipo = "B"
+                strActividad = "Borrar impresora de comandas:  " + strMsg + " " + txtDes.Text
+                Registra_seguridad()
+            End If
 
             Beep()
         End If
@@ -783,11 +789,13 @@ Public Class frmPdv_AltaImpresoras
 
     End Sub
     Private Sub Actualiza_datos()
+        bolActOk = False
         Try
             cnnBDImp.ConnectionString = modstrcnnBDPdv
             cnnBDImp.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDImp)
             cmdDatos.ExecuteNonQuery()
+            bolActOk = True
         Catch excsql As Exception
             MessageBox.Show(excsql.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -948,10 +956,10 @@ Public Class frmPdv_AltaImpresoras
                 strMsg = strMsg + "  MinutosPantalla:" + nudCmd.Value.ToString
             End If
             If intFmtSeg <> cmbFormato.SelectedIndex Then
-                strMsg = strMsg + "  FormatoPantalla:" + cmbTipImp.SelectedItem.ToString
+                strMsg = strMsg + "  FormatoPantalla:" + cmbFormato.SelectedItem.ToString
             End If
             If strImpAltSeg <> txtAlt.Text Then
-                strMsg = strMsg + "  ImpresorAlterno:" + cmbTipImp.SelectedItem.ToString
+                strMsg = strMsg + "  ImpresorAlterno:" + txtAlt.Text
             End If
             If strRecSeg <> txtRec.Text Then
                 strMsg = strMsg + "  SonidoRecordatorio:" + txtRec.Text

@@ -27,6 +27,7 @@ Public Class frmPdv_AltaLocalizaciones
 
     Dim strDatos As String
     Dim cmdDatos As New SqlClient.SqlCommand
+    Dim bolActualizado As Boolean
 
     Dim Respuesta
 
@@ -101,9 +102,8 @@ Public Class frmPdv_AltaLocalizaciones
             ' which later decides between UPDATE and INSERT.
             If Len(txtCve.Text) = txtCve.MaxLength Then
                 Leer_Localizacion()
-                ' This is a string comparison, so the allowed range follows character order from
-                ' "0" to "U".
-                If txtCve.Text < "0" Or txtCve.Text > "U" Then
+                ' The key must be a single digit from 0 to 9 or a letter from A to U.
+                If Not (txtCve.Text Like "[0-9A-U]") Then
                     Beep()
                     ErrorProv.SetError(txtCve, "Valor inválido.  Permitido sólo de 0-9 y A-U")
                     txtCve.Focus()
@@ -175,11 +175,11 @@ Public Class frmPdv_AltaLocalizaciones
     ''' If the count query fails, it counts as zero sales.
     ''' </summary>
     Private Sub Leer_Ventas()
-        cnnBDSum.ConnectionString = modstrcnnBDPdv
-        cnnBDSum.Open()
-        strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aLoc = " & PreparaStr(strLocX)
-        cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         Try
+            cnnBDSum.ConnectionString = modstrcnnBDPdv
+            cnnBDSum.Open()
+            strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aLoc = " & PreparaStr(strLocX)
+            cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
             intSum = cmdSum.ExecuteScalar
         Catch ex As Exception
             intSum = 0
@@ -276,19 +276,23 @@ Public Class frmPdv_AltaLocalizaciones
                 dapLoc.UpdateCommand = New SqlClient.SqlCommand(strLoc, cnnBDPdv)
                 strDatos = strLoc
                 Call Actualiza_datos()
+                If Not bolActualizado Then Exit Sub
                 strMsg = txtCve.Text & "  " & txtDes.Text & "   Alm:" & txtAlm.Text
                 strTipo = "M"
                 strActividad = "Modificación Localización:  " & strMsg
                 Call Registra_seguridad()        'Registra en la bitácora de seguridad
                 Beep()
             Else
-                ' The flag is set before the insert, so a failed insert still leaves it True until
-                ' Inicializar_Campos runs.
+                ' The flag is set before the insert and cleared again if the insert fails.
                 bolExiste = True
                 strLoc = "INSERT INTO PdvLoc VALUES (" & PreparaStr(txtCve.Text) & "," & PreparaStr(txtDes.Text.Trim) & "," & PreparaStr(txtAlm.Text) & ")"
                 dapLoc.InsertCommand = New SqlClient.SqlCommand(strLoc, cnnBDPdv)
                 strDatos = strLoc
                 Call Actualiza_datos()
+                If Not bolActualizado Then
+                    bolExiste = False
+                    Exit Sub
+                End If
                 strMsg = txtCve.Text & "  " & txtDes.Text & "   Alm:" & txtAlm.Text
                 strTipo = "A"
                 strActividad = "Alta Localización:  " & strMsg
@@ -314,6 +318,7 @@ Public Class frmPdv_AltaLocalizaciones
 
             strDatos = strLoc
             Call Actualiza_datos()
+            If Not bolActualizado Then Exit Sub
             strMsg = txtCve.Text & "  " & txtDes.Text
             strTipo = "B"
             strActividad = "Borrar Localización:  " & strMsg
@@ -324,11 +329,13 @@ Public Class frmPdv_AltaLocalizaciones
     End Sub
 
     Private Sub Actualiza_datos()
+        bolActualizado = False
         Try
             cnnBDLoc.ConnectionString = modstrcnnBDPdv
             cnnBDLoc.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDLoc)
             cmdDatos.ExecuteNonQuery()
+            bolActualizado = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

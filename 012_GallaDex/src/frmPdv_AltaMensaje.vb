@@ -105,6 +105,7 @@ Public Class frmPdv_AltaMensaje
     Private intMaxOpc As Integer = 1 'Máximo número de opciones
     Private ctrlMenu(1) As ToolStripMenuItem
     Private bLoad As Boolean = True
+    Private bolErrDup As Boolean
 #End Region
 
     Private Sub frmCnt_CrearBalGrlC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -540,12 +541,12 @@ Public Class frmPdv_AltaMensaje
         Try
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
-            ' Each call opens and disposes its own connection. Errors are shown here and are not
-            ' rethrown to the caller.
+            ' Each call opens and disposes its own connection. Errors are passed on to the caller,
+            ' which shows them.
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw New Exception("Error al actualizar datos: " & ex.Message, ex)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()
@@ -561,6 +562,7 @@ Public Class frmPdv_AltaMensaje
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolErrDup = True
         Finally
             cmdDatos.Dispose()
 
@@ -573,6 +575,7 @@ Public Class frmPdv_AltaMensaje
         ' closes it.
         cnnBDPdv.ConnectionString = modstrcnnBDPdv
         cnnBDPdv.Open()
+        bolErrDup = False
         For intI = 0 To davCdx.Count - 1
             ' Moving the grid cursor also leaves the last row selected when the loop ends.
             grdCdx.CurrentRowIndex = intI
@@ -591,21 +594,24 @@ Public Class frmPdv_AltaMensaje
                 ' The target key keeps the source line number, e.g. "06" & "003" = "06003".
                 strCve = txtPosDup.Text & strLin
                 Call Duplicar_Linea()
+                If bolErrDup = True Then Exit For
             End If
         Next
-        strMsg = "De Pos:" & Mid(strCve, 1, 2) & "  a Pos:" & txtPosDup.Text & "  " & davCdx.Count.ToString & "  Líneas"
-        strTipo = "P"
-        strActividad = "Duplicar mensaje:  " & strMsg
-        Call Registra_seguridad()
+        If bolErrDup = False Then
+            strMsg = "De Pos:" & txtCve.Text & "  a Pos:" & txtPosDup.Text & "  " & davCdx.Count.ToString & "  Líneas"
+            strTipo = "P"
+            strActividad = "Duplicar mensaje:  " & strMsg
+            Call Registra_seguridad()
+        End If
         cnnBDPdv.Close()
         cnnBDPdv.Dispose()
-        Beep()
+        If bolErrDup = False Then Beep()
 
 
     End Sub
 
     Private Sub Duplicar_Linea()
-        strCdx = "INSERT INTO PdvMsg VALUES (" & PreparaStr(strCve) & "," & PreparaStr(txtPosDup.Text) & "," & PreparaStr(strLin) & "," & PreparaStr(strDes) & ")"
+        strCdx = "INSERT INTO PdvMsg VALUES (" & PreparaStr(strCve) & "," & PreparaStr(txtPosDup.Text) & "," & PreparaStr(strLin) & ",'" & Replace(strDes, "'", "''") & "')"
         dapCdx.InsertCommand = New SqlCommand(strCdx, cnnBDPdv)
         strDatos = strCdx
         Call Actualiza_Datos2()
@@ -802,6 +808,7 @@ Public Class frmPdv_AltaMensaje
             ' the confirmation message says.
             Call Borrar_MensajePosDes()
             Call Duplicar_Mensaje()
+            If bolErrDup = True Then Exit Sub
             Beep()
             MessageBox.Show("Mensaje duplicado.  " & vbCr & "De Pos " & txtCve.Text & " a " & txtPosDup.Text, "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
 

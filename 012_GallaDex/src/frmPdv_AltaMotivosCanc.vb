@@ -30,6 +30,7 @@ Public Class frmPdv_AltaMotivosCanc
     Private strMot As String
     Private strDatos As String
     Private cmdDatos As New SqlCommand
+    Private bolGrabado As Boolean
 
     Private Respuesta As Object, bolExiste As Boolean
 
@@ -183,15 +184,15 @@ Public Class frmPdv_AltaMotivosCanc
 
         ' The connection is closed and disposed at the end of every call, so its connection string
         ' is set again before each Open.
-        cnnBDSum.ConnectionString = modstrcnnBDPdv
-        cnnBDSum.Open()
-
-        strSum = "SELECT COUNT(PdvCdx_Con) FROM PdvCdx WHERE PdvCdx_Mca = @Mca"
-
-        cmdSum = New SqlCommand(strSum, cnnBDSum)
-        cmdSum.Parameters.AddWithValue("@Mca", PreparaStr(strMotX))
-
         Try
+            cnnBDSum.ConnectionString = modstrcnnBDPdv
+            cnnBDSum.Open()
+
+            strSum = "SELECT COUNT(PdvCdx_Con) FROM PdvCdx WHERE PdvCdx_Mca = @Mca"
+
+            cmdSum = New SqlCommand(strSum, cnnBDSum)
+            cmdSum.Parameters.AddWithValue("@Mca", PreparaStr(strMotX))
+
             Dim orsVer As Object = (cmdSum.ExecuteScalar)
 
             If IsDBNull(orsVer) Then
@@ -304,7 +305,7 @@ Public Class frmPdv_AltaMotivosCanc
 
                 strTipo = "M"
                 strActividad = "Modificación motivo de cancelación:  " & strMsg
-                Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
 
                 Beep()
             Else
@@ -324,7 +325,7 @@ Public Class frmPdv_AltaMotivosCanc
 
                 strTipo = "A"
                 strActividad = "Alta motivo de cancelación:  " & strMsg
-                Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
 
                 Beep()
             End If
@@ -356,7 +357,7 @@ Public Class frmPdv_AltaMotivosCanc
 
             strTipo = "B"
             strActividad = "Borrar motivo de cancelación:  " & strMsg
-            Registra_seguridad()
+            If bolGrabado Then Registra_seguridad()
 
             Beep()
         End If
@@ -366,6 +367,7 @@ Public Class frmPdv_AltaMotivosCanc
 
     Private Sub Actualiza_datos()
 
+        bolGrabado = False
         Try
 
             cnnBDMot.ConnectionString = modstrcnnBDPdv
@@ -374,6 +376,7 @@ Public Class frmPdv_AltaMotivosCanc
             cmdDatos.Parameters.AddWithValue("@Cve", PreparaStr(txtCve.Text))
             cmdDatos.Parameters.AddWithValue("@Des", PreparaStr(txtDes.Text))
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

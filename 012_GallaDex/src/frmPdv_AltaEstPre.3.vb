@@ -91,6 +91,11 @@ Partial Public Class frmPdv_AltaEstPre
                 Else
                     Me.BorrarToolStripButton.Enabled = False
                     Me.chkDup.Visible = False
+                    Beep()
+                    Me.ErrorProv.SetError(Me.txtCve, "La terminal " & Me.strCvePos & " no existe...")
+                    Me.txtCve.Text = ""
+                    Me.txtCve.Focus()
+                    Exit Sub
                 End If
 
                 ' Activa los botones ...

@@ -155,8 +155,8 @@ Partial Public Class frmPdv_AltaEnrutamiento
         End Try
     End Sub
     ''' <summary>
-    ''' strDatos must hold the complete statement before this call. Errors are shown in a message
-    ''' box and not raised, so the caller cannot tell whether the statement ran.
+    ''' strDatos must hold the complete statement before this call. Errors are raised to the
+    ''' caller, which shows them.
     ''' </summary>
     Private Sub Actualiza_datos()
         'actualizar datos en la base 
@@ -166,7 +166,7 @@ Partial Public Class frmPdv_AltaEnrutamiento
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()

@@ -432,6 +432,7 @@ Partial Public Class frmPdv_AltaEstPre
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolFalloDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -884,6 +885,7 @@ Partial Public Class frmPdv_AltaEstPre
             ' Opened here because Borrar_Cdx and Actualiza_datos2 run on this connection without
             ' opening it.
             cnnBDPdv.Open()
+            bolFalloDatos = False
 
             'Borrar registros en PdvPep existentes...
             Borrar_Cdx()
@@ -907,7 +909,7 @@ Partial Public Class frmPdv_AltaEstPre
             strActividad = "Borar Estrategia de Precios:  " & txtCve.Text & "  " & lblDes.Text
 
             'Grabar log de actividad...
-            Registra_seguridad()
+            If Not bolFalloDatos Then Registra_seguridad()
 
             'Inicializar controles para nueva captura...
             Inicializar_Campos()

@@ -632,6 +632,7 @@ Public Class frmPdv_AltaMensaje
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            bolErrDup = True
         End Try
 
     End Sub
@@ -806,7 +807,9 @@ Public Class frmPdv_AltaMensaje
         If respuesta = MsgBoxResult.Yes Then
             ' The target's lines are deleted before the copy, so the duplicate replaces them as
             ' the confirmation message says.
+            bolErrDup = False
             Call Borrar_MensajePosDes()
+            If bolErrDup = True Then Exit Sub
             Call Duplicar_Mensaje()
             If bolErrDup = True Then Exit Sub
             Beep()

@@ -34,6 +34,26 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub A_route_is_not_saved_with_an_unknown_additional_printer()
+        SetStart(fx)
+        SetGlobal("modOpciones", StrDup(100, "1"))
+        Exec(fx.Db, "DELETE PdvRef WHERE PdvRef_Cve = @p0", "0312345")
+        Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve IN ('002', '007', '999')")
+        Exec(fx.Db, "INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des) VALUES ('002', 'COCINA'), ('007', 'BARRA')")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEnrutamiento)(fx, Sub(frm)
+                                                                       Typed(frm, "txtPos", "03")
+                                                                       Typed(frm, "txtPlu", "12345")
+                                                                       Typed(frm, "txtImp", "002")
+                                                                       ' The first additional printer does not exist; the second, typed after it, does.
+                                                                       Typed(frm, "txtImpA1", "999")
+                                                                       Typed(frm, "txtImpA2", "007")
+                                                                       Member(Of ToolStripButton)(frm, "GuardarToolStripButton").PerformClick()
+                                                                   End Sub)
+        Dim t = fx.Db.Table("BDPdv", "SELECT PdvRef_VecImp FROM PdvRef WHERE PdvRef_Cve = '0312345'")
+        Assert.True(t.Rows.Count = 0, "route saved with printers " & If(t.Rows.Count = 0, "", CStr(t.Rows(0)(0))) & "; messages: " & String.Join(" | ", seen))
+    End Sub
+
+    <Fact>
     Public Sub The_parameters_screen_reads_PdvPrm_and_saves_the_exchange_rate_and_options()
         SetStart(fx)
         ' A configured branch: minutes for the yellow/red marks within the screen's range (1 to 120).

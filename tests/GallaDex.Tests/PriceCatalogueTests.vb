@@ -223,6 +223,31 @@ Public Class PriceCatalogueTests
     End Sub
 
     <Fact>
+    Public Sub A_price_strategy_saved_after_leaving_copy_mode_goes_to_the_terminal_shown()
+        NewPos("61", "CAJA JARDIN")
+        NewPos("62", "CAJA SOTANO")
+        Exec(fx.Db, "DELETE PdvPep WHERE PdvPep_Pos IN ('61', '62')")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaEstPre)(fx,
+            Sub(frm)
+                Typed(frm, "txtCve", "61")
+                ' Copy to 62 chosen, then given up: the window is saved for 61.
+                Checked(frm, "chkDup", True)
+                Typed(frm, "txtDup", "62")
+                Checked(frm, "chkDup", False)
+                Member(Of ComboBox)(frm, "cmbDiaSem").SelectedIndex = 0
+                Member(Of ComboBox)(frm, "cmbNum").SelectedIndex = 0
+                Pick(frm, "cmbHorIni", "07") : Pick(frm, "cmbMinIni", "00")
+                Pick(frm, "cmbHorFin", "11") : Pick(frm, "cmbMinFin", "59")
+                Pick(frm, "cmbTab", "2")
+                Run(frm, "btnReg_Click")
+                Run(frm, "GuardarToolStripButton_Click")
+            End Sub)
+        Dim estPre = Str("SELECT PdvPos_EstPre FROM PdvPos WHERE PdvPos_Cve = @p0", "61")
+        Assert.True(estPre IsNot Nothing AndAlso estPre.StartsWith("07:0011:592"), "PdvPos_EstPre of 61: " & estPre & Said(seen))
+        Assert.True(Str("SELECT PdvPos_EstPre FROM PdvPos WHERE PdvPos_Cve = @p0", "62") Is Nothing, "strategy written on 62" & Said(seen))
+    End Sub
+
+    <Fact>
     Public Sub A_price_strategy_window_by_sale_type_is_saved_read_back_edited_and_deleted()
         NewPos("07", "CAJA TERRAZA")
         Exec(fx.Db, "DELETE PdvEpt WHERE PdvEpt_Pos = @p0", "07")

@@ -202,14 +202,13 @@ Partial Public Class frmPdv_AltaEmpleados
     End Function
 
     Private Sub Leer_Ventas()
-        cnnBDSum.ConnectionString = modstrcnnBDPdv
-        cnnBDSum.Open()
-        ' @emp matches the employee as either aAbr or aOrd; one parameter serves both.
-        strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aAbr = @emp OR aOrd = @emp"
-        cmdSum = New SqlCommand(strSum, cnnBDSum)
-        cmdSum.Parameters.AddWithValue("@emp", strEmpX)
-
         Try
+            cnnBDSum.ConnectionString = modstrcnnBDPdv
+            cnnBDSum.Open()
+            ' @emp matches the employee as either aAbr or aOrd; one parameter serves both.
+            strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aAbr = @emp OR aOrd = @emp"
+            cmdSum = New SqlCommand(strSum, cnnBDSum)
+            cmdSum.Parameters.AddWithValue("@emp", strEmpX)
             intSum = cmdSum.ExecuteScalar
         Catch ex As Exception
             intSum = 0

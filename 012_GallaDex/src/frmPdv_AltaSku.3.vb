@@ -147,18 +147,18 @@ Partial Public Class frmPdv_AltaSku
 	End Function
 	
 	''' <summary>
-	''' Counts rows in vwCdx for strSkuX, and a Nothing value is sent as "". Open is outside the
-	''' Try, so a connection failure reaches the caller; only the query is guarded.
+	''' Counts rows in vwCdx for strSkuX, and a Nothing value is sent as "". A failed open or
+	''' query counts as 0.
 	''' </summary>
 	Private Sub Leer_Ventas()
 		
 		With cnnBDSum
-			.ConnectionString = modstrcnnBDPdv
-			.Open()
-			strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aSku = @aSku"
-			cmdSum = New SqlCommand(strSum, cnnBDSum)
-			cmdSum.Parameters.AddWithValue("@aSku", If(strSkuX, ""))
 			Try
+				.ConnectionString = modstrcnnBDPdv
+				.Open()
+				strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aSku = @aSku"
+				cmdSum = New SqlCommand(strSum, cnnBDSum)
+				cmdSum.Parameters.AddWithValue("@aSku", If(strSkuX, ""))
 				Dim objSum As Object = cmdSum.ExecuteScalar()
 				If IsDBNull(objSum) Then
 					intSum = 0

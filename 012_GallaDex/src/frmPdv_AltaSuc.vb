@@ -218,13 +218,13 @@ Public Class frmPdv_AltaSuc
     End Function
 
     Private Sub Leer_Ventas()
-        cnnBDSum.ConnectionString = modstrcnnBDPdv
-        cnnBDSum.Open()
-
-        strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aLoc = " + PreparaStr(strLocX)
-        cmdSum = New SqlCommand(strSum, cnnBDSum)
-
         Try
+            cnnBDSum.ConnectionString = modstrcnnBDPdv
+            cnnBDSum.Open()
+
+            strSum = "SELECT COUNT(aCon) FROM vwCdx WHERE aLoc = " + PreparaStr(strLocX)
+            cmdSum = New SqlCommand(strSum, cnnBDSum)
+
             Dim objSum As Object = cmdSum.ExecuteScalar()
             ' A DBNull result or any query error leaves intSum at 0.
             If IsDBNull(objSum) Then

@@ -95,8 +95,8 @@ Partial Public Class claActBDPdv
     End Sub
     Private Sub Cargar_Pos()
 
-        ' Errors are swallowed here, so after a failed query davPos keeps whatever it held before
-        ' and the caller's loop runs on that.
+        ' Errors are swallowed here. A failed query leaves davPos empty, so the caller's loop
+        ' does not run on the rows of an earlier call.
         Try
 
             cnnBDPos.ConnectionString = _connectionString
@@ -112,6 +112,7 @@ Partial Public Class claActBDPdv
             End If
 
         Catch ex As Exception
+            davPos = New DataView
         Finally
             ' The connection and adapter are released before the caller loops, and davPos still
             ' holds the filled table for that loop.
@@ -157,8 +158,7 @@ Partial Public Class claActBDPdv
 
     Private Sub Cargar_Plu()
 
-        ' Errors are swallowed here, so after a failed query _pluView keeps whatever it held
-        ' before.
+        ' Errors are swallowed here. A failed query leaves _pluView empty, as davPos above.
         Try
 
             _pluConnection.ConnectionString = _connectionString
@@ -174,6 +174,7 @@ Partial Public Class claActBDPdv
             End If
 
         Catch ex As Exception
+            _pluView = New DataView
         Finally
             _pluAdapter.Dispose()
             _pluDataSet.Dispose()

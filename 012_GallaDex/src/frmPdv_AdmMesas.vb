@@ -162,6 +162,7 @@ Public Class frmPdv_AdmMesas
         Exhibe_mapa()
         Activar_ColoresAzul()
         Try
+            If btnSec1.BackgroundImage IsNot Nothing Then btnSec1.BackgroundImage.Dispose()
             btnSec1.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec1.BackgroundImage = Nothing
@@ -200,7 +201,7 @@ Public Class frmPdv_AdmMesas
                 strSta = "0"
             End Try
         Catch ex As Exception
-
+            strSta = "0"
         End Try
         If strSta = "1" Then
             strMesa = String.Empty
@@ -262,6 +263,7 @@ Public Class frmPdv_AdmMesas
         Exhibir_Mesas()
         Activar_ColoresAzul()
         Try
+            If btnSec1.BackgroundImage IsNot Nothing Then btnSec1.BackgroundImage.Dispose()
             btnSec1.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec1.BackgroundImage = Nothing
@@ -290,6 +292,7 @@ Public Class frmPdv_AdmMesas
         Exhibir_Mesas()
         Activar_ColoresAzul()
         Try
+            If btnSec2.BackgroundImage IsNot Nothing Then btnSec2.BackgroundImage.Dispose()
             btnSec2.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec2.BackgroundImage = Nothing
@@ -318,6 +321,7 @@ Public Class frmPdv_AdmMesas
         Exhibir_Mesas()
         Activar_ColoresAzul()
         Try
+            If btnSec3.BackgroundImage IsNot Nothing Then btnSec3.BackgroundImage.Dispose()
             btnSec3.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec3.BackgroundImage = Nothing
@@ -346,6 +350,7 @@ Public Class frmPdv_AdmMesas
         Exhibir_Mesas()
         Activar_ColoresAzul()
         Try
+            If btnSec4.BackgroundImage IsNot Nothing Then btnSec4.BackgroundImage.Dispose()
             btnSec4.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec4.BackgroundImage = Nothing
@@ -375,6 +380,7 @@ Public Class frmPdv_AdmMesas
         Exhibir_Mesas()
         Activar_ColoresAzul()
         Try
+            If btnSec5.BackgroundImage IsNot Nothing Then btnSec5.BackgroundImage.Dispose()
             btnSec5.BackgroundImage = Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec5.BackgroundImage = Nothing
@@ -405,7 +411,9 @@ Public Class frmPdv_AdmMesas
             Dim pic As New Bitmap(strSeccion)
             PictureBox1.AllowDrop = True
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
+            Dim picAnt As Image = PictureBox1.Image
             PictureBox1.Image = pic
+            If picAnt IsNot Nothing Then picAnt.Dispose()
         Catch ex As Exception
 
         End Try
@@ -460,10 +468,10 @@ Public Class frmPdv_AdmMesas
                 If (Cursor.Position.Y - MouseY + BloqDeNota.Height) > PictureBox1.Height Then
                     iYd = PictureBox1.Height - BloqDeNota.Height
                 End If
-                If (Cursor.Position.X - MouseX - BloqDeNota.Width) <= 0 Then
+                If (Cursor.Position.X - MouseX) <= 0 Then
                     iXd = 0
                 End If
-                If (Cursor.Position.Y - MouseY - BloqDeNota.Height) <= 0 Then
+                If (Cursor.Position.Y - MouseY) <= 0 Then
                     iYd = 0
                 End If
                 BloqDeNota.Location = New Point(iXd, iYd)
@@ -862,6 +870,9 @@ Public Class frmPdv_AdmMesas
     End Sub
 
     Private Sub Activar_ColoresAzul()
+        For Each btnSec As Button In {btnSec1, btnSec2, btnSec3, btnSec4, btnSec5}
+            If btnSec.BackgroundImage IsNot Nothing Then btnSec.BackgroundImage.Dispose()
+        Next
         Try
             btnSec1.BackgroundImage = Image.FromFile(strAzul)
         Catch ex As Exception

@@ -148,6 +148,7 @@ Partial Public Class frmPdv_AdmMesas2
         ' This runs after Inicia_Mapa, so btnSec1 ends red to match intSeccion = 1, in addition to
         ' any button Asignar_ColorRojo marked from mSec.
         Try
+            If btnSec1.BackgroundImage IsNot Nothing Then btnSec1.BackgroundImage.Dispose()
             btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec1.BackgroundImage = Nothing
@@ -268,6 +269,7 @@ Partial Public Class frmPdv_AdmMesas2
         'Asigno colores
         Activar_ColoresAzul()
         Try
+            If btnSec1.BackgroundImage IsNot Nothing Then btnSec1.BackgroundImage.Dispose()
             btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec1.BackgroundImage = Nothing
@@ -303,6 +305,7 @@ Partial Public Class frmPdv_AdmMesas2
         'Asigno colores
         Activar_ColoresAzul()
         Try
+            If btnSec2.BackgroundImage IsNot Nothing Then btnSec2.BackgroundImage.Dispose()
             btnSec2.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec2.BackgroundImage = Nothing
@@ -338,6 +341,7 @@ Partial Public Class frmPdv_AdmMesas2
         'Asigno colores
         Activar_ColoresAzul()
         Try
+            If btnSec3.BackgroundImage IsNot Nothing Then btnSec3.BackgroundImage.Dispose()
             btnSec3.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec3.BackgroundImage = Nothing
@@ -375,6 +379,7 @@ Partial Public Class frmPdv_AdmMesas2
         'Asigno colores
         Activar_ColoresAzul()
         Try
+            If btnSec4.BackgroundImage IsNot Nothing Then btnSec4.BackgroundImage.Dispose()
             btnSec4.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec4.BackgroundImage = Nothing
@@ -412,6 +417,7 @@ Partial Public Class frmPdv_AdmMesas2
         'Asigno colores
         Activar_ColoresAzul()
         Try
+            If btnSec5.BackgroundImage IsNot Nothing Then btnSec5.BackgroundImage.Dispose()
             btnSec5.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
         Catch ex As Exception
             btnSec5.BackgroundImage = Nothing
@@ -452,7 +458,9 @@ Partial Public Class frmPdv_AdmMesas2
 
             PictureBox1.AllowDrop = True
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
+            Dim vAnt As System.Drawing.Image = PictureBox1.Image
             PictureBox1.Image = vBit
+            If vAnt IsNot Nothing Then vAnt.Dispose()
         Catch ex As Exception
 
         End Try
@@ -706,6 +714,7 @@ Partial Public Class frmPdv_AdmMesas2
 
                 If TypeOf ctl Is Label Then
                     PictureBox1.Controls.Remove(ctl)
+                    ctl.Dispose()
                 End If
 
             Next
@@ -883,6 +892,7 @@ Partial Public Class frmPdv_AdmMesas2
             Case 1
 
                 Try
+                    If btnSec1.BackgroundImage IsNot Nothing Then btnSec1.BackgroundImage.Dispose()
                     btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
                 Catch ex As Exception
                     btnSec1.BackgroundImage = Nothing
@@ -891,6 +901,7 @@ Partial Public Class frmPdv_AdmMesas2
 
             Case 2
                 Try
+                    If btnSec2.BackgroundImage IsNot Nothing Then btnSec2.BackgroundImage.Dispose()
                     btnSec2.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
                 Catch ex As Exception
                     btnSec2.BackgroundImage = Nothing
@@ -899,6 +910,7 @@ Partial Public Class frmPdv_AdmMesas2
             Case 3
 
                 Try
+                    If btnSec3.BackgroundImage IsNot Nothing Then btnSec3.BackgroundImage.Dispose()
                     btnSec3.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
                 Catch ex As Exception
                     btnSec3.BackgroundImage = Nothing
@@ -907,6 +919,7 @@ Partial Public Class frmPdv_AdmMesas2
             Case 4
 
                 Try
+                    If btnSec4.BackgroundImage IsNot Nothing Then btnSec4.BackgroundImage.Dispose()
                     btnSec4.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
                 Catch ex As Exception
                     btnSec4.BackgroundImage = Nothing
@@ -916,6 +929,7 @@ Partial Public Class frmPdv_AdmMesas2
             Case 5
 
                 Try
+                    If btnSec5.BackgroundImage IsNot Nothing Then btnSec5.BackgroundImage.Dispose()
                     btnSec5.BackgroundImage = System.Drawing.Image.FromFile(strRojo)
                 Catch ex As Exception
                     btnSec5.BackgroundImage = Nothing
@@ -925,6 +939,9 @@ Partial Public Class frmPdv_AdmMesas2
     End Sub
     Private Sub Activar_ColoresAzul()
 
+        For Each btnSec As Button In {btnSec1, btnSec2, btnSec3, btnSec4, btnSec5}
+            If btnSec.BackgroundImage IsNot Nothing Then btnSec.BackgroundImage.Dispose()
+        Next
 
         Try
             btnSec1.BackgroundImage = System.Drawing.Image.FromFile(strAzul)

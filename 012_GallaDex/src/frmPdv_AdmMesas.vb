@@ -612,6 +612,7 @@ Public Class frmPdv_AdmMesas
             For Each ctl In PictureBox1.Controls
                 If TypeOf ctl Is Label Then
                     PictureBox1.Controls.Remove(ctl)
+                    ctl.Dispose()
                 End If
             Next
 

@@ -127,6 +127,7 @@ Public Class frmPdv_AltaPrgImp
     Private bolCamSeg As Boolean
     Private bolExiste As Boolean
     Private bolSem As Boolean
+    Private bolErrDatos As Boolean
 
     Private intI As Integer
     Private intK As Integer
@@ -306,6 +307,8 @@ Public Class frmPdv_AltaPrgImp
         ' count right after.
         lblReg.Text = davImp.Count.ToString
 
+        cmbImp1.Items.Clear()
+        cmbImp2.Items.Clear()
         For intI = 0 To davImp.Count - 1
             cmbImp1.Items.Add(davImp(intI)("aCve"))
             cmbImp2.Items.Add(davImp(intI)("aCve"))
@@ -755,6 +758,7 @@ Public Class frmPdv_AltaPrgImp
 
         Try
 
+            bolErrDatos = False
             cnnBDPdv.ConnectionString = Module1.modstrcnnBDPdv
             ' Opens its own connection for the statement in strDatos and closes it in Finally, one
             ' statement per call.
@@ -764,7 +768,8 @@ Public Class frmPdv_AltaPrgImp
 
         Catch ex As Exception
 
-            ' Errors are shown and not rethrown, so callers go on to write their audit entry.
+            ' Errors are shown and not rethrown; bolErrDatos tells callers to skip their audit entry.
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
@@ -898,10 +903,14 @@ Public Class frmPdv_AltaPrgImp
             ' intDia is set before the row is read because Borrar_Registro and Exhibe_Lun both use
             ' it.
             intDia = 0
-            strHora = davLun(grdLun.CurrentRowIndex)("aHor")
-            strImp1 = davLun(grdLun.CurrentRowIndex)("aImp1")
-            strImp2 = davLun(grdLun.CurrentRowIndex)("aImp2")
-            Borrar_Registro()
+            Try
+                strHora = davLun(grdLun.CurrentRowIndex)("aHor")
+                strImp1 = davLun(grdLun.CurrentRowIndex)("aImp1")
+                strImp2 = davLun(grdLun.CurrentRowIndex)("aImp2")
+                Borrar_Registro()
+            Catch ex As Exception
+
+            End Try
             Exhibe_Lun()
         End If
 
@@ -1127,12 +1136,14 @@ Public Class frmPdv_AltaPrgImp
                 ' One progress step per terminal and day, so 4 terminals give 28 steps.
                 intMax = davPos.Count * 7
                 Parametros_ProgressBar()
+                Dim strPosSel As String = strCvePos
 
                 For intPos = 0 To davPos.Count - 1
 
                     Try
                         ' Each pass overwrites strCvePos, the field the grids also read. After the
-                        ' loop the grids show the last terminal, not the one picked in CmbPos.
+                        ' loop it is set back to the terminal picked in CmbPos, and the grids are
+                        ' reloaded for it.
                         strCvePos = davPos(intPos)("aCve")
                     Catch ex As Exception
                         strCve = ""
@@ -1148,6 +1159,8 @@ Public Class frmPdv_AltaPrgImp
 
                 Next
 
+                strCvePos = strPosSel
+                Exhibe_Semana()
                 pbar1.Visible = False
                 Beep()
 
@@ -1268,9 +1281,11 @@ Public Class frmPdv_AltaPrgImp
 
                 Actualiza_datos()
 
-                strTipo = "A"
-                strActividad = "Alta programa de impresores:  " & strMsg
-                Registra_seguridad()
+                If Not bolErrDatos Then
+                    strTipo = "A"
+                    strActividad = "Alta programa de impresores:  " & strMsg
+                    Registra_seguridad()
+                End If
             Case True
 
                 Try
@@ -1287,9 +1302,11 @@ Public Class frmPdv_AltaPrgImp
 
                     Actualiza_datos()
 
-                    strTipo = "M"
-                    strActividad = "Modificación programa de impresores:  " & strMsg
-                    Registra_seguridad()
+                    If Not bolErrDatos Then
+                        strTipo = "M"
+                        strActividad = "Modificación programa de impresores:  " & strMsg
+                        Registra_seguridad()
+                    End If
                     Beep()
 
                 Catch Error1 As Exception
@@ -1377,8 +1394,8 @@ Public Class frmPdv_AltaPrgImp
     End Sub
 
     ''' <summary>
-    ''' Deletes one entry using the fields set by a day grid's double-click, then logs it as type
-    ''' "B".
+    ''' Deletes one entry using the fields set by a day grid's double-click, then, when the delete
+    ''' went through, logs it as type "B".
     ''' </summary>
     Private Sub Borrar_Registro()
 
@@ -1400,9 +1417,11 @@ Public Class frmPdv_AltaPrgImp
         strMsg = "Pos:" & strCvePos & "  D:" & (intDia + 1).ToString & "  Hor:" _
         & strHora & "  Imp:" & strImp1 & " " & strImp2
 
-        strTipo = "B"
-        strActividad = "Borrar programa de impresoras: " & strMsg
-        Registra_seguridad()
+        If Not bolErrDatos Then
+            strTipo = "B"
+            strActividad = "Borrar programa de impresoras: " & strMsg
+            Registra_seguridad()
+        End If
         Beep()
 
     End Sub

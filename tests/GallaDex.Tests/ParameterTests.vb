@@ -430,6 +430,35 @@ Public Class ParameterChildTests
         Assert.Equal({"05|2|18:05|081|082"}, Rows(fx.Db, "SELECT PdvPrgImp_Pos, PdvPrgImp_Dia, PdvPrgImp_Hor, PdvPrgImp_Imp1, PdvPrgImp_Imp2 FROM PdvPrgImp"))
         Assert.Empty(seen)
     End Sub
+
+    <Fact>
+    Public Sub A_day_programmed_after_one_for_every_terminal_goes_to_the_terminal_picked()
+        Exec(fx.Db, "DELETE PdvPos")
+        Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_Sta) VALUES ('05', 'BARRA', '0'), ('06', 'TERRAZA', '0')")
+        Exec(fx.Db, "DELETE PdvPrgImp")
+        Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve IN ('081', '082')")
+        Exec(fx.Db, "INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Env) VALUES ('081', 'COCINA', 'COCINA', 0), ('082', 'BARRA', 'BARRA', 0)")
+        Dim seen As New List(Of String)
+        Dim picked As String = Nothing
+        WithScreen(Of GallaDex.frmPdv_AltaPrgImp)(seen, {}, Sub(frm)
+                                                                 picked = Mid(CStr(Member(Of ComboBox)(frm, "CmbPos").SelectedItem), 1, 2)
+                                                                 Member(Of ComboBox)(frm, "cmbImp1").SelectedItem = Member(Of ComboBox)(frm, "cmbImp1").Items.Cast(Of Object).First(Function(o) CStr(o).Trim() = "081")
+                                                                 Member(Of ComboBox)(frm, "cmbImp2").SelectedItem = Member(Of ComboBox)(frm, "cmbImp2").Items.Cast(Of Object).First(Function(o) CStr(o).Trim() = "082")
+                                                                 ' Every terminal, the whole week, at 08:00.
+                                                                 Member(Of NumericUpDown)(frm, "nudHor").Value = 8
+                                                                 Member(Of NumericUpDown)(frm, "nudMin").Value = 0
+                                                                 Member(Of CheckBox)(frm, "chkTodPos").Checked = True
+                                                                 Member(Of Button)(frm, "btnReg").PerformClick()
+                                                                 ' Then Wednesday at 19:00 for the terminal shown.
+                                                                 Member(Of CheckBox)(frm, "chkTodPos").Checked = False
+                                                                 Member(Of ComboBox)(frm, "cmbDiaSem").SelectedIndex = 2
+                                                                 Member(Of NumericUpDown)(frm, "nudHor").Value = 19
+                                                                 Member(Of Button)(frm, "btnReg").PerformClick()
+                                                             End Sub)
+        Assert.Equal(14, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPrgImp WHERE PdvPrgImp_Hor = '08:00'")))
+        Assert.Equal({picked & "|2|19:00|081|082"}, Rows(fx.Db, "SELECT PdvPrgImp_Pos, PdvPrgImp_Dia, PdvPrgImp_Hor, PdvPrgImp_Imp1, PdvPrgImp_Imp2 FROM PdvPrgImp WHERE PdvPrgImp_Hor = '19:00'"))
+        Assert.Empty(seen)
+    End Sub
     <Fact>
     Public Sub A_reservation_is_saved_with_its_client_and_confirmed_by_mail()
         Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = '5512345678'")

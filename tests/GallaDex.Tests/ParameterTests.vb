@@ -136,6 +136,31 @@ Public Class ParameterScreenTests
     End Sub
 
     <Fact>
+    Public Sub A_double_click_on_an_operation_message_closes_the_list_without_an_error()
+        Exec(fx.Db, "INSERT INTO PdvMsgErr (PdvMsgErr_Fec, PdvMsgErr_Pos, PdvMsgErr_Emp, PdvMsgErr_Cta, PdvMsgErr_Msg) VALUES (@p0, '01', '0009', '000912', 'SIN TINTA')", Now)
+        Dim seen As New List(Of String)
+        Dim stillOpen As Boolean = True
+        Try
+            ' Mensajes en operación, as this screen's menu opens it; a double click on a message.
+            OnUiThread(Sub()
+                           Dim tmr = Answer(seen)
+                           Dim frm As New GallaDex.frmPdv_ConsultarMsgErr
+                           frm.Show()
+                           Application.DoEvents()
+                           CallPrivate(frm, "grdPlu_DoubleClick", Member(Of DataGrid)(frm, "grdPlu"), EventArgs.Empty)
+                           Application.DoEvents()
+                           stillOpen = frm.Visible
+                           tmr.Stop()
+                           frm.Dispose()
+                       End Sub)
+        Finally
+            Exec(fx.Db, "DELETE PdvMsgErr WHERE PdvMsgErr_Msg = 'SIN TINTA'")
+        End Try
+        Assert.False(stillOpen)
+        Assert.Empty(seen)
+    End Sub
+
+    <Fact>
     Public Sub The_notes_printer_path_goes_to_every_terminal()
         Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve IN ('71', '72')")
         Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_Url) VALUES ('71', 'CAJA 71', 'LPT1'), ('72', 'CAJA 72', NULL)")

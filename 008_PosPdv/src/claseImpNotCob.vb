@@ -621,6 +621,7 @@ Public Class claseImpNotCob
         Dim pageSize As iTextSharp.text.Rectangle = Nothing
         Dim numberOfPages As Integer = 0
         Dim stamper As iTextSharp.text.pdf.PdfStamper = Nothing
+        Dim fs As FileStream = Nothing
         Dim x As Single
         Dim y As Single
         Try
@@ -629,7 +630,8 @@ Public Class claseImpNotCob
             ' keeping aspect ratio. Example: on a 612x792 page a 300x100 image sits at x=156,
             ' y=346.
             pageSize = reader.GetPageSizeWithRotation(1)
-            stamper = New iTextSharp.text.pdf.PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New iTextSharp.text.pdf.PdfStamper(reader, fs)
             Dim contentByte As iTextSharp.text.pdf.PdfContentByte = Nothing
             logo = iTextSharp.text.Image.GetInstance(watermarkImage)
             If logo.Width > pageSize.Width OrElse logo.Height > pageSize.Height Then
@@ -650,6 +652,14 @@ Public Class claseImpNotCob
             stamper.Close()
             reader.Close()
         Catch exc As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch exCierre As Exception
+                End Try
+            End If
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw exc
         End Try
     End Sub

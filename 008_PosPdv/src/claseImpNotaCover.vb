@@ -410,6 +410,7 @@ Public Class claseImpNotaCover
     Public Shared Sub AddWatermarkImage(ByVal sourceFile As String, ByVal outputFile As String, ByVal watermarkImage As String)
         Dim reader As iTextSharp.text.pdf.PdfReader = Nothing
         Dim stamper As iTextSharp.text.pdf.PdfStamper = Nothing
+        Dim fs As System.IO.FileStream = Nothing
         Dim waterMark As iTextSharp.text.Image = Nothing
         Dim directcontent As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim pageSize As iTextSharp.text.Rectangle = Nothing
@@ -421,7 +422,8 @@ Public Class claseImpNotaCover
             pageSize = reader.GetPageSizeWithRotation(1)
 
             'Creación del escritor del PDF
-            stamper = New iTextSharp.text.pdf.PdfStamper(reader, New System.IO.FileStream(outputFile, FileMode.Create))
+            fs = New System.IO.FileStream(outputFile, FileMode.Create)
+            stamper = New iTextSharp.text.pdf.PdfStamper(reader, fs)
 
             'Establecemos el watermark
             waterMark = iTextSharp.text.Image.GetInstance(watermarkImage)
@@ -458,6 +460,14 @@ Public Class claseImpNotaCover
             reader.Close()
 
         Catch ex As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch exCierre As Exception
+                End Try
+            End If
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub

@@ -281,6 +281,7 @@ Public Class frmPos_Consumos
     Public Shared Sub AddWatermarkImage(ByVal sourceFile As String, ByVal outputFile As String, ByVal watermarkImage As String)
         Dim reader As PdfReader = Nothing
         Dim stamper As PdfStamper = Nothing
+        Dim fs As FileStream = Nothing
         Dim img As iTextSharp.text.Image = Nothing
         Dim cb As PdfContentByte = Nothing
         Dim pdfSize As iTextSharp.text.Rectangle = Nothing
@@ -291,7 +292,8 @@ Public Class frmPos_Consumos
             ' Page numbers start at 1. The rotated size keeps landscape pages centred correctly.
             pdfSize = reader.GetPageSizeWithRotation(1)
 
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
 
             img = iTextSharp.text.Image.GetInstance(watermarkImage)
 
@@ -324,6 +326,14 @@ Public Class frmPos_Consumos
             reader.Close()
 
         Catch ex As Exception
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch exCierre As Exception
+                End Try
+            End If
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub

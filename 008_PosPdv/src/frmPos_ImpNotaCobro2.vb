@@ -638,6 +638,7 @@ Public Class frmPos_ImpNotaCobro2
     Public Shared Sub AddWatermarkImage(ByVal sourceFile As String, ByVal outputFile As String, ByVal watermarkImage As String)
         Dim reader As PdfReader = Nothing
         Dim stamper As PdfStamper = Nothing
+        Dim fs As System.IO.FileStream = Nothing
         Dim img1 As Image = Nothing
         Dim cb As PdfContentByte = Nothing
         Dim R As Rectangle = Nothing
@@ -651,7 +652,8 @@ Public Class frmPos_ImpNotaCobro2
             R = reader.GetPageSizeWithRotation(1)
 
             'Create the stamper object
-            stamper = New PdfStamper(reader, New System.IO.FileStream(outputFile, System.IO.FileMode.Create))
+            fs = New System.IO.FileStream(outputFile, System.IO.FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
 
             'Create the image
             img1 = Image.GetInstance(watermarkImage)
@@ -696,6 +698,14 @@ Public Class frmPos_ImpNotaCobro2
             reader.Close()
         Catch ex As Exception
             ' Failures reach the caller, and every caller here ignores them.
+            If stamper IsNot Nothing Then
+                Try
+                    stamper.Close()
+                Catch exCierre As Exception
+                End Try
+            End If
+            If fs IsNot Nothing Then fs.Close()
+            If reader IsNot Nothing Then reader.Close()
             Throw ex
         End Try
     End Sub

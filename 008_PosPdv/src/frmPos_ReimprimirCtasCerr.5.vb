@@ -48,6 +48,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Dim reader As PdfReader = Nothing
         Dim pageSize As iTextSharp.text.Rectangle
         Dim stamper As PdfStamper = Nothing
+        Dim fs As FileStream = Nothing
         Dim pr As PdfContentByte
         Dim img As iTextSharp.text.Image = Nothing
         Dim pageCount As Integer = 0
@@ -62,7 +63,8 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             ' 1.
             pageSize = reader.GetPageSizeWithRotation(1)
 
-            stamper = New PdfStamper(reader, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            stamper = New PdfStamper(reader, fs)
 
             ' image watermark
             img = iTextSharp.text.Image.GetInstance(watermarkImage)
@@ -107,6 +109,9 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                     stamper.Close()
                 Catch
                 End Try
+            End If
+            If fs IsNot Nothing Then
+                fs.Close()
             End If
             If reader IsNot Nothing Then
                 reader.Close()

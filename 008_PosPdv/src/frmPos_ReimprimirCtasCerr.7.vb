@@ -119,6 +119,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         strPath1 = "C:\SybeDex\Pdv\Pdf\Reps\" + strRepPos + ".pdf"
         strRepPos = "49_FoliosCancelados"
         datTabla = modDataView.ToTable
+        Report49.SetDataSource(datTabla)
         '-----------------------------------------------------------
         Report49.SetParameterValue("NombreEmpresa", mNomEmp)
         Report49.SetParameterValue("Titulo", "49  FOLIOS  CANCELADOS")

@@ -8,7 +8,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
     Inherits System.Windows.Forms.Form
 
 #Region "Declaraciones - Form Variables Formato Controles"
-
+    Private strErrEnv As String
 #End Region
 
 #Region "declaraciones anteriores"
@@ -293,11 +293,18 @@ End Sub
         ' Builds the cancelled-folios PDF first, because each mail only attaches the file already
         ' on disk.
         Carga_Cancelaciones()
+        If davCdxC Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         modRep = 49        'Folios cancelados
         ' Only employees with aAut 7 or 9 are read for the alert.
         strEmpX = "SELECT * FROM vwEmp  WHERE aAut = " & PreparaStr("7") & " OR aAut = " & PreparaStr("9") & " ORDER BY aCve"
         Exhibir_Emp()
+        If davEmp Is Nothing Then
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
+        ' A failed send is shown once, after the loop.
+        strErrEnv = ""
         For intI = 0 To davEmp.Count - 1
             Try
             dr1 = dasEmp.Tables("tabEmp").Rows(intI)
@@ -332,6 +339,7 @@ End Sub
             End If
         Next
         Cursor.Current = Cursors.Default
+        If strErrEnv <> "" Then MessageBox.Show(strErrEnv, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Sub Enviar_EmailAlerta()
@@ -349,14 +357,15 @@ End Sub
                 Case Else
                     bolSsl = True
             End Select
+            Dim smtpMail As System.Net.Mail.SmtpClient = Nothing
+            Dim msgMail As System.Net.Mail.MailMessage = Nothing
             Try
-                Dim smtpMail As New System.Net.Mail.SmtpClient()
-                Dim msgMail As New System.Net.Mail.MailMessage()
+                smtpMail = New System.Net.Mail.SmtpClient()
+                msgMail = New System.Net.Mail.MailMessage()
                 smtpMail.Credentials = New System.Net.NetworkCredential(mDeEmi, mPswEmi)
                 smtpMail.Port = mPtoSmtp
                 smtpMail.Host = mSvrSmtp
                 smtpMail.EnableSsl = bolSsl
-                msgMail = New System.Net.Mail.MailMessage()
                 With msgMail
                     .From = New System.Net.Mail.MailAddress(mDeEmi)
                     .To.Add(strEmail1)
@@ -379,7 +388,7 @@ End Sub
                     End If
                 End With
                 ' Mail goes out only when the PDF was attached. bolInter becomes True only after
-                ' Send succeeds, and every failure is swallowed here.
+                ' Send succeeds; a send error is kept for Enviar_Alerta to show once.
                 If bolEmail = True Then
                     Try
                         smtpMail.Send(msgMail)
@@ -387,10 +396,15 @@ End Sub
                         bolInter = True
                     Catch exc As Exception
                         'no se envió
+                        strErrEnv = exc.Message
                     End Try
                 End If
             Catch exc As Exception
                 'no envió
+            Finally
+                ' Disposing the message also releases the attached PDF.
+                If Not msgMail Is Nothing Then msgMail.Dispose()
+                If Not smtpMail Is Nothing Then smtpMail.Dispose()
             End Try
         Catch ex As Exception
 
@@ -415,6 +429,8 @@ End Sub
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davEmp = Nothing
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -426,6 +442,7 @@ End Sub
     Private Sub Carga_Cancelaciones()
         strCdxC = "SELECT * FROM vwCtaCer "
         Exhibe_CdxC()
+        If davCdxC Is Nothing Then Exit Sub
         ' Crear_Pdf49 reads modDataView, so it must be assigned before that call.
         modDataView = davCdxC
         Crear_Pdf49()
@@ -438,6 +455,7 @@ End Sub
         strPath1 = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Pdf\Reps\" & strRepPos & ".pdf"
         strRepPos = "49_FoliosCancelados"
         datTabla = modDataView.ToTable
+        myReport49.SetDataSource(datTabla)
         myReport49.SetParameterValue("NombreEmpresa", mNomEmp)
         myReport49.SetParameterValue("Titulo", "49  FOLIOS  CANCELADOS")
         myReport49.SetParameterValue("Tarjeta", mEmp & " " & mNomEmpL)
@@ -469,6 +487,8 @@ End Sub
             End If
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davCdxC = Nothing
         Finally
             Me.dapCdxC.Dispose()
             Me.dasCdxC.Dispose()

@@ -234,6 +234,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' File number 1 stays open for Actualizar_Linea until the process is finalized. Output
         ' mode starts the file empty.
         FileOpen(1, strArch, OpenMode.Output)
+        Try
         strLinea = "ERRORES DURANTE EL PROCESO DE ACTUALIZACION DE GRUPOS..." : Actualizar_Linea()
         ' The central connections are opened once for all branches and closed after the loop.
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -386,6 +387,15 @@ Partial Public Class frmPdv_ActualizarPrecios
         strActividad = "Actualizar grupos en sucursales:  " & strMsg
         Registra_seguridad()
         Finalizar_Proceso()                 'Libera los procesos
+        Catch ex As Exception
+            strLinea = "      Error: " & ex.Message
+            Actualizar_Linea()
+            intErr = intErr + 1
+            cnnBDPrvS.Close()
+            cnnBDPluS.Close()
+            cnnBDAgrS.Close()
+            Finalizar_Proceso()
+        End Try
     End Sub
 
     ''' <summary>

@@ -399,8 +399,8 @@ Partial Public Class frmPdv_ActualizarPrecios
     End Sub
 
     ''' <summary>
-    ''' Errors are swallowed, so on failure davPrv keeps its previous value. The connection is
-    ''' always closed in Finally.
+    ''' An error is shown in a message and leaves davPrv empty, not as an earlier load left it. The
+    ''' connection is always closed in Finally.
     ''' </summary>
     Private Sub Cargar_Gpo()
         Try
@@ -416,7 +416,8 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davPrv = dasPrv.Tables("tabGpo").DefaultView
             End If
         Catch ex As Exception
-
+            davPrv = New DataView
+            MessageBox.Show(ex.Message, "Error al leer grupos...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPrv.Dispose()
             dasPrv.Dispose()
@@ -442,7 +443,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davPrvS = dasPrvS.Tables("tabGpoS").DefaultView
             End If
         Catch ex As Exception
-
+            Throw
         Finally
             dapPrvS.Dispose()
             dasPrvS.Dispose()
@@ -503,8 +504,8 @@ Partial Public Class frmPdv_ActualizarPrecios
     End Sub
 
     ''' <summary>
-    ''' This reads groupings through cnnBDAgrS, which must already be open. As with the other
-    ''' loaders, errors leave davAgrS unchanged.
+    ''' This reads groupings through cnnBDAgrS, which must already be open. Errors are passed on to
+    ''' the caller, so a failed load is not used as if it worked.
     ''' </summary>
     Private Sub Cargar_AgrS()
         Try
@@ -518,7 +519,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 davAgrS = dasAgrS.Tables("tabAgrS").DefaultView
             End If
         Catch ex As Exception
-
+            Throw
         Finally
             dapAgrS.Dispose()
             dasAgrS.Dispose()

@@ -90,6 +90,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Dim dap As New SqlClient.SqlDataAdapter(strSql, cnnBD)
             dap.Fill(dat)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cnnBD.Close() : cnnBD.Dispose()
         End Try
@@ -102,6 +103,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Dim dap As New SqlClient.SqlDataAdapter(New SqlClient.SqlCommand(strSql, cnnBDPluS))
             dap.Fill(dat)
         Catch ex As Exception
+            Throw
         End Try
         Return dat.DefaultView
     End Function

@@ -217,9 +217,9 @@ Partial Public Class frmPdv_AltaPos
     Private Sub txtTabIni_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTabIni.KeyDown
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            ' Focus moves to txtTabPag only once the full code is typed. Otherwise it stays on the
-            ' box.
-            If Len(txtTabIni.Text) = txtTabIni.MaxLength Then
+            ' A code that is not empty is padded to three digits and focus moves to txtTabPag.
+            ' Otherwise it stays on the box.
+            If Len(txtTabIni.Text) > 0 Then
 
                 txtTabIni.Text = StrDup(3 - Len(txtTabIni.Text), "0") & txtTabIni.Text
 

@@ -228,8 +228,8 @@ Partial Public Class frmPdv_AltaPrecioTemp
     End Sub
     Private Sub txtTab_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTab.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            ' A shorter board number keeps focus until it is complete.
-            If Len(txtTab.Text) = txtTab.MaxLength Then
+            ' A board number that is not empty is padded to three digits; an empty one keeps focus.
+            If Len(txtTab.Text) > 0 Then
                 txtTab.Text = StrDup(3 - Len(txtTab.Text), "0") & txtTab.Text
             Else
                 txtTab.Focus()

@@ -149,6 +149,7 @@ Partial Public Class frmPdv_AltaPlu
             strAdj = ofd.FileName
             strImg = strAdj
             Try
+                If btnImg.BackgroundImage IsNot Nothing Then btnImg.BackgroundImage.Dispose()
                 btnImg.BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnImg.BackgroundImage = Nothing
@@ -208,6 +209,7 @@ Partial Public Class frmPdv_AltaPlu
     Private Sub btnImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImg.Click
         strImg = "" : strAdj = strImg : strImgSeg = strImg
         Try
+            If btnImg.BackgroundImage IsNot Nothing Then btnImg.BackgroundImage.Dispose()
             btnImg.BackgroundImage = Image.FromFile(strAdj)
         Catch ex As Exception
             btnImg.BackgroundImage = Nothing

@@ -203,6 +203,7 @@ Partial Public Class frmPdv_AltaPlu
         txtCve.Text = ""
         txtNomL.Text = ""
         txtNomC.Text = ""
+        If btnImg.BackgroundImage IsNot Nothing Then btnImg.BackgroundImage.Dispose()
         btnImg.BackgroundImage = Nothing
         ' SelectedIndex 0 needs cmbImg to hold at least one item, or this assignment throws.
         cmbImg.SelectedIndex = 0

@@ -202,7 +202,7 @@ Public Class frmPdv_ConsultarMsgErr
         Return "'" & strValor.Trim & "'"
     End Function
 
-    Private Function EscapaLike(ByVal strValor As String) As String
+    Friend Shared Function EscapaLike(ByVal strValor As String) As String
         Dim sb As New System.Text.StringBuilder
         For Each c As Char In strValor
             Select Case c

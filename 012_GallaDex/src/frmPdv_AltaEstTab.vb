@@ -1167,10 +1167,10 @@ Public Class frmPdv_AltaEstTab
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
 
-        ' Matches the typed text anywhere in aNomL, with quotes doubled so the DataView expression
-        ' stays valid. A DataView holds a single RowFilter, so this replaces the cmbSel filter,
-        ' and cmbSel replaces this one.
-        strFiltro = "(aNomL LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        ' Matches the typed text anywhere in aNomL, with wildcards and brackets escaped and quotes
+        ' doubled so the DataView expression stays valid. A DataView holds a single RowFilter, so
+        ' this replaces the cmbSel filter, and cmbSel replaces this one.
+        strFiltro = "(aNomL LIKE '*" & Replace(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text), "'", "''") & "*')"
         davPlu.RowFilter = strFiltro
         dgvPlu.DataSource = davPlu
         lblTotPlu.Text = davPlu.Count.ToString

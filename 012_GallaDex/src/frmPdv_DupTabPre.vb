@@ -143,7 +143,7 @@ Public Class frmPdv_DupTabPre
                 End Try
 
                 'Si clave, que satisfaga ciertas condiciones...
-                If Len(strPluX) = 5 AndAlso (Mid(strPluX, 1, 9) <> "9") Then
+                If Len(strPluX) = 5 AndAlso (Mid(strPluX, 1, 1) <> "9") Then
                     ' Only keys of exactly five characters reach the update; keys that are
                     ' missing, blank or of any other length are skipped.
                     Actualizar_Tabla()  'Duplica los precios

@@ -135,9 +135,9 @@ Partial Public Class frmPdv_AltaSku
             End If
             intMax = intKont
             Parametros_ProgressBar()
-            FileOpen(1, strArch, OpenMode.Input)
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
+            FileOpen(1, strArch, OpenMode.Input)
             Do Until EOF(1)
                 pbar1.PerformStep()
                 strLinea = LineInput(1)

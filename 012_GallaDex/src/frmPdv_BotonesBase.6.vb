@@ -43,10 +43,10 @@ Partial Public Class frmPdv_BotonesBase
                 strLinea = ""
 
                 intK = 0
-                'Abrimos el archivo
-                FileOpen(1, strAdj, OpenMode.Input)
                 cnnBDBotBas.ConnectionString = modstrcnnBDPdv
                 cnnBDBotBas.Open()
+                'Abrimos el archivo
+                FileOpen(1, strAdj, OpenMode.Input)
 
                 'Vaciamos la tabla de botones base
                 strDatos = "TRUNCATE TABLE PdvBas"

@@ -9,7 +9,11 @@ Partial Public Class frmPdv_AdmMesas
     ''' </summary>
     Private Sub Exhibir_Mesas()
         For intI = PictureBox1.Controls.Count - 1 To 0 Step -1
-            If TypeOf PictureBox1.Controls(intI) Is Label Then PictureBox1.Controls.RemoveAt(intI)
+            If TypeOf PictureBox1.Controls(intI) Is Label Then
+                Dim ctlMesa As Control = PictureBox1.Controls(intI)
+                PictureBox1.Controls.RemoveAt(intI)
+                ctlMesa.Dispose()
+            End If
         Next
         bolMesas = True
         Leer_Mesas()
@@ -54,7 +58,11 @@ Partial Public Class frmPdv_AdmMesas2
     ''' </summary>
     Private Sub Exhibir_Mesas()
         For intI = PictureBox1.Controls.Count - 1 To 0 Step -1
-            If TypeOf PictureBox1.Controls(intI) Is Label Then PictureBox1.Controls.RemoveAt(intI)
+            If TypeOf PictureBox1.Controls(intI) Is Label Then
+                Dim ctlMesa As Control = PictureBox1.Controls(intI)
+                PictureBox1.Controls.RemoveAt(intI)
+                ctlMesa.Dispose()
+            End If
         Next
         bolMesas = True
         Leer_Mesas()

@@ -84,7 +84,8 @@ Partial Public Class claActBDPdv
         End Try
     End Sub
     ''' <summary>
-    ''' Any failure is swallowed, which leaves _importTable and _importDataView unchanged.
+    ''' Any failure is swallowed. It leaves _importDataView empty, so the caller's loop does not
+    ''' run on the rows of an earlier call.
     ''' </summary>
     Private Sub Leer_imp()
         Try
@@ -103,7 +104,7 @@ Partial Public Class claActBDPdv
                 _importDataView = _importDataSet.Tables("tabImp").DefaultView
             End If
         Catch ex As Exception
-
+            _importDataView = New DataView
         Finally
             _importAdapter.Dispose()
             _importDataSet.Dispose()

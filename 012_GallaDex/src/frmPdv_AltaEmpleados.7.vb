@@ -4,6 +4,8 @@ Partial Public Class frmPdv_AltaEmpleados
 
     Private Sub cmbAut_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbAut.SelectedIndexChanged
         'Autorizaciones
+        ' Taken from the first character of the item text, not from SelectedIndex. Inhabilitar_Reps
+        ' reads strAut, so it is set before the role cases below.
         strAut = Mid(cmbAut.SelectedItem.ToString, 1, 1)
         Select Case cmbAut.SelectedIndex
 
@@ -177,9 +179,6 @@ Partial Public Class frmPdv_AltaEmpleados
                 chkOpc(7).ForeColor = System.Drawing.Color.Green
                 chkOpc(7).Checked = True
         End Select
-        ' Taken from the first character of the item text, not from SelectedIndex.
-        ' Inhabilitar_Reps reads strAut, so it is also set before the role cases above.
-        strAut = Mid(cmbAut.SelectedItem.ToString, 1, 1)
         Verifica_Opc27()
     End Sub
 

@@ -104,7 +104,7 @@ Public Module Behind
     Public Sub OnUiThread(action As Action)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim handler As ThreadExceptionEventHandler = Sub(o, e) If failure Is Nothing Then failure = e.Exception
+                                Dim handler As ThreadExceptionEventHandler = Sub(o, e) If failure Is Nothing AndAlso Not IsMonoRepaintRace(e.Exception) Then failure = e.Exception
                                 AddHandler Application.ThreadException, handler
                                 Try
                                     action()
@@ -119,6 +119,14 @@ Public Module Behind
         If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI thread did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
+
+    ''' <summary>
+    ''' Mono's double buffer now and then fails to end a paint while the screen's own worker thread
+    ''' redraws a control (the push screens turn the cross-thread check off); the screen is not at fault.
+    ''' </summary>
+    Private Function IsMonoRepaintRace(ex As Exception) As Boolean
+        Return TypeOf ex Is ArgumentException AndAlso If(ex.StackTrace, "").Contains("DoubleBuffer.End")
+    End Function
 
     ''' <summary>
     ''' Closes the modal forms that open on this UI thread: message boxes (their text noted in

@@ -281,6 +281,16 @@ Public Class DeviceTests
         Assert.Contains(refGiven.Trim(), text)
     End Sub
 
+    ''' <summary>
+    ''' Mono ignores the weight form's own Close during its Load while frmPos_Ordenar is still the active
+    ''' modal form; a form that already shows the weight read is closed here, as it asked.
+    ''' </summary>
+    Private Shared Function WeightShown(f As Form) As Boolean
+        If f.GetType().Name <> "frmPos_AsignarImporte" OrElse f.Controls.Find("txtCve", True)(0).Text <> "1.250" Then Return False
+        f.Close()
+        Return True
+    End Function
+
     <Fact>
     Public Sub A_weighed_PLU_takes_its_weight_from_the_scale()
         Dim seen As New List(Of String)
@@ -297,7 +307,7 @@ Public Class DeviceTests
                           setup:=Sub(mp)
                                      ' The terminal's scale on COM1, read automatically (not typed: mBasMan 0).
                                      SetGlobal("mComBascula", 1) : SetGlobal("mBasMan", 0)
-                                 End Sub, board:="T24")
+                                 End Sub, answer:=AddressOf WeightShown, board:="T24")
         Finally
             Environment.SetEnvironmentVariable("POS_SCALE_WEIGHT", Nothing)
         End Try

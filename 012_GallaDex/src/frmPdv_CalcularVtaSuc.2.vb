@@ -23,6 +23,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
     Private intPer As Integer
     Private intCta As Integer
     Private intPlus As Integer
+    Private bolErrVta As Boolean
 
     Friend WithEvents dtpFec As System.Windows.Forms.DateTimePicker
     Friend WithEvents cmbTipo As System.Windows.Forms.ComboBox
@@ -36,7 +37,9 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
     ''' <summary>
     ''' Loads the day's totals for the date in dtpFec into the dec/int fields. With no row for the
-    ''' date, or on any error before a value is read, the fields stay zero.
+    ''' date, or when the branch's server holds no comparison database of that year (error 4060),
+    ''' the fields stay zero; any other error opening the connection or running the query is shown,
+    ''' once per run of the branch loop (intSuc 0 starts a run).
     ''' </summary>
     Private Sub Cargar_Vta()
 
@@ -51,6 +54,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
         decTot = 0
         decBru = 0
+        If intSuc = 0 Then bolErrVta = False
 
         Try
             'abre conexion para tabla de facturas
@@ -149,11 +153,15 @@ Partial Public Class frmPdv_CalcularVtaSuc
             End If
 
         Catch ex As Exception
+            If Not bolErrVta AndAlso Not (TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Number = 4060) Then
+                bolErrVta = True
+                MessageBox.Show(modstrBDAnv & ": " & ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
 
         Finally
 
-            ' Runs on success and failure alike. The Catch above discards errors, leaving the
-            ' totals as they were set so far.
+            ' Runs on success and failure alike. After a failure the totals stay as they were set
+            ' so far.
             dapVta.Dispose()
             dasVta.Dispose()
 

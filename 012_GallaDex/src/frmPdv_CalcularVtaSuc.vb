@@ -73,6 +73,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         cnnBDEmp.Open()
 
         For intSuc = 0 To davLoc.Count - 1
+            Try
 
             ' pBar1 advances once per branch and PBar once per employee within a branch.
             pBar1.PerformStep()
@@ -190,6 +191,12 @@ Partial Public Class frmPdv_CalcularVtaSuc
                 Actualizar_Linea()
                 intErr += 1
             End If
+            Catch ex As Exception
+                strLinea = "      Error: al procesar sucursal " & strSuc & " " & strDes
+                Actualizar_Linea()
+                intErr += 1
+                cnnBDEmpS.Close()
+            End Try
 
         Next
         FileClose(1)
@@ -315,6 +322,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         Catch ex As Exception
             decMaxCta = 0
         End Try
+        intMaxCta = CInt(decMaxCta)
 
     End Sub
     Private Sub Cargar_EmpS()
@@ -333,6 +341,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
             End If
 
         Catch ex As Exception
+            Throw
 
         Finally
             dapEmpS.Dispose()

@@ -132,7 +132,7 @@ Public Class frmPdv_Certificado
                     If txtCveTar.Text.Substring(txtCveTar.Text.Length - 1) = "?" Then
                         ' A swipe ends with "?". Proceso_Enter reads txtCveTar.Text directly, so
                         ' the text kept here is not what gets parsed.
-                        strCveTar = txtCveTar.Text.Substring(13, 4)
+                        strCveTar = Mid(txtCveTar.Text, 14, 4)
                         strBanda = txtCveTar.Text
                     Else
                         strCveTar = txtCveTar.Text
@@ -269,6 +269,7 @@ Public Class frmPdv_Certificado
         ' caller reads mNumCert.
         If mintCerPag = 2 Then
             Calcular_SaldoCertificado()
+            If mintBtnRes = 1 Then Exit Sub
             lblSaldo.Text = Format(mdecSalCert, "#,##0.00").ToString
             lblNumCert.Text = "Certificado  " & mNumCert
             mSaldo = Format(mdecSalCert, "#,##0.00").ToString
@@ -315,6 +316,7 @@ Public Class frmPdv_Certificado
                 modRep = 30
                 mtipRep = 1
                 Cargar_Certificado()
+                If mintBtnRes = 1 Then Exit Sub
                 modDataView = davCer
                 Dim Reporte As New frmPdv_ImpReportes
                 Reporte.ShowDialog()
@@ -325,6 +327,8 @@ Public Class frmPdv_Certificado
     End Sub
 
     Private Sub btnImpDet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpDet.Click
+
+        Dim imgAnt As Image = btnImpDet.BackgroundImage
 
         Select Case bolImpDet
 
@@ -350,6 +354,8 @@ Public Class frmPdv_Certificado
 
         End Select
 
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
+
     End Sub
 
     Private Sub Inicializar_Campos()
@@ -360,6 +366,7 @@ Public Class frmPdv_Certificado
         strCveTar = ""
         txtCveTar.Text = ""
         ' Clearing the fields also switches printing back to the summary report.
+        If bolImpDet Then btnImpDet_Click(btnImpDet, EventArgs.Empty)
         bolImpDet = False
 
     End Sub
@@ -400,14 +407,21 @@ Public Class frmPdv_Certificado
                         mdecSalCert = obj
                     End If
                 Catch ex As Exception
-                    ' A query failure also gives 0. A failure while opening the connection leaves
-                    ' mdecSalCert unchanged, because the outer catch is empty.
+                    ' A query failure also gives 0. A failure while opening the connection gives 0
+                    ' and closes the form the same way as Salir.
                     mdecSalCert = 0
                 End Try
                 cnnBDSum.Close()
                 cnnBDSum.Dispose()
             Catch ex As Exception
-
+                mdecSalCert = 0
+                mMsg1 = "No hay conexión a BDCer"
+                mMsg1Aut = "NO  AUTORIZADO"
+                mintMsgAut = 0
+                Exhibir_Mensaje()
+                mNumCert = ""
+                mintBtnRes = 1
+                Close()
             End Try
         Else
 
@@ -437,6 +451,7 @@ Public Class frmPdv_Certificado
                 strCer = "SELECT * FROM vwCdx WHERE aCve = @aCve"
                 dapCer.SelectCommand = New SqlClient.SqlCommand(strCer, cnnBDCer)
                 dapCer.SelectCommand.Parameters.AddWithValue("@aCve", PreparaStr(mNumCert))
+                dasCer.Clear()
                 dapCer.Fill(dasCer, "tabCer")
                 davCer = New DataView
                 davCer = dasCer.Tables("tabCer").DefaultView

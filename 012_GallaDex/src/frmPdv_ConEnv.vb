@@ -149,13 +149,14 @@ Public Class frmPdv_ConEnv
             Actualiza_Datos()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapOpe.Dispose()
         End Try
     End Sub
     ''' <summary>
-    ''' Failures are shown in a message box and not rethrown, so each caller goes on to its next
-    ''' statement. A failed truncate is still followed by the reseed and the audit row.
+    ''' Failures are rethrown after the command is disposed, so each caller decides what follows.
+    ''' A failed truncate is not followed by the reseed or the audit row.
     ''' </summary>
     Private Sub Actualiza_Datos()
         ' Actualiza datos
@@ -165,7 +166,7 @@ Public Class frmPdv_ConEnv
             ' cnnBDPdv must already be open here; this method never opens or closes it.
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try
@@ -202,7 +203,7 @@ Public Class frmPdv_ConEnv
     End Sub
     Private Sub Ejecuta_Proceso()
         ' Ejecuta Proceso
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         ' An empty box clears the filter. Spaces only trim to '*', which also matches every row.
         If txtNombre.Text <> "" Then
@@ -332,12 +333,22 @@ Public Class frmPdv_ConEnv
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             ' The connection stays open across Borrar_Tabla_Iniciar and Proceso_registrar, because
             ' both run their statements through Actualiza_Datos.
-            cnnBDPdv.Open()
+            Try
+                cnnBDPdv.Open()
+            Catch exc As Exception
+                MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             ' Empties the log and restarts its identity counter. Proceso_registrar runs after this
             ' on purpose: a purge record written earlier would be wiped by the truncate.
             strOpe = "TRUNCATE TABLE PdvEnv "
             strTabla = "DBCC CHECKIDENT(PdvEnv,RESEED,0)"
-            Borrar_Tabla_Iniciar()
+            Try
+                Borrar_Tabla_Iniciar()
+            Catch exc As Exception
+                cnnBDPdv.Close()
+                Return
+            End Try
             ' Registra seguimiento
             Proceso_registrar()
             ' Cierra la base de datos 

@@ -1,5 +1,7 @@
 Public Class frmPdv_Confirmar
 
+    Private mImgFondo As System.Drawing.Image
+
 #Region "Load y Cerrar Form"
 
     Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -17,7 +19,8 @@ Public Class frmPdv_Confirmar
         Try
             ' Uses the current directory's drive, e.g. "C:"; if loading fails, the designer image
             ' stays.
-            Me.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir, 1, 2) + "\SierraDocs\Pdv\Botones\Planos\51.Bmp")
+            mImgFondo = System.Drawing.Image.FromFile(Mid(CurDir, 1, 2) + "\SierraDocs\Pdv\Botones\Planos\51.Bmp")
+            Me.BackgroundImage = mImgFondo
             lblMsg.BackColor = Color.LightYellow
             lblMsg.ForeColor = Color.Black
         Catch ex As Exception
@@ -51,5 +54,12 @@ Public Class frmPdv_Confirmar
     Private Sub btnNO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNO.Click
         mintBtnRes = 0
         Me.Close()
+    End Sub
+
+    Private Sub frmPdv_Confirmar_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If mImgFondo IsNot Nothing Then
+            mImgFondo.Dispose()
+            mImgFondo = Nothing
+        End If
     End Sub
 End Class

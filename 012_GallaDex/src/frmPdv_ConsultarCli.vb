@@ -93,7 +93,7 @@ Public Class frmPdv_ConsultarCli
     Private Sub Ejecuta_Proceso()
         ' Builds a prefix match for the DataView. "Ana" becomes (aNom LIKE 'Ana*'), and "O'Neil"
         ' becomes (aNom LIKE 'O''Neil*'). Trailing spaces are trimmed away.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
 
         strFiltro = ""
         If txtNombre.Text <> "" Then strFiltro = strFilNombre
@@ -149,6 +149,7 @@ Public Class frmPdv_ConsultarCli
             If Not dasCli Is Nothing Then
                 davCli = New DataView
                 davCli = dasCli.Tables.Item("tabCli").DefaultView
+                Ejecuta_Proceso()
                 grdCli.DataSource = davCli
                 If grdCli.CurrentRowIndex <> -1 Then grdCli.Select(0)
             End If
@@ -183,6 +184,7 @@ Public Class frmPdv_ConsultarCli
             If Not dasCli Is Nothing Then
                 davCli = New DataView
                 davCli = dasCli.Tables.Item("tabCli").DefaultView
+                Ejecuta_Proceso()
                 grdCli.DataSource = davCli
                 If grdCli.CurrentRowIndex <> -1 Then grdCli.Select(0)
             End If
@@ -201,8 +203,8 @@ Public Class frmPdv_ConsultarCli
     End Sub
 
     Private Sub Inicializar_filtros()
-        ' Setting SelectedIndex raises cmbCli_SelectedIndexChanged, which reloads from the store
-        ' database without checking bLoad.
+        ' Setting SelectedIndex raises cmbCli_SelectedIndexChanged, which reloads the clients
+        ' without checking bLoad.
         cmbCli.SelectedIndex = 0
         txtNombre.Text = ""
     End Sub
@@ -241,7 +243,11 @@ Public Class frmPdv_ConsultarCli
                 strCli = "SELECT * FROM vwCli WHERE LEN(aCve) = " & PreparaStr(5)
         End Select
 
-        Exhibe_CliPdv()
+        If mTipCon = 1 Then
+            Exhibe_CliOpe()
+        Else
+            Exhibe_CliPdv()
+        End If
     End Sub
 
     Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click

@@ -132,6 +132,7 @@ Public Class frmPdv_ConsultarGpo
                         grdPlu.DataSource = davPlu
                     End If
                 Catch exc As Exception
+                    MsgBox(exc.Message, MsgBoxStyle.Critical)
                 Finally
                     dapPlu.Dispose()
                     dasPlu.Dispose()
@@ -167,6 +168,7 @@ Public Class frmPdv_ConsultarGpo
                         grdPlu.DataSource = davPlu
                     End If
                 Catch exc As Exception
+                    MsgBox(exc.Message, MsgBoxStyle.Critical)
                 Finally
                     dapPlu.Dispose()
                     dasPlu.Dispose()
@@ -202,8 +204,8 @@ Public Class frmPdv_ConsultarGpo
         grdPlu.DataSource = davPlu
     End Sub
     Private Sub Ejecuta_Proceso()
-        ' Typing "ab" gives (aNomL LIKE 'ab*'); an empty box clears the filter.
-        strFilNombre = "(aNomL LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        ' Typing "ab" gives (aDes LIKE 'ab*'); an empty box clears the filter.
+        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre

@@ -96,7 +96,7 @@ Partial Public Class frmPdv_ConsultarTab
 
     Private Sub Ejecuta_Proceso()
         'Filtros
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
 
         strFiltro = ""
 

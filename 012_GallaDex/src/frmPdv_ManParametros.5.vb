@@ -85,7 +85,7 @@ Partial Public Class frmPdv_ManParametros
         ' is seen. If only one is, the change is logged with an empty value.
         If strPosSeg <> strCvePos Then strMsg = strMsg & " Pos:" & strCvePos : bolCamSeg = True
         ' Positions 2 and 3 are not compared, so changes to them leave no entry in strMsg.
-        If Mid(Module1.mVecPdv, 1, 1) <> Mid(strVecSeg, 1, 1) Then strMsg = strMsg & "cDemo:" & Mid(Module1.mVecPdv, 1, 1) : bolCamSeg = True
+        If Mid(Module1.mVecPdv, 1, 1) <> Mid(strVecSeg, 1, 1) Then strMsg = strMsg & " cDemo:" & Mid(Module1.mVecPdv, 1, 1) : bolCamSeg = True
         If Mid(Module1.mVecPdv, 4, 1) <> Mid(strVecSeg, 4, 1) Then strMsg = strMsg & " cNumeroDeEnvíosPorCuenta:" & Mid(Module1.mVecPdv, 4, 1) : bolCamSeg = True
         If Mid(Module1.mVecPdv, 5, 1) <> Mid(strVecSeg, 5, 1) Then strMsg = strMsg & " cCierreAutomático:" & Mid(Module1.mVecPdv, 5, 1) : bolCamSeg = True
         If Mid(Module1.mVecPdv, 6, 1) <> Mid(strVecSeg, 6, 1) Then strMsg = strMsg & " cNoExhibirVtasSvr:" & Mid(Module1.mVecPdv, 6, 1) : bolCamSeg = True

@@ -95,7 +95,10 @@ Partial Public Class frmPdv_ManParametros
             End If
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            cnnBDPdv.Close()
+            cnnBDPdv.Dispose()
         End Try
     End Sub
 

@@ -12,6 +12,7 @@ Partial Public Class frmPdv_MenuPrincipal
    Inherits System.Windows.Forms.Form
 
 #Region "BORRAR INFO DE BASE DE DATOS"
+   Private strErrBorrar As String
    Private Sub Borrar_InfoBD()
       'Borra información para tomar informacion de nuevo de sucursales.
       'Buscar si existe información faltante o en proceso.
@@ -23,11 +24,14 @@ Partial Public Class frmPdv_MenuPrincipal
       ' as they were before this close.
       cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
       Try
-         ' If the count fails, intCta stays 0 and the full truncate branch below runs, removing
-         ' every header and detail row.
+         ' If the count fails, the error is shown and the process stops before any table is
+         ' cleared.
          intCta = cmdSum.ExecuteScalar()
       Catch ex As Exception
-         intCta = 0
+         MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         cnnBDSum.Close()
+         cnnBDSum.Dispose()
+         Exit Sub
       End Try
       cnnBDSum.Close()
       cnnBDSum.Dispose()
@@ -35,6 +39,7 @@ Partial Public Class frmPdv_MenuPrincipal
       'Borrar las tablas para volver a empezar.
       cnnBDPdv.ConnectionString = modstrcnnBDPdv
       cnnBDPdv.Open()
+      strErrBorrar = ""
 
       ' Rows with PdvCta_StaAbi = "0" still exist, so only rows marked "1" are removed and the
       ' rest are flagged PdvCta_Fwd = "f"; identity counters are not reset in this branch, so new
@@ -123,14 +128,18 @@ Partial Public Class frmPdv_MenuPrincipal
       'Borrar tabla de detalles de facturación.
       strPdv = "TRUNCATE TABLE PdvTfp "
       Borrar_Tabla()
+      If strErrBorrar <> "" Then
+         MessageBox.Show(strErrBorrar, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+      End If
 
       cnnBDPdv.Close()
       cnnBDPdv.Dispose()
    End Sub
    Private Sub Borrar_Tabla()
       Try
-         ' The statement runs through Actualiza_datos2, which discards SQL errors, so a failed
-         ' TRUNCATE, DELETE or reseed shows no message and the remaining steps still run.
+         ' The statement runs through Actualiza_datos2, which keeps the first SQL error, so a
+         ' failed TRUNCATE, DELETE or reseed is reported at the end and the remaining steps still
+         ' run.
          dapPdv.DeleteCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
          strDatos = strPdv
          Actualiza_datos2()
@@ -142,11 +151,12 @@ Partial Public Class frmPdv_MenuPrincipal
    End Sub
    Private Sub Actualiza_datos2()
       Try
-         ' Uses the shared cnnBDPdv, which must already be open; any error is swallowed and the
-         ' caller is not told.
+         ' Uses the shared cnnBDPdv, which must already be open; the first error is kept in
+         ' strErrBorrar, which Borrar_InfoBD shows once at its end.
          cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
          cmdDatos.ExecuteNonQuery()
       Catch exc As Exception
+         If strErrBorrar = "" Then strErrBorrar = exc.Message.ToString
 
       Finally
       End Try
@@ -173,7 +183,7 @@ Partial Public Class frmPdv_MenuPrincipal
       pbar1.PerformStep()
       'Borrar tabla de seguridad pdv.
       strPdv = "TRUNCATE TABLE PdvSeguridad "
-      strTabla = "DBCC CHECKIDENT(AnrSeguridad,RESEED,0)"
+      strTabla = "DBCC CHECKIDENT(PdvSeguridad,RESEED,0)"
       Borrar_Seguridad()
       pbar1.PerformStep()
       ' Registra_seguridad runs only after the truncate, so the day-close entry becomes the first
@@ -350,8 +360,12 @@ Partial Public Class frmPdv_MenuPrincipal
       ' Trace el Bitmap en el paralelogramo.
       ReDim Preserve corners(2)
       grafico.DrawImage(bm1, corners)
+      grafico.Dispose()
+      bm1.Dispose()
 
+      Dim imgAnterior As Image = PicLogo.Image
       PicLogo.Image = bm2
+      If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot PicLogoF.Image Then imgAnterior.Dispose()
 
       ' After 360 one-degree steps Timer1 stops and intIr restarts at 1; Timer2 starts the next
       ' spin.

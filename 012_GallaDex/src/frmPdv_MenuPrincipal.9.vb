@@ -170,13 +170,13 @@ Partial Public Class frmPdv_MenuPrincipal
                     Catch ex As Exception
                     End Try
                     Try
-                        strFolTxt = davCdx(intI).Item("aFolTxt").Trim
+                        strFolTxt = davCta(intI).Item("aFolTxt").Trim
                     Catch ex As Exception
                         strFolTxt = ""
                     End Try
                     strFolTxt = StrDup(6 - Len(strFolTxt), " ") & strFolTxt
 
-                    If decSubCta - decSub < 0.1 Then
+                    If Math.Abs(decSubCta - decSub) < 0.1 AndAlso decSub + decIva = decCre - decPro + decDsc + decCam Then
                         Continue For
                     End If
 
@@ -208,6 +208,9 @@ Partial Public Class frmPdv_MenuPrincipal
                 Catch ex As Exception
                 End Try
             End If
+        End If
+        If Respuesta <> vbYes Then
+            Exit Sub
         End If
 
         strTxt = Mid(CurDir, 1, 2) & "\OrvaliaDocs\Bitacoras\Pdv\Bitacora_Cuenta.log"
@@ -401,6 +404,7 @@ Partial Public Class frmPdv_MenuPrincipal
         cnnBDSum.Dispose()
         cnnBDCta.ConnectionString = modstrcnnBDPdv
         cnnBDCta.Open()
+        bolSi = False
         If decCdx <> decCta Then
             strTxt = Mid(CurDir, 1, 2) & "\OrvaliaDocs\Bitacoras\Pdv\Bitacora_Cuenta.log"
             Try
@@ -508,6 +512,7 @@ Partial Public Class frmPdv_MenuPrincipal
             "Confirmar...", "Status", MessageBoxButtons.YesNo, _
             MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
             If Respuesta = vbYes Then
+                intK = 0
                 For intI = 0 To davCta.Count - 1
                     Try
                         intPtr = davCta(intI).Item("aCon")
@@ -562,13 +567,18 @@ Partial Public Class frmPdv_MenuPrincipal
                             cmdDatos = New SqlCommand(strDatos, cnnBDCta)
                             cmdDatos.ExecuteNonQuery()
                         Catch ex As Exception
+                            intK = intK + 1
                         Finally
                             cmdDatos.Dispose()
                         End Try
                     End If
                 Next
                 Beep()
-                MessageBox.Show("Registros corregidos", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If intK = 0 Then
+                    MessageBox.Show("Registros corregidos", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    MessageBox.Show(intK.ToString & " registros no se pudieron corregir", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
             End If
             Beep()
         End If

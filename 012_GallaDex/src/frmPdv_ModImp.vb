@@ -27,6 +27,7 @@ Partial Public Class frmPdv_ModImp
 
     Dim strDatos As String
     Dim cmdDatos As New SqlCommand
+    Dim blnActualizado As Boolean
 
     Dim intSel As Integer
     Dim strDe, strPor As String
@@ -89,8 +90,8 @@ Partial Public Class frmPdv_ModImp
         Try
             ' Mid(CurDir(), 1, 2) keeps only the drive of the current directory, so "C:\Pos\Bin"
             ' gives "C:".
-            btnDe.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "19" & ".Bmp")
-            btnPor.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "40" & ".Bmp")
+            CambiaImagen(btnDe, Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "19" & ".Bmp")
+            CambiaImagen(btnPor, Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "40" & ".Bmp")
         Catch ex As Exception
         End Try
 
@@ -104,13 +105,19 @@ Partial Public Class frmPdv_ModImp
     Private Sub Exhibe_BrnPor()
 
         Try
-            btnDe.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "40" & ".Bmp")
-            btnPor.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "19" & ".Bmp")
+            CambiaImagen(btnDe, Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "40" & ".Bmp")
+            CambiaImagen(btnPor, Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Cuadrados\" & "19" & ".Bmp")
         Catch ex As Exception
         End Try
 
         intSel = 2
 
+    End Sub
+
+    Private Sub CambiaImagen(ByVal ctlBoton As Control, ByVal strArchivo As String)
+        Dim imgAnterior As Image = ctlBoton.BackgroundImage
+        ctlBoton.BackgroundImage = Image.FromFile(strArchivo)
+        If imgAnterior IsNot Nothing Then imgAnterior.Dispose()
     End Sub
 
     Private Sub Exhibe_Grid()
@@ -251,6 +258,7 @@ Partial Public Class frmPdv_ModImp
             strDatos = strImp
 
             Call Actualiza_datos()
+            If Not blnActualizado Then Exit Sub
 
             strMsg = "Se sutituyó impresora " & lblDe.Text & " " & strDe & " por " & lblPor.Text & " " & strPor
             strTipo = "M"
@@ -301,9 +309,10 @@ Partial Public Class frmPdv_ModImp
 
     Private Sub Actualiza_datos()
 
+        blnActualizado = False
         Try
-            ' Errors are shown to the user and not rethrown, so the caller carries on to the
-            ' security log either way.
+            ' Errors are shown to the user and not rethrown; blnActualizado tells the caller
+            ' whether the update ran.
             cnnBDImp.ConnectionString = modstrcnnBDPdv
             cnnBDImp.Open()
 
@@ -315,6 +324,7 @@ Partial Public Class frmPdv_ModImp
             cmdDatos.Parameters.AddWithValue("@De", PreparaStr(lblDe.Text))
 
             cmdDatos.ExecuteNonQuery()
+            blnActualizado = True
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)

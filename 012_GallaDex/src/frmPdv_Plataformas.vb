@@ -122,7 +122,7 @@ Public Class frmPdv_Plataformas
                     Try
                         strVecPlu = davPlu.Item(intI).Item("aVec")
                     Catch ex As Exception
-
+                        GoTo Siguiente
                     End Try
 
                     ' intSel is reused here as a flag for "at least one platform written". Its
@@ -170,7 +170,15 @@ Public Class frmPdv_Plataformas
                     End If
 
                     If intSel = 1 Then
-                        Call Actualizar_Plu()
+                        Try
+                            Call Actualizar_Plu()
+                        Catch ex As Exception
+                            pbar1.Visible = False
+                            cnnBDPdv.Close()
+                            cnnBDPdv.Dispose()
+                            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
+                        End Try
                     End If
 
                 End If
@@ -330,7 +338,7 @@ Siguiente:
             strDatos = strPlu
             Call Actualiza_datos2()
         Catch ex As Exception
-
+            Throw
         End Try
 
         Try
@@ -343,8 +351,8 @@ Siguiente:
     End Sub
 
     ''' <summary>
-    ''' Any failure here is caught and dropped. The loop goes on, and the closing message and the
-    ''' security log entry are still written.
+    ''' Any failure here is passed to the caller. The loop stops, and the closing message and the
+    ''' security log entry are not written.
     ''' </summary>
     Private Sub Actualiza_datos2()
 
@@ -355,6 +363,7 @@ Siguiente:
             cmdDatos.Parameters.AddWithValue("@Cve", PreparaStr(strCvePlu))
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try

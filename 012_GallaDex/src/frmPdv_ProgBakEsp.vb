@@ -47,12 +47,12 @@ Public Class frmPdv_ProgBakEsp
         ' dtpIni is hidden, so the task always starts today at 07:00 and repeats from there.
         dtpIni.Value = New Date(Year(Date.Now), Month(Date.Now), Date.Now.Day, 7, 0, 0)
         '--------------------------------------------------------------
-        Verificar_TareaProg()
 
         ' "0000" means no interval could be read, so the 300-second default is used. The stored
         ' value must fall within nupMin's 60–3600 range or setting Value throws.
         If strMinX = "0000" Then strMinX = "0300"
         nupMin.Value = strMinX
+        Verificar_TareaProg()
 
 
         '*******************
@@ -98,6 +98,8 @@ Public Class frmPdv_ProgBakEsp
             Beep()
             Exit Sub
 
+        Finally
+            If ts IsNot Nothing Then ts.Dispose()
         End Try
         ' Reached only after a successful delete. A failed delete, such as when no task exists,
         ' logs nothing.
@@ -144,6 +146,8 @@ Public Class frmPdv_ProgBakEsp
 
         Catch ex As Exception
             MsgBox(ex.Message) : Exit Sub
+        Finally
+            If ts IsNot Nothing Then ts.Dispose()
         End Try
         Call Asignar_Hora()
         strTipo = "A"
@@ -168,6 +172,7 @@ Public Class frmPdv_ProgBakEsp
             End If
 
         Next
+        ts.Dispose()
         '------------------------------------------------------
         Select Case strMsg
             Case ""
@@ -296,6 +301,7 @@ Public Class frmPdv_ProgBakEsp
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
             Exit Sub
 
         Finally

@@ -261,6 +261,7 @@ Public Class frmPdv_Puntos
             modRep = 30
             mtipRep = 3
             Call Cargar_Puntos()
+            If mintBtnRes = 1 Then Exit Sub
             modDataView = davPun
             Dim vVentana As New frmPdv_ImpReportes
             vVentana.ShowDialog()
@@ -313,6 +314,7 @@ Public Class frmPdv_Puntos
 
     Private Sub Calcular_SaldoPuntos()
 
+        mdecSalPunt = 0
         ' The balance is queried only when mCnxBdVip is 1.
         If mCnxBdVip = 1 Then
             Try

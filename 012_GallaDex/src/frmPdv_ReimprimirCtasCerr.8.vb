@@ -167,30 +167,41 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             Beep()
             MessageBox.Show("No existe la venta", "No autorizado.", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            Exhibe_CtasInicial()
+            Cursor.Current = Cursors.Default
             Exit Sub
         End If
 
         ' Clears files left from an earlier day so only this day's archive and data files are in
         ' the transfer folder.
         Borrar_Bd()
+        ' A failed copy, extraction or attach puts the screen back on today's accounts.
         Try
             FileCopy(strFuente, strDestino)
+
+            ' Extraction must finish before Adjuntar_BD, because the attach reads the MDF and LDF
+            ' files from the transfer folder.
+            Descompacta_Bk()
+
+            ' From here the shared connection string targets the restored catalog; choosing today
+            ' restores modstrcnnBDPdvOri.
+            modstrcnnBDPdv = "Data Source=" & _
+                    modSvrSql & _
+                    ";User ID=sa" & _
+                    ";Password=" & modPswSql & _
+                    ";Initial Catalog=BDPdv" & strFechaBk & ";POOLING=FALSE"
+            Asignar_conexion()
+            Adjuntar_BD()
         Catch ex As Exception
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            Exhibe_CtasInicial()
+            Cursor.Current = Cursors.Default
+            Beep()
+            MessageBox.Show(ex.Message, "Error", _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
-
-        ' Extraction must finish before Adjuntar_BD, because the attach reads the MDF and LDF
-        ' files from the transfer folder.
-        Descompacta_Bk()
-
-        ' From here the shared connection string targets the restored catalog; choosing today
-        ' restores modstrcnnBDPdvOri.
-        modstrcnnBDPdv = "Data Source=" & _
-                modSvrSql & _
-                ";User ID=sa" & _
-                ";Password=" & modPswSql & _
-                ";Initial Catalog=BDPdv" & strFechaBk & ";POOLING=FALSE"
-        Asignar_conexion()
-        Adjuntar_BD()
 
         ' AutVerPdv returns True when this software cannot work with the restored database, and
         ' the form then closes.
@@ -223,6 +234,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             ZipForge1.ExtractFiles("*.MDF")
             ZipForge1.ExtractFiles("*.LDF")
         Catch ex As Exception
+            Throw
 
         Finally
             ' Closing in Finally releases the zip file even when extraction fails, so Borrar_Bd
@@ -288,6 +300,9 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             cmdDatos.CommandText = strConecBd
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            cnnBD.Close()
+            cnnBD.Dispose()
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try

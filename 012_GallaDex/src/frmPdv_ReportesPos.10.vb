@@ -9,6 +9,7 @@ Partial Public Class frmPdv_ReportesPos
         ' figure and the rest of the report still fills in.
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
+        Try
 
         '--- totaliza folios y cuentas
         strSum = "SELECT COUNT(PdvCta_Cta) " & _
@@ -183,7 +184,7 @@ Partial Public Class frmPdv_ReportesPos
         Exhibe_Cla()
 
         '--- limpia arreglo matriz para clasificación
-        intI = 1
+        intI = 0
         While intI <= 5
             decSubCla(intI) = Decimal.Zero
             intI += 1
@@ -338,8 +339,10 @@ Partial Public Class frmPdv_ReportesPos
             mintFolMod = 0
         End Try
 
-        cnnBDSum.Close()
-        cnnBDSum.Dispose()
+        Finally
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+        End Try
 
     End Sub
 

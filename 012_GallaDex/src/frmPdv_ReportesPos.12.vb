@@ -197,7 +197,7 @@ Partial Public Class frmPdv_ReportesPos
 
         ' Only rows with a nonzero aImp enter this view, while the three views above keep only
         ' positive aImp.
-        strCdx = "SELECT * FROM vwArq WHERE aCaj = " & PreparaStr(mCaj) & " AND aTip = " & PreparaStr("4") & " OR aTip = " & PreparaStr("5") & " AND NOT aImp = " & PreparaStr(0)
+        strCdx = "SELECT * FROM vwArq WHERE aCaj = " & PreparaStr(mCaj) & " AND (aTip = " & PreparaStr("4") & " OR aTip = " & PreparaStr("5") & ") AND NOT aImp = " & PreparaStr(0)
         Exhibe_Ctas()
         modDataView5 = davCdx
 

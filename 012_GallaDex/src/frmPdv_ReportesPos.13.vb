@@ -12,6 +12,7 @@ Partial Public Class frmPdv_ReportesPos
         If davCdx.Count > 0 Then
             'Apert BDs
 
+            Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv
             cnnBDSum.Open()
             cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -90,6 +91,7 @@ Partial Public Class frmPdv_ReportesPos
 
             Next
 
+            Finally
             'Cierra BDs
             cnnBDSum.Close()
             cnnBDSum.Dispose()
@@ -102,6 +104,7 @@ Partial Public Class frmPdv_ReportesPos
 
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
+            End Try
 
             pbar1.Visible = False
         End If
@@ -466,12 +469,13 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
     Private Sub Borrar_CuantVta()
         Try
-            ' This removes every row in OpeCua. Errors are ignored.
+            ' This removes every row in OpeCua. Errors are shown in a message.
             strCua = "DELETE FROM OpeCua "
             dapCua.InsertCommand = New SqlCommand(strCua, cnnBDOpe)
             strDatos = strCua
-            Actualiza_datosOpe()
+            dapCua.InsertCommand.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapCua.Dispose()
         End Try
@@ -630,6 +634,7 @@ Partial Public Class frmPdv_ReportesPos
                 davInsRec = dasInsRec.Tables("tabInsRec").DefaultView
             End If
         Catch ex As Exception
+            datInsRec = New DataTable()
         Finally
             dapInsRec.Dispose()
             dasInsRec.Dispose()

@@ -38,9 +38,9 @@ Partial Public Class frmPdv_ReportesPos
                     strCveInsC = strClavePos & strClaveIns & strClaveAlm
                     Leer_InsumoCuant()
                     If bolExisteIns = True Then
-                        ' A decFar of zero gives zero here instead of dividing by zero.
+                        ' A decFar of zero keeps the stored amount here instead of dividing by zero.
                         If decFar = 0 Then
-                            decCanIns = Decimal.Zero
+                            decCanIns = decCanA
                         Else
                             ' Example: decCanRec 2, decCanBas 3, aVol 0.5, decPorDsp 10 and decFar
                             ' 1 give 2 × 3 × 0.5 × 1.1 = 3.3. With 4 already stored in decCanA,
@@ -83,7 +83,8 @@ Partial Public Class frmPdv_ReportesPos
                 davInsBas = dasInsBas.Tables("tabInsBas").DefaultView
             End If
         Catch ex As Exception
-
+            datInsBas = New DataTable
+            davInsBas = datInsBas.DefaultView
         Finally
             dapInsBas.Dispose()
             dasInsBas.Dispose()
@@ -93,8 +94,9 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
     Private Sub Leer_InsumoCuant()
         Try
-            ' These are reset before the query. A failed or empty read then counts as no row, and
-            ' Cuantifica_Basico inserts instead of updating.
+            ' These are reset before the query. An empty read then counts as no row, and
+            ' Cuantifica_Basico inserts instead of updating. A failed read is passed on, so
+            ' Cuantifica_Basico skips that ingredient.
             decCanA = 0
             bolExisteIns = False
 
@@ -119,6 +121,7 @@ Partial Public Class frmPdv_ReportesPos
             End If
 
         Catch ex As Exception
+            Throw
         Finally
             cmdInsC.Dispose()
             dapInsC.Dispose()
@@ -464,7 +467,7 @@ Partial Public Class frmPdv_ReportesPos
                 ' Mid past the end of the string returns "", so a short vector reads as flags off.
                 ' Any '1' flag, or a key starting with "888", makes the short name both the
                 ' description and the long name.
-                If Mid(strVecPlu, 22, 1) = "1" Or Mid(strVecPlu, 30, 1) = "1" Or Mid(strVecPlu, 40, 1) = "1" Or Mid(strVecPlu, 41, 1) = "1" Or Mid(davCdx.Item(intI)("aCve"), 1, 3) = "888" Or Mid(davCdx.Item(intI)("aVec"), 102, 1) = "1" Then
+                If Mid(strVecPlu, 22, 1) = "1" Or Mid(strVecPlu, 30, 1) = "1" Or Mid(strVecPlu, 40, 1) = "1" Or Mid(strVecPlu, 41, 1) = "1" Or Mid(davCdx.Item(intI)("aCve"), 1, 3) = "888" Or Mid(strVecPlu, 102, 1) = "1" Then
 
                     davCdx.Item(intI)("aDes") = davCdx.Item(intI)("aNomC")
                     davCdx.Item(intI)("aNomL") = davCdx.Item(intI)("aNomC")

@@ -391,8 +391,8 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
 
     ''' <summary>
-    ''' Runs strGpo against the database into davGpo. Callers must set strGpo first. An error only
-    ''' shows a message box, and davGpo keeps the view it held before.
+    ''' Runs strGpo against the database into davGpo. Callers must set strGpo first. An error shows
+    ''' a message box and leaves davGpo as an empty view.
     ''' </summary>
     Private Sub Cargar_GpoPlu()
         Try
@@ -408,6 +408,7 @@ Partial Public Class frmPdv_ReportesPos
                 davGpo = dasGpo.Tables("tabGpo").DefaultView
             End If
         Catch exc As Exception
+            davGpo = New DataView
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The adapter, dataset and connection are released here, but callers still read davGpo

@@ -104,6 +104,7 @@ Partial Public Class frmPdv_ReportesPos
                                 mintMsgAut = 0
                                 Exhibir_Mensaje()
                                 strCve = ""
+                                Exit Sub
                             Else
                                 modRep = 12 ' Articulos del punto de venta seleccionado
                                 mtipRep = 2
@@ -131,7 +132,7 @@ Partial Public Class frmPdv_ReportesPos
                                 davCdx.RowFilter = "aCan > 0"
                                 Reasignar_NombreLargo()
                             End If
-                            ' Runs for both outcomes of the terminal check above.
+                            ' Runs only when the terminal check above succeeds.
                             modDataView = davCdx
                             Dim r As New frmPdv_ImpReportes
                             If bolGenRep = True Then
@@ -215,8 +216,8 @@ Partial Public Class frmPdv_ReportesPos
                             davCdx.Item(intI).Item("aTot") = decTot
                         Catch ex As Exception
                         End Try
-                        If decTotCan <> 0 Then
-                            davCdx.Item(intI).Item("aPor") = (decTot / decTotCan) * 100
+                        If decTotVta <> 0 Then
+                            davCdx.Item(intI).Item("aPor") = (decTot / decTotVta) * 100
                         Else
                             davCdx.Item(intI).Item("aPor") = 0
                         End If

@@ -134,10 +134,11 @@ Partial Public Class frmPdv_ReportesPos
         'monto de descuento total
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
-        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " + PreparaStr("92") + " AND aAbr = @aAbr AND aCaj = @aCaj"
+        strSum = "SELECT SUM(aImp) FROM vwPag WHERE SUBSTRING(aPlu,1,2) = " + PreparaStr("92") + " AND aAbr = @aAbr"
+        If mtipRep = 1 Then strSum = strSum + " AND aCaj = @aCaj"
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         cmdSum.Parameters.AddWithValue("@aAbr", mCaj)
-        cmdSum.Parameters.AddWithValue("@aCaj", strCaj2)
+        If mtipRep = 1 Then cmdSum.Parameters.AddWithValue("@aCaj", strCaj2)
         Try
             decTotTar = cmdSum.ExecuteScalar()
         Catch ex As Exception

@@ -24,6 +24,7 @@ Public Class frmPdv_TipoDeFuente
 
     Private strMsg As String
     Private bolCamSeg As Boolean
+    Private bolActOk As Boolean
 
 
     Private Sub frmPdv_TipoDeFuente_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -97,6 +98,7 @@ Public Class frmPdv_TipoDeFuente
 
             strDatos = strPrm
             Actualiza_datos()
+            If Not bolActOk Then Exit Sub
 
             '25ago2013 ----
             Verificar_CambiosSeg()
@@ -132,6 +134,7 @@ Public Class frmPdv_TipoDeFuente
     End Sub
  
     Private Sub Actualiza_datos()
+        bolActOk = False
         Try
 
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
@@ -144,6 +147,7 @@ Public Class frmPdv_TipoDeFuente
                 cmdDatos.Parameters.AddWithValue(prm.ParameterName, prm.Value)
             Next
             cmdDatos.ExecuteNonQuery()
+            bolActOk = True
 
         Catch ex As System.Exception
 

@@ -156,18 +156,18 @@ Public Class frmPdv_VentasAnoAnt
 
 
 		Try
-			' Each value is turned into text with CStr and quoted by PreparaStr, so the server
+			' Each value is turned into invariant-culture text and quoted by PreparaStr, so the server
 			' converts the quoted text to the column type. The key 0001 must match the one used in
 			' Leer_Parametros.
 			strPrm = "UPDATE PdvPrm SET " & _
-				"PdvPrm_VtaUltDia = " & PreparaStr(CStr(mdecVtaUltDia)) & " " & _
-				",PdvPrm_VtaUltSem = " & PreparaStr(CStr(mdecVtaUltSem)) & " " & _
-				",PdvPrm_VtaUltMes = " & PreparaStr(CStr(mdecVtaUltMes)) & " " & _
-				",PdvPrm_VtaUltAno = " & PreparaStr(CStr(mdecVtaUltAno)) & " " & _
-				",PdvPrm_MaxPer = " & PreparaStr(CStr(mintMaxPer)) & " " & _
-				",PdvPrm_VtaUltAno2 = " & PreparaStr(CStr(mdecVtaUltAno2)) & " " & _
-				",PdvPrm_VtaUltAno3 = " & PreparaStr(CStr(mdecVtaUltAno3)) & " " & _
-				",PdvPrm_VtaUltAno4 = " & PreparaStr(CStr(mdecVtaUltAno4)) & _
+				"PdvPrm_VtaUltDia = " & PreparaStr(mdecVtaUltDia.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltSem = " & PreparaStr(mdecVtaUltSem.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltMes = " & PreparaStr(mdecVtaUltMes.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltAno = " & PreparaStr(mdecVtaUltAno.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_MaxPer = " & PreparaStr(mintMaxPer.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltAno2 = " & PreparaStr(mdecVtaUltAno2.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltAno3 = " & PreparaStr(mdecVtaUltAno3.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " " & _
+				",PdvPrm_VtaUltAno4 = " & PreparaStr(mdecVtaUltAno4.ToString(System.Globalization.CultureInfo.InvariantCulture)) & _
 				" WHERE PdvPrm_Cve = " & PreparaStr("0001")
 
 			dapPrm.UpdateCommand = New sqlCommand(strPrm, cnnBDPdv)
@@ -177,8 +177,9 @@ Public Class frmPdv_VentasAnoAnt
 			strDatos = strPrm
 			Actualiza_datos()
 
-			' The audit step runs whatever the outcome of the update, because Actualiza_datos
-			' reports its errors and does not rethrow them.
+			' The audit step runs only if the update succeeded. Actualiza_datos reports its errors,
+			' sets bolError and does not rethrow them.
+			If bolError = True Then Return
 			Verificar_CambiosSeg()
 			If bolCamSeg = True Then
 				' Builds the audit text from the changed fields only. For example, changing only
@@ -215,11 +216,13 @@ Public Class frmPdv_VentasAnoAnt
 	''' </summary>
 	Private Sub Actualiza_datos()
 		Try
+			bolError = False
 			cnnBDPdv.ConnectionString = modstrcnnBDPdv
 			cnnBDPdv.Open()
 			cmdDatos = New sqlClient.SqlCommand(strDatos, cnnBDPdv)
 			cmdDatos.ExecuteNonQuery()
 		Catch ex As Exception
+			bolError = True
 			MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			cmdDatos.Dispose()
@@ -575,8 +578,9 @@ Public Class frmPdv_VentasAnoAnt
 	End Sub
 	Private Sub GuardarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripButton.Click
 		Grabar_Parametros()
-		' The form closes even if the save failed. Any error has already been shown in a message
+		' The form stays open if the update failed. Any error has already been shown in a message
 		' box.
+		If bolError = True Then Exit Sub
 		Me.Close()
 	End Sub
 End Class

@@ -9,8 +9,11 @@ Public Class frmCmd_Mensaje
         btnSalir.Visible = False
         lblMsg.Text = mMsg1
         lblMsg.BackColor = Color.Transparent
-        ' Outside any Try, so a missing file raises from Load.
-        btnContinuar.BackgroundImage = Image.FromFile(Microsoft.VisualBasic.Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Amarillo (1).png")
+        ' A missing file leaves the designer image in place.
+        Try
+            btnContinuar.BackgroundImage = Image.FromFile(Microsoft.VisualBasic.Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Amarillo (1).png")
+        Catch ex As Exception
+        End Try
 
 
         Me.Text = mMsg1Aut
@@ -33,16 +36,16 @@ Public Class frmCmd_Mensaje
                 End Try
 
             Case 2
-                ' If an image load fails, the remaining steps are skipped. btnSalir then stays
-                ' hidden and only "No" can be pressed.
+                ' If an image load fails, the remaining steps are skipped. Both buttons are
+                ' already labelled and shown by then.
                 Try
                     ' Note the mapping: "Si" returns 0 and "No" returns 1.
                     btnSalir.Text = "Si"
                     btnContinuar.Text = "No"
+                    btnSalir.Visible = True
 
                     btnSalir.BackgroundImage = Image.FromFile(Microsoft.VisualBasic.Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Verde (2).png")
                     btnContinuar.BackgroundImage = Image.FromFile(Microsoft.VisualBasic.Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\AV_rojo_total.png")
-                    btnSalir.Visible = True
 
                     Me.BackgroundImage = Image.FromFile(Microsoft.VisualBasic.Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\Azul (19).png")
                     lblMsg.ForeColor = Color.Black

@@ -41,9 +41,9 @@ Partial Public Class frmCmd_F20
             ' gives intHor 2, intMin 45 and "02:45".
             intHor = Math.Floor(timDif.TotalHours)
             intMin = timDif.Minutes
-            ' Beyond 99 hours the display is pinned at "99:59", and intHor and intMin are both set
-            ' to 0. The limit check in Calcula_Tiempo therefore sees 0 minutes for such an order.
-            If intHor > 99 Then strHor = "99" : intHor = 0 : strMin = "59" : intMin = 0 : strTie = "99:59" : Exit Sub
+            ' Beyond 99 hours the display is pinned at "99:59", while intHor and intMin keep the
+            ' real elapsed time for the limit check in Calcula_Tiempo.
+            If intHor > 99 Then strHor = "99" : strMin = "59" : strTie = "99:59" : Exit Sub
             strTie = String.Format("{0:D2}:{1:D2}", intHor, intMin)
         Catch ex As Exception
         End Try
@@ -61,8 +61,8 @@ Partial Public Class frmCmd_F20
         ' cruce adaptacion de tamaño de letra al tamaño del grid.
         Leer_Conf_Local()
 
-        For intDgvN As Integer = 1 To 5 : FormatDataGridView(dgv(intDgvN), True) : Next
         dgv(1) = DataGridView1 : dgv(2) = DataGridView2 : dgv(3) = DataGridView3 : dgv(4) = DataGridView4 : dgv(5) = DataGridView5
+        For intDgvN As Integer = 1 To 5 : FormatDataGridView(dgv(intDgvN), True) : Next
     End Sub
 
     Private Sub Cargar_BotonesSet()
@@ -176,6 +176,7 @@ Partial Public Class frmCmd_F20
             End If
         Catch exError As Exception
             strMsgLog = "ERROR F20 Exhibe_Comanda1 - " & exError.Message.ToString : Grabar_ErrLog(strMsgLog)
+            If davCdx1 Is Nothing OrElse davCdx1.Table Is Nothing Then davCdx1 = New DataView Else davCdx1.Table.Clear()
         Finally
             dapCdx1.Dispose() : dasCdx1.Dispose() : cnnBDCdx1.Close() : cnnBDCdx1.Dispose()
         End Try
@@ -251,6 +252,7 @@ Partial Public Class frmCmd_F20
             End If
         Catch exError As Exception
             strMsgLog = "ERROR F20 Exhibe_Comanda2 - " & exError.Message.ToString : Grabar_ErrLog(strMsgLog)
+            If davCdx2 Is Nothing OrElse davCdx2.Table Is Nothing Then davCdx2 = New DataView Else davCdx2.Table.Clear()
         Finally
             dapCdx2.Dispose() : dasCdx2.Dispose() : cnnBDCdx2.Close() : cnnBDCdx2.Dispose()
         End Try
@@ -317,6 +319,7 @@ Partial Public Class frmCmd_F20
             End If
         Catch exError As Exception
             strMsgLog = "ERROR F20 Exhibe_Comanda3 - " & exError.Message.ToString : Grabar_ErrLog(strMsgLog)
+            If davCdx3 Is Nothing OrElse davCdx3.Table Is Nothing Then davCdx3 = New DataView Else davCdx3.Table.Clear()
         Finally
             dapCdx3.Dispose() : dasCdx3.Dispose() : cnnBDCdx3.Close() : cnnBDCdx3.Dispose()
         End Try

@@ -22,8 +22,8 @@ Public Class claseResizeForm
 
     ScreenWidth = Screen.PrimaryScreen.Bounds.Width
     ScreenHeight = Screen.PrimaryScreen.Bounds.Height
-    ' A value of 2 selects the first non-primary screen; any other value uses the primary one.
-    If mPantalla = 2 Then
+    ' A value of 2 selects the first non-primary screen when one is attached; otherwise the primary one is used.
+    If mPantalla = 2 AndAlso Screen.AllScreens.Length > 1 Then
       Dim primaryScreen As Screen = Screen.AllScreens.FirstOrDefault(Function(x) Not x.Primary)
       ScreenWidth = primaryScreen.Bounds.Width
       ScreenHeight = primaryScreen.Bounds.Height
@@ -64,7 +64,7 @@ Public Class claseResizeForm
     Dim ScreenHeight As Integer
     Dim ObjCtrl As Control
 
-    If mPantalla = 2 Then
+    If mPantalla = 2 AndAlso Screen.AllScreens.Length > 1 Then
       Dim primaryScreen As Screen = Screen.AllScreens.FirstOrDefault(Function(x) Not x.Primary)
       ScreenWidth = primaryScreen.Bounds.Width
       ScreenHeight = primaryScreen.Bounds.Height
@@ -113,7 +113,7 @@ Public Class claseResizeForm
   ''' 125.
   ''' </summary>
   Public Sub ResizeGrid()
-    If mPantalla = 2 Then
+    If mPantalla = 2 AndAlso Screen.AllScreens.Length > 1 Then
       Dim primaryScreen As Screen = Screen.AllScreens.FirstOrDefault(Function(x) Not x.Primary)
       intW = primaryScreen.Bounds.Width
     Else
@@ -135,7 +135,7 @@ Public Class claseResizeForm
   End Sub
 
   Public Sub ResizeGridView(ByVal mGrdView As System.Windows.Forms.DataGridView)
-    If mPantalla = 2 Then
+    If mPantalla = 2 AndAlso Screen.AllScreens.Length > 1 Then
       Dim primaryScreen As Screen = Screen.AllScreens.FirstOrDefault(Function(x) Not x.Primary)
       intW = primaryScreen.Bounds.Width
     Else

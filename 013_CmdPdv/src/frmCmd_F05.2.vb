@@ -369,6 +369,11 @@ Partial Public Class frmCmd_F05
                 ' intVecCve holds the key of the order shown in each grid, as filled in by
                 ' Exhibir_Comandas.
                 intCve = intVecCve(Ind)
+                Try
+                    intTip = dav(Ind)(0).Item("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Call Borrar_Comanda()
 
                 'actualizar estatus en boton
@@ -465,12 +470,12 @@ Partial Public Class frmCmd_F05
         ' If either image file cannot be loaded, both buttons lose their images but keep the
         ' colours set above.
         Try
-            btnCmd(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strBumpAdj)
+            Cambiar_Imagen(btnCmd(intBtn), System.Drawing.Image.FromFile(strAdj))
+            Cambiar_Imagen(btnBump(intBtn), System.Drawing.Image.FromFile(strBumpAdj))
             btnBumpYellow(intBtn) = False
         Catch ex As Exception
-            btnCmd(intBtn).BackgroundImage = Nothing
-            btnBump(intBtn).BackgroundImage = Nothing
+            Cambiar_Imagen(btnCmd(intBtn), Nothing)
+            Cambiar_Imagen(btnBump(intBtn), Nothing)
             btnBumpYellow(intBtn) = False
         End Try
         btnBump(intBtn).ForeColor = Color.Black
@@ -487,17 +492,23 @@ Partial Public Class frmCmd_F05
 
         btnCmd(intBtn).BackColor = System.Drawing.Color.Yellow
         Try
-            btnCmd(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+            Cambiar_Imagen(btnCmd(intBtn), System.Drawing.Image.FromFile(strAdj))
+            Cambiar_Imagen(btnBump(intBtn), System.Drawing.Image.FromFile(strAdj))
             btnBumpYellow(intBtn) = True
         Catch ex As Exception
-            btnCmd(intBtn).BackgroundImage = Nothing
-            btnBump(intBtn).BackgroundImage = Nothing
+            Cambiar_Imagen(btnCmd(intBtn), Nothing)
+            Cambiar_Imagen(btnBump(intBtn), Nothing)
             btnBumpYellow(intBtn) = False
         End Try
         btnCmd(intBtn).ForeColor = Color.Black
         btnBump(intBtn).ForeColor = Color.Black
 
+    End Sub
+
+    Private Sub Cambiar_Imagen(ByVal btn As Button, ByVal img As System.Drawing.Image)
+        Dim imgAnt As System.Drawing.Image = btn.BackgroundImage
+        btn.BackgroundImage = img
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot img Then imgAnt.Dispose()
     End Sub
 
 

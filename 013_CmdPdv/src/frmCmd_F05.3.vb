@@ -445,12 +445,14 @@ Partial Public Class frmCmd_F05
             Else
                 Asignar_ColorAmarillo()
             End If
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 ' strAdj was just set by Asignar_Color or Asignar_ColorAmarillo.
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Else
             btnCmd(intCmd).BackColor = Color.Red
             If page <> 1 Then
@@ -459,11 +461,13 @@ Partial Public Class frmCmd_F05
                 btnCmd(intCmd).ForeColor = Color.White
             End If
             strAdj = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         End If
     End Sub
 

@@ -373,13 +373,16 @@ Partial Public Class frmCmd_F05
         btnPag.Text = "Pag " & page
         Try
             ' If the first image fails to load, the second is used. If that also fails, the
-            ' exception leaves the method with bolCambiandoPagina still True.
-            btnPag.BackgroundImage =
-                Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC10.png")
+            ' error is logged and the page change goes on.
+            Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC10.png")
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            btnPag.BackgroundImage =
-                Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+            Try
+                Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
         End Try
 
         ' The page change is logged only while the Debug_CmdEle.dat marker file exists. pTemp
@@ -424,18 +427,23 @@ Partial Public Class frmCmd_F05
 
         btnPag.Text = "Pag " & page
         Try
-            btnPag.BackgroundImage =
-                Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+            Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
             btnPag.ForeColor = Color.White
         Catch ex As Exception
-            btnPag.BackgroundImage =
-                Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+            strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex.Message.ToString
+            Grabar_ErrLog(strMsgLog)
         End Try
 
         For x = 1 To 5
             SetFontStyle(x)
         Next
         bolCambiandoPagina = False
+    End Sub
+
+    Private Sub Cambia_Imagen_Boton(ruta As String)
+        Dim anterior As Image = btnPag.BackgroundImage
+        btnPag.BackgroundImage = Image.FromFile(ruta)
+        If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
     Private Sub Limpiar_Grids()

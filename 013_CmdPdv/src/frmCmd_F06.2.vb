@@ -218,8 +218,19 @@ Partial Public Class frmCmd_F06
                 ' Borrar_Comanda reads intCve, and Boton_Azul reads intBtn and the current intTip.
                 ' These shared fields must be set before each call.
                 intCve = intVecCve(i)
-                Borrar_Comanda()
+                Try
+                    Borrar_Comanda()
+                Catch ex As Exception
+                    cnnBDPdv.Close()
+                    strMsgLog = "ERROR F10 btn_Borrar - " & ex.Message.ToString : Grabar_ErrLog(strMsgLog)
+                    Continue For
+                End Try
                 intBtn = i
+                Try
+                    intTip = dav(i).Item(0).Item("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 dgv(i).BackgroundColor = Color.White
                 If IO.File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
@@ -281,12 +292,12 @@ Partial Public Class frmCmd_F06
         ' If either image file fails to load, both images are cleared and the bump button is not
         ' marked yellow.
         Try
-            btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = Image.FromFile(strAdj1)
+            Poner_Imagen(btnCmd(intBtn), Image.FromFile(strAdj))
+            Poner_Imagen(btnBump(intBtn), Image.FromFile(strAdj1))
             btnBumpYellow(intBtn) = False
         Catch ex As Exception
-            btnCmd(intBtn).BackgroundImage = Nothing
-            btnBump(intBtn).BackgroundImage = Nothing
+            Poner_Imagen(btnCmd(intBtn), Nothing)
+            Poner_Imagen(btnBump(intBtn), Nothing)
             btnBumpYellow(intBtn) = False
         End Try
         btnBump(intBtn).ForeColor = Color.Black
@@ -296,16 +307,21 @@ Partial Public Class frmCmd_F06
         btnCmd(intBtn).BackColor = Color.Yellow
         Try
             ' btnBumpYellow becomes True only when both images loaded.
-            btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = Image.FromFile(strAdj)
+            Poner_Imagen(btnCmd(intBtn), Image.FromFile(strAdj))
+            Poner_Imagen(btnBump(intBtn), Image.FromFile(strAdj))
             btnBumpYellow(intBtn) = True
         Catch ex As Exception
-            btnCmd(intBtn).BackgroundImage = Nothing
-            btnBump(intBtn).BackgroundImage = Nothing
+            Poner_Imagen(btnCmd(intBtn), Nothing)
+            Poner_Imagen(btnBump(intBtn), Nothing)
             btnBumpYellow(intBtn) = False
         End Try
         btnCmd(intBtn).ForeColor = Color.Black
         btnBump(intBtn).ForeColor = Color.Black
+    End Sub
+    Private Sub Poner_Imagen(ByVal btn As Button, ByVal img As Image)
+        Dim imgAnt As Image = btn.BackgroundImage
+        btn.BackgroundImage = img
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot img Then imgAnt.Dispose()
     End Sub
 #End Region
 

@@ -137,9 +137,9 @@ no_tiene_sonido:
         'Verificacion del sonido para reloj
         bolSonRec = False
         For z As Integer = intPriCmd To davCdx.Count() - 1
-            ' Only view rows 0 to 5 are checked, and row z writes slot z+1 of intMinutos. An index
-            ' error is swallowed, which leaves that row out of the alert.
-            If z > 5 Then
+            ' Only the six rows from intPriCmd are checked, and row z writes slot z-intPriCmd+1 of
+            ' intMinutos. An index error is swallowed, which leaves that row out of the alert.
+            If z - intPriCmd > 5 Then
                 Exit For
             End If
 
@@ -153,8 +153,8 @@ no_tiene_sonido:
                 strSonido = mRec
                 Calcular_Tiempo()
                 Try
-                    intMinutos(z + 1) = intMin + (intHor * 60)
-                    If intMinutos(z + 1) >= mintMin Then
+                    intMinutos(z - intPriCmd + 1) = intMin + (intHor * 60)
+                    If intMinutos(z - intPriCmd + 1) >= mintMin Then
                         bolSonRec = True
                     End If
                 Catch ex As Exception
@@ -474,11 +474,15 @@ no_tiene_sonido:
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\" _
             & "MimeTia_BotonC20.png"
+            Dim imgAnt As Image = btnCmd(intBtn).BackgroundImage
             Try
                 btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intBtn).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then
+                imgAnt.Dispose()
+            End If
             'para pagina 1
             If page = 1 Then
                 btnCmd(intBtn).ForeColor = Color.White

@@ -248,9 +248,8 @@ Partial Public Class frmCmd_F06
     ' Procesa el comando completo
     Public Sub ProcesaComando(comando As String)
         ' The command text is expected as "<mImp>;<action>". Only commands whose first field
-        ' equals mImp are acted on. A matching command with no ";" throws IndexOutOfRange at the
-        ' next Split.
-        If mImp = comando.Split(";"c)(0) Then ' Verificar si el comando coincide con mImp
+        ' equals mImp are acted on. A matching command with no ";" is ignored.
+        If mImp = comando.Split(";"c)(0) AndAlso comando.Contains(";") Then ' Verificar si el comando coincide con mImp
 
             Dim Dato As String = (comando.Split(";"c)(1)).ToLower()
 
@@ -680,12 +679,17 @@ Partial Public Class frmCmd_F06
         btnPag.Text = "Pag " & page
 
         Try
-            btnPag.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png")
+            Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png")
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            ' The fallback image is also read from disk. If it is missing too, the exception
-            ' leaves this method.
-            btnPag.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            ' The fallback image is also read from disk. If it is missing too, the error is
+            ' logged and the page change goes on.
+            Try
+                Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
         End Try
 
         If File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
@@ -736,10 +740,11 @@ Partial Public Class frmCmd_F06
         btnPag.Text = "Pag " & page
 
         Try
-            btnPag.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
             btnPag.ForeColor = Color.White
         Catch ex As Exception
-            btnPag.BackgroundImage = System.Drawing.Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex.Message.ToString
+            Grabar_ErrLog(strMsgLog)
         End Try
 
         For intB As Integer = 1 To 6
@@ -753,6 +758,13 @@ Partial Public Class frmCmd_F06
         For intA As Integer = 1 To 6
             Exhibe_Comanda(intA)
         Next
+    End Sub
+
+    Private Sub Asigna_Imagen_Pag(ByVal ruta As String)
+        Dim nueva As System.Drawing.Image = System.Drawing.Image.FromFile(ruta)
+        Dim anterior As System.Drawing.Image = btnPag.BackgroundImage
+        btnPag.BackgroundImage = nueva
+        If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
 #Region "   Intervalo de refresco "

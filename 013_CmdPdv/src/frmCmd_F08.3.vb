@@ -118,13 +118,13 @@ Partial Public Class frmCmd_F08
     End Sub
 
     ''' <summary>
-    ''' Checks at most the first eight view rows for orders at or over mintMin minutes, and only
-    ''' when mRec is set.
+    ''' Checks at most the first eight view rows from intPriCmd for orders at or over mintMin
+    ''' minutes, and only when mRec is set.
     ''' </summary>
     Private Sub Verificar_Sonido()
         bolSonRec = False
         For k As Integer = intPriCmd To davCdx.Count - 1
-            If k > 7 Then Exit For
+            If k - intPriCmd > 7 Then Exit For
             Try
                 datFec = CDate(davCdx.Item(k)("aFec"))
             Catch ex As Exception
@@ -134,8 +134,8 @@ Partial Public Class frmCmd_F08
                 strSonido = mRec
                 Calcular_Tiempo()
                 Try
-                    intMinutos(k + 1) = intMin + (intHor * 60)
-                    If intMinutos(k + 1) >= mintMin Then
+                    intMinutos(k - intPriCmd + 1) = intMin + (intHor * 60)
+                    If intMinutos(k - intPriCmd + 1) >= mintMin Then
                         bolSonRec = True
                     End If
                 Catch ex As Exception
@@ -154,16 +154,16 @@ Partial Public Class frmCmd_F08
 
     ''' <summary>
     ''' intCve is set to -1 so the calls below load key -1 instead of the last order read. Slots
-    ''' from the order count up to 8 are reloaded. With 0 or 1 orders, all eight are reloaded and
+    ''' from the count of orders from intPriCmd on up to 8 are reloaded. With 0 or 1 such orders, all eight are reloaded and
     ''' the loop then refills slot 1.
     ''' </summary>
     Private Sub Borrar_Grids()
         intCve = -1
-        ' With eight or more orders the loop fills every slot, so nothing is cleared unless
-        ' bolExtraCmd is set.
-        If davCdx.Count >= 8 AndAlso bolExtraCmd = False Then Exit Sub
-        Dim intNumCmd As Integer = davCdx.Count
-        If davCdx.Count = 1 Or davCdx.Count = 0 Then
+        ' With eight or more orders from intPriCmd on the loop fills every slot, so nothing is
+        ' cleared unless bolExtraCmd is set.
+        If davCdx.Count - intPriCmd >= 8 AndAlso bolExtraCmd = False Then Exit Sub
+        Dim intNumCmd As Integer = davCdx.Count - intPriCmd
+        If intNumCmd <= 1 Then
             Exhibe_Comanda(1)
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
@@ -172,7 +172,7 @@ Partial Public Class frmCmd_F08
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 2 Then
+        ElseIf intNumCmd = 2 Then
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
@@ -180,32 +180,32 @@ Partial Public Class frmCmd_F08
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 3 Then
+        ElseIf intNumCmd = 3 Then
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 4 Then
+        ElseIf intNumCmd = 4 Then
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 5 Then
+        ElseIf intNumCmd = 5 Then
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 6 Then
+        ElseIf intNumCmd = 6 Then
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 7 Then
+        ElseIf intNumCmd = 7 Then
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
-        ElseIf davCdx.Count = 8 Then
+        ElseIf intNumCmd = 8 Then
             Exhibe_Comanda(8)
         End If
     End Sub
@@ -259,9 +259,9 @@ Partial Public Class frmCmd_F08
 
             If intHor > 99 Then
                 strHor = "99"
-                intHor = 0
+                intHor = 99
                 strMin = "59"
-                intMin = 0
+                intMin = 59
                 strTie = "99:59"
             Else
                 ' Hours are total hours rounded down and minutes are the remainder. For example,
@@ -415,7 +415,7 @@ Partial Public Class frmCmd_F08
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir, 1, 2) & "\NortexDocs\Pdv\Botones\Base\NortexD300_BotonC20.png"
             Try
-                btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                btnCmd(intBtn).BackgroundImage = Cargar_ImagenBoton(strAdj)
             Catch ex As Exception
                 btnCmd(intBtn).BackgroundImage = Nothing
             End Try
@@ -516,7 +516,7 @@ Partial Public Class frmCmd_F08
                 Asignar_ColorAmarillo()
             End If
             Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                btnCmd(intCmd).BackgroundImage = Cargar_ImagenBoton(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
@@ -529,7 +529,7 @@ Partial Public Class frmCmd_F08
             End If
             strAdj = Mid(CurDir, 1, 2) & "\NortexDocs\Pdv\Botones\Base\NortexD300_BotonC20.png"
             Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                btnCmd(intCmd).BackgroundImage = Cargar_ImagenBoton(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
@@ -580,6 +580,20 @@ Partial Public Class frmCmd_F08
         If strValor.Trim = "" Then Return "NULL"
         strValor = Replace(strValor, "'", "''")
         PreparaStr = "'" & strValor.TrimEnd & "'"
+    End Function
+
+    Private ReadOnly dicImgBoton As New Dictionary(Of String, Image)
+
+    ''' <summary>
+    ''' Loads each button image file once and returns the same instance on later calls.
+    ''' </summary>
+    Private Function Cargar_ImagenBoton(ByVal strRuta As String) As Image
+        Dim img As Image = Nothing
+        If Not dicImgBoton.TryGetValue(strRuta, img) Then
+            img = Image.FromFile(strRuta)
+            dicImgBoton(strRuta) = img
+        End If
+        Return img
     End Function
 
     Private Sub Exhibe_Version()

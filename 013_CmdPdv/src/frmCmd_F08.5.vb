@@ -13,8 +13,7 @@ Partial Public Class frmCmd_F08
     Private Sub btn_Down()
         'Abajo
         If GroupBox1.Visible Then
-            NudFont.Value -= 1
-            Cambiar_Tamaño_Letra()
+            If NudFont.Value > NudFont.Minimum Then NudFont.Value -= 1
         Else
             Select Case bolRecall
                 Case True
@@ -71,7 +70,7 @@ Partial Public Class frmCmd_F08
             If dgv(dgvId).RowCount > 0 Then
                 ' A white background marks a grid that is not the active one, and moving inside it
                 ' is refused.
-                If dgv(dgvId).BackgroundColor = Color.White Then Return
+                If dgv(dgvId).BackgroundColor = Color.White Then bolUpDown = False : Return
                 ' intSelectedRow is a single cursor shared by all eight grids and by DataGrid11,
                 ' not one per grid.
                 intSelectedRow -= 1
@@ -111,7 +110,7 @@ Partial Public Class frmCmd_F08
 
         Try
             If dgv(dgvId).RowCount > 0 Then
-                If dgv(dgvId).BackgroundColor = Color.White Then Exit Sub
+                If dgv(dgvId).BackgroundColor = Color.White Then bolUpDown = False : Exit Sub
                 ' The count comes from the binding source. The row is clamped to the last one, so
                 ' with 5 rows and row 4 selected it stays at 4.
                 Dim iTotal As Integer = dgv(dgvId).BindingContext(dgv(dgvId).DataSource, dgv(dgvId).DataMember).Count
@@ -771,10 +770,10 @@ Partial Public Class frmCmd_F08
         Try
             ' If the C10 image fails to load, C17 is used instead. A failure loading C17 is not
             ' caught here.
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png")
+            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
         End Try
 
         If IO.File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
@@ -785,10 +784,10 @@ Partial Public Class frmCmd_F08
         End If
 
         Try
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png")
+            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
 
         End Try
         intNumCmd = 0
@@ -804,6 +803,12 @@ Partial Public Class frmCmd_F08
         Next
         pTemp = page
 
+    End Sub
+
+    Private Sub Cambia_Imagen_Pag(img As Image)
+        Dim old As Image = btnPag.BackgroundImage
+        btnPag.BackgroundImage = img
+        If old IsNot Nothing AndAlso old IsNot img Then old.Dispose()
     End Sub
 
 

@@ -2,6 +2,9 @@ Imports System.IO
 Partial Public Class frmCmd_F08
     Inherits System.Windows.Forms.Form
 
+    Private mFontCmd As Font
+    Private mFontCmdItalic As Font
+
     Private Sub Regresa_Pagina1()
         ' Nothing is reset or logged when already on page 1.
         If page = 1 Then Exit Sub
@@ -24,10 +27,10 @@ Partial Public Class frmCmd_F08
         bolExtraCmd = False
         btnPag.Text = "Pag " & page
         Try
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
             btnPag.ForeColor = Color.White
         Catch ex As Exception
-            btnPag.BackgroundImage = Image.FromFile(Mid(CurDir, 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            ' Se conserva la imagen actual del boton.
         End Try
         ' All eight buttons go back to the non-italic bold font.
         For i As Integer = 1 To 8
@@ -65,10 +68,13 @@ Partial Public Class frmCmd_F08
         ' Mid is 1-based, so this reads character 126. When it is "1", btnFontSize stays 9 from
         ' here on. The size is scaled by mHeightRatio, e.g. 9 * 1.5 = 13.5 pt.
         If Mid(mVecPdv, 126, 1) = "1" Then btnFontSize = 9 'Indica si el boton es fijo
+        Dim sz As Single = CSng(btnFontSize * mHeightRatio)
         If italics Then
-            Me.btnCmd(intB).Font = New Font("Roboto", CSng(btnFontSize * mHeightRatio), FontStyle.Bold Or FontStyle.Italic)
+            If mFontCmdItalic Is Nothing OrElse mFontCmdItalic.Size <> sz Then mFontCmdItalic = New Font("Roboto", sz, FontStyle.Bold Or FontStyle.Italic)
+            Me.btnCmd(intB).Font = mFontCmdItalic
         Else
-            Me.btnCmd(intB).Font = New Font("Roboto", CSng(btnFontSize * mHeightRatio), FontStyle.Bold)
+            If mFontCmd Is Nothing OrElse mFontCmd.Size <> sz Then mFontCmd = New Font("Roboto", sz, FontStyle.Bold)
+            Me.btnCmd(intB).Font = mFontCmd
         End If
     End Sub
 

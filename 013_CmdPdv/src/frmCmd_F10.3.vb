@@ -50,8 +50,12 @@ Partial Public Class frmCmd_F10
         ' If an image cannot be loaded, the colours set above stay as the fallback and the bump
         ' button is not marked yellow.
         Try
+            Dim imgCmdAnt As Image = btnCmd(intBtn).BackgroundImage
             btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
+            If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
+            Dim imgBumpAnt As Image = btnBump(intBtn).BackgroundImage
             btnBump(intBtn).BackgroundImage = Image.FromFile(strAdj_Bump)
+            If imgBumpAnt IsNot Nothing Then imgBumpAnt.Dispose()
             btnBumpYellow(intBtn) = False
         Catch ex As Exception
             btnCmd(intBtn).BackgroundImage = Nothing

@@ -207,6 +207,7 @@ Partial Public Class frmCmd_F10
                 ' A white background marks a grid with nothing to navigate, so Up and Down leave
                 ' it alone.
                 If dgv(dgvId).BackgroundColor = Color.White Then
+                    bolUpDown = False
                     Exit Sub
                 End If
 
@@ -253,6 +254,7 @@ Partial Public Class frmCmd_F10
             If dgv(dgvId).RowCount > 0 Then
 
                 If dgv(dgvId).BackgroundColor = Color.White Then
+                    bolUpDown = False
                     Exit Sub
                 End If
 
@@ -503,9 +505,9 @@ Partial Public Class frmCmd_F10
     Public Sub ProcesaComando(comando As String)
 
         ' A command has the form "<mImp>;<action>", and a command for any other value of mImp is
-        ' ignored. The text must contain a ";" because field 1 is read without a check. For
+        ' ignored. A command without a ";" is also ignored. For
         ' example, if mImp is "2", scanning {2;7} selects grid 8.
-        If mImp <> comando.Split(";")(0) Then Exit Sub
+        If mImp <> comando.Split(";")(0) OrElse comando.Split(";").Length < 2 Then Exit Sub
 
         ' Digit actions are zero-based, so "0" to "9" select grids 1 to 10. "s" and unknown
         ' actions do nothing.

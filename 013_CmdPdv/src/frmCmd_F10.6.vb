@@ -215,12 +215,12 @@ Partial Public Class frmCmd_F10
 
             ' The first two characters of the current directory are used as the drive, for example
             ' "C:". If the fallback image is also missing, its exception is not caught.
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
 
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
 
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
 
         End Try
         ' The page change is logged only while this debug file exists.
@@ -231,13 +231,13 @@ Partial Public Class frmCmd_F10
         End If
 
         Try
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
 
             btnPag.ForeColor = Color.Black
 
         Catch ex As Exception
 
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
 
         End Try
         intNumCmd = 0
@@ -281,12 +281,12 @@ Partial Public Class frmCmd_F10
         bolExtraCmd = False
         btnPag.Text = "Pag " & page
         Try
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
 
             btnPag.ForeColor = Color.White
         Catch ex As Exception
 
-            btnPag.BackgroundImage = Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png")
+            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
 
         End Try
 
@@ -298,6 +298,7 @@ Partial Public Class frmCmd_F10
 
         bolCambiandoPagina = False
 
+        pTemp = page
     End Sub
 
     Private Sub Limpiar_Grids()
@@ -307,6 +308,12 @@ Partial Public Class frmCmd_F10
         For i As Integer = 1 To numCtas
             Exhibe_Comanda(i)
         Next
+    End Sub
+
+    Private Sub Asignar_Imagen_BtnPag(ByVal img As Image)
+        Dim imgAnterior As Image = btnPag.BackgroundImage
+        btnPag.BackgroundImage = img
+        If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot img Then imgAnterior.Dispose()
     End Sub
 
 

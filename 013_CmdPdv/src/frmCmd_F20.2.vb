@@ -256,7 +256,7 @@ Partial Public Class frmCmd_F20
                 ' Centres the form on its current screen. With screen Left 1920, Right 3840,
                 ' Bottom 1080 and a 1000 x 600 form: x = 1920 + (960 - 500) = 2380, y = 540 - 300
                 ' = 240.
-                Dim y As Double = pantallaActual.Bounds.Bottom / 2 - Me.Height / 2
+                Dim y As Double = pantallaActual.Bounds.Top + ((pantallaActual.Bounds.Bottom - pantallaActual.Bounds.Top) / 2 - Me.Height / 2)
 
                 ' Establece la posición del formulario
                 Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
@@ -318,11 +318,13 @@ Partial Public Class frmCmd_F20
                             Else
                                 Call Asignar_ColorRojo()
                             End If
+                            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
                             Try
                                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
                             Catch ex As Exception
                                 btnCmd(intCmd).BackgroundImage = Nothing
                             End Try
+                            If imgAnt IsNot Nothing Then imgAnt.Dispose()
                         End If
                     End If
                 End If

@@ -35,6 +35,7 @@ Partial Public Class frmCmd_F20
             ' and the order's key is in lstCtas.
             If Exists(Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Debug_CmdEle.dat") AndAlso lstCtas.Contains(intCve) Then
                 datFecH = CDate(davCdx1(0)(4))
+                strFecBorG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
                 Date.TryParseExact(strFecBorG, "yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, datFecD)
                 tspTS1 = datFecD - datFecH
                 ' Hours come from TotalHours rather than Hours, so an elapsed time over a day
@@ -61,6 +62,7 @@ Partial Public Class frmCmd_F20
             intCve = intVecCve(2)
             If Exists(Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Debug_CmdEle.dat") AndAlso lstCtas.Contains(intCve) Then
                 datFecH = CDate(davCdx2(0)(4))
+                strFecBorG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
                 Date.TryParseExact(strFecBorG, "yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, datFecD)
                 tspTS1 = datFecD - datFecH
                 strHor = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(tspTS1.TotalHours)),
@@ -82,6 +84,7 @@ Partial Public Class frmCmd_F20
             intCve = intVecCve(3)
             If Exists(Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Debug_CmdEle.dat") AndAlso lstCtas.Contains(intCve) Then
                 datFecH = CDate(davCdx3(0)(4))
+                strFecBorG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
                 Date.TryParseExact(strFecBorG, "yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, datFecD)
                 tspTS1 = datFecD - datFecH
                 strHor = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(tspTS1.TotalHours)),
@@ -103,6 +106,7 @@ Partial Public Class frmCmd_F20
             intCve = intVecCve(4)
             If Exists(Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Debug_CmdEle.dat") AndAlso lstCtas.Contains(intCve) Then
                 datFecH = CDate(davCdx4(0)(4))
+                strFecBorG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
                 Date.TryParseExact(strFecBorG, "yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, datFecD)
                 tspTS1 = datFecD - datFecH
                 strHor = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(tspTS1.TotalHours)),
@@ -124,6 +128,7 @@ Partial Public Class frmCmd_F20
             intCve = intVecCve(5)
             If Exists(Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Debug_CmdEle.dat") AndAlso lstCtas.Contains(intCve) Then
                 datFecH = CDate(davCdx5(0)(4))
+                strFecBorG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
                 Date.TryParseExact(strFecBorG, "yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, datFecD)
                 tspTS1 = datFecD - datFecH
                 strHor = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(tspTS1.TotalHours)),

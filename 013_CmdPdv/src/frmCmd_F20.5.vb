@@ -21,7 +21,7 @@ Partial Public Class frmCmd_F20
     ''' <summary>
     ''' Loads order intCve into grid 4, logs it once if the debug file is present, and marks
     ''' cancelled items. It then adds a service-type row and either times the order or clears its
-    ''' button when no rows came back. Errors are only written to the error log.
+    ''' button when no rows came back. Errors are written to the error log and leave grid 4 empty.
     ''' </summary>
     Private Sub Exhibe_Comanda4()
         '
@@ -83,6 +83,7 @@ Partial Public Class frmCmd_F20
         Catch ex As Exception
             strMsgLog = "ERROR F20 Exhibe_Comanda4 - " & ex.Message.ToString
             Call Grabar_ErrLog(strMsgLog)
+            If davCdx4 Is Nothing OrElse davCdx4.Table Is Nothing Then davCdx4 = New DataView Else davCdx4.Table.Clear()
         Finally
             ' The adapter, dataset and connection are disposed on every pass, whether or not the
             ' query succeeded.
@@ -326,11 +327,7 @@ Partial Public Class frmCmd_F20
                 If intMinutos(intK00 + 1) >= mintMin Then
                     strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC20.png"
                     btnCmd(intK00 + 1).BackColor = Color.Red
-                    Try
-                        btnCmd(intK00 + 1).BackgroundImage = Image.FromFile(strAdj)
-                    Catch ex As Exception
-                        btnCmd(intK00 + 1).BackgroundImage = Nothing
-                    End Try
+                    Call Asignar_Imagen(btnCmd(intK00 + 1), strAdj)
                     btnCmd(intK00 + 1).ForeColor = Color.White
                 Else
                     Select Case intTip
@@ -343,15 +340,25 @@ Partial Public Class frmCmd_F20
                             strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC12.png"
                             btnCmd(intK00 + 1).BackColor = Color.Blue
                     End Select
-                    Try
-                        btnCmd(intK00 + 1).BackgroundImage = Image.FromFile(strAdj)
-                    Catch ex As Exception
-                        btnCmd(intK00 + 1).BackgroundImage = Nothing
-                    End Try
+                    Call Asignar_Imagen(btnCmd(intK00 + 1), strAdj)
                     btnCmd(intK00 + 1).ForeColor = Color.White
                 End If
             End If
         Next
+    End Sub
+
+    Private Sub Asignar_Imagen(ByVal ctlBtn As Control, ByVal strRuta As String)
+        Dim imgAnt As Image = ctlBtn.BackgroundImage
+        Try
+            Using imgArc As Image = Image.FromFile(strRuta)
+                ctlBtn.BackgroundImage = New Bitmap(imgArc)
+            End Using
+        Catch ex As Exception
+            ctlBtn.BackgroundImage = Nothing
+        End Try
+        If imgAnt IsNot Nothing Then
+            imgAnt.Dispose()
+        End If
     End Sub
 
     ''' <summary>

@@ -298,20 +298,24 @@ Partial Public Class frmCmd_F20
             End Select
             ' strAdj holds the path set by the colour routine above. If intCmd is outside 1 to 5,
             ' no case runs, strAdj keeps its last value and the button stays red.
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex1 As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Else
             btnCmd(intCmd).BackColor = Color.Red
             strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
             Me.Asignar_ColorRojo()
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex1 As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         End If
 
     End Sub
@@ -334,19 +338,21 @@ Partial Public Class frmCmd_F20
     Private Sub Asignar_ColorRojo()
         btnCmd(intCmd).BackColor = Color.Red
         strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
+        Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
         Try
             btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
         Catch ex1 As Exception
             btnCmd(intCmd).BackgroundImage = Nothing
         End Try
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
     End Sub
     ''' <summary>
     ''' Only sets the colours and strAdj; the caller loads the image.
     ''' </summary>
     Private Sub Asignar_ColorAmarillo()
         strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC7.png"
-        btnCmd(5 * (intSet - 1) + intCmd).BackColor = Color.Yellow
-        btnCmd(5 * (intSet - 1) + intCmd).ForeColor = Color.Black
+        btnCmd(intCmd).BackColor = Color.Yellow
+        btnCmd(intCmd).ForeColor = Color.Black
     End Sub
     Private Sub btnConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConsultar.Click
         logBtnDel = True
@@ -384,15 +390,17 @@ Partial Public Class frmCmd_F20
                 ' list row is selected and its items are shown.
                 Call Exhibe_Ctas()
                 Call Limpiar_Nota()
-                ' With an empty list, davCtas(0) throws. intCve then keeps its previous value, and
-                ' Exhibe_Nota shows that earlier order's items.
+                ' With an empty list, davCtas(0) throws. The error is logged and the detail grid
+                ' stays cleared.
                 Try
                     DataGrid11.CurrentRowIndex = 0
                     intCve = CInt(davCtas(DataGrid11.CurrentRowIndex).Item("aCve").ToString.Trim)
+                    Call Exhibe_Nota()
                     DataGrid11.Select(DataGrid11.CurrentRowIndex)
                 Catch ex1 As Exception
+                    strMsgLog = "ERROR F20 btn_Consultar - " + ex1.Message.ToString
+                    Call Grabar_ErrLog(strMsgLog)
                 End Try
-                Call Exhibe_Nota()
 
                 btnConsultar.Text = "Regresa"
                 bolCmd = True
@@ -534,8 +542,12 @@ Partial Public Class frmCmd_F20
 
         ' Agrega columna de cantidades
         For intN As Integer = 0 To davNot.Count - 1
-            intCan = CInt(davNot(intN).Item("aCan"))
-            davNot(intN).Item("aCan2") = intCan.ToString
+            If IsDBNull(davNot(intN).Item("aCan")) Then
+                davNot(intN).Item("aCan2") = ""
+            Else
+                intCan = CInt(davNot(intN).Item("aCan"))
+                davNot(intN).Item("aCan2") = intCan.ToString
+            End If
         Next intN
         Cursor.Current = Cursors.Default
     End Sub

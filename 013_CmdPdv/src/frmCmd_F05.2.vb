@@ -374,7 +374,14 @@ Partial Public Class frmCmd_F05
                 Catch ex As Exception
                     intTip = 1
                 End Try
-                Call Borrar_Comanda()
+                Try
+                    Call Borrar_Comanda()
+                Catch ex As Exception
+                    cnnBDPdv.Close()
+                    strMsgLog = "ERROR F10 btn_Borrar - " & ex.Message.ToString
+                    Call Grabar_ErrLog(strMsgLog)
+                    Continue For
+                End Try
 
                 'actualizar estatus en boton
                 intBtn = Ind

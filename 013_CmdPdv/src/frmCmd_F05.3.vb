@@ -387,6 +387,11 @@ Partial Public Class frmCmd_F05
                     dgv(dgvId).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(dgvId).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = dav(dgvId)(0).Item("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 ' Reloads the orders only if this was the last selected grid.
                 Verificar_Borrar()
@@ -419,6 +424,11 @@ Partial Public Class frmCmd_F05
                     dgv(intJ).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(intJ).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = dav(intJ)(0).Item("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 ' Exhibir_Comandas can run here once the last yellow grid is cleared, and it runs
                 ' again after the loop.

@@ -545,6 +545,11 @@ no_tiene_sonido:
                 dgv(dgvId).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
             End If
 
+            Try
+                intTip = dav(dgvId).Item(0).Item("aTip")
+            Catch ex As Exception
+                intTip = 1
+            End Try
             Boton_Azul()
             ' Verificar_Borrar reloads the orders only when no other grid is still yellow.
             Verificar_Borrar()
@@ -574,6 +579,11 @@ no_tiene_sonido:
                     dgv(i).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(i).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = dav(i).Item(0).Item("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 Verificar_Borrar()
 

@@ -16,9 +16,9 @@ Partial Public Class frmCmd_F05
     Private Sub Verificar_Sonido()
         bolSonRec = False
         For intK As Integer = intPriCmd To davCdx.Count - 1
-            ' Row indexes above 4 have no on-screen slot, because intMinutos(intK + 1) maps row
-            ' 0..4 onto slots 1..5.
-            If intK > 4 Then Exit For
+            ' Only the five rows from intPriCmd have an on-screen slot, because
+            ' intMinutos(intK - intPriCmd + 1) maps them onto slots 1..5.
+            If intK - intPriCmd > 4 Then Exit For
             Try
                 datFec = davCdx(intK)("aFec")
             Catch ex As Exception
@@ -33,8 +33,8 @@ Partial Public Class frmCmd_F05
                 Try
                     ' Example: 1 h 25 min elapsed gives 25 + 1 * 60 = 85 minutes. Past 99 hours
                     ' Calcular_Tiempo zeroes both parts, so the total is 0.
-                    intMinutos(intK + 1) = intMin + (intHor * 60)
-                    If intMinutos(intK + 1) >= mintMin Then bolSonRec = True
+                    intMinutos(intK - intPriCmd + 1) = intMin + (intHor * 60)
+                    If intMinutos(intK - intPriCmd + 1) >= mintMin Then bolSonRec = True
                 Catch ex As Exception
                     'Error al asignar minutos espera
                 End Try

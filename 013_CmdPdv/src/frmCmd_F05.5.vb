@@ -2,9 +2,9 @@ Partial Public Class frmCmd_F05
     Inherits System.Windows.Forms.Form
 
     Public Sub ProcesaComando(comando As String)
-        ' The command has the form "target;key". It is ignored unless the first field equals mImp,
-        ' and a command with no ';' makes the second-field index throw.
-        If mImp <> comando.Split(";"c)(0) Then
+        ' The command has the form "target;key". It is ignored unless the first field equals mImp
+        ' and a ';' follows it.
+        If mImp <> comando.Split(";"c)(0) OrElse Not comando.Contains(";") Then
             Return
         End If
         ' Keys are compared in lower case, so "B" and "b" both clear. Digits 0-9 select grids

@@ -327,11 +327,13 @@ Partial Public Class frmCmd_F05
         intMinutos(intBtn) = intMin + (intHor * 60)
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
+            Dim imgAnt As Image = btnCmd(intBtn).BackgroundImage
             Try
                 btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intBtn).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
             ' Page 1 uses white text and other pages yellow, matching Boton_Parpadear.
             If page <> 1 Then
                 btnCmd(intBtn).ForeColor = Color.Yellow

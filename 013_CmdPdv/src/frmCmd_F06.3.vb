@@ -610,11 +610,13 @@ no_tiene_sonido:
                 Asignar_ColorAmarillo()
             End If
 
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Else
             btnCmd(intCmd).BackColor = Color.Red
             'para pagina 1
@@ -626,11 +628,13 @@ no_tiene_sonido:
             strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\" _
             & "MimeTia_BotonC20.png"
 
+            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
         End If
 

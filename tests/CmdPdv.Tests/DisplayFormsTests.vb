@@ -186,6 +186,76 @@ Public Class DisplayFormsTests
         Assert.Equal("1", Status(a))
     End Sub
 
+    <Theory>
+    <InlineData(0, "71")>
+    <InlineData(1, "72")>
+    Public Sub Bump_bar_frame_with_only_the_station_is_ignored_and_the_next_frames_still_work(format As Integer, station As String)
+        Dim a = Queue(station, "911", "1", "GORDITAS")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           RunTyping(f, "{" & station & "}", "{" & station & ";0}", "{" & station & ";b}")
+                       End Using
+                   End Sub)
+        Assert.Equal("1", Status(a))
+    End Sub
+
+    <Theory>
+    <InlineData(0, "73")>
+    <InlineData(1, "74")>
+    Public Sub Bump_while_the_server_is_unreachable_keeps_the_order_and_the_screen(format As Integer, station As String)
+        Dim a = Queue(station, "921", "1", "TAMALES")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           f.Show()
+                           Pump()
+                           ' The server goes away between showing the order and bumping it.
+                           CmdPdv.Module1.modstrcnnBDPdv = "Data Source=127.0.0.1,1;User ID=sa;Password=x;Initial Catalog=BDPdv;Connect Timeout=2;POOLING=FALSE"
+                           Ctl(Of Button)(f, "btn1").PerformClick()
+                           Pump(100)
+                           Ctl(Of Button)(f, "btnBorrar").PerformClick()
+                           Pump()
+                           Assert.True(f.Visible)
+                           f.Close()
+                       End Using
+                   End Sub)
+        Assert.Equal("0", Status(a))
+    End Sub
+
+    <Fact>
+    Public Sub Salir_asks_to_confirm_and_Si_closes_the_screen()
+        Dim station = "75"
+        Queue(station, "931", "1", "SOPES")
+        SetStation(fx, station)
+
+        ' The Yes/No dialog's button images are not on the test's drive.
+        OnUiThread(Sub()
+                       Using f = Open(0)
+                           f.Show()
+                           Pump()
+                           Dim confirmed = False
+                           Dim answer As New Windows.Forms.Timer With {.Interval = 300}
+                           AddHandler answer.Tick, Sub()
+                                                       Dim dlg = Application.OpenForms.OfType(Of CmdPdv.frmCmd_Mensaje)().FirstOrDefault()
+                                                       If dlg Is Nothing Then Exit Sub
+                                                       answer.Stop()
+                                                       Dim si = Ctl(Of Button)(dlg, "btnSalir")
+                                                       confirmed = si.Visible AndAlso si.Text = "Si"
+                                                       If confirmed Then si.PerformClick() Else dlg.Close()
+                                                   End Sub
+                           answer.Start()
+                           Ctl(Of Button)(f, "btnSalir").PerformClick()
+                           answer.Dispose()
+                           Pump()
+                           Assert.True(confirmed)
+                           Assert.False(f.Visible)
+                       End Using
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub Font_size_set_in_the_settings_panel_is_saved_and_used_at_the_next_start()
         Dim station = "34"

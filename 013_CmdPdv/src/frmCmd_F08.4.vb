@@ -128,15 +128,15 @@ Partial Public Class frmCmd_F08
 
                 Try
                     ' Row 0 is the newest order, since Exhibe_Ctas sorts by aFecBor descending. On
-                    ' an empty list the indexing throws, the catch ignores it and intCve keeps its
-                    ' earlier value for Exhibe_Nota.
+                    ' an empty list the indexing throws, the catch ignores it and Exhibe_Nota is
+                    ' skipped, leaving the lines cleared by Limpiar_Nota.
                     DataGrid11.CurrentRowIndex = 0
                     intCve = CInt(davCtas(DataGrid11.CurrentRowIndex)("aCve").ToString.Trim)
                     DataGrid11.Select(DataGrid11.CurrentRowIndex)
+                    Exhibe_Nota()
                 Catch ex As Exception
                 End Try
 
-                Exhibe_Nota()
                 btnConsultar.Text = "Regresa"
                 bolCmd = True
                 bolRecall = True
@@ -568,7 +568,9 @@ Partial Public Class frmCmd_F08
         ' While GroupBox1 is shown, Up changes the font size instead of moving a selection.
         ' btn_Consultar also does nothing in that state.
         If GroupBox1.Visible Then
-            NudFont.Value += 1
+            If NudFont.Value < NudFont.Maximum Then
+                NudFont.Value += 1
+            End If
             Cambiar_Tamaño_Letra()
             Exit Sub
         End If

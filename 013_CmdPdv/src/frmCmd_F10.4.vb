@@ -352,15 +352,15 @@ Partial Public Class frmCmd_F10
                 DataGrid12.Visible = True
                 Exhibe_Ctas()
                 Limpiar_Nota()
-                ' With no earlier orders, row 0 doesn't exist. The error is swallowed and intCve
-                ' keeps its previous value.
+                ' With no earlier orders, row 0 doesn't exist. The error is swallowed and the
+                ' lines stay cleared by Limpiar_Nota.
                 Try
                     DataGrid11.CurrentRowIndex = 0
                     intCve = CInt(davCtas(DataGrid11.CurrentRowIndex)("aCve").ToString.Trim)
                     DataGrid11.Select(DataGrid11.CurrentRowIndex)
+                    Exhibe_Nota()
                 Catch ex As Exception
                 End Try
-                Exhibe_Nota()
                 btnConsultar.Text = "Regresa"
                 bolCmd = True
                 bolRecall = True
@@ -498,7 +498,7 @@ Partial Public Class frmCmd_F10
         ' zero or NULL as blank.
         Dim intB As Integer
         For intB = 0 To davNot.Count - 1
-            intCan = davNot(intB)("aCan")
+            If IsDBNull(davNot(intB)("aCan")) Then intCan = 0 Else intCan = davNot(intB)("aCan")
             davNot(intB)("aCan2") = intCan.ToString
         Next
         Cursor.Current = Cursors.Default

@@ -119,7 +119,7 @@ Partial Public Class frmCmd_F20
         If GroupBox1.Visible = True Then
             ' The value must stay within the control's Minimum and Maximum; setting it past either
             ' raises ArgumentOutOfRangeException.
-            NumericUpDown1.Value += 1
+            If NumericUpDown1.Value < NumericUpDown1.Maximum Then NumericUpDown1.Value += 1
             ChangeFontSize()
         Else
             Select Case bolRecall
@@ -259,7 +259,7 @@ Partial Public Class frmCmd_F20
     
     Private Sub btn_Down()
         If GroupBox1.Visible = True Then
-            NumericUpDown1.Value -= 1
+            If NumericUpDown1.Value > NumericUpDown1.Minimum Then NumericUpDown1.Value -= 1
             ChangeFontSize()
         Else
             Select Case bolRecall
@@ -272,7 +272,7 @@ Partial Public Class frmCmd_F20
                         Case 1
                             ' A white background makes the Down key do nothing on this grid.
                             If DataGridView1.BackgroundColor = Color.White Then
-                                Exit Sub
+                                Exit Select
                             End If
                             ' The row count comes from the binding source; the new row is clamped
                             ' to the last one, so with 12 rows a selection on row 11 stays on 11.
@@ -295,7 +295,7 @@ Partial Public Class frmCmd_F20
                             DataGridView1.HorizontalScrollingOffset = hScrollOffset
                         Case 2
                             If DataGridView2.BackgroundColor = Color.White Then
-                                Exit Sub
+                                Exit Select
                             End If
                             Dim tot2 As Integer = DataGridView2.BindingContext(DataGridView2.DataSource, DataGridView2.DataMember).Count
                             Dim inr2 As Integer = intSelectedRow + 1
@@ -317,7 +317,7 @@ Partial Public Class frmCmd_F20
 
                         Case 3
                             If DataGridView3.BackgroundColor = Color.White Then
-                                Exit Sub
+                                Exit Select
                             End If
                             Dim tot3 As Integer = DataGridView3.BindingContext(DataGridView3.DataSource, DataGridView3.DataMember).Count
                             Dim inr3 As Integer = intSelectedRow + 1
@@ -339,7 +339,7 @@ Partial Public Class frmCmd_F20
 
                         Case 4
                             If DataGridView4.BackgroundColor = Color.White Then
-                                Exit Sub
+                                Exit Select
                             End If
                             Dim tot4 As Integer = DataGridView4.BindingContext(DataGridView4.DataSource, DataGridView4.DataMember).Count
                             Dim inr4 As Integer = intSelectedRow + 1
@@ -360,7 +360,7 @@ Partial Public Class frmCmd_F20
                             DataGridView4.HorizontalScrollingOffset = hScrollOffset
                         Case 5
                             If DataGridView5.BackgroundColor = Color.White Then
-                                Exit Sub
+                                Exit Select
                             End If
                             Dim tot5 As Integer = DataGridView5.BindingContext(DataGridView5.DataSource, DataGridView5.DataMember).Count
                             Dim inr5 As Integer = intSelectedRow + 1

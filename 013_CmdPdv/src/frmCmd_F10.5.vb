@@ -83,7 +83,7 @@ Partial Public Class frmCmd_F10
         ' While the settings panel is open, Up and Down change the font size instead of moving the
         ' selection.
         If GroupBox1.Visible Then
-            NudFont.Value += 1
+            If NudFont.Value < NudFont.Maximum Then NudFont.Value += 1
             Cambiar_Tamaño_Letra()
             Exit Sub
         End If
@@ -139,7 +139,7 @@ Partial Public Class frmCmd_F10
         Dim intcuenta As Integer
 
         If GroupBox1.Visible Then
-            NudFont.Value -= 1
+            If NudFont.Value > NudFont.Minimum Then NudFont.Value -= 1
             Cambiar_Tamaño_Letra()
             Exit Sub
         End If

@@ -314,7 +314,7 @@ Partial Public Class frmCmd_F08
         ' This runs after the connection is closed and works only on the in-memory table. If the
         ' fill failed, davNot is still the previous view.
         For intX As Integer = 0 To davNot.Count - 1
-            intCan = CInt(davNot(intX)("aCan"))
+            If IsDBNull(davNot(intX)("aCan")) Then intCan = 0 Else intCan = CInt(davNot(intX)("aCan"))
             davNot(intX)("aCan2") = intCan.ToString()
         Next
 

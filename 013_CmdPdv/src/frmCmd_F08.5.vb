@@ -314,10 +314,10 @@ Partial Public Class frmCmd_F08
     Sub ProcesaComando(comando As String)
         Dim strMateriaPrimaToUpper As String = mImp
         ' The text before the first ";" must equal mImp exactly. Only then is a second field read,
-        ' so a matching command must contain a ";".
+        ' and a matching command without a ";" is ignored.
         Dim strMateriaPrima As String = comando.Split(";")(0)
 
-        If strMateriaPrimaToUpper = strMateriaPrima Then
+        If strMateriaPrimaToUpper = strMateriaPrima AndAlso comando.Split(";").Length >= 2 Then
             ' The action is lowercased, so "D" and "d" both move down.
             Dim strMateriaAccion As String = comando.Split(";")(1).ToLower()
             Select Case strMateriaAccion

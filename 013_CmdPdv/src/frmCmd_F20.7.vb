@@ -588,9 +588,9 @@ Partial Public Class frmCmd_F20
         ' The text before the first ";" must equal mImp, so a device addresses only the display
         ' whose printer key it names; for a capture of that key followed by ";d", btn_Down runs.
         CmdProcesado = comando.Split(";")(0)
-        If mImp = CmdProcesado Then
+        If mImp = CmdProcesado AndAlso comando.Split(";").Length >= 2 Then
             ' The text after the first ";" picks the action, compared in lower case; a command
-            ' without ";" makes the index (1) raise an exception here.
+            ' without ";" is ignored.
             Select Case comando.Split(";")(1).ToLower
                 Case "0"
                     Sel_1()

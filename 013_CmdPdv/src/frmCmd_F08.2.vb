@@ -271,8 +271,8 @@ Partial Public Class frmCmd_F08
                 ' and 1920 wide, with a 1000 wide form, W0 = 460 and W1 = 2380.
                 Dim W0 As Double = (scr.Bounds.Right - scr.Bounds.Left) / 2 - Me.Width / 2
                 Dim W1 As Double = scr.Bounds.Left + W0
-                Dim H0 As Double = (scr.Bounds.Bottom) / 2 - Me.Height / 2
-                Dim H1 As Double = H0
+                Dim H0 As Double = (scr.Bounds.Bottom - scr.Bounds.Top) / 2 - Me.Height / 2
+                Dim H1 As Double = scr.Bounds.Top + H0
                 Me.StartPosition = FormStartPosition.Manual
                 Me.Location = New System.Drawing.Point(W1, H1)
             Else

@@ -290,11 +290,10 @@ Partial Public Class frmCmd_F10
             If mPantalla = "2" Then
 
                 Dim scrn As Screen = Screen.FromControl(Me)
-                ' Centers horizontally on the screen holding the form. Vertically it uses half of
-                ' Bottom, not the screen's own midpoint. Example: Left 1920, Right 3840, Bottom
-                ' 1080, form 800×600 gives x = 2480, y = 240.
+                ' Centers the form on the screen holding it. Example: Left 1920, Right 3840, Top 0,
+                ' Bottom 1080, form 800×600 gives x = 2480, y = 240.
                 Dim x As Double = scrn.Bounds.Left + ((scrn.Bounds.Right - scrn.Bounds.Left) / 2 - Me.Width / 2)
-                Dim y As Double = scrn.Bounds.Bottom / 2 - Me.Height / 2
+                Dim y As Double = scrn.Bounds.Top + ((scrn.Bounds.Bottom - scrn.Bounds.Top) / 2 - Me.Height / 2)
                 ' Location is honored only with a manual start position.
                 Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
                 Me.Location = New Drawing.Point(CInt(x), CInt(y))

@@ -285,9 +285,7 @@ Partial Public Class frmCmd_F10
 
             btnPag.ForeColor = Color.White
         Catch ex As Exception
-
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
-
+            ' Se conserva la imagen actual del boton.
         End Try
 
 

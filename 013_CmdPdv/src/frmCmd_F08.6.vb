@@ -37,6 +37,7 @@ Partial Public Class frmCmd_F08
             SetFontStyle(i)
         Next
         bolCambiandoPagina = False
+        pTemp = page
     End Sub
 
     Private Sub Limpiar_Grids()

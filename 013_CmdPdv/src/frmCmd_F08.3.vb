@@ -342,6 +342,7 @@ Partial Public Class frmCmd_F08
         Catch ex As Exception
             strMsgLog = "ERROR F" & dgvId & " Exhibe_Comanda" & dgvId & " - " & ex.Message.ToString
             Grabar_ErrLog(strMsgLog)
+            If dav(dgvId) Is Nothing OrElse dav(dgvId).Table Is Nothing Then dav(dgvId) = New DataView Else dav(dgvId).Table.Clear()
         Finally
             dap(dgvId).Dispose()
             das(dgvId).Dispose()

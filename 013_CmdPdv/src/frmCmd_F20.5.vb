@@ -194,6 +194,7 @@ Partial Public Class frmCmd_F20
         Catch ex As Exception
             strMsgLog = "ERROR F20 Exhibe_Comanda5 - " & ex.Message.ToString
             Call Grabar_ErrLog(strMsgLog)
+            If davCdx5 Is Nothing OrElse davCdx5.Table Is Nothing Then davCdx5 = New DataView Else davCdx5.Table.Clear()
         Finally
             dapCdx5.Dispose()
             dasCdx5.Dispose()

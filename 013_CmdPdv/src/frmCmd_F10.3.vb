@@ -336,9 +336,9 @@ Partial Public Class frmCmd_F10
         bolSonRec = False
         For i As Integer = intPriCmd To davCdx.Count - 1
 
-            ' Only the first numCtas rows are checked; row i maps to slot i + 1, e.g. row 0 to
-            ' slot 1.
-            If i > numCtas - 1 Then Exit For
+            ' Only the first numCtas rows from intPriCmd are checked; row i maps to slot
+            ' i - intPriCmd + 1, e.g. row intPriCmd to slot 1.
+            If i - intPriCmd > numCtas - 1 Then Exit For
 
             Try
                 datFec = davCdx(i)("aFec")
@@ -353,8 +353,8 @@ Partial Public Class frmCmd_F10
                 Try
                     ' Elapsed minutes, e.g. 1 h 25 min gives 25 + 60 = 85. At or above mintMin the
                     ' order counts as late.
-                    intMinutos(i + 1) = intMin + (intHor * 60)
-                    If intMinutos(i + 1) >= mintMin Then
+                    intMinutos(i - intPriCmd + 1) = intMin + (intHor * 60)
+                    If intMinutos(i - intPriCmd + 1) >= mintMin Then
                         bolSonRec = True
                     End If
                 Catch ex As Exception

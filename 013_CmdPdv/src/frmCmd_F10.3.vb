@@ -378,14 +378,14 @@ Partial Public Class frmCmd_F10
 
     Private Sub Borrar_Grids()
 
-        ' Every slot cleared here is loaded by Exhibe_Comanda with key -1. With n pending orders,
+        ' Every slot cleared here is loaded by Exhibe_Comanda with key -1. With n orders from intPriCmd on,
         ' slots n to numCtas are reloaded and the loop then refills slot n. With numCtas or more
         ' orders and bolExtraCmd off, every slot will be refilled, so nothing is cleared.
         intCve = -1
 
-        If davCdx.Count >= numCtas AndAlso bolExtraCmd = False Then
+        If davCdx.Count - intPriCmd >= numCtas AndAlso bolExtraCmd = False Then
             Exit Sub
-        ElseIf davCdx.Count = 1 Or davCdx.Count = 0 Then
+        ElseIf davCdx.Count - intPriCmd <= 1 Then
             Exhibe_Comanda(1)
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
@@ -397,7 +397,7 @@ Partial Public Class frmCmd_F10
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 2 Then
+        ElseIf davCdx.Count - intPriCmd = 2 Then
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
@@ -408,7 +408,7 @@ Partial Public Class frmCmd_F10
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 3 Then
+        ElseIf davCdx.Count - intPriCmd = 3 Then
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
@@ -418,7 +418,7 @@ Partial Public Class frmCmd_F10
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 4 Then
+        ElseIf davCdx.Count - intPriCmd = 4 Then
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
@@ -427,7 +427,7 @@ Partial Public Class frmCmd_F10
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 5 Then
+        ElseIf davCdx.Count - intPriCmd = 5 Then
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
@@ -435,29 +435,29 @@ Partial Public Class frmCmd_F10
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 6 Then
+        ElseIf davCdx.Count - intPriCmd = 6 Then
             Exhibe_Comanda(6)
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 7 Then
+        ElseIf davCdx.Count - intPriCmd = 7 Then
             Exhibe_Comanda(7)
             Exhibe_Comanda(8)
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 8 Then
+        ElseIf davCdx.Count - intPriCmd = 8 Then
             Exhibe_Comanda(8)
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = 9 Then
+        ElseIf davCdx.Count - intPriCmd = 9 Then
             Exhibe_Comanda(9)
             Exhibe_Comanda(numCtas)
             Exit Sub
-        ElseIf davCdx.Count = numCtas Then
+        ElseIf davCdx.Count - intPriCmd = numCtas Then
             Exhibe_Comanda(numCtas)
             Exit Sub
         End If

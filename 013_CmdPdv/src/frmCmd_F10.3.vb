@@ -516,17 +516,17 @@ Partial Public Class frmCmd_F10
         'Obtiene el tiempo total de la comanda basado en la diferencia de la hora actual con la hora de la comanda
         Try
             ' Hours come from TotalHours, so they can pass 23; e.g. 26 h 7 min gives "26:07".
-            ' Above 99 hours the text is "99:59" and intHor and intMin become 0, so the minutes
-            ' derived from them are 0. On an exception the previous order's values stay.
+            ' Above 99 hours the text is "99:59" and intHor and intMin become 99 and 59. On an
+            ' exception the previous order's values stay.
             Dim dif As TimeSpan = Now - datFec
             intHor = Math.Floor(dif.TotalHours)
             intMin = dif.Minutes
 
             If intHor > 99 Then
                 strHor = "99"
-                intHor = 0
+                intHor = 99
                 strMin = "59"
-                intMin = 0
+                intMin = 59
                 strTie = "99:59"
             Else
                 strTie = String.Format("{0:D2}:{1:D2}", intHor, intMin)

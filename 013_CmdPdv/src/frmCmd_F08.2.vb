@@ -499,8 +499,8 @@ Partial Public Class frmCmd_F08
         ' If an image cannot be loaded, both buttons lose their image and the yellow flag is
         ' cleared, so the flag never claims a yellow image that is not shown.
         Try
-            btnCmd(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj2)
+            btnCmd(intBtn).BackgroundImage = Cargar_ImagenBoton(strAdj)
+            btnBump(intBtn).BackgroundImage = Cargar_ImagenBoton(strAdj2)
             btnBumpYellow(intBtn) = False
         Catch ex As Exception
             btnCmd(intBtn).BackgroundImage = Nothing
@@ -517,8 +517,8 @@ Partial Public Class frmCmd_F08
         btnCmd(intBtn).BackColor = Color.Yellow
 
         Try
-            btnCmd(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
-            btnBump(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+            btnCmd(intBtn).BackgroundImage = Cargar_ImagenBoton(strAdj)
+            btnBump(intBtn).BackgroundImage = Cargar_ImagenBoton(strAdj)
             ' btnBumpYellow records that the yellow image was actually applied.
             btnBumpYellow(intBtn) = True
         Catch ex As Exception

@@ -676,7 +676,9 @@ Partial Public Class frmCmd_F10
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
             Try
+                Dim imgCmdAnt As Image = btnCmd(intBtn).BackgroundImage
                 btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
             Catch ex As Exception
                 btnCmd(intBtn).BackgroundImage = Nothing
             End Try

@@ -106,7 +106,9 @@ Partial Public Class frmCmd_F10
             ' If the image file is missing or can't be read, the button is left with no image
             ' instead of failing.
             Try
+                Dim imgCmdAnt As Image = btnCmd(intCmd).BackgroundImage
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
@@ -121,7 +123,9 @@ Partial Public Class frmCmd_F10
             ' All button images are read from that drive.
             strAdj = Mid(CurDir(), 1, 2) & "\MiradorDocs\Pdv\Botones\Base\MiradorD300_BotonC20.png"
             Try
+                Dim imgCmdAnt As Image = btnCmd(intCmd).BackgroundImage
                 btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try

@@ -159,11 +159,13 @@ Partial Public Class frmCmd_F20
         ' Parpadea
         strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
         btnCmd(intCmd).BackColor = Color.Red
+        Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
         Try
             btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
         Catch ex1 As Exception
             btnCmd(intCmd).BackgroundImage = Nothing
         End Try
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
         btnCmd(intCmd).ForeColor = Color.White
     End Sub
 
@@ -212,6 +214,8 @@ Partial Public Class frmCmd_F20
         ' and intCol must already describe the grid being changed.
         btnCmd(5 * (intSet - 1) + intCol).BackColor = Color.Blue
 
+        Dim imgAnt As Image = btnCmd(5 * (intSet - 1) + intCol).BackgroundImage
+        Dim imgBumpAnt As Image = btnBump(intBtnX).BackgroundImage
         Try
             btnCmd(5 * (intSet - 1) + intCol).BackgroundImage = Image.FromFile(strAdj)
             ' Ticket product selected
@@ -222,6 +226,8 @@ Partial Public Class frmCmd_F20
             btnBump(intBtnX).BackgroundImage = Nothing
             btnBumpYellow(intBtnX) = False
         End Try
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
+        If imgBumpAnt IsNot Nothing Then imgBumpAnt.Dispose()
         btnCmd(5 * (intSet - 1) + intCol).ForeColor = Color.White
         btnBump(intBtnX).ForeColor = Color.Black
     End Sub

@@ -337,15 +337,21 @@ Partial Public Class frmCmd_F10
     End Sub
 
 
+    Private mFontCmd As Font
+    Private mFontCmdItalic As Font
+
     Sub SetFontStyle(ByVal intB As Integer, Optional ByVal italics As Boolean = False)
         '24-02-20
         If Mid(mVecPdv, 126, 1) = "1" Then btnFontSize = 9
         '24-02-20
 
+        Dim sz As Single = CSng(btnFontSize * mHeightRatio)
         If italics Then
-            btnCmd(intB).Font = New Font("Roboto", btnFontSize * mHeightRatio, FontStyle.Bold Or FontStyle.Italic)
+            If mFontCmdItalic Is Nothing OrElse mFontCmdItalic.Size <> sz Then mFontCmdItalic = New Font("Roboto", sz, FontStyle.Bold Or FontStyle.Italic)
+            btnCmd(intB).Font = mFontCmdItalic
         Else
-            btnCmd(intB).Font = New Font("Roboto", btnFontSize * mHeightRatio, FontStyle.Bold)
+            If mFontCmd Is Nothing OrElse mFontCmd.Size <> sz Then mFontCmd = New Font("Roboto", sz, FontStyle.Bold)
+            btnCmd(intB).Font = mFontCmd
         End If
     End Sub
 

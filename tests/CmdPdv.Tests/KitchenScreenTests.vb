@@ -1,0 +1,140 @@
+' 013 CmdPdv: the F08, F10 and F20 kitchen screens as the cook uses them: the recall (Consulta) with nothing
+' bumped yet, a stray bump bar frame, paging back and forth, and an order left waiting for days. Each test begins
+' behind Form1's licence check (Behind.SetStation) and opens the form itself.
+
+<Collection("CmdPdv")>
+Public Class KitchenScreenTests
+
+    Private ReadOnly fx As StandInFixture
+    Private Shared _nextCve As Integer = 9000
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    ''' <summary>Queues an order as the till writes it (PdvCmc header, status 0, and its PdvCmx lines), taken at fec.</summary>
+    Private Function Queue(station As String, cta As String, fec As DateTime, ParamArray items As String()) As Integer
+        Dim cve = Interlocked.Increment(_nextCve)
+        Exec(fx.Db, "INSERT INTO PdvCmc (PdvCmc_Cve, PdvCmc_Cta, PdvCmc_Pos, PdvCmc_Imp, PdvCmc_Fec, PdvCmc_FecBor, PdvCmc_Sta, PdvCmc_Hor, PdvCmc_Tip, PdvCmc_Son1) " &
+             "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
+             cve, cta, "1", station, fec, fec, "0", fec.ToString("HH:mm:ss"), 1, 0)
+        Dim plu = 100
+        For Each item In items
+            plu += 1
+            Exec(fx.Db, "INSERT INTO PdvCmx (PdvCmx_Cve, PdvCmx_Plu, PdvCmx_Can, PdvCmx_NomL) VALUES (@p0, @p1, @p2, @p3)",
+                 cve, plu.ToString(), 1, item)
+        Next
+        Return cve
+    End Function
+
+    Private Shared Function Open(format As Integer) As Form
+        ' As Form1 does by PdvImp_Fmt: 2 F08, 3 F10, 4 F20.
+        Select Case format
+            Case 2 : Return New CmdPdv.frmCmd_F08
+            Case 3 : Return New CmdPdv.frmCmd_F10
+            Case Else : Return New CmdPdv.frmCmd_F20
+        End Select
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
+        Return DirectCast(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    <Theory>
+    <InlineData(2, "62")>
+    <InlineData(3, "63")>
+    <InlineData(4, "64")>
+    Public Sub Recall_with_nothing_bumped_shows_no_lines(format As Integer, station As String)
+        Queue(station, "901", DateTime.Now.AddMinutes(-3), "MOLE POBLANO")
+        SetStation(fx, station)
+
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           f.Show()
+                           Pump()
+                           Ctl(Of Button)(f, "btnConsultar").PerformClick()
+                           Pump()
+                           Assert.Equal(0, DirectCast(Ctl(Of DataGrid)(f, "DataGrid11").DataSource, DataView).Count)
+                           ' The lines grid must not show the pending order's lines as if it had been bumped.
+                           Dim lines = DirectCast(Ctl(Of DataGrid)(f, "DataGrid12").DataSource, DataView)
+                           Assert.Equal(0, lines.Count)
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData(2, "65")>
+    <InlineData(3, "66")>
+    <InlineData(4, "67")>
+    Public Sub Bump_bar_frame_without_a_semicolon_is_ignored(format As Integer, station As String)
+        Dim a = Queue(station, "902", DateTime.Now.AddMinutes(-3), "GORDITAS")
+        SetStation(fx, station)
+
+        ' A frame cut short ("{<station>}") is ignored; the next frames still select and bump.
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           RunTyping(f, "{" & station & "}", "{" & station & ";0}", "{" & station & ";b}")
+                       End Using
+                   End Sub)
+        Assert.Equal("1", CStr(Value(fx.Db, "SELECT PdvCmc_Sta FROM PdvCmc WHERE PdvCmc_Cve = @p0", a)).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub Pag_there_and_back_twice_keeps_the_page_button_drawable()
+        Dim station = "68"
+        For n = 1 To 10
+            Queue(station, (910 + n).ToString(), DateTime.Now.AddMinutes(-3), "PLATO " & n)
+        Next
+        SetStation(fx, station)
+
+        Using away = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"),
+              home = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            OnUiThread(Sub()
+                           Using f As New CmdPdv.frmCmd_F08
+                               f.Show()
+                               Pump()
+                               For round = 1 To 2
+                                   f.btnPag.PerformClick()
+                                   Pump()
+                                   Assert.Equal("Pag 2", f.btnPag.Text)
+                                   f.btnPag.PerformClick()
+                                   Pump()
+                                   Assert.Equal("Pag 1", f.btnPag.Text)
+                                   Using bmp As New Bitmap(f.btnPag.Width, f.btnPag.Height)
+                                       f.btnPag.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                                   End Using
+                               Next
+                               f.Close()
+                           End Using
+                       End Sub)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(2, "69")>
+    <InlineData(3, "70")>
+    <InlineData(4, "71")>
+    Public Sub An_order_waiting_over_99_hours_is_shown_overdue(format As Integer, station As String)
+        Queue(station, "903", DateTime.Now.AddDays(-5), "BIRRIA")
+        SetStation(fx, station)
+        ' The station blinks overdue orders (fifth character of PdvImp's vector).
+        CmdPdv.Module1.mVecImp = "00001" & StrDup(95, "0")
+
+        OnUiThread(Sub()
+                       Using f = Open(format)
+                           f.Show()
+                           Dim button1 = Ctl(Of Button)(f, "Button1")
+                           Dim seenRed = False
+                           Dim until = DateTime.Now.AddSeconds(3)
+                           Do
+                               Pump(100)
+                               If button1.BackColor = Color.Red Then seenRed = True
+                           Loop While Not seenRed AndAlso DateTime.Now < until
+                           Assert.Contains("99:59", button1.Text)
+                           Assert.True(seenRed, "the order's button never turned red")
+                           f.Close()
+                       End Using
+                   End Sub)
+    End Sub
+End Class

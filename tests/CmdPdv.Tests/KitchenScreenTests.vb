@@ -1,6 +1,7 @@
 ' 013 CmdPdv: the F08, F10 and F20 kitchen screens as the cook uses them: the recall (Consulta) with nothing
-' bumped yet, a stray bump bar frame, paging back and forth, and an order left waiting for days. Each test begins
-' behind Form1's licence check (Behind.SetStation) and opens the form itself.
+' bumped yet, a stray bump bar frame, paging back and forth, a later page after an order is served elsewhere,
+' and an order left waiting for days. Each test begins behind Form1's licence check (Behind.SetStation) and
+' opens the form itself.
 
 <Collection("CmdPdv")>
 Public Class KitchenScreenTests
@@ -136,5 +137,37 @@ Public Class KitchenScreenTests
                            f.Close()
                        End Using
                    End Sub)
+    End Sub
+    <Theory>
+    <InlineData(2, "72", 8)>
+    <InlineData(3, "73", 10)>
+    Public Sub A_later_page_drops_an_order_served_elsewhere_from_its_slots(format As Integer, station As String, perPage As Integer)
+        Dim cves As New List(Of Integer)
+        For n = 1 To perPage + 2
+            cves.Add(Queue(station, (920 + n).ToString(), DateTime.Now.AddMinutes(-30 + n), "GUISO " & n))
+        Next
+        SetStation(fx, station)
+
+        Using away = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"),
+              home = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            OnUiThread(Sub()
+                           Using f = Open(format)
+                               f.Show()
+                               Pump()
+                               Ctl(Of Button)(f, "btnPag").PerformClick()
+                               Pump()
+                               Dim grids = Enumerable.Range(1, perPage).Select(Function(i) Ctl(Of DataGridView)(f, "DataGridView" & i)).ToList()
+                               Dim shown = Function() grids.SelectMany(Function(g) GridText(g)).Where(Function(r) r.Contains("GUISO")).Select(Function(r) r.Substring(r.IndexOf("GUISO"))).ToList()
+                               Assert.Equal(2, shown().Count)
+                               ' One of the two orders on this page is served from another screen; the next refresh
+                               ' (every six seconds) shows only the other one.
+                               Dim served = cves(CInt(shown()(0).Substring("GUISO ".Length).Split("|"c)(0)) - 1)
+                               Exec(fx.Db, "UPDATE PdvCmc SET PdvCmc_Sta = '1' WHERE PdvCmc_Cve = @p0", served)
+                               Pump(8000)
+                               Assert.Equal(1, shown().Count)
+                               f.Close()
+                           End Using
+                       End Sub)
+        End Using
     End Sub
 End Class

@@ -492,7 +492,7 @@ Partial Public Class frmPdv_ReportesPos
             End Try
             Try
                 ' A row whose check throws keeps its current description.
-                If Mid(davCdx.Item(intI)("aVec"), 22, 1) = "1" Or Mid(davCdx.Item(intI)("aVec"), 30, 1) = "1" Or Mid(davCdx.Item(intI)("aVec"), 40, 1) = "1" Or Mid(davCdx.Item(intI)("aVec"), 41, 1) = "1" Or Mid(davCdx.Item(intI)("aCve"), 1, 3) = "888" Or Mid(davCdx.Item(intI)("aVec"), 102, 1) = "1" Then
+                If Mid(strVecPlu, 22, 1) = "1" Or Mid(strVecPlu, 30, 1) = "1" Or Mid(strVecPlu, 40, 1) = "1" Or Mid(strVecPlu, 41, 1) = "1" Or Mid(davCdx.Item(intI)("aCve"), 1, 3) = "888" Or Mid(strVecPlu, 102, 1) = "1" Then
 
 
                     davCdx.Item(intI)("aDes") = davCdx.Item(intI)("aNomC")

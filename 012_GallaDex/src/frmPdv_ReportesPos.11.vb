@@ -309,13 +309,16 @@ Partial Public Class frmPdv_ReportesPos
         ' Leer_Vec through Cuantificar_Vta run while cnnBDOpe is open. The connection is closed
         ' and disposed at the end.
         cnnBDOpe.Open()
-        Leer_Vec()
-        mSuc = mSuc
-        Borrar_CuantVta()
-        bolExi = True
-        Cuantificar_Vta()
-        cnnBDOpe.Close()
-        cnnBDOpe.Dispose()
+        Try
+            Leer_Vec()
+            mSuc = mSuc
+            Borrar_CuantVta()
+            bolExi = True
+            Cuantificar_Vta()
+        Finally
+            cnnBDOpe.Close()
+            cnnBDOpe.Dispose()
+        End Try
     End Sub
     Private Sub Rep_33()
         Calcular_FoliosCancelados()

@@ -384,6 +384,7 @@ Partial Public Class frmPdv_ReportesPos
 
         If davPlus.Count > 0 Then
 
+            Try
             cnnBDOpeInsRec.ConnectionString = modstrcnnBDOpe
             cnnBDOpeInsRec.Open()
 
@@ -429,6 +430,7 @@ Partial Public Class frmPdv_ReportesPos
                 End If
             Next
 
+            Finally
             cnnBDOpeInsRec.Dispose()
             cnnBDOpeInsRec.Close()
 
@@ -440,6 +442,7 @@ Partial Public Class frmPdv_ReportesPos
 
             cnnBDOpeInsC.Dispose()
             cnnBDOpeInsC.Close()
+            End Try
 
         End If
         pbar1.Visible = False

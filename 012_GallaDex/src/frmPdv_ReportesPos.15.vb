@@ -29,6 +29,7 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
     Private Sub Cargar_CompVta()
 
+        Try
         cnnBDSum.ConnectionString = modstrcnnBDPdv
         cnnBDSum.Open()
         cnnBDSumA.ConnectionString = modstrcnnBDAnv
@@ -50,10 +51,10 @@ Partial Public Class frmPdv_ReportesPos
                     intDia = mdatFecVta.Day
 
                     ' From the second day of the month the comparison total comes from vwAnvVtaTot
-                    ' keyed by the sale date as yyyyMMdd. On the first day mdecVtaUltDia is used
+                    ' keyed by the previous day as yyyyMMdd. On the first day mdecVtaUltDia is used
                     ' instead.
                     If intDia > 1 Then
-                        strFechaG = Format(mdatFecVta, "yyyyMMdd").ToString()
+                        strFechaG = Format(mdatFecVta.AddDays(-1), "yyyyMMdd").ToString()
                         strSum = "SELECT SUM(avtImp) FROM vwAnvVtaTot WHERE avtFecha = @fecha"
                         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSumA)
                         cmdSum.Parameters.AddWithValue("@fecha", strFechaG)
@@ -66,11 +67,10 @@ Partial Public Class frmPdv_ReportesPos
                         decDiaA = mdecVtaUltDia
                     End If
 
-                    ' ExecuteScalar returns only the first row of this grouped result, so decDia
-                    ' is the subtotal of the first group left after removing voided ('V') and 'f'
+                    ' decDia is the subtotal of all rows left after removing voided ('V') and 'f'
                     ' rows.
-                    strSum = "SELECT SUM(PdvCdx_Sub) AS aSub, PdvCdx_Fwd, PdvCdx_Vod FROM   PdvCdx " + _
-                    " GROUP BY PdvCdx_Fwd, PdvCdx_Vod HAVING (NOT (PdvCdx_Vod = 'V')) AND (NOT (PdvCdx_Fwd = 'f'))"
+                    strSum = "SELECT SUM(PdvCdx_Sub) AS aSub FROM   PdvCdx " + _
+                    " WHERE (NOT (PdvCdx_Vod = 'V')) AND (NOT (PdvCdx_Fwd = 'f'))"
                     cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
                     Try
                         decDia = cmdSum.ExecuteScalar()
@@ -213,18 +213,19 @@ Partial Public Class frmPdv_ReportesPos
 
         Next
 
+        Finally
         cnnBDSum.Close()
         cnnBDSum.Dispose()
         cnnBDSumA.Close()
         cnnBDSumA.Dispose()
+        End Try
 
 
     End Sub
     Private Sub Exhibe_Vtas()
 
         Try
-            ' cnnBDSumA must already be open. If the fill fails, davSum keeps the view from the
-            ' previous fill.
+            ' cnnBDSumA must already be open. If the fill fails, davSum is set to an empty view.
             dapSum.SelectCommand = New SqlClient.SqlCommand(strSum, cnnBDSumA)
             dasSum = New DataSet()
             dapSum.Fill(dasSum, "tabSum")
@@ -236,6 +237,7 @@ Partial Public Class frmPdv_ReportesPos
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davSum = New DataView(New DataTable())
         Finally
             dapSum.Dispose()
             dasSum.Dispose()
@@ -260,14 +262,11 @@ Partial Public Class frmPdv_ReportesPos
         btnInsFec.Enabled = False
         mNomSuc = strNomSuc
         mdatFecVta = dtpFec.Value.Date
-        ' Month and day are padded to two digits so the key matches the BKyyyyMMdd.zip file name.
-        ' Month 3 becomes "03".
-        strFechaBK = dtpFec.Value.Year & Format(dtpFec.Value.Month, "00") & Format(dtpFec.Value.Day, "00")
-        Asignar_conexion()
 
         Try
             ' A restored copy exists only when the last picked date was not today, so only then is
-            ' it detached and its files removed before a new one is loaded.
+            ' it detached and its files removed before a new one is loaded. The detach still names
+            ' the copy restored last.
             If Today.Date.ToShortDateString <> datFecSel.Date.ToShortDateString Then
                 Separar_BD()
                 Borrar_Bd()
@@ -288,6 +287,8 @@ Partial Public Class frmPdv_ReportesPos
                 strPathVentaStd = "\\" + mServerPos + "\c\SierraBDBak\Pdv"
                 strPathVentaRes = "\\" + mServerPos + "\c\JalsaRo\BDBak"
         End Select
+        ' Month and day are padded to two digits so the key matches the BKyyyyMMdd.zip file name.
+        ' Month 3 becomes "03".
         strFechaBK = dtpFec.Value.Year & Format(dtpFec.Value.Month, "00") & Format(dtpFec.Value.Day, "00")
         strBKaaaammdd = "BK" + strFechaBK + ".zip"
         strAno = dtpFec.Value.Year.ToString
@@ -355,6 +356,7 @@ Partial Public Class frmPdv_ReportesPos
             cmdDatos.CommandText = strConecBd
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try

@@ -456,7 +456,7 @@ Partial Public Class frmPdv_ReportesPos
         If Mid(mVecPdv, 38, 1) = "1" Then
             mdecSub = decSubVtax - Math.Abs(mdec94)
             mdecIvaT = decTotIvax
-            mdecTot = mdecSub + mdecIva
+            mdecTot = mdecSub + mdecIvaT
         Else
             decSubNet = decSubVtax - Math.Abs(mdec94)
             mdecSub = decSubNet / (1 + (mPorIva / 100))
@@ -540,6 +540,7 @@ Partial Public Class frmPdv_ReportesPos
 
             End If
         Catch Exp As System.Exception
+            MessageBox.Show(Exp.Message.ToString)
         Finally
             If Not cmdPdv Is Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()

@@ -11,6 +11,8 @@ Public Class PosReportTests
 
     Private Const Drive As String = "/c"
     Private ReadOnly fx As StandInFixture
+    ''' <summary>The button Run presses in the terminal reports' choice (frmPdv_AsignarVtaPos).</summary>
+    Private vtaPos As String = "btnAudCta"
 
     Public Sub New(fixture As StandInFixture)
         fx = fixture
@@ -75,6 +77,9 @@ Public Class PosReportTests
                                                             done.Add(f)
                                                             Member(Of TextBox)(f, "txtCve").Text = cve
                                                             Member(Of Button)(f, "btnEnter").PerformClick()
+                                                        ElseIf n = "frmPdv_AsignarVtaPos" Then
+                                                            done.Add(f)
+                                                            Member(Of Button)(f, vtaPos).PerformClick()
                                                         ElseIf n = "frmPdv_AsignarRepEmp" Then
                                                             ' "34  Catálogo de empleados"
                                                             done.Add(f)
@@ -179,6 +184,52 @@ Public Class PosReportTests
         Assert.Contains("BILLETE DE 20 USD", Subreport(shown, "Dolares"))
         Assert.Contains("DOLARES", Subreport(shown, "Dolares"))
         Assert.Contains("Diferencia", Subreport(shown, "Diferencia"))
+    End Sub
+
+    <Fact>
+    Public Sub The_cash_count_lists_only_the_cashiers_own_cash_in_and_out()
+        Seed()
+        Exec(fx.Db, "DELETE PdvArq WHERE PdvArq_Caj = '0152'")
+        Exec(fx.Db, "INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91101', '1', '0151', 2, 'BILLETE DE 100', 100, 200)")
+        Exec(fx.Db, "INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91401', '4', '0151', 1, 'ENTRADA DE ROSA', 50, 50)")
+        Exec(fx.Db, "INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91402', '4', '0151', 0, 'ENTRADA SIN IMPORTE', 0, 0)")
+        Exec(fx.Db, "INSERT INTO PdvArq (PdvArq_Plu, PdvArq_Tip, PdvArq_Caj, PdvArq_Can, PdvArq_Des, PdvArq_Val, PdvArq_Imp) VALUES ('91501', '5', '0152', 1, 'SALIDA DE OMAR', 30, 30)")
+        Dim seen As New List(Of String)
+        Run(seen, "0151", Click("btn41"))
+        Dim shown = seen.FirstOrDefault(Function(s) s.StartsWith("viewer:"))
+        Assert.True(shown IsNot Nothing, String.Join(" / ", seen))
+        Dim entSal = Subreport(shown, "EntradasSalidas")
+        Assert.True(entSal.Contains("ENTRADA DE ROSA"), shown)
+        Assert.DoesNotContain("ENTRADA SIN IMPORTE", entSal)
+        Assert.DoesNotContain("SALIDA DE OMAR", shown)
+    End Sub
+
+    <Fact>
+    Public Sub The_terminal_reports_give_each_cashier_a_share_of_the_sales_and_refuse_an_unknown_terminal()
+        Seed()
+        If CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvPos WHERE PdvPos_Cve = '01'")) = 0 Then
+            Exec(fx.Db, "INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_TabIni, PdvPos_Sta, PdvPos_Vec, PdvPos_Loc) VALUES ('01', 'CAJA 1', '001', '1', @p0, '1')", StrDup(100, "0"))
+        End If
+        Exec(fx.Db, "DELETE PdvPos WHERE PdvPos_Cve = '99'")
+        ' The share is of every terminal's sales, as the report sums them.
+        Dim total = CDec(Scalar(fx.Db, "SELECT SUM(PdvCdx_Sub) FROM PdvCdx WHERE NOT PdvCdx_Vod = 'V' AND NOT PdvCdx_Fwd = '1' AND NOT SUBSTRING(PdvCdx_Plu,1,2) = '88'"))
+        Dim seen As New List(Of String)
+        ' "Ventas por mesero" for all terminals (0).
+        vtaPos = "btnFolCan"
+        Run(seen, "0", Click("btn07"))
+        Dim shown = seen.FirstOrDefault(Function(s) s.StartsWith("viewer:"))
+        Assert.True(shown IsNot Nothing, String.Join(" / ", seen))
+        Dim row = shown.Split({vbLf}, StringSplitOptions.None).FirstOrDefault(Function(l) l.Contains("ROSA MEDINA CRUZ"))
+        Assert.True(row IsNot Nothing, shown)
+        ' The share is the row's last column: 200 of the total, in percent.
+        Dim share = CDec(Val(row.Split("|"c).Last().Trim()))
+        Assert.True(total > 200 AndAlso Math.Abs(share - 200D / total * 100D) < 0.01D, total & ": " & row)
+        ' "Ventas por artículo" of a terminal that does not exist: refused, and no report opens.
+        seen.Clear()
+        vtaPos = "btnAudCta"
+        Run(seen, "99", Click("btn07"))
+        Assert.Contains(seen, Function(s) s.StartsWith("Mensaje:") AndAlso s.Contains("inválido"))
+        Assert.DoesNotContain(seen, Function(s) s.StartsWith("viewer:"))
     End Sub
 
     <Fact>

@@ -351,7 +351,7 @@ Partial Public Class frmPdv_OtrosBotones
     End Sub
 
     ''' <summary>
-    ''' Exceptions are discarded, so a failed update gives the caller no sign, and the button
+    ''' An exception is shown in a message box, but the caller gets no sign, and the button
     ''' already restyled on screen stays that way.
     ''' </summary>
     Private Sub Actualiza_datos()
@@ -364,7 +364,7 @@ Partial Public Class frmPdv_OtrosBotones
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()

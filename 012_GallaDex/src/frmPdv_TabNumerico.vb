@@ -210,16 +210,17 @@ Public Class frmPdv_TabNumerico
     End Sub
     Private Sub Asignar_BotonPan()
         ' Both image and colour are cleared first, so a key that switches from image to colour, or
-        ' back, does not keep the old look.
+        ' back, does not keep the old look. The old image is released so its file is not held.
+        Dim imgAnterior As Image = intB4(intBtn).BackgroundImage
         intB4(intBtn).BackgroundImage = Nothing
+        If imgAnterior IsNot Nothing Then imgAnterior.Dispose()
         intB4(intBtn).BackColor = Nothing
 
         intNegBla = cmbNegBla.SelectedIndex
         Try
-            ' Index -1 or 0 leaves strAdj untouched. This means the first name in the sorted list
-            ' can never replace the key's image.
+            ' Index -1 leaves strAdj untouched.
             Select Case cmbWebColor.SelectedIndex
-                Case -1, 0
+                Case -1
                 Case Else
                     If intExhBot = 0 Then
                         strAdj = CStr(cmbWebColor.SelectedItem)
@@ -240,7 +241,13 @@ Public Class frmPdv_TabNumerico
                     intB4(intBtn).BackColor = Nothing
                 End Try
             Else
-                intB4(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Try
+                    Using imgArchivo As Image = Image.FromFile(strAdj)
+                        intB4(intBtn).BackgroundImage = New Bitmap(imgArchivo)
+                    End Using
+                Catch ex As Exception
+                    intB4(intBtn).BackgroundImage = Nothing
+                End Try
             End If
             Try
                 intNegBla = cmbNegBla.SelectedIndex
@@ -454,8 +461,8 @@ Public Class frmPdv_TabNumerico
 
     End Sub
     ''' <summary>
-    ''' Errors are swallowed, so a failed write leaves the key changed on screen but not in the
-    ''' database.
+    ''' Errors are shown to the user; a failed write leaves the key changed on screen but not in
+    ''' the database.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -465,6 +472,7 @@ Public Class frmPdv_TabNumerico
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()
@@ -477,7 +485,7 @@ Public Class frmPdv_TabNumerico
         Else
             Try
                 ' Changing the selection raises cmbWebColor_SelectedIndexChanged, which recolours
-                ' the preview and ticks chkTxt.
+                ' the preview and, outside the initial load, ticks chkTxt.
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try
@@ -629,9 +637,11 @@ Public Class frmPdv_TabNumerico
         If (cmbWebColor.SelectedIndex <> -1) Then
             btnImg.BackgroundImage = Nothing
             btnImg.BackColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
-            ' Picking a colour always turns the label on, since a plain colour key has no image to
-            ' show its value.
-            chkTxt.Checked = True
+            ' Picking a colour turns the label on, since a plain colour key has no image to
+            ' show its value. During the initial load the stored setting is kept.
+            If intExhBot = 0 Then
+                chkTxt.Checked = True
+            End If
         End If
     End Sub
     Private Sub chkBtnOrig_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBtnOrig.CheckedChanged

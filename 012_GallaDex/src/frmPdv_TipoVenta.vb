@@ -215,6 +215,7 @@ Public Class frmPdv_TipoVenta
         Next intI
     End Sub
     Private Sub Asignar_BotonPan()
+        If intB4(intBtn).BackgroundImage IsNot Nothing Then intB4(intBtn).BackgroundImage.Dispose()
         intB4(intBtn).BackgroundImage = Nothing
         ' Nothing becomes Color.Empty, which returns the button to its inherited background before
         ' the new look is applied.
@@ -253,8 +254,14 @@ Public Class frmPdv_TipoVenta
                     Exit Try
                 End Try
             Else
-                ' The file stays locked while the bitmap is in use.
-                intB4(intBtn).BackgroundImage = Bitmap.FromFile(strAdj)
+                ' The file stays locked while the bitmap is in use; it is released on the next
+                ' assignment. A missing file leaves no image and the letter and font still apply.
+                Try
+                    intB4(intBtn).BackgroundImage = Bitmap.FromFile(strAdj)
+                Catch ex As Exception
+                    intB4(intBtn).BackgroundImage = Nothing
+                    Exit Try
+                End Try
             End If
             Try
                 intNegBla = cmbNegBla.SelectedIndex
@@ -479,6 +486,7 @@ Public Class frmPdv_TipoVenta
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()

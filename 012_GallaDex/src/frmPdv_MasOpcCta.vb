@@ -489,7 +489,7 @@ Public Class frmPdv_MasOpcCta
     End Sub
 
     ''' <summary>
-    ''' Errors are swallowed, so the button already shows the new look even when the write failed.
+    ''' Errors are shown in a message, but the button already shows the new look even when the write failed.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -500,6 +500,7 @@ Public Class frmPdv_MasOpcCta
             cmdDatos.Parameters.AddWithValue("@Img", ParametroStr(strAdj))
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()
@@ -508,17 +509,19 @@ Public Class frmPdv_MasOpcCta
 
     ''' <summary>
     ''' Assigning SelectedItem raises cmbWebColor_SelectedIndexChanged, which also repaints btnImg
-    ''' and checks chkTxt. Reading a stored colour therefore changes the preview and the text
-    ''' checkbox as a side effect.
+    ''' and checks chkTxt. Reading a stored colour therefore changes the preview as a side effect;
+    ''' the text checkbox is put back to its previous state afterwards.
     ''' </summary>
     Private Sub Leer_strColor()
         If strImgX = Nothing Then
             strColor = Nothing
         Else
+            Dim bolTxt As Boolean = chkTxt.Checked
             Try
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try
+            chkTxt.Checked = bolTxt
             Try
                 strColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
             Catch ex As Exception

@@ -248,13 +248,15 @@ Public Class frmPdv_MasOpcOrd
         Dim strColor11 As System.Drawing.Color
         ' Start from a cleared button, with no image and an empty Color, so a failed image or
         ' color lookup below leaves the default look.
+        Dim imgAnt As Image = intB4(intBtn).BackgroundImage
         intB4(intBtn).BackgroundImage = Nothing
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
         intB4(intBtn).BackColor = strColor11
         intNegBla = cmbNegBla.SelectedIndex
         Try
             Select Case cmbWebColor.SelectedIndex
-                ' Index 0 counts as no choice, the same as -1.
-                Case -1, 0
+                ' Index -1 counts as no choice.
+                Case -1
                     'No se tomó un color
                 Case Else
                     If intExhBot = 0 Then
@@ -510,12 +512,13 @@ Public Class frmPdv_MasOpcOrd
         Try
 
             cnnBDPdv.ConnectionString = Module1.modstrcnnBDPdv
-            ' Errors are discarded without a message. The connection is closed but kept for the
+            ' Errors are shown in a message. The connection is closed but kept for the
             ' next save.
             cnnBDPdv.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDPdv.Close()
@@ -528,13 +531,15 @@ Public Class frmPdv_MasOpcOrd
         If strImgX = Nothing Then
             strColor = Nothing
         Else
+            Dim bolTxt As Boolean = chkTxt.Checked
             Try
                 ' Changing the selection runs cmbWebColor_SelectedIndexChanged, which also
-                ' recolors btnImg and checks chkTxt. The text step in Asignar_BotonPan then reads
-                ' chkTxt.
+                ' recolors btnImg and checks chkTxt. chkTxt is restored afterwards, since the
+                ' text step in Asignar_BotonPan reads it.
                 cmbWebColor.SelectedItem = strImgX
             Catch ex As Exception
             End Try
+            chkTxt.Checked = bolTxt
             Try
                 ' If nothing ends up selected, Items(-1) throws and strColor becomes an empty
                 ' color.

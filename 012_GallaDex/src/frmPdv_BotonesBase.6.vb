@@ -45,6 +45,7 @@ Partial Public Class frmPdv_BotonesBase
                 intK = 0
                 cnnBDBotBas.ConnectionString = modstrcnnBDPdv
                 cnnBDBotBas.Open()
+                Try
                 'Abrimos el archivo
                 FileOpen(1, strAdj, OpenMode.Input)
 
@@ -123,9 +124,11 @@ Partial Public Class frmPdv_BotonesBase
                     Grabar_PdvBas()
 
                 End While
+                Finally
                 cnnBDBotBas.Dispose()
                 cnnBDBotBas.Close()
                 FileClose(1)
+                End Try
                 Beep()
 
                 MessageBox.Show("Fin de importación...")

@@ -238,10 +238,10 @@ Public Class frmPdv_MasOpcCta
         intNegBla = cmbNegBla.SelectedIndex
         Try
             Select Case cmbWebColor.SelectedIndex
-                Case -1, 0
+                Case -1
                 Case Else
-                    ' When editing, the chosen colour name replaces strAdj. No selection, or index
-                    ' 0, keeps strAdj as it is.
+                    ' When editing, the chosen colour name replaces strAdj. No selection keeps
+                    ' strAdj as it is.
                     If intExhBot = 0 Then
                         strAdj = cmbWebColor.SelectedItem
                     End If

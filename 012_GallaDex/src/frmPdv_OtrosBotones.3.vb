@@ -37,9 +37,9 @@ Partial Public Class frmPdv_OtrosBotones
 
         Try
             Select Case Me.cmbWebColor.SelectedIndex
-                ' Index 0 and no selection leave strAdj as the caller set it, such as an image
-                ' path or a restored value.
-                Case 0, -1 ' Select
+                ' No selection leaves strAdj as the caller set it, such as an image path or a
+                ' restored value.
+                Case -1 ' Select
                 Case Else
                     ' A non-zero intExhBot also keeps the caller's strAdj.
                     If intExhBot = 0 Then

@@ -225,9 +225,8 @@ Public Class frmPdv_TipoVenta
 
         Try
             Select Case cmbWebColor.SelectedIndex
-                ' Index 0, the first name after sorting, is treated like no selection and leaves
-                ' strAdj as it was.
-                Case 0, -1
+                ' No selection leaves strAdj as it was.
+                Case -1
 
                 Case Else
                     ' During load intExhBot is 1, so the stored aImg value in strAdj is kept

@@ -58,8 +58,8 @@ Partial Public Class frmPdv_OtrosBotones
                 strImgX = strAdj
 
                 ' Leer_strColor selects the colour in cmbWebColor. When that changes the index,
-                ' its handler clears btnImg's image and checks chkTxt, so the caption test below
-                ' sees chkTxt checked.
+                ' its handler clears btnImg's image and, outside the initial load, checks chkTxt,
+                ' so the caption test below sees chkTxt checked.
                 Call Leer_strColor()
                 Try
                     intB7(intBtn).BackColor = strColor
@@ -868,7 +868,10 @@ Partial Public Class frmPdv_OtrosBotones
         If cmbWebColor.SelectedIndex <> -1 Then
             btnImg.BackgroundImage = Nothing
             btnImg.BackColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
-            chkTxt.Checked = True
+            ' During the initial load the stored setting is kept.
+            If intExhBot = 0 Then
+                chkTxt.Checked = True
+            End If
         End If
     End Sub
 

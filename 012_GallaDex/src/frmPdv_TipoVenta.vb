@@ -500,7 +500,7 @@ Public Class frmPdv_TipoVenta
         End If
         Try
             ' Changing the selection raises cmbWebColor_SelectedIndexChanged, which repaints
-            ' btnImg and checks chkTxt.
+            ' btnImg and, outside the initial load, checks chkTxt.
             cmbWebColor.SelectedItem = strImgX
         Catch ex As Exception
             Exit Try
@@ -665,8 +665,11 @@ Public Class frmPdv_TipoVenta
         If cmbWebColor.SelectedIndex <> -1 Then
             btnImg.BackgroundImage = Nothing
             btnImg.BackColor = Color.FromName(cmbWebColor.Items(cmbWebColor.SelectedIndex))
-            ' Choosing a colour turns the text on.
-            chkTxt.Checked = True
+            ' Choosing a colour turns the text on. During the initial load the stored setting is
+            ' kept.
+            If intExhBot = 0 Then
+                chkTxt.Checked = True
+            End If
         End If
     End Sub
     Private Sub Inicializar_Campos()

@@ -231,8 +231,10 @@ Public Class frmPdv_MasOpcCta
 
     Private Sub Asignar_BotonPan()
         ' Image and colour are both cleared first, so switching between image and colour leaves
-        ' nothing of the old look. Nothing on a Color is Color.Empty.
+        ' nothing of the old look. Nothing on a Color is Color.Empty. The old image is released.
+        Dim imgAnt As Image = intB4(intBtn).BackgroundImage
         intB4(intBtn).BackgroundImage = Nothing
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
         intB4(intBtn).BackColor = Nothing
 
         intNegBla = cmbNegBla.SelectedIndex

@@ -28,7 +28,9 @@ Partial Public Class frmPdv_OtrosBotones
 
     Private Sub Asignar_BotonPan()
         Try
+            Dim imgAnt As Image = intB7(intBtn).BackgroundImage
             intB7(intBtn).BackgroundImage = Nothing
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
             intB7(intBtn).BackColor = Nothing
         Catch ex As Exception
 

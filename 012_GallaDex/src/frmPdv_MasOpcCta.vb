@@ -263,7 +263,11 @@ Public Class frmPdv_MasOpcCta
                     intB4(intBtn).BackColor = Nothing
                 End Try
             Else
-                intB4(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Try
+                    intB4(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Catch ex As Exception
+                    intB4(intBtn).BackgroundImage = Nothing
+                End Try
             End If
 
             Try

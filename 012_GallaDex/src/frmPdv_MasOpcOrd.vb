@@ -283,9 +283,12 @@ Public Class frmPdv_MasOpcOrd
 
             Else
                 ' Image.FromFile keeps the file open until the image is disposed. A missing or
-                ' unreadable file jumps to the Catch below, which skips the letter color and font,
-                ' but the text step after it still runs.
-                intB4(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                ' unreadable file leaves no image; the letter color, font and text still apply.
+                Try
+                    intB4(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Catch ex As Exception
+                    intB4(intBtn).BackgroundImage = Nothing
+                End Try
             End If
             Try
                 intNegBla = cmbNegBla.SelectedIndex

@@ -69,9 +69,13 @@ Partial Public Class frmPdv_OtrosBotones
                     intB7(intBtn).BackColor = Nothing
                 End Try
             Else
-                ' A missing or unreadable file throws here and jumps to the outer Catch, skipping
-                ' the text colour and font steps. The caption is still set below.
-                intB7(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                ' A missing or unreadable file leaves no image; the text colour, font and caption
+                ' still apply.
+                Try
+                    intB7(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                Catch ex As Exception
+                    intB7(intBtn).BackgroundImage = Nothing
+                End Try
             End If
 
             Try

@@ -190,6 +190,48 @@ Public Class SmallCatalogueTests
     End Sub
 
     <Fact>
+    Public Sub A_printer_change_the_database_refuses_is_neither_logged_nor_told_as_done()
+        Exec(fx.Db, "DELETE PdvImp WHERE PdvImp_Cve IN ('951','952')")
+        Exec(fx.Db, "DELETE PdvRef WHERE PdvRef_Pos = @p0", "95")
+        Exec(fx.Db, "DELETE PdvSeguridad WHERE PdvSeguridad_Act LIKE @p0", "%impresora 951%")
+        For Each cve In {"951", "952"}
+            Exec(fx.Db, "INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des) VALUES (@p0, @p1)", cve, "BARRA " & cve)
+        Next
+        Exec(fx.Db, "INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4)", "9510951", "95", "10951", "951", "0")
+        PosPdv.claseRegistraSeguridad.CadenaConexion = fx.Db.ConnectionString("BDPdv")
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ModImp)(fx,
+            Sub(frm)
+                ClickRow(frm, "grdImp", "davImp", "aCve", "951", "grdImp_Click")
+                Click(frm, "btnPor")
+                ClickRow(frm, "grdImp", "davImp", "aCve", "952", "grdImp_Click")
+                ' The database stops answering before the change is confirmed.
+                SetGlobal("modstrcnnBDPdv", "Data Source=127.0.0.1,1;Initial Catalog=BDPdv;User ID=sa;Password=x;Pooling=False;Connect Timeout=2")
+                Click(frm, "btnSustituir")
+            End Sub, confirm:=True)
+        Assert.Equal("951", Text("SELECT PdvRef_Imp FROM PdvRef WHERE PdvRef_Pos = '95'"))
+        Assert.DoesNotContain(seen, Function(m) m.Contains("Fue sustituida"))
+        Assert.True(Count("SELECT COUNT(*) FROM PdvSeguridad WHERE PdvSeguridad_Act LIKE @p0", "%impresora 951%") = 0, "logged" & Said(seen))
+    End Sub
+
+    <Fact>
+    Public Sub The_numeric_keypad_keeps_a_hidden_label_on_opening_and_saves_the_first_colour_of_the_list()
+        Exec(fx.Db, "DELETE PdvBas WHERE PdvBas_Tab = 3")
+        ' Key "1" (button 2): red with its label hidden.
+        Exec(fx.Db, "INSERT INTO PdvBas (PdvBas_Tab, PdvBas_Btn, PdvBas_Txt, PdvBas_Img, PdvBas_ExhTxt, PdvBas_Let, PdvBas_TamLet, PdvBas_NorNeg) VALUES (3, 2, '1', 'Red', 1, 1, 4, 1)")
+        Dim textOnOpening = "?"
+        Dim seen = OnScreen(Of GallaDex.frmPdv_TabNumerico)(fx,
+            Sub(frm)
+                textOnOpening = Member(Of Button)(frm, "btn1").Text
+                ' The first colour of the list is picked and key "1" pressed.
+                Member(Of ComboBox)(frm, "cmbWebColor").SelectedIndex = 0
+                Application.DoEvents()
+                Click(frm, "btn1")
+            End Sub)
+        Assert.True(textOnOpening = "", "label on opening: " & textOnOpening & Said(seen))
+        Assert.Equal("ActiveBorder", Text("SELECT PdvBas_Img FROM PdvBas WHERE PdvBas_Tab = 3 AND PdvBas_Btn = 2"))
+    End Sub
+
+    <Fact>
     Public Sub A_vat_table_is_saved_read_back_edited_and_deleted_only_once_no_plu_uses_it()
         Exec(fx.Db, "DELETE PdvIva WHERE PdvIva_Cve = @p0", "7")
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10907")

@@ -423,10 +423,11 @@ Partial Public Class frmPdv_MenuPrincipal
 
                         SmtpMail.Send(MyMail)
                         bolInter = True
-                        ' Disposing the attachments releases the PDF file handles after a
-                        ' successful send.
+                        ' Disposing the attachments releases the PDF file handles, after a
+                        ' successful send and after a failed one.
                         MyMail.Attachments.Dispose()
                     Catch ex As System.Exception
+                        MyMail.Attachments.Dispose()
                         MessageBox.Show(ex.Message.ToString)
 
                     End Try
@@ -557,6 +558,7 @@ Partial Public Class frmPdv_MenuPrincipal
                         bolInter = True
                         MyMail.Attachments.Dispose()
                     Catch ex As System.Exception
+                        MyMail.Attachments.Dispose()
 
                     End Try
 

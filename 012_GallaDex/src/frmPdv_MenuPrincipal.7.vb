@@ -159,7 +159,7 @@ Partial Public Class frmPdv_MenuPrincipal
     Private Sub Verificar_VersionSft()
         strSft = "GallaDex.Exe" : strSft = strPF & strPath & strSft
         strVerNum = FileVersionInfo.GetVersionInfo(strSft).FileVersion()
-        If strVersionSvr > strVerNum Then
+        If New Version(strVersionSvr.Trim) > New Version(strVerNum.Trim) Then
             Respuesta = MessageBox.Show("Hay una nueva versión de software disponible." & Chr(13) & _
                                             strVerNum & "  Versión en su Pc" & Chr(13) & _
                                             strVersionSvr & "  Versión en el servidor" & Chr(13) & _
@@ -440,6 +440,7 @@ Partial Public Class frmPdv_MenuPrincipal
             davCta = New DataView
             davCta = dasCta.Tables("tabCta").DefaultView
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCta.Dispose()
             cnnBDCta.Close()
@@ -458,6 +459,7 @@ Partial Public Class frmPdv_MenuPrincipal
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
             cnnBDCdx.Close()
@@ -477,6 +479,7 @@ Partial Public Class frmPdv_MenuPrincipal
             davPag = New DataView
             davPag = dasPag.Tables("tabPag").DefaultView
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPag.Dispose()
             cnnBDPag.Close()

@@ -610,6 +610,33 @@ Public Class BranchTests
     End Sub
 
     <Fact>
+    Public Sub Branches_whose_server_does_not_answer_are_reported_once_not_shown_as_no_sales()
+        ' A port nothing listens on: both branches' servers are off.
+        Dim l As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim url = "127.0.0.1," & CType(l.LocalEndpoint, System.Net.IPEndPoint).Port
+        l.Stop()
+        Exec(fx.Db, "DELETE PdvSuc")
+        For Each cve In {"0007", "0008"}
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw, PdvSuc_Lic) VALUES (@p0, @p1, @p2, '', @p0)", cve, "SUCURSAL " & cve, url)
+        Next
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       Dim tmr = Answer(seen)
+                       Dim frm As New GallaDex.frmPdv_CalcularVtaSuc
+                       frm.Show()
+                       Application.DoEvents()
+                       Member(Of Button)(frm, "btnAct").PerformClick()
+                       tmr.Stop()
+                       frm.Close()
+                       frm.Dispose()
+                   End Sub)
+        ' One error message for the run, not silence (zeros as on a day without sales), not one per branch.
+        Assert.Equal(1, seen.Count)
+        Assert.StartsWith("Error:", seen(0))
+    End Sub
+
+    <Fact>
     Public Sub A_double_click_on_a_branch_removes_that_branch_only()
         Exec(fx.Db, "DELETE PdvSuc")
         For Each cve In {"0004", "0005", "0006"}

@@ -172,7 +172,7 @@ Public Class frmPdv_ConsultarAlm
         ' This is a prefix match in DataView syntax. For example, "Cen" gives (aDes LIKE 'Cen*').
         ' The argument always ends in "*", so PreparaStr never returns NULL here. Empty text
         ' clears the filter and shows every row.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then strFiltro = strFilNombre

@@ -109,7 +109,7 @@ Public Class frmPdv_ConsultarEmp2
     Private Sub Ejecuta_Proceso()
         ' Name is a prefix match: "JU" becomes (aNomL LIKE 'JU*'). With boxes 1 and 2 checked the
         ' full filter is (aNomL LIKE 'JU*') AND ((aAut = '1') OR (aAut = '2')).
-        strFilNombre = "(aNomL LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNomL LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFil0 = "(aAut = " & PreparaStr("0") & ")"
         strFil1 = "(aAut = " & PreparaStr("1") & ")"
         strFil2 = "(aAut = " & PreparaStr("2") & ")"

@@ -69,7 +69,7 @@ Public Class frmPdv_ConsultarSuc
 	Private Sub Ejecuta_Proceso()
 		' The appended "*" makes this a prefix match, so the text is never blank and PreparaStr
 		' never returns NULL here. For example, O'Re becomes (aDes LIKE 'O''Re*').
-		strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+		strFilNombre = "(aDes LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
 		strFiltro = ""
 		' An empty search box clears the filter so all branches show.
 		If txtNombre.Text <> "" Then

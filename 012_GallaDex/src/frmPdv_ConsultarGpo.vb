@@ -205,7 +205,7 @@ Public Class frmPdv_ConsultarGpo
     End Sub
     Private Sub Ejecuta_Proceso()
         ' Typing "ab" gives (aDes LIKE 'ab*'); an empty box clears the filter.
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) + "*") + ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre

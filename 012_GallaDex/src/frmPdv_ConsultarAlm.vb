@@ -377,5 +377,9 @@ Public Class frmPdv_ConsultarAlm
             strColor = Nothing
         End Try
     End Sub
+    Private Sub frmPdv_ConsultarAlm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        ' The exit button's image was loaded from its file; release it with the form.
+        If btnSalir.BackgroundImage IsNot Nothing Then btnSalir.BackgroundImage.Dispose()
+    End Sub
 
 End Class

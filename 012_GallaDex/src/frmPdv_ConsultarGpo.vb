@@ -246,4 +246,8 @@ Public Class frmPdv_ConsultarGpo
         frmDll.Dispose()
         Cursor.Current = Cursors.Default
     End Sub
+    Private Sub frmPdv_ConsultarGpo_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        ' The exit button's image was loaded from its file; release it with the form.
+        If btnSalir.BackgroundImage IsNot Nothing Then btnSalir.BackgroundImage.Dispose()
+    End Sub
 End Class

@@ -573,4 +573,65 @@ Public Class SmallCatalogueTests
         Assert.True(moved, "a full note format stays" & Said(seen))
         Assert.Equal("007", Text("SELECT PdvPos_ForNot FROM PdvPos WHERE PdvPos_Cve = @p0", "96"))
     End Sub
+    ''' <summary>The names of the rows a lookup's grid shows (its bound view).</summary>
+    Private Shared Function Shown(grid As Object, column As String) As String()
+        Dim dav = CType(grid.DataSource, DataView)
+        Return Enumerable.Range(0, dav.Count).Select(Function(i) dav(i)(column).ToString.Trim).OrderBy(Function(x) x).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub The_group_lookup_filters_by_the_name_typed()
+        For Each g In {New With {.Cve = "971", .Des = "ZZ BEBIDAS FRIAS"}, New With {.Cve = "972", .Des = "ZZ BEBIDAS CALIENTES"}, New With {.Cve = "973", .Des = "ZZ POSTRES"}}
+            Exec(fx.Db, "DELETE PdvGpo WHERE PdvGpo_Cve = @p0", g.Cve)
+            Exec(fx.Db, "INSERT INTO PdvGpo (PdvGpo_Cve, PdvGpo_Des) VALUES (@p0, @p1)", g.Cve, g.Des)
+        Next
+        ' mTip 1: the groups of PdvGpo, as the reports open the lookup.
+        SetGlobal("mTip", 1)
+        Dim names As String() = Nothing
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ConsultarGpo)(fx,
+            Sub(frm)
+                Typed(frm, "txtNombre", "ZZ BEB")
+                names = Shown(Member(Of DataGridView)(frm, "grdPlu"), "aDes")
+            End Sub)
+        Assert.True(names IsNot Nothing, "no rows" & Said(seen))
+        Assert.Equal({"ZZ BEBIDAS CALIENTES", "ZZ BEBIDAS FRIAS"}, names)
+    End Sub
+
+    <Fact>
+    Public Sub The_client_lookup_keeps_the_name_typed_when_the_kind_changes_and_stays_on_the_receivables_clients()
+        For Each c In {New With {.Cve = "5597000001", .Nom = "ZZANA LOPEZ"}, New With {.Cve = "5597000002", .Nom = "ZZBETO SOLIS"}, New With {.Cve = "97001", .Nom = "ZZANA CREDITO"}}
+            Exec(fx.Db, "DELETE PdvCli WHERE PdvCli_Cve = @p0", c.Cve)
+            Exec(fx.Db, "INSERT INTO PdvCli (PdvCli_Cve, PdvCli_Nom, PdvCli_Vec) VALUES (@p0, @p1, @p2)", c.Cve, c.Nom, StrDup(100, "0"))
+        Next
+        Using ope = TestSupport.SqlStandIn.Start("BDOpe_")
+            ope.Execute("BDOpe_", "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom) VALUES ('97002', 'ZZANA OPERACIONES')")
+            SetGlobal("modstrcnnBDOpe", ope.ConnectionString("BDOpe_"))
+            Dim phones As String() = Nothing, receivables As String() = Nothing
+            Try
+                ' The store's clients: a name typed, then "Teléfono" chosen.
+                SetGlobal("mTipCon", 0)
+                Dim seen = OnScreen(Of GallaDex.frmPdv_ConsultarCli)(fx,
+                    Sub(frm)
+                        Typed(frm, "txtNombre", "ZZANA")
+                        Member(Of ComboBox)(frm, "cmbCli").SelectedIndex = 1
+                        Application.DoEvents()
+                        phones = Shown(Member(Of DataGrid)(frm, "grdCli"), "aNom")
+                    End Sub)
+                ' The receivables' clients (as Altas > Clientes opens it): "Crédito" chosen, then a name typed.
+                SetGlobal("mTipCon", 1)
+                seen.AddRange(OnScreen(Of GallaDex.frmPdv_ConsultarCli)(fx,
+                    Sub(frm)
+                        Member(Of ComboBox)(frm, "cmbCli").SelectedIndex = 2
+                        Application.DoEvents()
+                        Typed(frm, "txtNombre", "ZZANA")
+                        receivables = Shown(Member(Of DataGrid)(frm, "grdCli"), "aNom")
+                    End Sub))
+                Assert.True(phones IsNot Nothing AndAlso receivables IsNot Nothing, "no rows" & Said(seen))
+            Finally
+                SetGlobal("mTipCon", 0)
+            End Try
+            Assert.Equal({"ZZANA LOPEZ"}, phones)
+            Assert.Equal({"ZZANA OPERACIONES"}, receivables)
+        End Using
+    End Sub
 End Class

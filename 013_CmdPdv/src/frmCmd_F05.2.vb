@@ -228,7 +228,7 @@ Partial Public Class frmCmd_F05
                 ' Centres the form horizontally within this screen's bounds. For a screen spanning
                 ' 1920 to 3840 and a form 800 wide: 1920 + (960 - 400) = 2480.
                 Dim screenWidth As Double = myScreen.Bounds.Left + ((myScreen.Bounds.Right - myScreen.Bounds.Left) / 2 - Me.Width / 2)
-                Dim screenHeight As Double = myScreen.Bounds.Bottom / 2 - Me.Height / 2
+                Dim screenHeight As Double = myScreen.Bounds.Top + ((myScreen.Bounds.Bottom - myScreen.Bounds.Top) / 2 - Me.Height / 2)
                 Me.StartPosition = FormStartPosition.Manual
                 Me.Location = New Point(screenWidth, screenHeight)
             Else

@@ -146,7 +146,7 @@ Partial Public Class frmCmd_F06
                 ' Centres horizontally within the form's current screen. With Left 1920, Right
                 ' 3840 and an 800-wide form, x = 1920 + 960 - 400 = 2480.
                 x = scr.Bounds.Left + ((scr.Bounds.Right - scr.Bounds.Left) / 2 - Me.Width / 2)
-                y = scr.Bounds.Bottom / 2 - Me.Height / 2
+                y = scr.Bounds.Top + ((scr.Bounds.Bottom - scr.Bounds.Top) / 2 - Me.Height / 2)
                 Me.StartPosition = FormStartPosition.Manual
                 Me.Location = New Point(CInt(x), CInt(y))
             Else

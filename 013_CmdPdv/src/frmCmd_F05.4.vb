@@ -134,7 +134,7 @@ Partial Public Class frmCmd_F05
         ' Runs after the connection is closed. Here a zero quantity shows as "0", unlike in
         ' Asignar_Can2.
         For intR As Integer = 0 To davNot.Count - 1
-            intCan = davNot(intR)("aCan")
+            If IsDBNull(davNot(intR)("aCan")) Then intCan = 0 Else intCan = davNot(intR)("aCan")
             davNot(intR)("aCan2") = intCan.ToString
         Next
         Cursor.Current = Cursors.Default

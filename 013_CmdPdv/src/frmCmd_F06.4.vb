@@ -361,7 +361,7 @@ Partial Public Class frmCmd_F06
         ' Runs after Finally, on whichever view is bound; if the query failed, that is the
         ' previous one. Unlike Asignar_Can2, a zero quantity here shows as "0".
         For intG As Integer = 0 To davNot.Count - 1
-            intCan = davNot(intG).Item("aCan")
+            If IsDBNull(davNot(intG).Item("aCan")) Then intCan = 0 Else intCan = davNot(intG).Item("aCan")
             davNot(intG).Item("aCan2") = intCan.ToString
         Next
 

@@ -707,15 +707,15 @@ Partial Public Class frmCmd_F05
                 DataGrid12.Visible = True
                 Exhibe_Ctas()
                 Limpiar_Nota()
-                ' With no earlier orders, row 0 does not exist; the error is ignored and intCve
-                ' keeps its value.
+                ' With no earlier orders, row 0 does not exist; the error is ignored and the
+                ' lines stay cleared by Limpiar_Nota.
                 Try
                     DataGrid11.CurrentRowIndex = 0
                     intCve = davCtas(DataGrid11.CurrentRowIndex)("aCve").ToString.Trim
                     DataGrid11.Select(DataGrid11.CurrentRowIndex)
+                    Exhibe_Nota()
                 Catch Exc As Exception
                 End Try
-                Exhibe_Nota()
                 btnConsultar.Text = "Regresa"
                 bolCmd = True
                 bolRecall = True

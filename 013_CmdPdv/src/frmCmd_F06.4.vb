@@ -192,17 +192,16 @@ Partial Public Class frmCmd_F06
                 ' out to be empty.
                 Limpiar_Nota()
 
-                ' With no orders, selecting row 0 throws and is ignored. In that case intCve keeps
-                ' its last value, and Exhibe_Nota below reloads that key.
+                ' With no orders, selecting row 0 throws and is ignored. In that case the lines
+                ' stay cleared by Limpiar_Nota.
                 Try
                     Me.DataGrid11.CurrentRowIndex = 0
                     intCve = davCtas(Me.DataGrid11.CurrentRowIndex).Item("aCve").ToString.Trim
                     Me.DataGrid11.Select(Me.DataGrid11.CurrentRowIndex)
+                    Exhibe_Nota()
                 Catch ex As Exception
 
                 End Try
-
-                Exhibe_Nota()
 
                 Me.btnConsultar.Text = "Regresa"
                 bolCmd = True

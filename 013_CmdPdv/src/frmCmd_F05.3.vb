@@ -32,7 +32,7 @@ Partial Public Class frmCmd_F05
                 Calcular_Tiempo()
                 Try
                     ' Example: 1 h 25 min elapsed gives 25 + 1 * 60 = 85 minutes. Past 99 hours
-                    ' Calcular_Tiempo zeroes both parts, so the total is 0.
+                    ' Calcular_Tiempo caps the parts at 99 and 59, so the total is 5999.
                     intMinutos(intK - intPriCmd + 1) = intMin + (intHor * 60)
                     If intMinutos(intK - intPriCmd + 1) >= mintMin Then bolSonRec = True
                 Catch ex As Exception
@@ -160,13 +160,13 @@ Partial Public Class frmCmd_F05
             Dim dt As TimeSpan = DateAndTime.Now - datFec
             intHor = Math.Floor(dt.TotalHours)
             intMin = dt.Minutes
-            ' The display is capped at "99:59", and both counters are zeroed, so callers see 0
-            ' minutes in that case.
+            ' The display is capped at "99:59", and both counters are set to 99 and 59, so
+            ' callers see such an order as overdue.
             If intHor > 99 Then
                 strHor = "99"
-                intHor = 0
+                intHor = 99
                 strMin = "59"
-                intMin = 0
+                intMin = 59
                 strTie = "99:59"
             Else
                 strTie = String.Format("{0:D2}:{1:D2}", intHor, intMin)

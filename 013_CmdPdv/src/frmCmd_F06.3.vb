@@ -286,13 +286,13 @@ no_tiene_sonido:
             ' "02:05", and 125 in intMinutos.
             intHor = Math.Floor(Span.TotalHours)
             intMin = Span.Minutes
-            ' Past 99 hours the text is fixed at "99:59" and both counters are set to 0, so the
-            ' age in minutes computed from them afterwards is 0.
+            ' Past 99 hours the text is fixed at "99:59" and both counters are set to 99 and 59,
+            ' so the age in minutes computed from them afterwards is 5999.
             If intHor > 99 Then
                 strHor = "99"
-                intHor = 0
+                intHor = 99
                 strMin = "59"
-                intMin = 0
+                intMin = 59
                 strTie = "99" & ":" & "59"
                 Exit Sub
             End If

@@ -67,29 +67,29 @@ Partial Public Class frmCmd_F05
     ''' </summary>
     Private Sub Borrar_Grids()
         intCve = -1
-        ' With Count rows, slots Count through 5 are cleared, and 0 or 1 rows clear all five.
-        ' Example: 3 rows clear slots 3, 4 and 5. With more than five rows and bolExtraCmd set, no
-        ' branch matches and nothing is cleared.
+        ' With Count rows from intPriCmd on, slots Count through 5 are cleared, and 0 or 1 rows
+        ' clear all five. Example: 3 rows clear slots 3, 4 and 5. With more than five rows and
+        ' bolExtraCmd set, no branch matches and nothing is cleared.
         If davCdx.Count < 5 OrElse bolExtraCmd Then
-            If davCdx.Count = 1 Or davCdx.Count = 0 Then
+            If davCdx.Count - intPriCmd <= 1 Then
                 Exhibe_Comanda(1)
                 Exhibe_Comanda(2)
                 Exhibe_Comanda(3)
                 Exhibe_Comanda(4)
                 Exhibe_Comanda(5)
-            ElseIf davCdx.Count = 2 Then
+            ElseIf davCdx.Count - intPriCmd = 2 Then
                 Exhibe_Comanda(2)
                 Exhibe_Comanda(3)
                 Exhibe_Comanda(4)
                 Exhibe_Comanda(5)
-            ElseIf davCdx.Count = 3 Then
+            ElseIf davCdx.Count - intPriCmd = 3 Then
                 Exhibe_Comanda(3)
                 Exhibe_Comanda(4)
                 Exhibe_Comanda(5)
-            ElseIf davCdx.Count = 4 Then
+            ElseIf davCdx.Count - intPriCmd = 4 Then
                 Exhibe_Comanda(4)
                 Exhibe_Comanda(5)
-            ElseIf davCdx.Count = 5 Then
+            ElseIf davCdx.Count - intPriCmd = 5 Then
                 Exhibe_Comanda(5)
             End If
         End If

@@ -179,14 +179,14 @@ no_tiene_sonido:
 
     Private Sub Borrar_Grids()
 
-        ' Key -1 is passed to Exhibe_Comanda for the slots past the current order count; slots
-        ' that hold orders are filled again by the caller's loop. With 0 or 1 orders all six are
-        ' reloaded, and with 6 or more and no bolExtraCmd none are.
+        ' Key -1 is passed to Exhibe_Comanda for the slots past the order count from intPriCmd;
+        ' slots that hold orders are filled again by the caller's loop. With 0 or 1 orders all six
+        ' are reloaded, and with 6 or more and no bolExtraCmd none are.
         intCve = -1
 
         If davCdx.Count >= 6 AndAlso Not bolExtraCmd Then
             Exit Sub
-        ElseIf (davCdx.Count() = 1 Or davCdx.Count() = 0) Then
+        ElseIf davCdx.Count() - intPriCmd <= 1 Then
             Exhibe_Comanda(1)
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
@@ -194,29 +194,29 @@ no_tiene_sonido:
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exit Sub
-        ElseIf davCdx.Count() = 2 Then
+        ElseIf davCdx.Count() - intPriCmd = 2 Then
             Exhibe_Comanda(2)
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exit Sub
-        ElseIf davCdx.Count() = 3 Then
+        ElseIf davCdx.Count() - intPriCmd = 3 Then
             Exhibe_Comanda(3)
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exit Sub
-        ElseIf davCdx.Count() = 4 Then
+        ElseIf davCdx.Count() - intPriCmd = 4 Then
             Exhibe_Comanda(4)
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exit Sub
-        ElseIf davCdx.Count() = 5 Then
+        ElseIf davCdx.Count() - intPriCmd = 5 Then
             Exhibe_Comanda(5)
             Exhibe_Comanda(6)
             Exit Sub
-        ElseIf davCdx.Count() = 6 Then
+        ElseIf davCdx.Count() - intPriCmd = 6 Then
             Exhibe_Comanda(6)
             Exit Sub
         End If

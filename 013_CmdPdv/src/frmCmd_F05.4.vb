@@ -366,7 +366,7 @@ Partial Public Class frmCmd_F05
 
     Private Sub btn_Up()
         If GroupBox1.Visible Then
-            NudFont.Value += 1
+            If NudFont.Value < NudFont.Maximum Then NudFont.Value += 1
             Cambiar_Tamaño_Letra()
         Else
 
@@ -429,7 +429,7 @@ Partial Public Class frmCmd_F05
 
     Private Sub btn_Down()
         If GroupBox1.Visible Then
-            NudFont.Value -= 1
+            If NudFont.Value > NudFont.Minimum Then NudFont.Value -= 1
             Cambiar_Tamaño_Letra()
         Else
 

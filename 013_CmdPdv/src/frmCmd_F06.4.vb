@@ -600,8 +600,8 @@ Partial Public Class frmCmd_F06
 
     End Sub
     ''' <summary>
-    ''' With GroupBox1 shown, steps the font size up. NudFont.Value must stay between its Minimum
-    ''' and Maximum or the assignment throws. Otherwise it moves the selection up in the live grid,
+    ''' With GroupBox1 shown, steps the font size up, no further than NudFont.Maximum, as the
+    ''' assignment throws past it. Otherwise it moves the selection up in the live grid,
     ''' the order list or the line list, depending on bolRecall and bolPage.
     ''' </summary>
     Private Sub btn_Up()
@@ -609,7 +609,7 @@ Partial Public Class frmCmd_F06
 
         bolx = True
         If GroupBox1.Visible Then
-            NudFont.Value = NudFont.Value + 1
+            If NudFont.Value < NudFont.Maximum Then NudFont.Value = NudFont.Value + 1
             Cambiar_Tamaño_Letra()
         Else
             Select Case bolRecall
@@ -662,7 +662,7 @@ Partial Public Class frmCmd_F06
 
         bolx = True
         If GroupBox1.Visible Then
-            NudFont.Value = NudFont.Value - 1
+            If NudFont.Value > NudFont.Minimum Then NudFont.Value = NudFont.Value - 1
             Cambiar_Tamaño_Letra()
         Else
             Select Case bolRecall

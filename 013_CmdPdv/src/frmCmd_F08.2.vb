@@ -408,7 +408,14 @@ Partial Public Class frmCmd_F08
             ' A yellow background is the only selection mark, so only yellow grids are cleared.
             If dgv(i).BackgroundColor = Color.Yellow Then
                 intCve = intVecCve(i)
-                Borrar_Comanda()
+                Try
+                    Borrar_Comanda()
+                Catch ex As Exception
+                    cnnBDPdv.Close()
+                    strMsgLog = "ERROR F10 btn_Borrar - " & ex.Message.ToString
+                    Grabar_ErrLog(strMsgLog)
+                    Continue For
+                End Try
                 ' Boton_Azul reads the shared intBtn, so it must be set before the call.
                 intBtn = i
                 'Regresa a color blanco

@@ -440,7 +440,14 @@ Partial Public Class frmCmd_F10
             ' each by the key stored for it in intVecCve.
             If dgv(intGrd).BackgroundColor = Color.Yellow Then
                 intCve = intVecCve(intGrd)
-                Call Borrar_Comanda()
+                Try
+                    Call Borrar_Comanda()
+                Catch ex As Exception
+                    cnnBDPdv.Close()
+                    strMsgLog = "ERROR F10 btn_Borrar - " & ex.Message.ToString
+                    Call Grabar_ErrLog(strMsgLog)
+                    Continue For
+                End Try
                 intBtn = intGrd
                 Call Boton_Azul()
                 dgv(intGrd).BackgroundColor = Color.White

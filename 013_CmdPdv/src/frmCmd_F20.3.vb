@@ -174,8 +174,14 @@ Partial Public Class frmCmd_F20
         'Marcar la comanda como borrada colocando "1" en sta
         cnnBDPdv.ConnectionString() = modstrcnnBDPdv
         ' The connection is opened and disposed on every call, so no connection is held between
-        ' clears.
-        cnnBDPdv.Open()
+        ' clears. A failed open is logged and this order is skipped.
+        Try
+            cnnBDPdv.Open()
+        Catch ex As Exception
+            strMsgLog = "ERROR F20 Borrar_Comanda - " & ex.Message.ToString
+            Grabar_ErrLog(strMsgLog)
+            Exit Sub
+        End Try
 
         ' strFecBorG keeps the "yyyyMMdd HH:mm:ss" form. btn_Borrar parses it back with the same
         ' pattern.

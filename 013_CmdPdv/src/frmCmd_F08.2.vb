@@ -418,6 +418,11 @@ Partial Public Class frmCmd_F08
                 End Try
                 ' Boton_Azul reads the shared intBtn, so it must be set before the call.
                 intBtn = i
+                Try
+                    intTip = dav(i)(0)("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 'Regresa a color blanco
                 Boton_Azul()
                 dgv(i).BackgroundColor = Color.White

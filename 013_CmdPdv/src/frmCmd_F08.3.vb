@@ -468,6 +468,11 @@ Partial Public Class frmCmd_F08
                     dgv(dgvId).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(dgvId).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = CInt(dav(dgvId).Item(0)("aTip"))
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 Verificar_Borrar()
                 dgv(dgvId).ClearSelection()
@@ -494,6 +499,11 @@ Partial Public Class frmCmd_F08
                     dgv(k).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(k).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = CInt(dav(k).Item(0)("aTip"))
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 Verificar_Borrar()
                 dgv(k).ClearSelection()

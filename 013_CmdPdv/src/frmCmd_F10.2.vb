@@ -449,6 +449,11 @@ Partial Public Class frmCmd_F10
                     Continue For
                 End Try
                 intBtn = intGrd
+                Try
+                    intTip = dav(intGrd).Item(0)("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Call Boton_Azul()
                 dgv(intGrd).BackgroundColor = Color.White
                 If File.Exists(Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Debug_CmdEle.dat") Then

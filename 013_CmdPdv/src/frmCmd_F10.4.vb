@@ -57,6 +57,11 @@ Partial Public Class frmCmd_F10
                 dgv(dgvId).RowsDefaultCellStyle = DGVCellStyleWhite
                 dgv(dgvId).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
             End If
+            Try
+                intTip = dav(dgvId)(0)("aTip")
+            Catch ex As Exception
+                intTip = 1
+            End Try
             Boton_Azul()
             Verificar_Borrar()
             dgv(dgvId).ClearSelection()
@@ -82,6 +87,11 @@ Partial Public Class frmCmd_F10
                     dgv(intX).RowsDefaultCellStyle = DGVCellStyleWhite
                     dgv(intX).AlternatingRowsDefaultCellStyle = DGVCellStyleLightGray
                 End If
+                Try
+                    intTip = dav(intX)(0)("aTip")
+                Catch ex As Exception
+                    intTip = 1
+                End Try
                 Boton_Azul()
                 Verificar_Borrar()
                 dgv(intX).ClearSelection()

@@ -768,12 +768,17 @@ Partial Public Class frmCmd_F08
         btnPag.Text = "Pag " & page
 
         Try
-            ' If the C10 image fails to load, C17 is used instead. A failure loading C17 is not
-            ' caught here.
+            ' If the C10 image fails to load, C17 is used instead. A failure loading C17 is
+            ' logged and the page change goes on.
             Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
+            Try
+                Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
         End Try
 
         If IO.File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
@@ -787,7 +792,12 @@ Partial Public Class frmCmd_F08
             Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
-            Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
+            Try
+                Cambia_Imagen_Pag(Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
 
         End Try
         intNumCmd = 0

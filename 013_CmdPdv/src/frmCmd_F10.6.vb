@@ -214,13 +214,18 @@ Partial Public Class frmCmd_F10
         Try
 
             ' The first two characters of the current directory are used as the drive, for example
-            ' "C:". If the fallback image is also missing, its exception is not caught.
+            ' "C:". If the fallback image is also missing, the error is logged.
             Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
 
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
 
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+            Try
+                Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " + ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
 
         End Try
         ' The page change is logged only while this debug file exists.
@@ -237,7 +242,12 @@ Partial Public Class frmCmd_F10
 
         Catch ex As Exception
 
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+            Try
+                Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+            Catch ex2 As Exception
+                strMsgLog = "ERROR F10 Imagen Boton Pagina - " + ex2.Message.ToString
+                Grabar_ErrLog(strMsgLog)
+            End Try
 
         End Try
         intNumCmd = 0

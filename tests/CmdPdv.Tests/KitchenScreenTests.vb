@@ -1,4 +1,4 @@
-' 013 CmdPdv: the F08, F10 and F20 kitchen screens as the cook uses them: the recall (Consulta) with nothing
+' 013 CmdPdv: the F05, F06, F08, F10 and F20 kitchen screens as the cook uses them: the recall (Consulta) with nothing
 ' bumped yet, a stray bump bar frame, paging back and forth, a later page after an order is served elsewhere,
 ' and an order left waiting for days. Each test begins behind Form1's licence check (Behind.SetStation) and
 ' opens the form itself.
@@ -29,8 +29,10 @@ Public Class KitchenScreenTests
     End Function
 
     Private Shared Function Open(format As Integer) As Form
-        ' As Form1 does by PdvImp_Fmt: 2 F08, 3 F10, 4 F20.
+        ' As Form1 does by PdvImp_Fmt: 0 F05, 1 F06, 2 F08, 3 F10, 4 F20.
         Select Case format
+            Case 0 : Return New CmdPdv.frmCmd_F05
+            Case 1 : Return New CmdPdv.frmCmd_F06
             Case 2 : Return New CmdPdv.frmCmd_F08
             Case 3 : Return New CmdPdv.frmCmd_F10
             Case Else : Return New CmdPdv.frmCmd_F20
@@ -42,6 +44,8 @@ Public Class KitchenScreenTests
     End Function
 
     <Theory>
+    <InlineData(0, "80")>
+    <InlineData(1, "81")>
     <InlineData(2, "62")>
     <InlineData(3, "63")>
     <InlineData(4, "64")>
@@ -139,6 +143,8 @@ Public Class KitchenScreenTests
                    End Sub)
     End Sub
     <Theory>
+    <InlineData(0, "82", 5)>
+    <InlineData(1, "83", 6)>
     <InlineData(2, "72", 8)>
     <InlineData(3, "73", 10)>
     Public Sub A_later_page_drops_an_order_served_elsewhere_from_its_slots(format As Integer, station As String, perPage As Integer)

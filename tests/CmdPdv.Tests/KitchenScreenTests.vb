@@ -119,7 +119,7 @@ Public Class KitchenScreenTests
     <Theory>
     <InlineData(2, "69")>
     <InlineData(3, "70")>
-    <InlineData(4, "71")>
+    <InlineData(4, "76")>
     Public Sub An_order_waiting_over_99_hours_is_shown_overdue(format As Integer, station As String)
         Queue(station, "903", DateTime.Now.AddDays(-5), "BIRRIA")
         SetStation(fx, station)
@@ -145,8 +145,8 @@ Public Class KitchenScreenTests
     <Theory>
     <InlineData(0, "82", 5)>
     <InlineData(1, "83", 6)>
-    <InlineData(2, "72", 8)>
-    <InlineData(3, "73", 10)>
+    <InlineData(2, "77", 8)>
+    <InlineData(3, "78", 10)>
     Public Sub A_later_page_drops_an_order_served_elsewhere_from_its_slots(format As Integer, station As String, perPage As Integer)
         Dim cves As New List(Of Integer)
         For n = 1 To perPage + 2

@@ -69,6 +69,7 @@ Public Class frmPdv_GruposPlu
     Dim intTamLetX As Integer
     Dim intCRI As Integer
     Dim bLoad As Boolean = True
+    Dim bolGrabado As Boolean
 
     Private Sub frmPdv_AltaMotivosCanc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
@@ -112,6 +113,8 @@ Public Class frmPdv_GruposPlu
             ' The Plu and catalog grids are enabled only for a group that already exists, because
             ' links need a stored group key.
             If bolExiste Then
+                strCveGpo = txtCve.Text
+                Exhibe_Plus()
                 CortarToolStripButton.Enabled = True
                 grdPlu.Enabled = True
                 grdCat.Enabled = True
@@ -199,7 +202,7 @@ Public Class frmPdv_GruposPlu
         Try
             strCveGpo = davGpo.Item(grdGpo.CurrentRowIndex)("aCve")
         Catch ex As Exception
-            strCveZon = ""
+            strCveGpo = ""
         End Try
         If strCveGpo <> "" Then
             Exhibe_Plus()
@@ -315,7 +318,7 @@ Public Class frmPdv_GruposPlu
                     strMsg = txtCve.Text & " " & txtDes.Text
                     strTipo = "M"
                     strActividad = "Modificación grupo:  " & strMsg
-                    Registra_seguridad()
+                    If bolGrabado Then Registra_seguridad()
                     Beep()
                 Else
                     bolExiste = True
@@ -326,7 +329,7 @@ Public Class frmPdv_GruposPlu
                     strMsg = txtCve.Text & " " & txtDes.Text
                     strTipo = "A"
                     strActividad = "Alta grupo:  " & strMsg
-                    Registra_seguridad()
+                    If bolGrabado Then Registra_seguridad()
                     Beep()
                 End If
             Catch ex As Exception
@@ -351,6 +354,7 @@ Public Class frmPdv_GruposPlu
             dapGpo.DeleteCommand = New SqlClient.SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
             Actualiza_datos()
+            If bolGrabado Then
             ' eliminar de pdvGpl
             strGpo = "DELETE PdvGpl WHERE PdvGpl_Gpo = " & PreparaStr(txtCve.Text)
             dapGpo.DeleteCommand = New SqlClient.SqlCommand(strGpo, cnnBDGpo)
@@ -361,20 +365,23 @@ Public Class frmPdv_GruposPlu
             strActividad = "Borrar grupo:  " & strMsg
             Registra_seguridad()
             Beep()
+            End If
         End If
         Inicializar_Campos()
         Exhibe_grid()
     End Sub
     ''' <summary>
-    ''' Runs whatever strDatos holds. Errors are shown and not passed on, so callers go on to log
-    ''' the audit entry and reload either way.
+    ''' Runs whatever strDatos holds. Errors are shown and not passed on; bolGrabado tells callers
+    ''' whether the statement ran, and they reload either way.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolGrabado = False
         Try
             cnnBDGpo.ConnectionString = modstrcnnBDPdv
             cnnBDGpo.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDGpo)
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -443,7 +450,7 @@ Public Class frmPdv_GruposPlu
         strMsg = "Grupo " + strCveGpo + "  Plu " + strCvePlu
         strTipo = "B"
         strActividad = "Borra plu:  " & strMsg
-        Registra_seguridad()
+        If bolGrabado Then Registra_seguridad()
         Beep()
         ' The list is reloaded only when a group is selected.
         If strCveGpo <> "" Then
@@ -478,7 +485,7 @@ Public Class frmPdv_GruposPlu
                 strMsg = "Grupo " + strCveGpo + "  Plu " + strCvePlu
                 strTipo = "A"
                 strActividad = "Asignar Plu:  " & strMsg
-                Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
                 If strCveGpo <> "" Then
                     Exhibe_Plus()
                 End If

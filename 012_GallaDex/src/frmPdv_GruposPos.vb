@@ -50,6 +50,7 @@ Public Class frmPdv_GruposPos
     Dim cmdDatos As New SqlCommand
     Dim Respuesta As Object
     Dim bolExiste As Boolean
+    Dim bolError As Boolean
     Dim intI As Integer
     Dim intK As Integer
     Dim intSum As Integer
@@ -211,7 +212,7 @@ Public Class frmPdv_GruposPos
             ' Shows the members of the current group row after a reload.
             strCveGpo = davGpo.Item(grdGpo.CurrentRowIndex)("aCve")
         Catch ex As Exception
-            strCveZon = ""
+            strCveGpo = ""
         End Try
         If strCveGpo <> "" Then
             Exhibe_Pos()
@@ -321,7 +322,7 @@ Public Class frmPdv_GruposPos
                     'Historia y Seguridad
                     strTipo = "M"
                     strActividad = "Modificación grupo:  " & strMsg
-                    Registra_seguridad()
+                    If Not bolError Then Registra_seguridad()
                     Beep()
                 Else
                     ' Marks the group as existing, so another save before a reset would update the
@@ -335,7 +336,7 @@ Public Class frmPdv_GruposPos
                     'Historia y Seguridad
                     strTipo = "A"
                     strActividad = "Alta grupo:  " & strMsg
-                    Registra_seguridad()
+                    If Not bolError Then Registra_seguridad()
                     Beep()
                 End If
             Catch myerror As Exception
@@ -364,6 +365,7 @@ Public Class frmPdv_GruposPos
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
             Actualiza_datos()
+            Dim bolErrGpo As Boolean = bolError
             strGpo = "DELETE PdvGpp WHERE PdvGpp_Gpo = " & PreparaStr(txtCve.Text)
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
@@ -372,7 +374,7 @@ Public Class frmPdv_GruposPos
             'Historia y Seguridad
             strTipo = "B"
             strActividad = "Borrar grupo:  " & strMsg
-            Registra_seguridad()
+            If Not bolErrGpo Then Registra_seguridad()
             Beep()
         End If
         Inicializar_Campos()
@@ -380,16 +382,18 @@ Public Class frmPdv_GruposPos
     End Sub
 
     ''' <summary>
-    ''' Runs strDatos on cnnBDGpo. Errors are shown here and not rethrown, so callers carry on to
-    ''' their security log entry either way.
+    ''' Runs strDatos on cnnBDGpo. Errors are shown here and not rethrown; bolError tells callers
+    ''' whether to write their security log entry.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDGpo.ConnectionString = modstrcnnBDPdv
             cnnBDGpo.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDGpo)
             cmdDatos.ExecuteNonQuery()
         Catch myerror As Exception
+            bolError = True
             MessageBox.Show(myerror.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -473,7 +477,7 @@ Public Class frmPdv_GruposPos
         'Historia y Seguridad
         strTipo = "B"
         strActividad = "Borra Pos:  " & strMsg
-        Registra_seguridad()
+        If Not bolError Then Registra_seguridad()
         Beep()
         If strCveGpo <> "" Then
             Exhibe_Pos()
@@ -513,7 +517,7 @@ Public Class frmPdv_GruposPos
                 'Historia y Seguridad
                 strTipo = "A"
                 strActividad = "Asignar Pos:  " & strMsg
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
                 If strCveGpo <> "" Then
                     Exhibe_Pos()
                 End If

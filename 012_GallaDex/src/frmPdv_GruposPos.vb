@@ -360,12 +360,12 @@ Public Class frmPdv_GruposPos
         ' DialogResult.Yes and MsgBoxResult.Yes share the value 6, so the comparison holds.
         If Respuesta = MsgBoxResult.Yes Then
             ' The group row and its PdvGpp members are removed by two separate statements, each on
-            ' its own open and close of the connection.
+            ' its own open and close of the connection; the members only once the group row is gone.
             strGpo = "DELETE PdvGpo WHERE PdvGpo_Cve = " & PreparaStr(txtCve.Text)
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
             Actualiza_datos()
-            Dim bolErrGpo As Boolean = bolError
+            If Not bolError Then
             strGpo = "DELETE PdvGpp WHERE PdvGpp_Gpo = " & PreparaStr(txtCve.Text)
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
@@ -374,8 +374,9 @@ Public Class frmPdv_GruposPos
             'Historia y Seguridad
             strTipo = "B"
             strActividad = "Borrar grupo:  " & strMsg
-            If Not bolErrGpo Then Registra_seguridad()
+            Registra_seguridad()
             Beep()
+            End If
         End If
         Inicializar_Campos()
         Exhibe_grid()

@@ -146,11 +146,12 @@ Public Class frmPdv_ModifPrecios
                         If Len(strPluX) = 5 Then
                             Actualizar_Grid()
                             grdPlu.UnSelect(grdPlu.CurrentRowIndex)
-                            ' At the last row the end-of-list message is shown before the cursor
-                            ' is moved on.
+                            ' At the last row the end-of-list message is shown and the cursor
+                            ' stays on that row.
                             If grdPlu.CurrentRowIndex = davPlu.Count - 1 Then
                                 Beep()
                                 MessageBox.Show("Fin de lista...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                Exit Sub
                             End If
                             grdPlu.CurrentRowIndex = grdPlu.CurrentRowIndex + 1
                             grdPlu.Select(grdPlu.CurrentRowIndex)
@@ -1080,9 +1081,9 @@ Public Class frmPdv_ModifPrecios
         Catch ex As Exception
             decTcNvo = 1
         End Try
-        ' Only a value of exactly 1 is refused. Text that fails to convert, including an empty
+        ' A value of 1 or less is refused. Text that fails to convert, including an empty
         ' box, is treated as 1 and refused too.
-        If decTcNvo = 1 Then
+        If decTcNvo <= 1 Then
             Beep()
             MessageBox.Show("Debe ingresar un nuevo tipo de cambio > 1.00", "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -1101,7 +1102,7 @@ Public Class frmPdv_ModifPrecios
             ' Reads aPre1 to aPre6 and writes the results only to aPrk1 to aPrk6 and the
             ' PdvPlu_Prk columns. The aPre columns and tables 7 to 9 stay unchanged, so the new
             ' prices appear in the grid only after the temporary tables are loaded.
-            intMaxOpc = davPlu.Count  ' Inicializar el maximo de optaciones
+            pbar1.Maximum = davPlu.Count  ' Inicializar el maximo de la barra de progreso
             cnnBDPlu.ConnectionString = modstrcnnBDPdv
             cnnBDPlu.Open()
             ' Actualización de precios

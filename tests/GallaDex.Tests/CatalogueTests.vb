@@ -264,6 +264,14 @@ Public Class CatalogueTests
         Assert.True(Not IsDBNull(t.Rows(0)(0)), "no temporary price; messages: " & String.Join(" | ", seen))
         Assert.Equal(12.5D, CDec(t.Rows(0)(0)))
         Assert.Equal(10D, CDec(t.Rows(0)(1)))
+        ' A new exchange rate of 0 is refused (confirmed, it would turn every temporary price to 0).
+        seen = OnScreen(Of GallaDex.frmPdv_ModifPrecios)(fx,
+            Sub(frm)
+                Typed(frm, "txtTcNvo", "0")
+                CallPrivate(frm, "btnActPreTc_Click", Nothing, EventArgs.Empty)
+            End Sub, confirm:=True)
+        Assert.Contains(seen, Function(m) m.Contains("Debe ingresar un nuevo tipo de cambio"))
+        Assert.Equal(12.5D, CDec(fx.Db.Table("BDPdv", "SELECT PdvPlu_Prk1 FROM PdvPlu WHERE PdvPlu_Cve = '60001'").Rows(0)(0)))
     End Sub
 
     ''' <summary>Writes a CSV of the import's own format in a fresh folder and returns its path.</summary>

@@ -341,6 +341,18 @@ Public Class ParameterChildTests
         WithScreen(Of GallaDex.frmPdv_VentasAnoAnt)(seen, {}, Sub(frm) reread = Member(Of TextBox)(frm, "txtUltAno").Text)
         Assert.Equal({"1250000.50|85"}, Rows(fx.Db, "SELECT PdvPrm_VtaUltAno, PdvPrm_MaxPer FROM PdvPrm WHERE PdvPrm_Cve = '0001'"))
         Assert.Equal("1,250,000.50", reread)
+        ' The same under a culture whose decimal separator is a comma.
+        WithScreen(Of GallaDex.frmPdv_VentasAnoAnt)(seen, {}, Sub(frm)
+                                                                   Dim before = Threading.Thread.CurrentThread.CurrentCulture
+                                                                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+                                                                   Try
+                                                                       Member(Of TextBox)(frm, "txtUltAno").Text = "980.000,25"
+                                                                       Member(Of ToolStripButton)(frm, "GuardarToolStripButton").PerformClick()
+                                                                   Finally
+                                                                       Threading.Thread.CurrentThread.CurrentCulture = before
+                                                                   End Try
+                                                               End Sub)
+        Assert.Equal({"980000.25|85"}, Rows(fx.Db, "SELECT PdvPrm_VtaUltAno, PdvPrm_MaxPer FROM PdvPrm WHERE PdvPrm_Cve = '0001'"))
         Assert.Empty(seen)
     End Sub
 
@@ -389,8 +401,8 @@ Public Class ParameterChildTests
 
     <Fact>
     Public Sub A_group_takes_a_PLU_once()
-        Exec(fx.Db, "DELETE PdvGpo WHERE PdvGpo_Cve = '031'")
-        Exec(fx.Db, "DELETE PdvGpl WHERE PdvGpl_Gpo = '031'")
+        Exec(fx.Db, "DELETE PdvGpo WHERE PdvGpo_Cve IN ('031', '032')")
+        Exec(fx.Db, "DELETE PdvGpl WHERE PdvGpl_Gpo IN ('031', '032')")
         Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = '31001'")
         Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Pre1, PdvPlu_Tab, PdvPlu_Mod, PdvPlu_Vec, PdvPlu_Inv, PdvPlu_TabIva) VALUES ('31001', 'LIMONADA', 'LIMONADA', 30, '001', '0', @p0, 0, '1')", StrDup(100, "0"))
         Dim seen As New List(Of String)
@@ -408,9 +420,16 @@ Public Class ParameterChildTests
                                                                 cat.CurrentRowIndex = Enumerable.Range(0, davCat.Count).First(Function(i) CStr(davCat(i)("aCve")).Trim() = "31001")
                                                                 CallPrivate(frm, "grdCat_Click", cat, EventArgs.Empty)
                                                                 CallPrivate(frm, "grdCat_Click", cat, EventArgs.Empty)
+                                                                ' Nuevo, then another group's key typed (not picked in the grid): the PLU goes to that group.
+                                                                Exec(fx.Db, "INSERT INTO PdvGpo (PdvGpo_Cve, PdvGpo_Des) VALUES ('032', 'POSTRES')")
+                                                                Member(Of ToolStripButton)(frm, "NuevoToolStripButton").PerformClick()
+                                                                Member(Of TextBox)(frm, "txtCve").Text = "032"
+                                                                cat.CurrentRowIndex = Enumerable.Range(0, davCat.Count).First(Function(i) CStr(davCat(i)("aCve")).Trim() = "31001")
+                                                                CallPrivate(frm, "grdCat_Click", cat, EventArgs.Empty)
                                                             End Sub)
         Assert.Equal({"031|BEBIDAS"}, Rows(fx.Db, "SELECT PdvGpo_Cve, PdvGpo_Des FROM PdvGpo WHERE PdvGpo_Cve = '031'"))
         Assert.Equal({"31001"}, Rows(fx.Db, "SELECT PdvGpl_Plu FROM PdvGpl WHERE PdvGpl_Gpo = '031'"))
+        Assert.Equal({"31001"}, Rows(fx.Db, "SELECT PdvGpl_Plu FROM PdvGpl WHERE PdvGpl_Gpo = '032'"))
         Assert.Equal({"No autorizado..: OK"}, seen)
     End Sub
 

@@ -353,6 +353,9 @@ Public Class PriceCatalogueTests
         Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Vec = @p0 WHERE PdvPlu_Vec IS NULL", StrDup(150, "0"))
         NewPlu("10601", "ENSALADA CESAR", 80D)
         NewPlu("88601", "COMBO FAMILIAR", 300D)
+        ' A PLU without a vector, after 10601: it is passed over, not given 10601's vector.
+        NewPlu("10602", "ENSALADA VERDE", 70D)
+        Exec(fx.Db, "UPDATE PdvPlu SET PdvPlu_Vec = NULL WHERE PdvPlu_Cve = @p0", "10602")
         Dim seen = OnScreen(Of GallaDex.frmPdv_AltaPlu)(fx,
             Sub(frm) Run(frm, "PlataformaToolStripButton2_Click"), confirm:=True,
             dialogs:=Dialog("frmPdv_Plataformas",
@@ -367,6 +370,9 @@ Public Class PriceCatalogueTests
         Assert.Contains(seen, Function(s) s.Contains("Debe asignar una plataforma"))
         Assert.True(Mid(Str("SELECT PdvPlu_Vec FROM PdvPlu WHERE PdvPlu_Cve = @p0", "10601"), 104, 4) = "0010", "platform 3 of 10601" & Said(seen))
         Assert.Equal(StrDup(150, "0"), Str("SELECT PdvPlu_Vec FROM PdvPlu WHERE PdvPlu_Cve = @p0", "88601"))
+        Dim vec10602 = Str("SELECT PdvPlu_Vec FROM PdvPlu WHERE PdvPlu_Cve = @p0", "10602")
+        Exec(fx.Db, "DELETE PdvPlu WHERE PdvPlu_Cve = @p0", "10602")
+        Assert.True(vec10602 Is Nothing, "10602 got the vector " & vec10602 & Said(seen))
     End Sub
 
     <Fact>

@@ -345,7 +345,7 @@ Public Class frmPdv_ModifPrecios
         ' The trailing "*" makes the LIKE a starts-with match on aNomL. PreparaStr doubles single
         ' quotes, so a name with an apostrophe does not break the filter expression. The filter is
         ' applied only when the box is not empty.
-        strFilNombre = "(aNomL LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNomL LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         ' Asignar criterio final de filtro

@@ -204,6 +204,9 @@ Public Class DisplayFormsTests
     <Theory>
     <InlineData(0, "73")>
     <InlineData(1, "74")>
+    <InlineData(2, "84")>
+    <InlineData(3, "85")>
+    <InlineData(4, "86")>
     Public Sub Bump_while_the_server_is_unreachable_keeps_the_order_and_the_screen(format As Integer, station As String)
         Dim a = Queue(station, "921", "1", "TAMALES")
         SetStation(fx, station)

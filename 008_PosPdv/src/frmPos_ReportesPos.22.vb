@@ -45,15 +45,11 @@ Partial Public Class frmPos_ReportesPos
 
         'Asigna fecha de reporte
         mdatFecVta = dtpFec.Value.Date
-        ' Month and day are zero-padded, so month 3 gives "03" and the string is always eight
-        ' digits in yyyymmdd order; database, zip and folder names are all built from it.
-        strFechaBK = dtpFec.Value.Year & Format(dtpFec.Value.Month, "00") & Format(dtpFec.Value.Day, "00")
 
-        'Configura conexion  
-        Asignar_conexion()
         Try
             ' Detach and delete run only when datFecSel is not today; their errors are ignored so
-            ' a database that is not attached does not stop the restore.
+            ' a database that is not attached does not stop the restore. The detach still names
+            ' the copy restored last.
             If Today.Date.ToShortDateString <> datFecSel.Date.ToShortDateString Then
                 Separar_BD()
                 Borrar_Bd()
@@ -75,6 +71,8 @@ Partial Public Class frmPos_ReportesPos
                 strPathVentaRes = "\\" & mServerPos & "\c" & "\JalsaRo\BDBak"
         End Select
 
+        ' Month and day are zero-padded, so month 3 gives "03" and the string is always eight
+        ' digits in yyyymmdd order; database, zip and folder names are all built from it.
         strFechaBK = dtpFec.Value.Year & Format(dtpFec.Value.Month, "00") & Format(dtpFec.Value.Day, "00")
         strBKaaaammdd = "BK" & strFechaBK & ".zip"
         strAno = dtpFec.Value.Year.ToString()

@@ -493,6 +493,7 @@ Partial Public Class frmPos_ReportesPos
                 davGpo = dasGpo.Tables("tabGpo").DefaultView
             End If
         Catch ex As Exception
+            davGpo = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()

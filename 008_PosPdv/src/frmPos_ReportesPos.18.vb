@@ -438,8 +438,8 @@ Partial Public Class frmPos_ReportesPos
 
     Private Sub Leer_InsumoCuant()
         Try
-            ' Both values are reset first so a missing or failed read means a new row starting
-            ' from zero.
+            ' Both values are reset first so a missing row means a new row starting from zero. A
+            ' failed read is passed on, so the caller skips that ingredient.
             decCanA = 0
             bolExisteIns = False
             strInsC = "SELECT * FROM OpeCua  WHERE OpeCua_Cve = " & PreparaStr(strCveInsC)
@@ -461,6 +461,7 @@ Partial Public Class frmPos_ReportesPos
                 bolExisteIns = True
             End If
         Catch ex As Exception
+            Throw
         Finally
             cmdInsC.Dispose()
             dapInsC.Dispose()

@@ -387,9 +387,9 @@ Partial Public Class frmPos_ReportesPos
                     strCveInsC = strClavePos & strClaveIns & strClaveAlm
                     Leer_InsumoCuant()
                     If bolExisteIns = True Then
-                        ' A zero yield factor stores a quantity of 0 instead of dividing by zero.
+                        ' A zero yield factor keeps the stored quantity instead of dividing by zero.
                         If decFar = 0 Then
-                            decCanIns = 0
+                            decCanIns = decCanA
                         Else
                             ' The sub-recipe quantity is scaled by the sold count, the sub-recipe
                             ' amount per plate and waste, then divided by the yield factor. With 2

@@ -158,8 +158,9 @@ Partial Public Class frmPos_ReportesPos
             Try
                 ' Any of these flags (aVec characters 22, 30, 40, 41 or 102, 1-based) or a key
                 ' starting with "888" makes both the description and the long name show the short
-                ' name. A NULL in any tested column throws, and that row is left unchanged.
-                If Mid$(davCdx(intI)("aVec"), 22, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 30, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 40, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 41, 1) = "1" Or Mid$(davCdx(intI)("aCve"), 1, 3) = "888" Or Mid$(davCdx(intI)("aVec"), 102, 1) = "1" Then
+                ' name. A NULL vector reads as all flags off; a NULL key throws, and that row is left
+                ' unchanged.
+                If Mid$(strVecPlu, 22, 1) = "1" Or Mid$(strVecPlu, 30, 1) = "1" Or Mid$(strVecPlu, 40, 1) = "1" Or Mid$(strVecPlu, 41, 1) = "1" Or Mid$(davCdx(intI)("aCve"), 1, 3) = "888" Or Mid$(strVecPlu, 102, 1) = "1" Then
                     davCdx(intI)("aDes") = davCdx(intI)("aNomC")
                     davCdx(intI)("aNomL") = davCdx(intI)("aNomC")
                 Else
@@ -181,7 +182,7 @@ Partial Public Class frmPos_ReportesPos
 
             'Revisar si se debe cambiar la descripción del Plu para Exhibir...
             Try
-                If Mid$(davCdx(intI)("aVec"), 22, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 30, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 40, 1) = "1" Or Mid$(davCdx(intI)("aVec"), 41, 1) = "1" Or Mid$(davCdx(intI)("aCve"), 1, 3) = "888" Or Mid$(davCdx(intI)("aVec"), 102, 1) = "1" Then
+                If Mid$(strVecPlu, 22, 1) = "1" Or Mid$(strVecPlu, 30, 1) = "1" Or Mid$(strVecPlu, 40, 1) = "1" Or Mid$(strVecPlu, 41, 1) = "1" Or Mid$(davCdx(intI)("aCve"), 1, 3) = "888" Or Mid$(strVecPlu, 102, 1) = "1" Then
                     davCdx(intI)("aDes") = davCdx(intI)("aNomC")
                     davCdx(intI)("aNomL") = davCdx(intI)("aNomC")
                 Else

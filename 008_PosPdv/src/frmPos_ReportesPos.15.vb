@@ -270,7 +270,7 @@ Partial Public Class frmPos_ReportesPos
         ' run while this connection is open.
         cnnBDOpe.Open()
 
-
+        Try
         Leer_Vec()
 
         mSuc = mSuc
@@ -283,10 +283,12 @@ Partial Public Class frmPos_ReportesPos
 
         Cuantificar_Vta()
 
+        Finally
         cnnBDOpe.Close()
         ' The connection is disposed here, so every call must set the connection string and open
         ' it again.
         cnnBDOpe.Dispose()
+        End Try
 
     End Sub
 

@@ -153,6 +153,7 @@ Partial Public Class frmPos_ReportesPos
         If davPlus.Count > 0 Then
             ' The four connections are opened once for the whole loop and only when there are sold
             ' rows. The read and write helpers below depend on them being open.
+            Try
             cnnBDOpeInsRec.ConnectionString = modstrcnnBDOpe
             cnnBDOpeInsRec.Open()
             cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
@@ -184,6 +185,7 @@ Partial Public Class frmPos_ReportesPos
                     Cuantifica_Receta()
                 End If
             Next
+            Finally
             cnnBDOpeInsRec.Dispose()
             cnnBDOpeInsRec.Close()
             cnnBDOpeBas.Dispose()
@@ -192,6 +194,7 @@ Partial Public Class frmPos_ReportesPos
             cnnBDOpeInsBas.Close()
             cnnBDOpeInsC.Dispose()
             cnnBDOpeInsC.Close()
+            End Try
         End If
         pbar1.Visible = False
     End Sub

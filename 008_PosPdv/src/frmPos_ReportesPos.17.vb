@@ -322,6 +322,7 @@ Partial Public Class frmPos_ReportesPos
     Private Sub Cargar_Existencia()
         ' With no rows no connection is opened and the progress bar is not touched.
         If davCdx.Count > 0 Then
+            Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv
             cnnBDSum.Open()
             cnnBDPlu.ConnectionString = modstrcnnBDPdv
@@ -389,6 +390,7 @@ Partial Public Class frmPos_ReportesPos
             Next
             ' Connections are closed only after the whole loop, so every row shares the same open
             ' connections.
+            Finally
             cnnBDSum.Close()
             cnnBDSum.Dispose()
             cnnBDPlu.Close()
@@ -397,12 +399,14 @@ Partial Public Class frmPos_ReportesPos
             cnnBDOpe.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
+            End Try
             pbar1.Visible = False
         End If
     End Sub
 
     Private Sub Cargar_Existencia2()
         If davCdx.Count > 0 Then
+            Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv
             cnnBDSum.Open()
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -457,12 +461,14 @@ Partial Public Class frmPos_ReportesPos
                 Catch ex As Exception
                 End Try
             Next
+            Finally
             cnnBDSum.Close()
             cnnBDSum.Dispose()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
+            End Try
             pbar1.Visible = False
         End If
     End Sub

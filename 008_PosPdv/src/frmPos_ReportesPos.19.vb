@@ -310,7 +310,7 @@ Partial Public Class frmPos_ReportesPos
                     strSum = "SET DATEFIRST 1; SELECT  AnvVtaTot_Fecha AS avtFecha, AnvVtaTot_Importe AS avtImp, { fn WEEK(AnvVtaTot_Fecha) } AS avtDia FROM AnvVtaTot"
 
                     ' Fills davSum from strSum; the week sums below depend on it. If the fill
-                    ' fails, davSum keeps the rows of the previous call.
+                    ' fails, davSum is an empty view.
                     Exhibe_Vtas()
 
                     ' FirstWeekOfYear.Jan1 makes week 1 the week containing 1 January, e.g. 8
@@ -448,6 +448,7 @@ Partial Public Class frmPos_ReportesPos
             End If
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davSum = New DataView(New DataTable())
         Finally
             dapSum.Dispose()
             dasSum.Dispose()

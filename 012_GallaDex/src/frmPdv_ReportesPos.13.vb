@@ -118,6 +118,7 @@ Partial Public Class frmPdv_ReportesPos
             'Apert BDs
 
 
+            Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv
             cnnBDSum.Open()
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -193,6 +194,7 @@ Partial Public Class frmPdv_ReportesPos
 
             Next
 
+            Finally
             'Cierra BDs
             cnnBDSum.Close()
             cnnBDSum.Dispose()
@@ -200,6 +202,7 @@ Partial Public Class frmPdv_ReportesPos
             cnnBDOpe.Dispose()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
+            End Try
             pbar1.Visible = False
         End If
     End Sub

@@ -28,11 +28,11 @@ Partial Public Class frmPdv_BotonesBase
                 Catch excepcion As Exception
                 End Try
                 Try
-                    ' Index -1 (no choice) and index 0 leave strAdj as it was. The button then
-                    ' keeps its previous colour or image, and that same value is what
-                    ' Actualizar_Boton later saves.
+                    ' Index -1 (no choice) leaves strAdj as it was. The button then keeps its
+                    ' previous colour or image, and that same value is what Actualizar_Boton
+                    ' later saves.
                     Select Case cmbWebColor.SelectedIndex
-                        Case -1, 0
+                        Case -1
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select
@@ -119,7 +119,7 @@ Partial Public Class frmPdv_BotonesBase
                 End Try
                 Try
                     Select Case cmbWebColor.SelectedIndex
-                        Case -1, 0
+                        Case -1
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select
@@ -187,7 +187,7 @@ Partial Public Class frmPdv_BotonesBase
                 End Try
                 Try
                     Select Case cmbWebColor.SelectedIndex
-                        Case -1, 0
+                        Case -1
                         Case Else
                             strAdj = cmbWebColor.SelectedItem
                     End Select

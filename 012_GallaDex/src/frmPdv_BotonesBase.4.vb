@@ -14,7 +14,7 @@ Partial Public Class frmPdv_BotonesBase
         'dato 1: pantalla, dato 2: numero de boton
         intTab = cmbPan.SelectedIndex
         ' Read here as well as inside the Try so that intNegBla is current for Actualizar_Boton
-        ' even when the image load throws before the later read.
+        ' even when a step before the later read throws.
         intNegBla = cmbNegBla.SelectedIndex
         Select Case intPan
             Case 0
@@ -54,10 +54,13 @@ Partial Public Class frmPdv_BotonesBase
                             intB1(intBtn).BackColor = System.Drawing.Color.Empty
                         End Try
                     Else
-                        ' Image.FromFile throws on a missing or unreadable file. That jumps to the
-                        ' outer Catch and skips the text colour and font steps, but the caption
-                        ' below still runs. The file stays locked while the image is in use.
-                        intB1(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        ' A missing or unreadable file leaves no image; the text colour, font and
+                        ' caption still apply. The file stays locked while the image is in use.
+                        Try
+                            intB1(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        Catch excepcion As Exception
+                            intB1(intBtn).BackgroundImage = Nothing
+                        End Try
                     End If
                     Try
                         intNegBla = cmbNegBla.SelectedIndex
@@ -136,7 +139,11 @@ Partial Public Class frmPdv_BotonesBase
                             intB2(intBtn).BackColor = System.Drawing.Color.Empty
                         End Try
                     Else
-                        intB2(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        Try
+                            intB2(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        Catch excepcion As Exception
+                            intB2(intBtn).BackgroundImage = Nothing
+                        End Try
                     End If
                     Try
                         intNegBla = cmbNegBla.SelectedIndex
@@ -204,7 +211,11 @@ Partial Public Class frmPdv_BotonesBase
                             intB3(intBtn).BackColor = System.Drawing.Color.Empty
                         End Try
                     Else
-                        intB3(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        Try
+                            intB3(intBtn).BackgroundImage = System.Drawing.Image.FromFile(strAdj)
+                        Catch excepcion As Exception
+                            intB3(intBtn).BackgroundImage = Nothing
+                        End Try
                     End If
                     Try
                         intNegBla = cmbNegBla.SelectedIndex

@@ -9,8 +9,13 @@ Imports System.Windows.Forms
 Partial Public Class frmPdv_BotonesBase
     Inherits System.Windows.Forms.Form
 
+    ' intExhBot is 1 only while the stored buttons are shown, so the colour handler keeps the
+    ' stored label setting.
+    Dim intExhBot As Integer
+
     Private Sub Exhibir_Botones()
         Leer_BtnBas()
+        intExhBot = 1
         For intI = 0 To davBas.Count - 1
             Try
                 intPan = davBas.Item(intI).Item("aTab")
@@ -61,6 +66,7 @@ Partial Public Class frmPdv_BotonesBase
             End Select
             Asignar_BotonPan()
         Next
+        intExhBot = 0
 
     End Sub
     Private Sub Leer_BtnBas()
@@ -345,7 +351,10 @@ Partial Public Class frmPdv_BotonesBase
         If Me.cmbWebColor.SelectedIndex <> -1 Then
             Me.btnImg.BackgroundImage = Nothing
             Me.btnImg.BackColor = System.Drawing.Color.FromName(CStr(Me.cmbWebColor.Items(Me.cmbWebColor.SelectedIndex)))
-            Me.chkTxt.Checked = True
+            ' During the initial load the stored setting is kept.
+            If intExhBot = 0 Then
+                Me.chkTxt.Checked = True
+            End If
         End If
     End Sub
 

@@ -404,9 +404,13 @@ Partial Public Class frmPdv_MenuPrincipal
             Dim SmtpMail As New System.Net.Mail.SmtpClient(mSvrSmtp, CInt(Val(mPtoSmtp)))
             SmtpMail.Credentials = New System.Net.NetworkCredential(mDeEmi, mPswEmi)
             SmtpMail.EnableSsl = (Val(mSegSmtp) <> 1)
-            SmtpMail.Send(MyMail)
-            bolInter = True
-            MyMail.Attachments.Dispose()
+            Try
+                SmtpMail.Send(MyMail)
+                bolInter = True
+                MyMail.Attachments.Dispose()
+            Catch ex As Exception
+                MyMail.Attachments.Dispose()
+            End Try
         Catch ex As Exception
         End Try
     End Sub

@@ -475,18 +475,18 @@ Partial Public Class frmPdv_AltaEnrutamiento
     End Sub
     Private Sub Ejecuta_Proceso()
         'Preparar las cadenas de filtrado
-        strFilPos = "(aPos LIKE " & PreparaStr(txtPosF.Text & "*") & ")"
-        strFilPlu = "(aPlu LIKE " & PreparaStr(txtPluF.Text & "*") & ")"
-        strFilImp = "(aImp LIKE " & PreparaStr(txtImpF.Text & "*") & ")"
-        strFilImp2 = "(aImp2 LIKE " & PreparaStr(txtImpF2.Text & "*") & ")"
+        strFilPos = "(aPos LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtPosF.Text) & "*") & ")"
+        strFilPlu = "(aPlu LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtPluF.Text) & "*") & ")"
+        strFilImp = "(aImp LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtImpF.Text) & "*") & ")"
+        strFilImp2 = "(aImp2 LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtImpF2.Text) & "*") & ")"
         ' aVecImp holds the five additional printer codes as three-character slices starting every
         ' five characters, at offsets 1, 6, 11, 16 and 21; txtIa1 to txtIa5 map to those slices in
         ' order.
-        strFilIa1 = "(SUBSTRING(aVecImp, 1, 3) LIKE " & PreparaStr(txtIa1.Text & "*") & ")"
-        strFilIa2 = "(SUBSTRING(aVecImp, 6, 3) LIKE " & PreparaStr(txtIa2.Text & "*") & ")"
-        strFilIa3 = "(SUBSTRING(aVecImp, 11, 3) LIKE " & PreparaStr(txtIa3.Text & "*") & ")"
-        strFilIa4 = "(SUBSTRING(aVecImp, 16, 3) LIKE " & PreparaStr(txtIa4.Text & "*") & ")"
-        strFilIa5 = "(SUBSTRING(aVecImp, 21, 3) LIKE " & PreparaStr(txtIa5.Text & "*") & ")"
+        strFilIa1 = "(SUBSTRING(aVecImp, 1, 3) LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtIa1.Text) & "*") & ")"
+        strFilIa2 = "(SUBSTRING(aVecImp, 6, 3) LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtIa2.Text) & "*") & ")"
+        strFilIa3 = "(SUBSTRING(aVecImp, 11, 3) LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtIa3.Text) & "*") & ")"
+        strFilIa4 = "(SUBSTRING(aVecImp, 16, 3) LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtIa4.Text) & "*") & ")"
+        strFilIa5 = "(SUBSTRING(aVecImp, 21, 3) LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtIa5.Text) & "*") & ")"
 
         'Inicializar la cadena de filtrado
         strFiltro = ""

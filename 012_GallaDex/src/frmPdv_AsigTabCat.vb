@@ -391,7 +391,7 @@ Public Class frmPdv_AsigTabCat
     Private Sub Ejecuta_Proceso()
         ' DataView filters use * as the wildcard, so "COCA" becomes (aNomL LIKE 'COCA*') and
         ' matches names starting with it. Empty text clears the filter.
-        strFilNombre = "(aNomL LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNomL LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre

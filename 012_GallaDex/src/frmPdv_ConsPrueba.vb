@@ -183,7 +183,7 @@ Public Class frmPdv_ConsPrueba
     Private Sub Ejecuta_Proceso()
 
         ' Example: typing O'Ne gives (aDes LIKE 'O''Ne*'), a prefix match on the description.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(frmPDV_ConsultarMsgErr.EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         ' An empty box leaves the filter blank, which shows every row.

@@ -221,8 +221,8 @@ Public Class frmPos_ConsultarDocCxc
     End Sub
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' A quote, bracket or inner wildcard typed in the box makes an invalid pattern; the
-        ' grid then keeps its last filter instead of failing the keypad tap.
+        ' Should the pattern still be invalid, the grid keeps its last filter instead of failing
+        ' the keypad tap.
         Try
             mdatDoc.DefaultView.RowFilter = strFiltro
         Catch ex As Exception
@@ -231,7 +231,7 @@ Public Class frmPos_ConsultarDocCxc
         lblReg.Text = mdatDoc.DefaultView.Count.ToString
     End Sub
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aDoc LIKE '*" & txtCve.Text & "*')"
+        strFilNombre = "(aDoc LIKE '*" & txtCve.Text.Replace("'", "''").Replace("[", "").Replace("%", "").Replace("*", "") & "*')"
         strFiltro = ""
         If txtCve.Text <> "" Then
             strFiltro = strFilNombre

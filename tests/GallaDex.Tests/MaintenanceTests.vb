@@ -24,6 +24,10 @@ Public Class MaintenanceTests
                                                                        Typed(frm, "txtImp", "002")
                                                                        Typed(frm, "txtImpA2", "7")
                                                                        Member(Of ToolStripButton)(frm, "GuardarToolStripButton").PerformClick()
+                                                                       ' A bracket typed in the grid's PLU filter box finds nothing; it does not throw.
+                                                                       Typed(frm, "txtPosF", "03")
+                                                                       Typed(frm, "txtPluF", "1234[")
+                                                                       Assert.Equal("0", Member(Of Label)(frm, "lblReg").Text)
                                                                    End Sub)
         Dim t = fx.Db.Table("BDPdv", "SELECT PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_VecImp FROM PdvRef WHERE PdvRef_Cve = '0312345'")
         Assert.True(t.Rows.Count = 1, "no route; messages: " & String.Join(" | ", seen))

@@ -34,7 +34,9 @@ Partial Public Class frmPdv_BotonesBase
                     Select Case cmbWebColor.SelectedIndex
                         Case -1
                         Case Else
-                            strAdj = cmbWebColor.SelectedItem
+                            If intExhBot = 0 Then
+                                strAdj = cmbWebColor.SelectedItem
+                            End If
                     End Select
                     ' A value beginning with a drive letter and ":\" is loaded as a background
                     ' image file. Every other value is passed to Leer_strColor as a colour name
@@ -124,7 +126,9 @@ Partial Public Class frmPdv_BotonesBase
                     Select Case cmbWebColor.SelectedIndex
                         Case -1
                         Case Else
-                            strAdj = cmbWebColor.SelectedItem
+                            If intExhBot = 0 Then
+                                strAdj = cmbWebColor.SelectedItem
+                            End If
                     End Select
                     If Mid(strAdj, 2, 2) <> ":\" Then
                         Try
@@ -196,7 +200,9 @@ Partial Public Class frmPdv_BotonesBase
                     Select Case cmbWebColor.SelectedIndex
                         Case -1
                         Case Else
-                            strAdj = cmbWebColor.SelectedItem
+                            If intExhBot = 0 Then
+                                strAdj = cmbWebColor.SelectedItem
+                            End If
                     End Select
                     If Mid(strAdj, 2, 2) <> ":\" Then
                         Try

@@ -10,7 +10,7 @@ Partial Public Class frmPdv_BotonesBase
     Inherits System.Windows.Forms.Form
 
     ' intExhBot is 1 only while the stored buttons are shown, so the colour handler keeps the
-    ' stored label setting.
+    ' stored label setting and Asignar_BotonPan keeps strAdj as read from the row.
     Dim intExhBot As Integer
 
     Private Sub Exhibir_Botones()

@@ -231,6 +231,7 @@ Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.Eve
                     strNomC = mNomPlu
                 End If
 
+                Dim bolGrabado As Boolean = False
                 Try
                     ' Only the one payment row with PdvPag_Con = intPtrPag is changed.
                     strCta = "UPDATE PdvPag SET PdvPag_Plu = " & PreparaStr(mPlu) & " ,PdvPag_NomL = " & PreparaStr(mNomPlu) & " ,PdvPag_NomC = " & PreparaStr(strNomC) & " WHERE PdvPag_Con = " & PreparaStr(intPtrPag)
@@ -240,18 +241,26 @@ Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.Eve
                     ' record.
                     strPlu2 = mPlu
                     strNo2 = mNomPlu
-                    Actualiza_datos()
+                    ' Run here rather than through Actualiza_datos, so a failed update skips the
+                    ' audit record and leaves the grid as it was.
+                    cmdDatos = New System.Data.SqlClient.SqlCommand(strDatos, cnnBDCta)
+                    cmdDatos.ExecuteNonQuery()
+                    cmdDatos.Dispose()
                     ' The audit insert uses cnnBDCta, so it must run before the connection is
                     ' closed below.
                     Grabar_AudApm()
+                    bolGrabado = True
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 cnnBDCta.Close()
                 cnnBDCta.Dispose()
                 ' The grid row is found through CurrentCell, so the selection must still be on the
                 ' edited payment.
-                grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
-                grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                If bolGrabado Then
+                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("PluPag").Value = mPlu
+                    grdPag.Rows(grdPag.CurrentCell.RowIndex).Cells("Nom").Value = mNomPlu
+                End If
                 Beep()
             End If
         End If
@@ -433,7 +442,7 @@ End Sub
             davEmp = Nothing
         Finally
             dapEmp.Dispose()
-            dasEmp.Dispose()
+            If Not dasEmp Is Nothing Then dasEmp.Dispose()
             cnnBDEmp.Close()
             cnnBDEmp.Dispose()
         End Try
@@ -491,7 +500,7 @@ End Sub
             davCdxC = Nothing
         Finally
             Me.dapCdxC.Dispose()
-            Me.dasCdxC.Dispose()
+            If Not Me.dasCdxC Is Nothing Then Me.dasCdxC.Dispose()
             Me.cnnBDCdxC.Close()
             Me.cnnBDCdxC.Dispose()
         End Try

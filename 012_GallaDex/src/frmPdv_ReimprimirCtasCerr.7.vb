@@ -128,7 +128,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         barcode128.GenerateChecksum = True
         barcode128.CodeType = iTextSharp.text.pdf.Barcode128.CODE128
 
-        ' Any error from here on is swallowed without a message.
+        ' Any error from here on is reported in a message.
         Try
 
             Dim bm As New Bitmap(New IO.MemoryStream(barcode128.CreateDrawingImage(Color.Black, Color.WhiteSmoke).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
@@ -140,8 +140,10 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
             grph = Graphics.FromImage(blackAndWhiteImage)
             ' The copy is filled white first, so the saved JPEG, which has no transparency, gets
             ' an opaque background.
-            grph.FillRectangle(New SolidBrush(Color.White), 0, 0, bm.Width, bm.Height)
+            grph.FillRectangle(Brushes.White, 0, 0, bm.Width, bm.Height)
             grph.DrawImage(bm, 0, 0)
+            grph.Dispose()
+            bm.Dispose()
             Try
                 ' Deleting first lets Save write a fresh file. A failure, as when no file exists
                 ' yet, is ignored.
@@ -150,9 +152,11 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
 
             End Try
             blackAndWhiteImage.Save(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\CodBar.jpg", Drawing.Imaging.ImageFormat.Jpeg)
+            blackAndWhiteImage.Dispose()
 
         Catch ex As Exception
-
+            ' While all tickets print (bolTodo), it is shown once, on the first ticket.
+            If Not bolTodo OrElse intNot = 0 Then MessageBox.Show(ex.Message.ToString)
         End Try
 
     End Sub
@@ -185,6 +189,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         ' The QR is written as PNG data under the same CodBar.jpg name that Cargar_Imagen reads,
         ' and the loader stores the bytes whatever their format.
         bitMatrix.Save(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+        bitMatrix.Dispose()
 
     End Sub
 #End Region

@@ -105,11 +105,10 @@ Public Class frmPdv_Puntos
         Select Case e.KeyChar
             Case ChrW(13)
                 Try
-                    ' A trailing "?" marks a swipe. Substring throws on empty text or on a swipe
-                    ' shorter than 17 characters, and the empty Catch then turns Enter into a
-                    ' no-op.
+                    ' A trailing "?" marks a swipe. Substring throws on empty text, and the empty
+                    ' Catch then turns Enter into a no-op.
                     If txtCveTar.Text.Substring(txtCveTar.Text.Length - 1) = "?" Then
-                        strCveTar = txtCveTar.Text.Substring(13, 4)
+                        strCveTar = Mid(txtCveTar.Text, 14, 4)
                         strBanda = txtCveTar.Text
                     Else
                         strCveTar = txtCveTar.Text

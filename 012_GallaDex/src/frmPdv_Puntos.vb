@@ -269,6 +269,7 @@ Public Class frmPdv_Puntos
     End Sub
 
     Private Sub btnImpDet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpDet.Click
+        Dim imgAnt As Image = btnImpDet.BackgroundImage
         If bolImpDet = False Then
             bolImpDet = True
             Try
@@ -286,6 +287,7 @@ Public Class frmPdv_Puntos
                 btnImpDet.BackgroundImage = Nothing
             End Try
         End If
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
     End Sub
 

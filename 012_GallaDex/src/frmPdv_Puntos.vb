@@ -298,6 +298,7 @@ Public Class frmPdv_Puntos
         strCveTar = ""
         txtCveTar.Text = ""
         ' Clearing also returns printing to summary mode.
+        If bolImpDet Then btnImpDet_Click(btnImpDet, EventArgs.Empty)
         bolImpDet = False
     End Sub
 

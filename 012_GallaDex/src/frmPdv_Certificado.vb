@@ -388,6 +388,7 @@ Public Class frmPdv_Certificado
 
     Private Sub Calcular_SaldoCertificado()
 
+        mdecSalCert = 0
         If mCnxBdCer = 1 Then
             Try
                 cnnBDSum.ConnectionString = modstrCnnBDCer

@@ -4,7 +4,8 @@
 ' POS" and "Enviar a gerente" (PDFs under the names the e-mail of the POS reports attaches), "Instalar fecha"
 ' (a past day's BKyyyymmdd.zip restored, reported on and detached again), the points card's holder edited
 ' from button 40 (frmPdv_Puntos > frmPdv_AsignarRecompensa), and the reprint of a closed account through the
-' payment note (frmPdv_ReimprimirCtasCerr > frmPdv_ImpNotaCobro). Drive folder /c.
+' payment note (frmPdv_ReimprimirCtasCerr > frmPdv_ImpNotaCobro) and its return to today when another day's
+' backup is missing, and a short swiped card read by buttons 39 and 40 (certificate, points). Drive folder /c.
 
 <Collection("galladex")>
 Public Class PosReportTests
@@ -375,6 +376,103 @@ Public Class PosReportTests
         Assert.Contains("TACOS DE CANASTA", note)
         Assert.True(Subreport(note, "Pagos").Contains("EFECTIVO EN PESOS"), note & String.Join(" / ", seen))
         Assert.Contains("000751", note)
+    End Sub
+
+    <Fact>
+    Public Sub The_reprint_goes_back_to_today_when_another_days_backup_is_missing()
+        Seed()
+        SetGlobal("mOpc", 5)
+        SetGlobal("modPswSql", "x")
+        Dim dia = Today.AddDays(-5)
+        Dim bd = "BDPdv" & dia.ToString("yyyyMMdd")
+        PastDay(bd, dia)
+        Dim sinBk = Today.AddDays(-6)
+        Dim zip = Path.Combine(Drive, "SierraBDBak", "Pdv", sinBk.Year.ToString, "BK" & sinBk.ToString("yyyyMMdd") & ".zip")
+        If File.Exists(zip) Then File.Delete(zip)
+        Dim seen As New List(Of String)
+        Dim cnnDuring As String = Nothing, cnnAfter As String = Nothing, ctas As String = Nothing
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(Drive)
+        Try
+            OnUiThread(Sub()
+                           Dim tmr = CloseDialogs(seen)
+                           Dim frm As New GallaDex.frmPdv_ReimprimirCtasCerr
+                           frm.Show()
+                           Application.DoEvents()
+                           ' The past day is installed, then a day without a backup is asked for.
+                           Member(Of DateTimePicker)(frm, "dtpFec").Value = dia
+                           Member(Of Button)(frm, "btnInsFec").PerformClick()
+                           cnnDuring = CStr(GetGlobal("modstrcnnBDPdv"))
+                           Member(Of DateTimePicker)(frm, "dtpFec").Value = sinBk
+                           Member(Of Button)(frm, "btnInsFec").PerformClick()
+                           cnnAfter = CStr(GetGlobal("modstrcnnBDPdv"))
+                           ctas = String.Join(",", Member(Of DataGridView)(frm, "grdCta").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Cta").Value).Trim))
+                           tmr.Stop()
+                           Member(Of Button)(frm, "btnSalir").PerformClick()
+                           frm.Dispose()
+                       End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+        Assert.Contains("Initial Catalog=" & bd, cnnDuring)
+        Assert.Contains(seen, Function(s) s.Contains("No autorizado."))   ' "No existe la venta"
+        ' The past day was detached on the way: the screen works on today's database again and lists its accounts.
+        Assert.Equal(fx.Db.ConnectionString("BDPdv"), cnnAfter)
+        Assert.Contains("000751", ctas.Split(","c))
+    End Sub
+
+    <Fact>
+    Public Sub Buttons_39_and_40_read_a_short_swiped_card_and_show_its_own_balance()
+        Seed()
+        ' No certificate or points database: the balance shown is 0, not one left by an earlier card.
+        SetGlobal("mCnxBdCer", 0)
+        SetGlobal("mCnxBdVip", 0)
+        SetGlobal("mdecSalCert", 55)
+        SetGlobal("mdecSalPunt", 120)
+        Dim seen As New List(Of String)
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(Drive)
+        Try
+            OnUiThread(Sub()
+                           Dim done As New HashSet(Of Form)
+                           Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
+                           AddHandler tmr.Tick, Sub()
+                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                        If done.Contains(f) OrElse Not f.Visible Then Continue For
+                                                        Dim n = f.GetType().Name
+                                                        If n = "frmPdv_Certificado" OrElse n = "frmPdv_Puntos" Then
+                                                            done.Add(f)
+                                                            f.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                ' A short track (7 digits between "%" and "?"), swiped, then Enter.
+                                                                                                Dim txt = Member(Of TextBox)(f, "txtCveTar")
+                                                                                                For Each c In "%1234567?" & ChrW(13)
+                                                                                                    CallPrivate(f, "txtCveTar_KeyPress", txt, New KeyPressEventArgs(c))
+                                                                                                Next
+                                                                                                seen.Add(n & ":" & Member(Of Label)(f, "lblNumCert").Text & "|" & Member(Of Label)(f, "lblSaldo").Text & "|" & Member(Of Button)(f, "btnImprimir").Enabled.ToString)
+                                                                                                f.Close()
+                                                                                            End Sub))
+                                                        ElseIf n = "frmPdv_Mensaje" OrElse n.Contains("MessageBox") Then
+                                                            done.Add(f)
+                                                            seen.Add(n)
+                                                            f.Close()
+                                                        End If
+                                                    Next
+                                                End Sub
+                           tmr.Start()
+                           Dim frm As New GallaDex.frmPdv_ReportesPos
+                           frm.Show()
+                           Application.DoEvents()
+                           Member(Of Button)(frm, "btn39").PerformClick()
+                           Member(Of Button)(frm, "btn40").PerformClick()
+                           tmr.Stop()
+                           frm.Close()
+                           frm.Dispose()
+                       End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+        Assert.Contains("frmPdv_Certificado:Certificado  1234567|0.00|True", seen)
+        Assert.Contains("frmPdv_Puntos:Tarjeta  1234567|0|True", seen)
     End Sub
 
     <Fact>

@@ -340,6 +340,7 @@ FinCre:
             result = writer.Write(str)
             ' The data is saved as PNG even though the name ends in .jpg.
             result.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            result.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -369,9 +370,11 @@ FinCre:
             ' Painting white first makes any area not covered by the barcode image white in the
             ' JPEG.
             With Graphics.FromImage(bmBarCodeClone)
-                .FillRectangle(New SolidBrush(Color.White), 0, 0, bmBarCode.Width, bmBarCode.Height)
+                .FillRectangle(Brushes.White, 0, 0, bmBarCode.Width, bmBarCode.Height)
                 .DrawImage(bmBarCode, 0, 0)
+                .Dispose()
             End With
+            bmBarCode.Dispose()
 
             Try
                 Kill(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBar.jpg")
@@ -381,6 +384,7 @@ FinCre:
 
 
             bmBarCodeClone.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            bmBarCodeClone.Dispose()
         Catch ex As Exception
 
         End Try

@@ -1588,13 +1588,16 @@ Public Class frmPos_DuplicadoNotas
             ' CodBar.jpg is removed first.
             Dim final As Image = New Bitmap(bmp.Width, bmp.Height)
             Dim g As Graphics = Graphics.FromImage(final)
-            g.FillRectangle(New SolidBrush(Color.White), 0, 0, bmp.Width, bmp.Height)
+            g.FillRectangle(Brushes.White, 0, 0, bmp.Width, bmp.Height)
             g.DrawImage(bmp, 0, 0)
+            g.Dispose()
+            bmp.Dispose()
             Try
                 Kill(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\CodBar.jpg")
             Catch ex As Exception
             End Try
             final.Save(Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\CodBar.jpg", ImageFormat.Jpeg)
+            final.Dispose()
         Catch ex As Exception
         End Try
     End Sub

@@ -382,8 +382,10 @@ Partial Public Class frmPos_Ordenar
                 Dim imgX As System.Drawing.Image = New Bitmap(Bitmap.Width, Bitmap.Height)
                 gr = Graphics.FromImage(imgX)
 
-                gr.FillRectangle(New SolidBrush(Color.White), 0, 0, Bitmap.Width, Bitmap.Height)
+                gr.FillRectangle(Brushes.White, 0, 0, Bitmap.Width, Bitmap.Height)
                 gr.DrawImage(Bitmap, 0, 0)
+                gr.Dispose()
+                Bitmap.Dispose()
                 Try
                     ' The old file is deleted first and any failure is ignored. The path uses the
                     ' drive of the current directory, for example "C:".
@@ -391,6 +393,7 @@ Partial Public Class frmPos_Ordenar
                 Catch ex As Exception
                 End Try
                 imgX.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBar.jpg", Imaging.ImageFormat.Jpeg)
+                imgX.Dispose()
 
 
             Catch ex As Exception
@@ -421,6 +424,7 @@ Partial Public Class frmPos_Ordenar
             ' This writes to the same CodBar.jpg as Crear_CodigoDeBarra, so whichever of the two
             ' runs last owns that file.
             img.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
 
         Catch ex As Exception
 
@@ -444,6 +448,7 @@ Partial Public Class frmPos_Ordenar
 
             img = qrcode.Write(str)
             img.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBarQ.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
 
         Catch ex As Exception
 
@@ -467,6 +472,7 @@ Partial Public Class frmPos_Ordenar
 
             img = qrcode.Write(str)
             img.Save(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\CodBarW.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
 
         Catch ex As Exception
 

@@ -125,8 +125,10 @@ Partial Public Class frmPos_Ordenar_K
                     Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Output)
 
                     ' Fills with white first so any uncovered pixels come out white in the JPEG.
-                    g.FillRectangle(New SolidBrush(Color.White), 0, 0, bm.Width, bm.Height)
+                    g.FillRectangle(Brushes.White, 0, 0, bm.Width, bm.Height)
                     g.DrawImage(bm, 0, 0)
+                    g.Dispose()
+                    bm.Dispose()
                     Try
                         ' The file lives on the drive of the current directory, for example
                         ' "C:\SierraDocs\Pdv". A failed delete is ignored, and the save then
@@ -137,6 +139,7 @@ Partial Public Class frmPos_Ordenar_K
                     End Try
 
                     Output.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Output.Dispose()
                 Catch ex As Exception
 
                 End Try
@@ -168,6 +171,7 @@ Partial Public Class frmPos_Ordenar_K
             Dim img As Object = qr.Write(str)
             ' The image is saved in PNG format under the .jpg name.
             img.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
         Catch ex As Exception
 
         End Try
@@ -189,6 +193,7 @@ Partial Public Class frmPos_Ordenar_K
             ' write string and save image
             Dim img As Object = qr.Write(str)
             img.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBarQ.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
         Catch ex As Exception
 
         End Try
@@ -210,6 +215,7 @@ Partial Public Class frmPos_Ordenar_K
             ' write string and save image
             Dim img As Object = qr.Write(str)
             img.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBarW.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            img.Dispose()
         Catch ex As Exception
 
         End Try

@@ -148,8 +148,10 @@ Partial Public Class frmPos_ReimprimirComandas
             add = New Bitmap(bit.Width, bit.Height)
             Graf = Graphics.FromImage(add)
 
-            Graf.FillRectangle(New SolidBrush(Color.White), 0, 0, bit.Width, bit.Height)
+            Graf.FillRectangle(Brushes.White, 0, 0, bit.Width, bit.Height)
             Graf.DrawImage(bit, 0, 0)
+            Graf.Dispose()
+            bit.Dispose()
 
             'Elimino versiones del Codigo de Barra
 
@@ -161,6 +163,7 @@ Partial Public Class frmPos_ReimprimirComandas
             End Try
 
             add.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBar.jpg", Imaging.ImageFormat.Jpeg)
+            add.Dispose()
 
         Catch ex As Exception
         End Try
@@ -194,6 +197,7 @@ Partial Public Class frmPos_ReimprimirComandas
             ' The data is PNG although the name ends in .jpg; Cargar_Imagen reads it as raw bytes.
             ' qrCode is declared Object, so Save is late bound.
             qrCode.Save(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            qrCode.Dispose()
         Catch ex As Exception
 
         End Try

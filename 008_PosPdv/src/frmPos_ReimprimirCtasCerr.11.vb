@@ -100,9 +100,12 @@ Partial Public Class frmPos_ReimprimirCtasCerr
                 ' written to the JPEG, which has no alpha channel.
                 oImagen = New Bitmap(cb.Width, cb.Height)
                 oGraphic = Graphics.FromImage(oImagen)
-                oGraphic.FillRectangle(New SolidBrush(Color.White), 0, 0, cb.Width, cb.Height)
+                oGraphic.FillRectangle(Brushes.White, 0, 0, cb.Width, cb.Height)
                 oGraphic.DrawImage(cb, 0, 0)
+                oGraphic.Dispose()
+                cb.Dispose()
                 oImagen.Save("C:\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                oImagen.Dispose()
             Catch ex As Exception
             End Try
         Catch ex As Exception
@@ -122,6 +125,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             ' The QR data is PNG inside a file named .jpg. The bytes are copied unchanged into
             ' aCodBar.
             qrMatriz.Save("C:\SierraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            qrMatriz.Dispose()
         Catch ex As Exception
         End Try
     End Sub

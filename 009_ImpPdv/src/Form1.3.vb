@@ -88,6 +88,7 @@ Partial Public Class Form1
             Dim imgBarQR As Object = barWriter.Write(str)
 
             imgBarQR.Save(Mid(CurDir$, 1, 2) & "\SierraDocs\Pdv\CodBarW.jpg", ImageFormat.Png)
+            imgBarQR.Dispose()
 
         Catch ex As Exception
         End Try

@@ -343,8 +343,10 @@ Partial Public Class Form1
             Dim gph As Graphics
             Dim img As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)
             gph = Graphics.FromImage(img)
-            gph.FillRectangle(New SolidBrush(Color.White), 0, 0, bm.Width, bm.Height)
+            gph.FillRectangle(Brushes.White, 0, 0, bm.Width, bm.Height)
             gph.DrawImage(bm, 0, 0)
+            gph.Dispose()
+            bm.Dispose()
             Try
                 ' The previous image is deleted first, and a missing file is ignored. Any failure
                 ' leaves no new image and raises no error.
@@ -353,6 +355,7 @@ Partial Public Class Form1
 
             End Try
             img.Save(Mid$(CurDir(), 1, 2) & "\VegaDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            img.Dispose()
         Catch ex As Exception
 
         End Try

@@ -879,14 +879,17 @@ Public Class frmImp_ImpNotaCobro2
                 Dim out As Graphics          'Create a new graphic variable
                 Dim bitMapOut As System.Drawing.Image = New Bitmap(bm.Width, bm.Height)         'Create a bitmap variable
                 out = Graphics.FromImage(bitMapOut)   'Save the codebar to the new bitmap variable
-                out.FillRectangle(New SolidBrush(Color.White), 0, 0, bm.Width, bm.Height)
+                out.FillRectangle(Brushes.White, 0, 0, bm.Width, bm.Height)
                 out.DrawImage(bm, 0, 0)          'Copy the codebar 
+                out.Dispose()
+                bm.Dispose()
 
                 Try
                     Kill("C:\VendoraDocs\Pdv\CodBar.jpg")
                 Catch ex As Exception
                 End Try
                 bitMapOut.Save("C:\VendoraDocs\Pdv\CodBar.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                bitMapOut.Dispose()
 
             Catch ex As Exception
 
@@ -941,6 +944,7 @@ Public Class frmImp_ImpNotaCobro2
             Dim result = writer.Write(str)
             ' The file keeps a .jpg name but holds PNG data; Image.FromFile reads it by content.
             result.Save("C:\VendoraDocs\Pdv\CodBarQ.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            result.Dispose()
 
         Catch ex As Exception
         End Try
@@ -962,6 +966,7 @@ Public Class frmImp_ImpNotaCobro2
             ' As with CodBarQ.jpg: PNG data under a .jpg name, deleted first so a failed encode
             ' leaves no stale image.
             result.Save("C:\VendoraDocs\Pdv\CodBarW.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            result.Dispose()
 
         Catch ex As Exception
         End Try

@@ -644,10 +644,11 @@ Public Class frmPos_AsignarNombre
         If e.Index = -1 Then Exit Sub
         Dim colorBrush As Brush = New SolidBrush(Drawing.Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
         ' Draw Square - Decoration.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' The fill sits one pixel inside the 30-pixel outline drawn above. The name text starts at
         ' x = 35, to the right of the swatch.
         e.Graphics.FillRectangle(colorBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        colorBrush.Dispose()
         ' Draw Text
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()

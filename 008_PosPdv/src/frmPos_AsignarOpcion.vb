@@ -304,10 +304,11 @@ Public Class frmPos_AsignarOpcion
         Dim theBrush As New SolidBrush(Color.FromName(cmbWebColor.Items(e.Index)))
         ' The swatch border is 30 pixels wide, the fill sits 1 pixel inside it, and the name
         ' starts at x 35 to clear it.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, _
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, _
         e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(theBrush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, _
         e.Bounds.Height - 6)
+        theBrush.Dispose()
         'REDRAW THE COLORNAME DURING COMBOBOX SELECTION
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), cmbWebColor.Font, _
         Brushes.Black, 35, e.Bounds.Top + 2)

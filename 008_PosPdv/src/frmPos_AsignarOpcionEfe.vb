@@ -329,9 +329,10 @@ Public Class frmPos_AsignarOpcionEfe
         Dim brush As Brush = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
 
         ' Dibujamos un rectángulo de color negro.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' Rellenamos el rectangulo con el color elegido.
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
 
         ' Pintamos el texto, en negro, señalando el color en formato web.
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

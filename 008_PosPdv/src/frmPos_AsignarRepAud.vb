@@ -348,11 +348,12 @@ Public Class frmPos_AsignarRepAud
         b = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items.Item(e.Index))))
 
         ' Draw the rectangle (a colored rectangle) for the item.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
 
 
         ' Fill the rectangle.
         e.Graphics.FillRectangle(b, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        b.Dispose()
 
         ' Draw the string for the item.
         e.Graphics.DrawString(CStr(cmbWebColor.Items.Item(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)

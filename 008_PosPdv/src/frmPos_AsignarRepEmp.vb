@@ -309,10 +309,11 @@ Public Class frmPos_AsignarRepEmp
         ' Get a Brush object for the correct color.
         Dim brush As New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
         ' Draw a swatch (sample box of color).
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' Color the rectangle with a brush that corrsponds with the color name
         ' in the list.
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         ' Draw the color name.
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         ' Draw the focus rectangle.

@@ -366,8 +366,9 @@ Public Class frmPos_AsignarRepExi
         End If
         brush = New SolidBrush(Color.FromName(DirectCast(Me.cmbWebColor.Items(e.Index), String)))
         ' The swatch is 30 pixels wide and the name is drawn at x = 35 beside it.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
 
         e.Graphics.DrawString(DirectCast(Me.cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
 

@@ -371,7 +371,7 @@ Public Class frmPos_AsignarRepPlu
         'Also we will subtract 5 from the height
         'to accomodate 2 pixels for the bottom of the cell
         'and 2 for the top and one more out of intuition.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), _
+        e.Graphics.DrawRectangle(Pens.Black, _
         (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, _
                         (e.Bounds.Height - 5))
 
@@ -380,6 +380,7 @@ Public Class frmPos_AsignarRepPlu
         e.Graphics.FillRectangle(br, _
         (e.Bounds.Left + 3), (e.Bounds.Top + 3), 29, _
                         (e.Bounds.Height - 6))
+        br.Dispose()
 
         'draw the color name right after the color box
         e.Graphics.DrawString(cmbWebColor.Items(e.Index), _

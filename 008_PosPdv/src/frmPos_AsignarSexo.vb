@@ -625,8 +625,9 @@ Public Class frmPos_AsignarSexo
         End If
         ' Draws a 30-pixel colour swatch at the left of each item, with the name at x = 35.
         Dim brush As System.Drawing.Brush = New System.Drawing.SolidBrush(Color.FromName(DirectCast(cmbWebColor.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
 
         e.Graphics.DrawString(DirectCast(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()

@@ -263,9 +263,10 @@ Public Class frmPos_AsignarTarGpoPlu
         ' Creatiing a Solid brush object
         Dim brush As Brush = New SolidBrush(Color.FromName(CType(cmbWebColor.Items(e.Index), String)))
         ' Draws a rectangle to indicate the color.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         ' Fill the color in the rectangle drawn.
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         e.Graphics.DrawString(CType(cmbWebColor.Items(e.Index), String), cmbWebColor.Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub

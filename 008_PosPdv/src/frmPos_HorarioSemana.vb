@@ -615,9 +615,10 @@ Public Class frmPos_HorarioSemana
         'Lets create a solidbursh with the color in the item, the color of the name of the colour
         Dim brush As Brush = New SolidBrush(Color.FromName(CStr(cmbWebColor.Items(e.Index))))
         'We will draw a border for the Color box
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
+        e.Graphics.DrawRectangle(Pens.Black, (e.Bounds.Left + 2), (e.Bounds.Top + 2), 30, (e.Bounds.Height - 5))
         'And we will fill it with the color
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, (e.Bounds.Top + 3), 29, (e.Bounds.Height - 6))
+        brush.Dispose()
         'Now we will display which Color this actually is
         e.Graphics.DrawString(CStr(cmbWebColor.Items(e.Index)), cmbWebColor.Font, Brushes.Black, 35, (e.Bounds.Top + 2))
         e.DrawFocusRectangle()

@@ -523,6 +523,7 @@ Public Class frmPos_Certificado
     ''' gives 0.
     ''' </summary>
     Private Sub Calcular_SaldoCertificado()
+        mdecSalCert = 0
         Try
             cnnBDSum.ConnectionString = modstrcnnBDCer
             cnnBDSum.Open()

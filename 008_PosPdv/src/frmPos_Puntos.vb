@@ -530,6 +530,7 @@ Public Class frmPos_Puntos
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub Calcular_SaldoPuntos()
+        mdecSalPunt = 0
         Try
             cnnBDSum.ConnectionString = modstrcnnBDVip
             cnnBDSum.Open()

@@ -436,6 +436,7 @@ Public Class frmPos_Certificado
     ''' mVecEmp set to "1"; switching back is always allowed.
     ''' </summary>
     Private Sub btnImpDet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpDet.Click
+        Dim imgAnt As Image = btnImpDet.BackgroundImage
         Try
             btnImpDet.BackgroundImage = Nothing
             btnImpDet.BackColor = strColor
@@ -496,6 +497,7 @@ Public Class frmPos_Certificado
                     End Try
             End Select
         End If
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
     End Sub
 
     ''' <summary>

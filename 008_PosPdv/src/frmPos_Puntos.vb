@@ -436,6 +436,7 @@ Public Class frmPos_Puntos
         End If
     End Sub
     Private Sub btnImpDet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpDet.Click
+        Dim imgAnt As Image = btnImpDet.BackgroundImage
         Try
             btnImpDet.BackgroundImage = Nothing
             btnImpDet.BackColor = strColor
@@ -503,6 +504,7 @@ Public Class frmPos_Puntos
 
             End Select
         End If
+        If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
     End Sub
 

@@ -509,6 +509,7 @@ Public Class frmPos_Certificado
         strFecExpTarj = ""
         strCveTar = ""
         Me.txtCveTar.Text = ""
+        If bolImpDet Then btnImpDet_Click(btnImpDet, EventArgs.Empty)
         bolImpDet = False
     End Sub
 

@@ -518,6 +518,7 @@ Public Class frmPos_Puntos
         strFecExpTarj = ""
         strCveTar = ""
         txtCveTar.Text = ""
+        If bolImpDet Then btnImpDet_Click(btnImpDet, EventArgs.Empty)
         bolImpDet = False
     End Sub
     ''' <summary>

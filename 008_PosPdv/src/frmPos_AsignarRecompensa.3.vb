@@ -159,8 +159,8 @@ Partial Public Class frmPos_AsignarRecompensa
                     If txtCveTar.Text.Substring(txtCveTar.Text.Length - 1) = "?" Then
                         ' A value ending in "?" is taken as a swiped card. The number is the four
                         ' characters at zero-based offset 13, and the whole swipe is kept in
-                        ' strBanda. A shorter swipe throws and is ignored.
-                        strCveTar = txtCveTar.Text.Substring(13, 4)
+                        ' strBanda. A shorter swipe gives a shorter or empty number.
+                        strCveTar = Mid(txtCveTar.Text, 14, 4)
                         strBanda = txtCveTar.Text
                     Else
                         strCveTar = txtCveTar.Text

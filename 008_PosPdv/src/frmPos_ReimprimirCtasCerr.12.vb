@@ -320,6 +320,8 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         If Not System.IO.File.Exists(strDestino) Then
             Beep()
             MessageBox.Show("No existe la venta", "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            Exhibe_CtasInicial()
         Else
             Descompacta_Bk()
             Threading.Thread.Sleep(3000)
@@ -330,8 +332,11 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             modstrcnnBDPdv = "Data Source=" & mInstLoc & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=BDPdv" & strFechaBk & ";POOLING=FALSE"
             Asignar_conexion()
             Adjuntar_BD()
-            ' Bills are not loaded when sp_attach_db failed.
+            ' A failed attach (a failed extraction ends there too) has shown its error: back to today.
             If bolError Then
+                modstrcnnBDPdv = modstrcnnBDPdvOri
+                Exhibe_CtasInicial()
+                Cursor.Current = Cursors.Default
                 Exit Sub
             End If
             Exhibe_CtasInicial()
@@ -420,6 +425,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             bolError = True
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try

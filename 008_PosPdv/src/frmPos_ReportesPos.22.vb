@@ -110,6 +110,8 @@ Partial Public Class frmPos_ReportesPos
         If Not File.Exists(strDestino) Then
             Beep()
             MessageBox.Show("No existe la venta", "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            mdatFecVta = datFecVta
             Cursor.Current = Cursors.Default
             GroupBox1.Enabled = True
             btnInsFec.Enabled = True
@@ -127,6 +129,8 @@ Partial Public Class frmPos_ReportesPos
             Asignar_conexion()
             Adjuntar_BD()
         Catch ex As Exception
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            mdatFecVta = datFecVta
             Cursor.Current = Cursors.Default
             GroupBox1.Enabled = True
             btnInsFec.Enabled = True

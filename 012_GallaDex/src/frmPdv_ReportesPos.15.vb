@@ -331,6 +331,8 @@ Partial Public Class frmPdv_ReportesPos
         Else
             Beep()
             MessageBox.Show("No existe la venta", "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            mdatFecVta = datFecVta
             GroupBox1.Enabled = True
             Exit Sub
         End If
@@ -342,6 +344,14 @@ Partial Public Class frmPdv_ReportesPos
         Asignar_conexion()
 
         Adjuntar_BD()
+        ' A failed attach (a failed extraction ends there too) has shown its error: back to today.
+        If bolError Then
+            modstrcnnBDPdv = modstrcnnBDPdvOri
+            mdatFecVta = datFecVta
+            Cursor.Current = Cursors.Default
+            GroupBox1.Enabled = True
+            Exit Sub
+        End If
         bolError = ActualizaBDPdv.AutVerPdv(strCnnBD)
         Cursor.Current = Cursors.Default
         GroupBox1.Enabled = True
@@ -349,6 +359,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
     Private Sub Adjuntar_BD()
+        bolError = False
         cnnBD.ConnectionString = strCnnBDm
         Try
             cnnBD.Open()
@@ -357,6 +368,7 @@ Partial Public Class frmPdv_ReportesPos
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
         End Try

@@ -286,13 +286,20 @@ Public Class PosReportTests
         SetGlobal("modPswSql", "x")
         SetGlobal("mintRed", 0)
         Dim seen As New List(Of String)
-        Dim cnnDuring As String = Nothing
+        Dim cnnDuring As String = Nothing, cnnSinBk As String = Nothing
+        Dim sinBk = Today.AddDays(-4)
+        Dim zip = Path.Combine(Drive, "SierraBDBak", "Pdv", sinBk.Year.ToString, "BK" & sinBk.ToString("yyyyMMdd") & ".zip")
+        If File.Exists(zip) Then File.Delete(zip)
         Run(seen, "", Sub(frm)
                           Member(Of DateTimePicker)(frm, "dtpFec").Value = dia
                           Member(Of Button)(frm, "btnInsFec").PerformClick()
                           cnnDuring = CStr(GetGlobal("modstrcnnBDPdv"))
                           frm.GetType().GetField("bolGenRep", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(frm, True)
                           Member(Of Button)(frm, "btn34").PerformClick()
+                          ' Then a day without a backup: the past day is detached on the way.
+                          Member(Of DateTimePicker)(frm, "dtpFec").Value = sinBk
+                          Member(Of Button)(frm, "btnInsFec").PerformClick()
+                          cnnSinBk = CStr(GetGlobal("modstrcnnBDPdv"))
                           Member(Of Button)(frm, "btnSalir").PerformClick()
                       End Sub)
         Assert.Contains("Initial Catalog=" & bd, cnnDuring)
@@ -300,6 +307,9 @@ Public Class PosReportTests
         Assert.True(shown IsNot Nothing, String.Join(" / ", seen))
         Assert.Contains("EMPLEADA DEL DIA PASADO", shown)
         Assert.DoesNotContain("ROSA MEDINA CRUZ", shown)
+        ' "No existe la venta", and the reports go back to today's database, not the detached day's.
+        Assert.Contains(seen, Function(s) s.Contains("No autorizado."))
+        Assert.Equal(fx.Db.ConnectionString("BDPdv"), cnnSinBk)
         ' Leaving puts the live database back and detaches the past day.
         Assert.Equal(fx.Db.ConnectionString("BDPdv"), CStr(GetGlobal("modstrcnnBDPdv")))
         Assert.ThrowsAny(Of Exception)(Sub() fx.Db.Scalar(bd, "SELECT COUNT(*) FROM PdvEmp"))

@@ -368,11 +368,13 @@ Public Class CuentaTests
                                                     End Select
                                                 Next
                                             End Sub
-                       Dim stray As New System.Windows.Forms.Timer With {.Interval = 3000}
+                       ' A modal form still open at the next tick (3 s on) is stray; one that just opened is left to the answers.
+                       Dim stray As New System.Windows.Forms.Timer With {.Interval = 3000}, modals As New List(Of Form)
                        AddHandler stray.Tick, Sub()
                                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                                      If f.Modal Then seen.Add("modal: " & f.GetType().Name & " " & String.Join(",", steps)) : f.Close()
+                                                      If f.Modal AndAlso modals.Contains(f) Then seen.Add("modal: " & f.GetType().Name & " " & String.Join(",", steps)) : f.Close()
                                                   Next
+                                                  modals = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                               End Sub
                        stray.Start()
                        Using frm As New PosPdv.frmPos_Cuenta

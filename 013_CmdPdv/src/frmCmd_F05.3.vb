@@ -327,13 +327,11 @@ Partial Public Class frmCmd_F05
         intMinutos(intBtn) = intMin + (intHor * 60)
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
-            Dim imgAnt As Image = btnCmd(intBtn).BackgroundImage
             Try
-                btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Cambiar_Imagen(btnCmd(intBtn), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intBtn).BackgroundImage = Nothing
+                Cambiar_Imagen(btnCmd(intBtn), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
             ' Page 1 uses white text and other pages yellow, matching Boton_Parpadear.
             If page <> 1 Then
                 btnCmd(intBtn).ForeColor = Color.Yellow
@@ -457,14 +455,12 @@ Partial Public Class frmCmd_F05
             Else
                 Asignar_ColorAmarillo()
             End If
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
                 ' strAdj was just set by Asignar_Color or Asignar_ColorAmarillo.
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                Cambiar_Imagen(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
+                Cambiar_Imagen(btnCmd(intCmd), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Else
             btnCmd(intCmd).BackColor = Color.Red
             If page <> 1 Then
@@ -473,13 +469,11 @@ Partial Public Class frmCmd_F05
                 btnCmd(intCmd).ForeColor = Color.White
             End If
             strAdj = Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                Cambiar_Imagen(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
+                Cambiar_Imagen(btnCmd(intCmd), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         End If
     End Sub
 

@@ -374,11 +374,11 @@ Partial Public Class frmCmd_F05
         Try
             ' If the first image fails to load, the second is used. If that also fails, the
             ' error is logged and the page change goes on.
-            Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC10.png")
+            Cambiar_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
             Try
-                Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+                Cambiar_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png"))
             Catch ex2 As Exception
                 strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
                 Grabar_ErrLog(strMsgLog)
@@ -427,7 +427,7 @@ Partial Public Class frmCmd_F05
 
         btnPag.Text = "Pag " & page
         Try
-            Cambia_Imagen_Boton(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png")
+            Cambiar_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\MimeTia_BotonC17.png"))
             btnPag.ForeColor = Color.White
         Catch ex As Exception
             strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex.Message.ToString
@@ -438,12 +438,6 @@ Partial Public Class frmCmd_F05
             SetFontStyle(x)
         Next
         bolCambiandoPagina = False
-    End Sub
-
-    Private Sub Cambia_Imagen_Boton(ruta As String)
-        Dim anterior As Image = btnPag.BackgroundImage
-        btnPag.BackgroundImage = Image.FromFile(ruta)
-        If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
     Private Sub Limpiar_Grids()

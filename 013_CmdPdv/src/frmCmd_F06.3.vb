@@ -474,15 +474,11 @@ no_tiene_sonido:
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\" _
             & "MimeTia_BotonC20.png"
-            Dim imgAnt As Image = btnCmd(intBtn).BackgroundImage
             Try
-                btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
+                Poner_Imagen(btnCmd(intBtn), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intBtn).BackgroundImage = Nothing
+                Poner_Imagen(btnCmd(intBtn), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then
-                imgAnt.Dispose()
-            End If
             'para pagina 1
             If page = 1 Then
                 btnCmd(intBtn).ForeColor = Color.White
@@ -610,13 +606,11 @@ no_tiene_sonido:
                 Asignar_ColorAmarillo()
             End If
 
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                Poner_Imagen(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
+                Poner_Imagen(btnCmd(intCmd), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Else
             btnCmd(intCmd).BackColor = Color.Red
             'para pagina 1
@@ -628,13 +622,11 @@ no_tiene_sonido:
             strAdj = Mid(CurDir, 1, 2) & "\SybeDex\Pdv\Botones\Base\" _
             & "MimeTia_BotonC20.png"
 
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
             Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
+                Poner_Imagen(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
+                Poner_Imagen(btnCmd(intCmd), Nothing)
             End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
         End If
 

@@ -679,13 +679,13 @@ Partial Public Class frmCmd_F06
         btnPag.Text = "Pag " & page
 
         Try
-            Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png")
+            Poner_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"))
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
             ' The fallback image is also read from disk. If it is missing too, the error is
             ' logged and the page change goes on.
             Try
-                Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+                Poner_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
             Catch ex2 As Exception
                 strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex2.Message.ToString
                 Grabar_ErrLog(strMsgLog)
@@ -740,7 +740,7 @@ Partial Public Class frmCmd_F06
         btnPag.Text = "Pag " & page
 
         Try
-            Asigna_Imagen_Pag(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
+            Poner_Imagen(btnPag, Image.FromFile(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png"))
             btnPag.ForeColor = Color.White
         Catch ex As Exception
             strMsgLog = "ERROR F10 Imagen Boton Pagina - " & ex.Message.ToString
@@ -758,13 +758,6 @@ Partial Public Class frmCmd_F06
         For intA As Integer = 1 To 6
             Exhibe_Comanda(intA)
         Next
-    End Sub
-
-    Private Sub Asigna_Imagen_Pag(ByVal ruta As String)
-        Dim nueva As System.Drawing.Image = System.Drawing.Image.FromFile(ruta)
-        Dim anterior As System.Drawing.Image = btnPag.BackgroundImage
-        btnPag.BackgroundImage = nueva
-        If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
 #Region "   Intervalo de refresco "

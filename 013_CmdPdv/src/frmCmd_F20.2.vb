@@ -318,13 +318,7 @@ Partial Public Class frmCmd_F20
                             Else
                                 Call Asignar_ColorRojo()
                             End If
-                            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
-                            Try
-                                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-                            Catch ex As Exception
-                                btnCmd(intCmd).BackgroundImage = Nothing
-                            End Try
-                            If imgAnt IsNot Nothing Then imgAnt.Dispose()
+                            Call Asignar_Imagen(btnCmd(intCmd), strAdj)
                         End If
                     End If
                 End If

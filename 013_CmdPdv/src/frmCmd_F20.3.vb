@@ -544,13 +544,7 @@ Partial Public Class frmCmd_F20
             DataGridView5.BackgroundColor = Color.White
             strAdj = Mid(CurDir(), 1, 2) & "\NexoDocs\Pdv\Botones\Base\" & "NexoD300_BotonC12.png"
             btnCmd(indice).BackColor = Color.Blue
-            Dim imgAnt As Image = btnCmd(indice).BackgroundImage
-            Try
-                btnCmd(indice).BackgroundImage = Image.FromFile(strAdj)
-            Catch ex As Exception
-                btnCmd(indice).BackgroundImage = Nothing
-            End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
+            Call Asignar_Imagen(btnCmd(indice), strAdj)
             btnCmd(indice).ForeColor = Color.White
         Next
     End Sub

@@ -159,13 +159,7 @@ Partial Public Class frmCmd_F20
         ' Parpadea
         strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
         btnCmd(intCmd).BackColor = Color.Red
-        Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
-        Try
-            btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-        Catch ex1 As Exception
-            btnCmd(intCmd).BackgroundImage = Nothing
-        End Try
-        If imgAnt IsNot Nothing Then imgAnt.Dispose()
+        Call Asignar_Imagen(btnCmd(intCmd), strAdj)
         btnCmd(intCmd).ForeColor = Color.White
     End Sub
 
@@ -304,24 +298,12 @@ Partial Public Class frmCmd_F20
             End Select
             ' strAdj holds the path set by the colour routine above. If intCmd is outside 1 to 5,
             ' no case runs, strAdj keeps its last value and the button stays red.
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
-            Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-            Catch ex1 As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
-            End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
+            Call Asignar_Imagen(btnCmd(intCmd), strAdj)
         Else
             btnCmd(intCmd).BackColor = Color.Red
             strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
             Me.Asignar_ColorRojo()
-            Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
-            Try
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-            Catch ex1 As Exception
-                btnCmd(intCmd).BackgroundImage = Nothing
-            End Try
-            If imgAnt IsNot Nothing Then imgAnt.Dispose()
+            Call Asignar_Imagen(btnCmd(intCmd), strAdj)
         End If
 
     End Sub
@@ -344,13 +326,7 @@ Partial Public Class frmCmd_F20
     Private Sub Asignar_ColorRojo()
         btnCmd(intCmd).BackColor = Color.Red
         strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
-        Dim imgAnt As Image = btnCmd(intCmd).BackgroundImage
-        Try
-            btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-        Catch ex1 As Exception
-            btnCmd(intCmd).BackgroundImage = Nothing
-        End Try
-        If imgAnt IsNot Nothing Then imgAnt.Dispose()
+        Call Asignar_Imagen(btnCmd(intCmd), strAdj)
     End Sub
     ''' <summary>
     ''' Only sets the colours and strAdj; the caller loads the image.

@@ -39,7 +39,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
     ''' Loads the day's totals for the date in dtpFec into the dec/int fields. With no row for the
     ''' date, or when the branch's server holds no comparison database of that year (error 4060),
     ''' the fields stay zero; any other error opening the connection or running the query is shown,
-    ''' once per run of the branch loop (intSuc 0 starts a run).
+    ''' once per run of the branch loop (btnAct_Click clears bolErrVta).
     ''' </summary>
     Private Sub Cargar_Vta()
 
@@ -54,7 +54,6 @@ Partial Public Class frmPdv_CalcularVtaSuc
 
         decTot = 0
         decBru = 0
-        If intSuc = 0 Then bolErrVta = False
 
         Try
             'abre conexion para tabla de facturas

@@ -79,6 +79,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         Cursor.Current = Cursors.WaitCursor
         Dim strCnxAnv As String = modstrcnnBDAnv, strBDAnv As String = modstrBDAnv
         Inicializa_Loc()
+        bolErrVta = False
         For intSuc = 0 To davLoc.Count - 1
             modstrBDAnv = "BDAnv_" & davLoc(intSuc)("aLic").ToString.Trim & "_" & dtpFec.Value.Year.ToString
             modstrcnnBDAnv = "Data Source=" & davLoc(intSuc)("aUrl").ToString.Trim & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDAnv & ";POOLING=FALSE"

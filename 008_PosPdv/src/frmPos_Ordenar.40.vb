@@ -1,4 +1,4 @@
-' The piece of frmPos_Ordenar that was missing (issue 17): the routines its other pieces call, taken
+' The piece of frmPos_Ordenar that was missing: the routines its other pieces call, taken
 ' from its kiosk twin frmPos_Ordenar_K (same fields, same tables), with Ordenar's own where they differ.
 Partial Public Class frmPos_Ordenar
 
@@ -3030,7 +3030,7 @@ BtnIso:
     End Sub
 
     ''' <summary>
-    ''' Defined nowhere (issue 17); written from its callers: the receivables write of a credit sale failed
+    ''' Written from its callers: the receivables write of a credit sale failed
     ''' (strMsgLog says which try), logged as Grabar_ErrLog does, in the receivables log of this terminal.
     ''' </summary>
     Private Sub Grabar_ErrLogCxc()
@@ -3045,7 +3045,7 @@ BtnIso:
     End Sub
 
     ''' <summary>
-    ''' Defined nowhere (issue 17); written from its callers: int95 is the number of certificate payments
+    ''' Written from its callers: int95 is the number of certificate payments
     ''' (PLUs 95...) among the note's payment lines davCdx2, which decides whether the certificate
     ''' fields stand for one certificate or are blanked and each payment row written on its own.
     ''' </summary>

@@ -1,6 +1,6 @@
-' Rep_23..Rep_30, Cargar_Comision and Asignar_ComisionHorario of frmPos_ReportesPos (issue 18): called by
+' Rep_23..Rep_30, Cargar_Comision and Asignar_ComisionHorario of frmPos_ReportesPos: called by
 ' buttons 23-30 and btnEnvRepCie and defined in no piece. Rep_30 (with Calcular_Conceptos) is 012's
-' frmPdv_ReportesPos.9/.10 twin; the others are written from their buttons, the viewer's modRep reports
+' frmPdv_ReportesPos.Report30Closings/.SalesAnalysis twin; the others are written from their buttons, the viewer's modRep reports
 ' (frmPos_ImpReportes: 29 cyrBon, 28 cyrBonPlu, 7 cyrCtaAbi, 53 cyrVtaPluT, 48 cyrCobCaj, 17 cyrAudImp)
 ' and their siblings Rep_21/Rep_22 and Rep_27B.
 Partial Public Class frmPos_ReportesPos

@@ -47,8 +47,8 @@ Partial Public Class frmPos_MenuPrincipal
         End Try
     End Sub
 
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The serial port and Timer2 are used only when mPanPre > 0. Errors while closing the port
+    Private Sub frmPos_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' The serial port and tmrPanPre are used only when mPanPre > 0. Errors while closing the port
         ' are ignored so the form still closes.
         If mPanPre > 0 Then
             Try
@@ -57,7 +57,7 @@ Partial Public Class frmPos_MenuPrincipal
             Catch
             End Try
 
-            False_Timer2()
+            False_tmrPanPre()
         End If
 
         tmrHora.Enabled = False
@@ -650,7 +650,7 @@ Partial Public Class frmPos_MenuPrincipal
                 'MÉTODO PARA QUE EL TIMER1 DEJE DE FUNCIONAR
                 tmrHora.Enabled = False
                 'MÉTODO PARA APAGAR EL TIMER2
-                False_Timer2()
+                False_tmrPanPre()
                 ' strEmp keeps the number across the steps below, and mEmp is restored from it
                 ' before the account form opens.
                 strEmp = mEmp
@@ -709,7 +709,7 @@ Partial Public Class frmPos_MenuPrincipal
                 'método, para arrancar nuevamente el timer1
                 tmrHora.Enabled = True
                 'método, para arrancar nuevamente el timer2
-                True_Timer2()
+                True_tmrPanPre()
                 ' For option "5" the current employee becomes mEmp5, and ActivarInactivar_Emp runs
                 ' again with strAct "0" for that number.
                 If mMasOpc = "5" Then
@@ -956,7 +956,7 @@ Partial Public Class frmPos_MenuPrincipal
 
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrHora.Tick
+    Private Sub tmrHora_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrHora.Tick
         lblHora.Text = TimeOfDay.ToLongTimeString
         lblFecha.Text = Now.Date.ToShortDateString
     End Sub

@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class frmPos_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMinimizar.Click
+    Private Sub btnMinimizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMinimizar.Click
         Esconder_Botones()
         Me.WindowState = FormWindowState.Minimized
     End Sub

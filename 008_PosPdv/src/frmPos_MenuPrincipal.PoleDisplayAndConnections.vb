@@ -79,7 +79,7 @@ Partial Public Class frmPos_MenuPrincipal
             cnnBDMsg.Dispose()
         End Try
     End Sub
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPanPre.Tick
+    Private Sub tmrPanPre_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPanPre.Tick
 
         intK = intK + 1
         ' intK runs from 1 to 6, so the message changes on every sixth tick and each page stays up
@@ -143,7 +143,7 @@ Partial Public Class frmPos_MenuPrincipal
     ''' Stops the rotation only when mPanPre is above zero and mBolPanPre is True; otherwise the
     ''' timer is left as it is.
     ''' </summary>
-    Private Sub False_Timer2()
+    Private Sub False_tmrPanPre()
         If mPanPre > 0 Then
             If mBolPanPre = True Then
                 Me.tmrPanPre.Enabled = False
@@ -154,9 +154,9 @@ Partial Public Class frmPos_MenuPrincipal
 
     End Sub
     ''' <summary>
-    ''' Uses the same conditions as False_Timer2, so the two always act on the same cases.
+    ''' Uses the same conditions as False_tmrPanPre, so the two always act on the same cases.
     ''' </summary>
-    Private Sub True_Timer2()
+    Private Sub True_tmrPanPre()
 
         If mPanPre > 0 Then
             If mBolPanPre = True Then

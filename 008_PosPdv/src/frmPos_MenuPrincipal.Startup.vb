@@ -32,7 +32,7 @@ Imports ZXing
 Partial Public Class frmPos_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_MenuPrincipal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         mAdmMes = 0
         Leer_mIntRes()

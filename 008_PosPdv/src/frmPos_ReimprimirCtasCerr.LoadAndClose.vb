@@ -3,7 +3,7 @@ Imports CrystalDecisions.Windows.Forms
 Partial Public Class frmPos_ReimprimirCtasCerr
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPos_CuentasCerradas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ReimprimirCtasCerr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 64-bit process reports AMD64 and must read programfiles(x86) to reach the 32-bit
         ' Program Files folder. A 32-bit process gets that folder from programfiles.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

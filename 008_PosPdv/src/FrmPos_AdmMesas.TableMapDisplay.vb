@@ -1,5 +1,5 @@
-' Exhibir_Mesas, called by Inicia_Mapa and each section button of FrmPos_AdmMesas and defined nowhere
-' (issues 8 and 18), written from its callers and the helpers it joins (Leer_Mesas, Asignar_Colores,
+' Exhibir_Mesas, called by Inicia_Mapa and each section button of FrmPos_AdmMesas and defined nowhere,
+' written from its callers and the helpers it joins (Leer_Mesas, Asignar_Colores,
 ' removeLbl), as Exhibir_Mesas2 reads the section's tables.
 Partial Class FrmPos_AdmMesas
 

@@ -1,4 +1,4 @@
-' The routines frmPos_AltaArqueo (the cash count) calls and no piece held (issue 18): the sums from
+' The routines frmPos_AltaArqueo (the cash count) calls and no piece held: the sums from
 ' frmPos_ReportesPos.17, PreparaStr from .21, Actualizar_Emp and Asignar_txtCve from frmPos_MenuPrincipal.
 Partial Public Class frmPos_AltaArqueo
 

@@ -1647,7 +1647,7 @@ Partial Public Class frmPos_AltaArqueo
 
 #End Region
 
-    ' Controls this designer creates and no piece declared (issue 16/18).
+    ' Controls this designer creates and no piece declared.
     Private components As System.ComponentModel.IContainer
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents grdPes As System.Windows.Forms.DataGridView

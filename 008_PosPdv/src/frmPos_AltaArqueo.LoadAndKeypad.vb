@@ -1,4 +1,4 @@
-' frmPos_AltaArqueo (the cash count): its Load, keypad and grid handlers were in no piece (issue 18). The Load
+' frmPos_AltaArqueo (the cash count): its Load, keypad and grid handlers were in no piece. The Load
 ' gives the fields their objects, dresses the keypad and buttons, starts the cashier's count from the
 ' denominations of no cashier (PdvArq) and shows it; a grid row is chosen with a click, a quantity keyed on the
 ' keypad, Enter writes it to the row (aImp = aCan * aVal, or the amount keyed when the row has no value) and

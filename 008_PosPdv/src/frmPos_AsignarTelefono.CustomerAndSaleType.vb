@@ -1,4 +1,4 @@
-' The logic frmPos_AsignarTelefono's designer and callers imply and no piece held (issue 16): the
+' The logic frmPos_AsignarTelefono's designer and callers imply and no piece held: the
 ' telephone / home-delivery customer. The phone (10 digits) is keyed in txtCve and looked up in PdvCli;
 ' the fields are keyed with the on-screen keyboard (btnSel1..13 choose the field) and saved with
 ' "Grabar"; the sale-type buttons (Aquí 1, Llevar 2, Domicilio 4, Uber Eats 6, Sin Delantal 7, Rappi 8,

@@ -1533,7 +1533,7 @@ Partial Class frmPos_AsignarTelefono
         Me.ResumeLayout(False)
 
     End Sub
-    ' Controls this designer creates and no piece declared (issue 16/18).
+    ' Controls this designer creates and no piece declared.
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents btnAro As System.Windows.Forms.Button
     Friend WithEvents btnPunto As System.Windows.Forms.Button

@@ -399,7 +399,7 @@ Partial Public Class frmPos_CuentasCerradas
             strPath1 = Mid(CurDir(), 1, 2) + "\SybeDex\Pdv\Pdf\Reps\" + strRepPos + ".pdf"
             strRepPos = "49_FoliosCancelados"
             datTabla = modDataView.ToTable
-            ' The cancelled folios were read into datTabla and never handed to the report (issue 18): the PDF came out empty.
+            ' The cancelled folios were read into datTabla and never handed to the report: the PDF came out empty.
             objRep.SetDataSource(datTabla)
             objRep.SetParameterValue("NombreEmpresa", mNomEmp)
             objRep.SetParameterValue("Titulo", "49  FOLIOS  CANCELADOS")

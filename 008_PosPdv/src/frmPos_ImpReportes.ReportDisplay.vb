@@ -1,4 +1,4 @@
-' ExhibeReporte of frmPos_ImpReportes, called by its Load and defined in no piece (issue 18; the
+' ExhibeReporte of frmPos_ImpReportes, called by its Load and defined in no piece (the
 ' same-named Subs of the note and order forms print their own reports). It takes the typed report of
 ' modRep (the cyrReporteNN fields; the typed reports the fields lack by their names: 8 cyrFinTur, 9 cyrAudDsc,
 ' 10 cyrAudCan, 12 cyrVtaPos, 14 cyrAudProM2, 15 cyrVtaDiab, 21 cyrCatEmp2; any other modRep from the

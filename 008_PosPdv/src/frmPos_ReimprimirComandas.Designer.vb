@@ -1,4 +1,4 @@
-' The designer part frmPos_ReimprimirComandas never had (issue 18), laid out after frmPos_ReimprimirCtasCerr's,
+' The designer part frmPos_ReimprimirComandas never had, laid out after frmPos_ReimprimirCtasCerr's,
 ' plainest: the open accounts on the left (grdCta), the chosen account's lines on the right (grdCdx), and
 ' "Enviar" / "Salir" below. It creates the controls frmPos_ReimprimirComandas.vb declares.
 Partial Public Class frmPos_ReimprimirComandas

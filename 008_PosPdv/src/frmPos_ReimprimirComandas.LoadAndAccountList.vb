@@ -1,6 +1,6 @@
 ' The start and the choices frmPos_ReimprimirComandas ("re-send kitchen orders", from frmPos_MasOpcCta) had
-' no piece for (issue 18): Load lists the open accounts, a click on one shows its lines (vwCdx of the
-' account, the PLUs under 88), "Enviar" (btnEnviar_Click, .6) frees the account's table and queues its
+' no piece for: Load lists the open accounts, a click on one shows its lines (vwCdx of the
+' account, the PLUs under 88), "Enviar" (btnEnviar_Click, .ResendAndButtons) frees the account's table and queues its
 ' lines again in PdvReEnv; "Salir" closes.
 Partial Public Class frmPos_ReimprimirComandas
 

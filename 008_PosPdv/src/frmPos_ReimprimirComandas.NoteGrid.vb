@@ -1,4 +1,4 @@
-' The routines frmPos_ReimprimirComandas calls and no piece held (issue 18), from its twin
+' The routines frmPos_ReimprimirComandas calls and no piece held, from its twin
 ' frmPos_ReimprimirCtasCerr.10, with the decimal constants its pieces name.
 Partial Public Class frmPos_ReimprimirComandas
 

@@ -1,5 +1,5 @@
 ' The logic frmPos_SepararNotas' designer and caller (frmPos_MasOpciones, "separate notes") imply and no
-' piece held (issue 16). The nine grids show the account's lines (vwCdx of mPtr, PLUs not starting with
+' piece held. The nine grids show the account's lines (vwCdx of mPtr, PLUs not starting with
 ' 9) by note (aNot), with each note's total; btn1..btn9 choose the note a line goes to, a click on a
 ' line moves it there (PdvCdx_Not); "Una nota" puts every line back in note 1; "Asignar" or "Salir"
 ' keeps the notes: the account's note count (PdvCta_Not, mNot) becomes the highest note used.

@@ -1004,7 +1004,7 @@ Partial Class frmPos_SepararNotas
         Me.ResumeLayout(False)
 
     End Sub
-    ' Controls this designer creates and no piece declared (issue 16/18).
+    ' Controls this designer creates and no piece declared.
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents btn3 As System.Windows.Forms.Button
     Friend WithEvents btn2 As System.Windows.Forms.Button

@@ -131,17 +131,16 @@ Partial Public Class frmPos_AltaArqueo
             cnn.Open()
             cmd.ExecuteNonQuery()
         End Using
-        Dim grd = grdSel
         Exhibir_Arqueo()
         Try
-            grd.CurrentCell = grd.Rows(intRen).Cells(grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+            grdSel.CurrentCell = grdSel.Rows(intRen).Cells(grdSel.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
         Catch ex As Exception
         End Try
-        Select Case grd.Name
-            Case "grdPes" : grdPes_CellClick(grd, Nothing)
-            Case "grdDls" : grdDls_CellClick(grd, Nothing)
-            Case "grdDoc" : grdDoc_CellClick(grd, Nothing)
-            Case "grdEse" : grdEse_CellClick(grd, Nothing)
+        Select Case grdSel.Name
+            Case "grdPes" : grdPes_CellClick(grdSel, Nothing)
+            Case "grdDls" : grdDls_CellClick(grdSel, Nothing)
+            Case "grdDoc" : grdDoc_CellClick(grdSel, Nothing)
+            Case "grdEse" : grdEse_CellClick(grdSel, Nothing)
         End Select
     End Sub
 

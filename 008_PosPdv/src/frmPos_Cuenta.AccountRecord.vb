@@ -135,7 +135,7 @@ Partial Public Class frmPos_Cuenta
         mNomProL = ""
         If mPro <> "" Then Leer_Pro()
         '
-        Verificar_Timer2()
+        Verificar_tmrOrd()
         mPan = 0
         '
     End Sub

@@ -38,7 +38,7 @@ Partial Public Class frmPos_Cuenta
 
     End Sub
 
-    Private Sub Verificar_Timer2()
+    Private Sub Verificar_tmrOrd()
 
         ' When position 97 of mVecEmp is "1", tmrOrd is left exactly as it is, whatever mAut
         ' holds.

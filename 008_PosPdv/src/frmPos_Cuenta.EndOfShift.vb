@@ -472,7 +472,7 @@ Partial Public Class frmPos_Cuenta
         mintMsgAut = 1
         Exhibir_Mensaje()
 
-        Verificar_Timer2()
+        Verificar_tmrOrd()
 
         '-----------20 Jun 2006---------------
         mPan = 1

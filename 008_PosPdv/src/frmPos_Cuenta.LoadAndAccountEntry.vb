@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmPos_Cuenta
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Cuenta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim aa As Boolean = True
         Verificar_AudTie()
         intTab = 3
@@ -212,8 +212,8 @@ Partial Public Class frmPos_Cuenta
         txtCve.Focus()
     End Sub
 
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Verificar_Timer2()
+    Private Sub frmPos_Cuenta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Verificar_tmrOrd()
     End Sub
 
     Private Sub btn00_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn00.Click
@@ -462,7 +462,7 @@ Partial Public Class frmPos_Cuenta
             ' activation and ordering steps work on it.
             strCta = "SELECT * FROM PdvCta WHERE PdvCta_Abr = " & PreparaStr(mAbr) & " AND PdvCta_Cta = " & PreparaStr(mCta) & " AND PdvCta_Sta = " & PreparaStr("1")
             Leer_Cta()
-            Verificar_Timer2()
+            Verificar_tmrOrd()
             Activar_Cuenta()
             Sub_Ordenar()
             Me.Close()
@@ -483,7 +483,7 @@ Partial Public Class frmPos_Cuenta
                     ' only resume an account whose opener mAbr equals the current employee.
                     Case "1", "5", "9"
                         mCdx = 1
-                        Verificar_Timer2()
+                        Verificar_tmrOrd()
                         mPan = 0
                         Activar_Cuenta()
                         Sub_Ordenar()
@@ -492,7 +492,7 @@ Partial Public Class frmPos_Cuenta
                         Select Case mEmp
                             Case mAbr
                                 mCdx = 1
-                                Verificar_Timer2()
+                                Verificar_tmrOrd()
                                 mPan = 0
                                 strCta = "SELECT * FROM PdvCta WHERE PdvCta_Cta = " & PreparaStr(mCta) & " AND PdvCta_Sta= " & PreparaStr("1")
                                 Leer_Cta()
@@ -604,7 +604,7 @@ Partial Public Class frmPos_Cuenta
     End Sub
 
     Private Sub Btn_Salir()
-        Verificar_Timer2()
+        Verificar_tmrOrd()
         ' Clearing mbolCobNotSep keeps the next load from automatically resuming mCta.
         mbolCobNotSep = False
         mNotSep = 0

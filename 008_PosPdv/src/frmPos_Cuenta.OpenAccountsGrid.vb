@@ -53,7 +53,7 @@ LeerCta:
                         ' after this one work on the new account.
                         strCta = "SELECT * FROM PdvCta WHERE PdvCta_Abr = " + PreparaStr(mAbr) + " AND PdvCta_Cta = " + PreparaStr(mCta) + " AND PdvCta_Sta= " + PreparaStr("1")
                         Leer_Cta()
-                        Verificar_Timer2()
+                        Verificar_tmrOrd()
                         Sub_Ordenar()
                         Me.Close()
                     ' bolFin is always True, so this branch runs whenever an open account with the
@@ -301,7 +301,7 @@ LeerCta:
     ''' <summary>
     ''' Closes the form with mPan = 1 once the tick count passes intTmr.
     ''' </summary>
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrOrd.Tick
+    Private Sub tmrOrd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrOrd.Tick
         intK = intK + 1
         If intK > intTmr Then
             tmrOrd.Enabled = False
@@ -448,7 +448,7 @@ LeerCta:
         Select Case mAut
             Case "1", "5", "9"
                 mCdx = 1
-                Verificar_Timer2()
+                Verificar_tmrOrd()
                 mPan = 0
                 Activar_Cuenta()
                 Sub_Ordenar()
@@ -457,7 +457,7 @@ LeerCta:
         End Select
         If mEmp = mAbr Then
             mCdx = 1
-            Verificar_Timer2()
+            Verificar_tmrOrd()
             mPan = 0
             strCta = "SELECT * FROM PdvCta WHERE PdvCta_Cta = " + PreparaStr(mCta) + " AND PdvCta_Sta= " + PreparaStr("1")
             Leer_Cta()

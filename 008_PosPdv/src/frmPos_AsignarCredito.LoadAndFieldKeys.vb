@@ -1,7 +1,7 @@
 Partial Public Class frmPos_AsignarCredito
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPos_PluAbierto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarCredito_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This variable reports the architecture of the running process, so ProgramFiles(x86) is
         ' chosen only when the process itself runs as 64-bit.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

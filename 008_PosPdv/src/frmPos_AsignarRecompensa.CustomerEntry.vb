@@ -3,7 +3,7 @@ Partial Public Class frmPos_AsignarRecompensa
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub frmPos_PluAbierto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarRecompensa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cargar_Letras()
         Cargar_Numeros()
         Cargar_TextBox()

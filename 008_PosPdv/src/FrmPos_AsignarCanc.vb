@@ -1,4 +1,4 @@
-' Written for 008 from 012's twin frmPdv_AsignarCanc (issue 18): the reports open it and read mOpc.
+' Written for 008 from 012's twin frmPdv_AsignarCanc: the reports open it and read mOpc.
 Public Class FrmPos_AsignarCanc
  Dim cnnBDTip As New SqlClient.SqlConnection
  Dim dapTip As New SqlClient.SqlDataAdapter

@@ -30,7 +30,7 @@ Public Class claseImpNotCob
     Dim strTipCam As String
     Dim strMsgLog As String
     Dim bolCarTc As Boolean = False
-    ' The order screens call the ticket print a() (pieces of two versions, issue 17).
+    ' The order screens call the ticket print a() (pieces of two versions).
     Public Sub a()
         Imprimir()
     End Sub

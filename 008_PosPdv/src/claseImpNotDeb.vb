@@ -39,7 +39,7 @@ Public Class claseImpNotDeb
     Dim strTipCam As String
 
     ' The callers name the pre-bill print b(), ImprimeReposteria() and, for the audit ticket (mNotAud = 1),
-    ' Ini_Class() (pieces of two versions, issue 17).
+    ' Ini_Class() (pieces of two versions).
     Public Sub b()
         Reporte()
     End Sub

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): opened from frmPos_Certificado's "btnPer" button: lists the gift
+' Written for 008: opened from frmPos_Certificado's "btnPer" button: lists the gift
 ' certificates (CerCer) to look one up; a click leaves its key in mNumCert, "Salir" closes.
 Public Class frmPos_AsignarCertificado
     Inherits Form

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): asks for an e-mail address; "Aceptar" leaves it in mEmail, "Salir"
+' Written for 008: asks for an e-mail address; "Aceptar" leaves it in mEmail, "Salir"
 ' leaves mEmail empty (the callers then send nothing).
 Public Class frmPos_AsignarCorreo
     Inherits Form

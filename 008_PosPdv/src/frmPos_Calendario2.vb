@@ -1,4 +1,4 @@
-' Written for 008 (issue 16, from 012's frmPdv_Calendario): "Alta reserva" in frmPos_MasOpcCta: picks
+' Written for 008 (from 012's frmPdv_Calendario): "Alta reserva" in frmPos_MasOpcCta: picks
 ' the reservation date (from tomorrow) into mdatFecSel; "Aceptar" sets mSta = 0, "Cancelar" mSta = 1.
 Public Class frmPos_Calendario2
     Inherits Form

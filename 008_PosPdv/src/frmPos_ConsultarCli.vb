@@ -1,4 +1,4 @@
-' Written for 008 (issues 16/17, 012 has frmPdv_ConsultarCli): the customer look-up. mTipCli 1 lists the
+' Written for 008 (012 has frmPdv_ConsultarCli): the customer look-up. mTipCli 1 lists the
 ' phone customers (10-digit keys), 2 the credit customers (5-digit keys), as frmPos_ConsultarMasPedido
 ' does; a click leaves the key in mCli and mCveCli and the name in mNomCli; "Salir" leaves them empty.
 Public Class frmPos_ConsultarCli

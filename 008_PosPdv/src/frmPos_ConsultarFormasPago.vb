@@ -1,4 +1,4 @@
-' Written for 008 (issue 18): the payment-form look-up of frmPos_CuentasCerradas ("change payment
+' Written for 008: the payment-form look-up of frmPos_CuentasCerradas ("change payment
 ' form"): the payment PLUs (codes starting with 9, the payment families), a click leaves the code in
 ' mPlu; "Salir" leaves mPlu empty.
 Public Class frmPos_ConsultarFormasPago

@@ -1,4 +1,4 @@
-' Written for 008 (issues 16/17): the PLU look-up the order screen, the cashier screen and "more
+' Written for 008: the PLU look-up the order screen, the cashier screen and "more
 ' options" open. It lists the PLUs (PdvPlu: code, long name, price), filtered by the text keyed; a click
 ' leaves the code in mPlu (mBtnSalir = 0); "Salir" leaves mPlu empty and mBtnSalir = 1.
 Public Class frmPos_ConsultarPlu

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): "discount by PLU" from frmPos_MasOpciones: the percentage keyed goes to
+' Written for 008: "discount by PLU" from frmPos_MasOpciones: the percentage keyed goes to
 ' mPorDsc with mBtnSalir = 0 (the order screen then marks "Descuento por Plu"); "Salir" sets mBtnSalir = 1.
 Public Class frmPos_ConsultarPluDsc
     Inherits Form

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): the PLU look-up with stock, opened instead of frmPos_ConsultarPlu when the
+' Written for 008: the PLU look-up with stock, opened instead of frmPos_ConsultarPlu when the
 ' PLU vector asks for inventory (Mid(mVecPlu, 4, 1)); it adds PdvPlu_Inv to the list.
 Public Class frmPos_ConsultarPluInv
     Inherits frmPos_ConsultarPlu

@@ -1,4 +1,4 @@
-' Written for 008 (issue 18): the points-card look-up of frmPos_Puntos: lists the cards (VipCli), a click
+' Written for 008: the points-card look-up of frmPos_Puntos: lists the cards (VipCli), a click
 ' leaves the card key in mTarjPun; "Salir" leaves it empty.
 Public Class frmPos_ConsultarTarPun
     Inherits Form

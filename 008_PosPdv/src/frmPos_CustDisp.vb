@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): the customer display window the main menu opens modeless when the
+' Written for 008: the customer display window the main menu opens modeless when the
 ' terminal flag Mid(mVecPos, 133, 1) is set: the current note's lines (mdavCdx, which the screens keep
 ' up to date) on the second screen if there is one, refreshed every second.
 Public Class frmPos_CustDisp

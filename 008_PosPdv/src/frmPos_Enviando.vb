@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): a small "sending" box its callers show with Show("text") while they mail
+' Written for 008: a small "sending" box its callers show with Show("text") while they mail
 ' a report, and Hide() afterwards (as frmPos_MsgConec.Show(text) does).
 Public Class frmPos_Enviando
     Inherits Form

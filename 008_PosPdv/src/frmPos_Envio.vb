@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): the "sending" box frmPos_ReimprimirComandas shows with Show("text") while it re-sends
+' Written for 008: the "sending" box frmPos_ReimprimirComandas shows with Show("text") while it re-sends
 ' kitchen orders, and Hide() afterwards (as frmPos_MsgConec.Show(text) does).
 Public Class frmPos_Envio
     Inherits Form

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): shows the change to hand back (the text the caller left in mMsgRep) and
+' Written for 008: shows the change to hand back (the text the caller left in mMsgRep) and
 ' waits: "Aceptar" sets mintBtnRes = 1 and the caller goes on to print; "Salir" sets 0 and it stops.
 Public Class frmPos_ExhibeCambio
     Inherits Form

@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): the price display ("more options" → show price): the order screen leaves
+' Written for 008: the price display ("more options" → show price): the order screen leaves
 ' the PLU in mNum, its name in mDes and its price in mPre; this shows them until "Aceptar".
 Public Class frmPos_ExhibePrecio
     Inherits Form

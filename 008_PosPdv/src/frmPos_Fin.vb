@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): the end-of-shift farewell frmPos_Cuenta shows after writing the hours:
+' Written for 008: the end-of-shift farewell frmPos_Cuenta shows after writing the hours:
 ' the employee's name and "FIN DE TURNO" for three seconds, or until touched.
 Public Class frmPos_Fin
     Inherits Form

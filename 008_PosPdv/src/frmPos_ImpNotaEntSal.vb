@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): prints the cash in/out slip (modRep 3) the order screen prepared in
+' Written for 008: prints the cash in/out slip (modRep 3) the order screen prepared in
 ' mdatTcr (its lines, aDes) with the typed report cyrEntSalEfe000, to the note printer mNomImpNot, as
 ' frmPos_ImpNotaCover prints its note; mMsgCopCli marks the customer copy.
 Public Class frmPos_ImpNotaEntSal

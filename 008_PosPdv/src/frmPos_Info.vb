@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): the information box of the main menu: program and version, company,
+' Written for 008: the information box of the main menu: program and version, company,
 ' branch, terminal and the database server, until "Aceptar".
 Public Class frmPos_Info
     Inherits Form

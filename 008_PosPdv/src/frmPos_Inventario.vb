@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): "inventory line" from frmPos_Cuenta: shows each PLU with its stock
+' Written for 008: "inventory line" from frmPos_Cuenta: shows each PLU with its stock
 ' (PdvPlu_Inv), filtered by name, until "Salir".
 Public Class frmPos_Inventario
     Inherits Form

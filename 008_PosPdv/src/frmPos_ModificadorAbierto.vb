@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): the open modifier (PLU 88990 or a PLU flagged open): the text keyed goes
+' Written for 008: the open modifier (PLU 88990 or a PLU flagged open): the text keyed goes
 ' to mModAbi with mintBtnRes = 1; "Salir" leaves mintBtnRes = 0 and the caller adds nothing.
 Public Class frmPos_ModificadorAbierto
     Inherits Form

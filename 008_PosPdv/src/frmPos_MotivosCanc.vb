@@ -1,4 +1,4 @@
-' Written for 008 (issue 17): the cancellation-reason dialog the order screens open before voiding a
+' Written for 008: the cancellation-reason dialog the order screens open before voiding a
 ' line or an account. It lists the reasons (vwMca: aCve, aDes); picking one leaves its code in mMotCanc
 ' (written to PdvCdx_Mca) with mBtnSalir = 0; "Salir" leaves mBtnSalir = 1 and the caller stops.
 Public Class frmPos_MotivosCanc

@@ -1,4 +1,4 @@
-' Written for 008 (issue 16): the kiosk's exit NIP: what is keyed goes to mNip; frmPos_Kiosco compares
+' Written for 008: the kiosk's exit NIP: what is keyed goes to mNip; frmPos_Kiosco compares
 ' it with the parameter mPswKio.
 Public Class frmPos_SalirKio
     Inherits Form

@@ -48,7 +48,7 @@ Public Class frmPos_AsignarOpcion
         End If
     End Sub
 
-    Private Sub frmPos_AsignarTipo_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub frmPos_AsignarOpcion_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         For intSlot As Integer = 1 To 4
             If Not intB7(intSlot) Is Nothing AndAlso Not intB7(intSlot).BackgroundImage Is Nothing Then
                 intB7(intSlot).BackgroundImage.Dispose()

@@ -20,7 +20,7 @@ Public Class frmPos_AsignarProp
     Dim strTxt, strAdj As String
     Dim strImgX As String
     Dim strColor As Color
-    Dim imgArc As New List(Of Image)
+    Dim lstImg As New List(Of Image)
 
     Private Sub frmPos_AsignarProp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Closing by any path other than the two option buttons leaves mOpc at 0, which means no
@@ -73,14 +73,14 @@ Public Class frmPos_AsignarProp
 
     Private Sub frmPos_AsignarProp_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         For Each b As Button In New Button() {btn9, btnRet, btnSalir}
-            If b IsNot Nothing AndAlso b.BackgroundImage IsNot Nothing AndAlso imgArc.Contains(b.BackgroundImage) Then
+            If b IsNot Nothing AndAlso b.BackgroundImage IsNot Nothing AndAlso lstImg.Contains(b.BackgroundImage) Then
                 b.BackgroundImage = Nothing
             End If
         Next
-        For Each img As Image In imgArc
+        For Each img As Image In lstImg
             img.Dispose()
         Next
-        imgArc.Clear()
+        lstImg.Clear()
     End Sub
 
     Private Sub btn9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn9.Click
@@ -203,7 +203,7 @@ Public Class frmPos_AsignarProp
         Else
             Try
                 btn(intI).BackgroundImage = System.Drawing.Bitmap.FromFile(strAdj)
-                imgArc.Add(btn(intI).BackgroundImage)
+                lstImg.Add(btn(intI).BackgroundImage)
             Catch ex As Exception
                 btn(intI).BackgroundImage = Nothing
             End Try
@@ -266,7 +266,7 @@ Public Class frmPos_AsignarProp
         Else
             Try
                 intB7(intBtn).BackgroundImage = System.Drawing.Bitmap.FromFile(strAdj)
-                imgArc.Add(intB7(intBtn).BackgroundImage)
+                lstImg.Add(intB7(intBtn).BackgroundImage)
             Catch ex As Exception
 
             End Try

@@ -714,7 +714,7 @@ Public Class frmPos_Certificado
         Loop While intI <= 15
         strSuma = intSum.ToString.Trim
         ' With 15 digits weighted at most 3 the sum is at most 261, so sums of one to three digits
-        ' sums are handled; intSup is the next multiple of ten strictly above the sum.
+        ' are handled; intSup is the next multiple of ten strictly above the sum.
         Select Case Len(strSuma)
             Case 1
                 intSup = 10

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The report buttons of frmPdv_ReportesPos (none was joined): each runs its report routine, as the till's
 ''' frmPos_ReportesPos buttons do. Button 27 runs Rep_27x (the day's partial cut, 012's own); 15 to 19 run the
-''' routines of frmPdv_ReportesPos.Rep15.vb (from their twins in 008).
+''' routines of frmPdv_ReportesPos.Reports15To19.vb (from their twins in 008).
 ''' </summary>
 Partial Public Class frmPdv_ReportesPos
     Inherits System.Windows.Forms.Form

@@ -54,7 +54,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         End If
     End Function
 
-    ' ---- The catalogue push's routines no piece holds (issue 15).
+    ' ---- The catalogue push's routines.
 
     ''' <summary>While a push runs on its thread, the other pushes are held back.</summary>
     Private Sub Inhabilitar_Botones()

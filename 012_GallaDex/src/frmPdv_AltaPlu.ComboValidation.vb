@@ -12,7 +12,7 @@ Partial Public Class frmPdv_AltaPlu
         cnnBDPlu.ConnectionString = modstrcnnBDPdv
         cnnBDPlu.Open()
         Try
-            strVec = CType(txtNomL, TextBox).Text.Trim
+            strVec = txtNomL.Text.Trim
         Catch ex As Exception
             ' If the text cannot be read, it is treated as empty, and the check then passes.
             strVec = ""

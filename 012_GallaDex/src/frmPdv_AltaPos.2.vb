@@ -1,3 +1,0 @@
-Partial Public Class frmPdv_AltaPos
-    Inherits System.Windows.Forms.Form
-End Class

@@ -46,7 +46,7 @@ Partial Public Class frmPdv_AltaSku
     End Sub
 
 
-    ' From its twin in frmPdv_AltaSku.6.vb.
+    ' From its twin in frmPdv_AltaSku.OperatorSupplySync.vb.
     Private Sub Grabar_Cif()
         Try
             strIns = "INSERT INTO OpeCif VALUES (" _

@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_AltaMulPlu
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPdv_AltaEnrutamiento.2.vb.
+    ' From its twin in frmPdv_AltaEnrutamiento.PrintersAndDuplicate.vb.
     ''' <summary>
     ''' Replaces aPluDes with the long name aNomC from davPlus for rows where aVec has "1" at
     ''' 1-based position 22, 30, 40, 41 or 102, or where aCve starts with "888". Every matching

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The toolbar events of frmPdv_AltaMulPlu with no handler joined (issue 14): save the PLUs in the grid,
+''' The toolbar events of frmPdv_AltaMulPlu with no handler joined: save the PLUs in the grid,
 ''' start again, the bulk removal, PLU and price screens, and the two imports (a PLU catalogue file through
 ''' Registrar_Plus, a boards file through Registrar_Tablero), each after counting the file's lines.
 ''' </summary>

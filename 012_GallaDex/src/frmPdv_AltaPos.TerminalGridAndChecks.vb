@@ -111,7 +111,7 @@ Partial Public Class frmPdv_AltaPos
         Return True
     End Function
 
-    ' ---- The owner's events with no handler joined (issue 14), after the txtTabIni_* handlers.
+    ' ---- The owner's events with no handler joined, after the txtTabIni_* handlers.
 
     Private Sub txtTabPag_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtTabPag.TextChanged
         If bLoad = False AndAlso Len(txtTabPag.Text) = txtTabPag.MaxLength Then

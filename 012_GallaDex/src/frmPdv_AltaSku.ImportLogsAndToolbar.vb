@@ -217,7 +217,7 @@ Partial Public Class frmPdv_AltaSku
         End Try
     End Sub
 
-    ' ---- The toolbar and menu events of the screen with no handler joined (issue 14).
+    ' ---- The toolbar and menu events of the screen with no handler joined.
 
     Private Sub GuardarToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GuardarToolStripButton.Click
         Cursor.Current = Cursors.WaitCursor

@@ -148,7 +148,7 @@ Partial Public Class frmPdv_ManParametros
         Next
     End Sub
 
-    ' ---- The owner's events with no handler joined (issue 15).
+    ' ---- The owner's events with no handler joined.
 
     Private Sub ConsultarTablerosToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ConsultarTablerosToolStripMenuItem.Click
         Dim frm As New frmPdv_ConsultarTab

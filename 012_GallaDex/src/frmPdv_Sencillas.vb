@@ -1,5 +1,5 @@
 ''' <summary>
-''' Screens 012 opens (New, ShowDialog, Dispose) and no part defines. Those no job of issue 15 reaches are
+''' Screens 012 opens (New, ShowDialog, Dispose) and no part defines. Those no job reaches are
 ''' here in their plainest form, a titled dialog that closes (callers read nothing back from them); those it
 ''' reaches (the cashier picked for a report, e-mail, general data, audit log, database information, instances)
 ''' each have a file of their own (frmPdv_AsignarCajero.vb, frmPdv_ManEmail.vb, ...; frmPdv_Ficha below is their editor).

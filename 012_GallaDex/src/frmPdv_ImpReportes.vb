@@ -37,7 +37,7 @@ Public Class frmPdv_ImpReportes
 
     ''' <summary>The report for the current modRep / mtipRep.</summary>
     Friend Shared Function Crear_Reporte() As ReportDocument
-        Select Case CInt(Val(modRep))
+        Select Case modRep
             Case 3 : Return New cyrVtaPlu
             ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb) by the till's typed layouts, as its viewer maps them.
             Case 8 : Return New PosPdv.cyrFinTur
@@ -73,13 +73,13 @@ Public Class frmPdv_ImpReportes
                 cyrReporte.SetDataSource(modDataView.ToTable)
             End If
             ' The cancellations (10) list the cancel reasons in their MotCan subreport, as the till's Crear_Pdf17 sets it.
-            If CInt(Val(modRep)) = 10 AndAlso modDataViewCan IsNot Nothing AndAlso modDataViewCan.Table IsNot Nothing Then
+            If modRep = 10 AndAlso modDataViewCan IsNot Nothing AndAlso modDataViewCan.Table IsNot Nothing Then
                 Try : cyrReporte.Subreports("MotCan").SetDataSource(modDataViewCan.ToTable) : Catch ex As Exception : End Try
             End If
             ' The cash cut (8, Rep_15) and the day's sales (15/40, Rep_27x) leave their payments, clock records and cash in/out in views of their own
             ' (mtipRep 5: the clock records alone); the cash count (41, Rep_41) its dollars, documents, cash
             ' difference and cash in/out in views 2 to 5, as the till's viewer sets them for its count.
-            Select Case CInt(Val(modRep))
+            Select Case modRep
                 Case 8
                     If mtipRep <> 5 Then Subreporte("Pagos", modDataViewPag) : Subreporte("EntradasSalidas", modDataViewEsEfe)
                     Subreporte("Eys", modDataViewEys)
@@ -111,7 +111,7 @@ Public Class frmPdv_ImpReportes
 
     ''' <summary>The PDF's name, as the till's viewer names it: the closing reports by the names the e-mail attaches, the rest by modRep.</summary>
     Friend Shared Function Nombre_Reporte() As String
-        Select Case CInt(Val(modRep))
+        Select Case modRep
             Case 11
                 Select Case mtipRep
                     Case 2 : Return "02_VentasPorCategoria"
@@ -124,7 +124,7 @@ Public Class frmPdv_ImpReportes
             Case 15, 40 : Return "27_VentasDelDia"
             Case 67 : Return "30_ReporteEjecutivo"
         End Select
-        Return "Rep" & Format(CInt(Val(modRep)), "00") & If(mtipRep <> 0, "_" & mtipRep.ToString, "")
+        Return "Rep" & Format(modRep, "00") & If(mtipRep <> 0, "_" & mtipRep.ToString, "")
     End Function
 
     Private Sub Subreporte(ByVal strNom As String, ByVal dav As DataView)

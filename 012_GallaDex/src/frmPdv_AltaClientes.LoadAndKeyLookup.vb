@@ -127,7 +127,7 @@ Partial Public Class frmPdv_AltaClientes
         txtLimCreDia.Text = Format(decLimCreDia, "##0.00")
     End Sub
 
-    Private Sub txtnipKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLimCreMes.KeyDown
+    Private Sub txtLimCreMes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLimCreMes.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 decLimCreMes = txtLimCreMes.Text

@@ -1,4 +1,4 @@
-' 008 PosPdv: the order screen's device and service paths (issue 17), begun behind the licence check as in
+' 008 PosPdv: the order screen's device and service paths, begun behind the licence check as in
 ' OrderTests: the card charge through the pinpad (EvoPayments against stubs/Pinpad), the airtime top-up
 ' (Autorizar_TiempoAire through 011 against stubs/TAireWs), a weighed PLU read from the scale (dllBascula).
 

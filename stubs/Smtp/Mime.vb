@@ -101,7 +101,7 @@ Namespace SmtpStandIn
             Dim i = 0
             While i < s.Length
                 Dim c = s(i)
-                If c = "="c AndAlso i + 2 < s.Length + 0 AndAlso s.Substring(i + 1).StartsWith(vbCrLf) Then
+                If c = "="c AndAlso i + 2 < s.Length AndAlso s.Substring(i + 1).StartsWith(vbCrLf) Then
                     i += 3
                 ElseIf c = "="c AndAlso i + 2 < s.Length AndAlso Uri.IsHexDigit(s(i + 1)) AndAlso Uri.IsHexDigit(s(i + 2)) Then
                     o.Add(Convert.ToByte(s.Substring(i + 1, 2), 16))

@@ -93,11 +93,11 @@ Namespace SmtpStandIn
                                     writer.WriteLine("504 5.5.4 Unrecognized authentication type")
                                 End If
                             Case "MAIL"
-                                from = AddressOf_(line)
+                                from = AddressIn(line)
                                 rcpt.Clear()
                                 writer.WriteLine("250 2.1.0 OK")
                             Case "RCPT"
-                                rcpt.Add(AddressOf_(line))
+                                rcpt.Add(AddressIn(line))
                                 writer.WriteLine("250 2.1.5 OK")
                             Case "DATA"
                                 If rcpt.Count = 0 Then
@@ -135,7 +135,7 @@ Namespace SmtpStandIn
             End Try
         End Sub
 
-        Private Function AddressOf_(line As String) As String
+        Private Function AddressIn(line As String) As String
             Dim a = line.IndexOf("<"c), b = line.IndexOf(">"c)
             If a >= 0 AndAlso b > a Then Return line.Substring(a + 1, b - a - 1)
             Dim c = line.IndexOf(":"c)

@@ -148,12 +148,12 @@ Namespace SqlServerStandIn
                     If batch.Trim() = "" Then Continue For
                     Dim w As New TdsWriter()
                     ExecuteBatchLocked(s, batch, Nothing, w, False)
-                    If w.LastError IsNot Nothing Then Program.Log("script " & Path.GetFileName(script) & ": " & w.LastError & " in: " & Left1(batch))
+                    If w.LastError IsNot Nothing Then Program.Log("script " & Path.GetFileName(script) & ": " & w.LastError & " in: " & Excerpt(batch))
                 Next
             End SyncLock
         End Sub
 
-        Private Shared Function Left1(s As String) As String
+        Private Shared Function Excerpt(s As String) As String
             s = s.Trim().Replace(vbCr, " ").Replace(vbLf, " ")
             Return If(s.Length > 200, s.Substring(0, 200) & "...", s)
         End Function
@@ -179,7 +179,7 @@ Namespace SqlServerStandIn
             Catch ex As Exception
                 Dim er = ToSqlError(ex)
                 w.LastError = er.Number & " " & er.Message
-                If Program.Verbose OrElse Not TypeOf ex Is SqlError Then Program.Log("error " & er.Number & ": " & er.Message & " | " & Left1(sql) & If(TypeOf ex Is SqlError OrElse TypeOf ex Is SqliteException, "", vbLf & ex.ToString()))
+                If Program.Verbose OrElse Not TypeOf ex Is SqlError Then Program.Log("error " & er.Number & ": " & er.Message & " | " & Excerpt(sql) & If(TypeOf ex Is SqlError OrElse TypeOf ex Is SqliteException, "", vbLf & ex.ToString()))
                 w.ErrorToken(er.Number, er.Message, er.Severity, er.State)
                 ' a transaction the batch opened itself does not outlive its error (the client's own one does)
                 If session IsNot Nothing AndAlso Not session.InClientTransaction Then
@@ -232,7 +232,7 @@ Namespace SqlServerStandIn
             Return GetDb(ctx.Session.Database)
         End Function
 
-        Private Function NewT(ctx As ExecCtx) As TCtx
+        Private Function NewTCtx(ctx As ExecCtx) As TCtx
             Return New TCtx With {.Db = CurDb(ctx), .Vars = ctx.Vars, .Session = ctx.Session}
         End Function
 
@@ -371,7 +371,7 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Function EvalCondition(ctx As ExecCtx, toks As List(Of Tok), a As Integer, b As Integer) As Boolean
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Dim cond = Translator.Emit(toks, a, b, tc)
             Dim r = RunQuery(ctx, tc, "SELECT CASE WHEN " & cond & " THEN 1 ELSE 0 END", Nothing)
             Return r.Rows.Count > 0 AndAlso SqlType.ToLong(r.Rows(0)(0)) = 1
@@ -564,7 +564,7 @@ Namespace SqlServerStandIn
                 Case "SET" : DoSet(ctx, toks, a, b)
                 Case "DECLARE" : DoDeclare(ctx, toks, a, b)
                 Case "PRINT"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim r = RunQuery(ctx, tc, "SELECT " & Translator.Emit(toks, a + 1, b, tc))
                     ctx.W.Info(0, SqlType.ToText(If(r.Rows(0)(0), "")), Tds.ServerName)
                 Case "RETURN" : ctx.Returned = True
@@ -602,7 +602,7 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub DoSelect(ctx As ExecCtx, toks As List(Of Tok), a As Integer, b As Integer)
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Dim shape = Translator.Shape(toks, a, b)
             ' SELECT @v = expr, ... : assignment
             If shape.Items.Count > 0 AndAlso toks(shape.Items(0).Item1).Kind = TK.Var AndAlso shape.Items(0).Item2 - shape.Items(0).Item1 >= 3 AndAlso toks(shape.Items(0).Item1 + 1).Is("=") Then
@@ -682,7 +682,7 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub DoInsert(ctx As ExecCtx, toks As List(Of Tok), a As Integer, b As Integer)
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Dim k = a + 1
             If k < b AndAlso toks(k).Is("INTO") Then k += 1
             Dim name = Translator.ReadObjectName(toks, k)
@@ -718,7 +718,7 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub DoDelete(ctx As ExecCtx, toks As List(Of Tok), a As Integer, b As Integer)
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Dim k = a + 1
             If k < b AndAlso toks(k).Is("FROM") Then k += 1
             Dim name = Translator.ReadObjectName(toks, k)
@@ -736,7 +736,7 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub DoDml(ctx As ExecCtx, toks As List(Of Tok), a As Integer, b As Integer, curCmd As Integer)
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Translator.CollectTables(toks, a, b, tc)
             Dim k = a + 1
             Dim name = Translator.ReadObjectName(toks, k)
@@ -749,7 +749,7 @@ Namespace SqlServerStandIn
             If a + 1 < b AndAlso toks(a + 1).Kind = TK.Var Then
                 Dim name = toks(a + 1).Text
                 Dim e = a + 3
-                Dim tc = NewT(ctx)
+                Dim tc = NewTCtx(ctx)
                 Dim r = RunQuery(ctx, tc, "SELECT " & Translator.Emit(toks, e, b, tc))
                 SetVar(ctx, name, r.Rows(0)(0))
                 DoneStmt(ctx, 0, 0, False)
@@ -775,7 +775,7 @@ Namespace SqlServerStandIn
                 Dim p As New Param With {.Name = name, .Type = SqlType.Parse(String.Join(" ", toks.Skip(j).Take(e - j).Select(Function(x) x.Text)))}
                 ctx.Vars(name) = p
                 If e < seg.Item2 Then
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim r = RunQuery(ctx, tc, "SELECT " & Translator.Emit(toks, e + 1, seg.Item2, tc))
                     SetVar(ctx, name, r.Rows(0)(0))
                 End If
@@ -920,7 +920,7 @@ Namespace SqlServerStandIn
                     CreateDatabase(name, dataFile, logFile)
                     DoneStmt(ctx, 0, 0, False)
                 Case "TABLE"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim name = Translator.ReadObjectName(toks, k)
                     If tc.Db.IsTableOrView(name) Then Throw New SqlError(2714, "There is already an object named '" & name & "' in the database.")
                     Dim m = Translator.Matching(toks, k, b)
@@ -942,7 +942,7 @@ Namespace SqlServerStandIn
                     NormalizeTriggers(tc.Db, name)
                     DoneStmt(ctx, 0, 0, False)
                 Case "VIEW"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim name = Translator.ReadObjectName(toks, k)
                     If k < b AndAlso toks(k).Is("(") Then k = Translator.Matching(toks, k, b) + 1
                     While k < b AndAlso Not toks(k).Is("AS") : k += 1 : End While
@@ -971,7 +971,7 @@ Namespace SqlServerStandIn
                     db.ScalarSql("INSERT OR REPLACE INTO __procs VALUES (@a0, @a1, @a2)", name, params, body)
                     DoneStmt(ctx, 0, 0, False)
                 Case "INDEX"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim iname = toks(k).Val
                     k += 1
                     If toks(k).Is("ON") Then k += 1
@@ -1042,7 +1042,7 @@ Namespace SqlServerStandIn
                 Case "DATABASE"
                     DoneStmt(ctx, 0, 0, False)
                 Case "VIEW"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim name = Translator.ReadObjectName(toks, k)
                     If tc.Db.ObjectType(name) = "view" Then tc.Db.Exec("DROP VIEW " & Translator.Quote(tc.Db.RealName(name)))
                     tc.Db.Invalidate()
@@ -1052,7 +1052,7 @@ Namespace SqlServerStandIn
                 Case "PROCEDURE", "PROC", "FUNCTION"
                     DoCreate(ctx, toks, a, b)
                 Case "TABLE"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     Dim db = tc.Db
                     Dim name = Translator.ReadObjectName(toks, k)
                     If Not db.IsTableOrView(name) Then Throw New SqlError(4902, "Cannot find the object """ & name & """ because it does not exist or you do not have permissions.")
@@ -1248,7 +1248,7 @@ Namespace SqlServerStandIn
                 If t.Is("NULL") OrElse t.Is("DEFAULT") Then Return Nothing
                 If t.Kind = TK.Ident Then Return t.Val
             End If
-            Dim tc = NewT(ctx)
+            Dim tc = NewTCtx(ctx)
             Dim r = RunQuery(ctx, tc, "SELECT " & Translator.Emit(toks, a, b, tc))
             Return r.Rows(0)(0)
         End Function
@@ -1331,7 +1331,7 @@ Namespace SqlServerStandIn
                     ctx.W.ReturnStatus(0)
                     ctx.W.Done(&HFE, 1, 0, 0)
                 Case "sp_who", "sp_who2"
-                    Dim tc = NewT(ctx)
+                    Dim tc = NewTCtx(ctx)
                     tc.Special.Add("sys_sysprocesses")
                     Dim q = "SELECT spid, status, loginame, hostname, blocked, tdb_name(dbid) AS dbname, cmd FROM sys_sysprocesses"
                     Dim qt = Translator.Tokenize(q)

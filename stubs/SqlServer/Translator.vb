@@ -389,7 +389,7 @@ Namespace SqlServerStandIn
                                 sb.Append(QuoteName(toks(k - 1)))
                             End If
                             j = k
-                            Sb_Space(sb)
+                            AppendSpace(sb)
                             Continue While
                         End If
                         Dim mappedName As String = Nothing
@@ -398,21 +398,16 @@ Namespace SqlServerStandIn
                         ElseIf t.Kind = TK.QIdent Then
                             sb.Append(Quote(t.Val))
                         Else
-                            Select Case t.Up
-                                Case "TOP", "PERCENT", "NOLOCK", "CLUSTERED", "NONCLUSTERED"
-                                    sb.Append(t.Text)
-                                Case Else
-                                    sb.Append(t.Text)
-                            End Select
+                            sb.Append(t.Text)
                         End If
                 End Select
-                Sb_Space(sb)
+                AppendSpace(sb)
                 j += 1
             End While
             Return sb.ToString().TrimEnd()
         End Function
 
-        Private Sub Sb_Space(sb As StringBuilder)
+        Private Sub AppendSpace(sb As StringBuilder)
             sb.Append(" "c)
         End Sub
 
@@ -442,7 +437,7 @@ Namespace SqlServerStandIn
         Public Const GetDateSql As String = "(strftime('%Y-%m-%d %H:%M:%f','now','localtime') COLLATE SQLDT)"
 
         ''' <summary>Type written in a CONVERT/CAST: tokens [a,b) → SqlType.</summary>
-        Private Function TypeOf_(toks As List(Of Tok), a As Integer, b As Integer) As SqlType
+        Private Function CastType(toks As List(Of Tok), a As Integer, b As Integer) As SqlType
             Dim t = SqlType.Parse(String.Join(" ", toks.Skip(a).Take(b - a).Select(Function(x) If(x.Kind = TK.QIdent, x.Val, x.Text))))
             ' CAST/CONVERT to char types without a length take 30 characters
             If t IsNot Nothing AndAlso (t.Name = "char" OrElse t.Name = "varchar" OrElse t.Name = "nchar" OrElse t.Name = "nvarchar" OrElse t.Name = "binary" OrElse t.Name = "varbinary") AndAlso Not toks.Skip(a).Take(b - a).Any(Function(x) x.Is("(")) Then t.Length = 30
@@ -487,7 +482,7 @@ Namespace SqlServerStandIn
                 Case "GETDATE", "SYSDATETIME", "NOW", "CURDATE" : Return GetDateSql
                 Case "GETUTCDATE" : Return "(strftime('%Y-%m-%d %H:%M:%f','now') COLLATE SQLDT)"
                 Case "CONVERT", "TRY_CONVERT"
-                    Dim t = TypeOf_(toks, args(0).Item1, args(0).Item2)
+                    Dim t = CastType(toks, args(0).Item1, args(0).Item2)
                     Return WrapTyped("tconvert(" & Lit(If(t Is Nothing, "varchar", t.ToString())) & ", " & A(1) & ", " & If(args.Count > 2, A(2), "NULL") & ")", t)
                 Case "CAST", "TRY_CAST"
                     ' CAST(expr AS type)
@@ -498,7 +493,7 @@ Namespace SqlServerStandIn
                         If d = 0 AndAlso toks(k).Is("AS") Then asAt = k
                     Next
                     If asAt < 0 Then Return "CAST(" & Emit(toks, nameAt + 2, closeAt, ctx) & ")"
-                    Dim t = TypeOf_(toks, asAt + 1, closeAt)
+                    Dim t = CastType(toks, asAt + 1, closeAt)
                     Return WrapTyped("tconvert(" & Lit(If(t Is Nothing, "varchar", t.ToString())) & ", " & Emit(toks, nameAt + 2, asAt, ctx) & ", NULL)", t)
                 Case "CHARINDEX" : Return "CAST(tcharindex(" & all() & ") AS INTEGER)"
                 Case "PATINDEX" : Return "CAST(tpatindex(" & all() & ") AS INTEGER)"
@@ -930,13 +925,13 @@ Namespace SqlServerStandIn
                         Return New SqlType("float")
                     Case "SCOPE_IDENTITY", "IDENT_CURRENT" : Return New SqlType("decimal", -1, 38, 0)
                     Case "CONVERT", "TRY_CONVERT"
-                        If args.Count > 0 Then Return TypeOf_(toks, args(0).Item1, args(0).Item2)
+                        If args.Count > 0 Then Return CastType(toks, args(0).Item1, args(0).Item2)
                     Case "CAST", "TRY_CAST"
                         Dim dd = 0
                         For k = b - 2 To a + 2 Step -1
                             If toks(k).Is(")") Then dd += 1
                             If toks(k).Is("(") Then dd -= 1
-                            If dd = 0 AndAlso toks(k).Is("AS") Then Return TypeOf_(toks, k + 1, b - 1)
+                            If dd = 0 AndAlso toks(k).Is("AS") Then Return CastType(toks, k + 1, b - 1)
                         Next
                     Case "IIF" : Return Widest(argT(1), argT(2))
                 End Select

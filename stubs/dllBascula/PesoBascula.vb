@@ -1,8 +1,8 @@
 ' Stand-in for dllBascula.PesoBascula, the scale on a COM port. A device: there is no scale here,
 ' so getWeightCOMPort reads the weight from the environment variable POS_SCALE_WEIGHT (e.g. "1.250",
 ' invariant decimal point; optional unit after a space, e.g. "0.750 lb", default "kg").
-' Status "00" is a good reading (Weight, Unit set); with no setting or a value that is not a number,
-' Status is "01" and Msg says why, as a scale that gives no reading would.
+' Status "00" is a good reading (Weight, Unit set); with no setting Status is "01", with a value that is
+' not a number "02", and Msg says why, as a scale that gives no reading would.
 
 Namespace dllBascula
 

@@ -1,4 +1,4 @@
-' Exhibir_Mesas, called by Inicia_Mapa and each Seccion_N and defined nowhere (issue 8), written from
+' Exhibir_Mesas, called by Inicia_Mapa and each Seccion_N and defined nowhere, written from
 ' its callers and from the helpers it joins: Leer_Mesas, Asignar_Colores, removeLbl.
 Partial Class Form1
 

@@ -1,4 +1,4 @@
-' The part's globals: Form1 and frmAdm_MsgConectSql use them and the part had no Module1 (issue 8),
+' The part's globals: Form1 and frmAdm_MsgConectSql use them and the part had no Module1,
 ' declared as the other parts' Module1 files declare the same names.
 Module Module1
     Public mRes As Integer

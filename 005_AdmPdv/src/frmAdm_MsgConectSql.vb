@@ -1,5 +1,5 @@
 ' 005's copy of 012's frmPdv_MsgConectSql (the "Conectando a servidor SQL" box) under the name
-' Form1 uses: 005 cannot reference 012 (issue 8).
+' Form1 uses: 005 cannot reference 012.
 Public Class frmAdm_MsgConectSql
 
     Public Overloads Sub Show(ByVal Message As String)

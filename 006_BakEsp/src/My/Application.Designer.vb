@@ -1,6 +1,6 @@
 Namespace My
 
-    ' The start of the program: the project had no application designer file (issue "Build").
+    ' The start of the program: the project had no application designer file.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

@@ -57,25 +57,25 @@ Partial Public Class claActBDPdv
                 ' loop body never runs.
                 Leer_imp()
                 ' ConnectionString can only be assigned while the connection is closed. Every
-                ' block that opens _pdvConnection closes it again before the next block reassigns
+                ' block that opens cnnBDPdv closes it again before the next block reassigns
                 ' it.
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
-                For _index = 0 To _importDataView.Count - 1
-                    strCve = _importDataView(_index).Item("aCve")
-                    ' Keeps the row already loaded in _importDataView in step with the value the
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
+                For _index = 0 To davImp.Count - 1
+                    strCve = davImp(_index).Item("aCve")
+                    ' Keeps the row already loaded in davImp in step with the value the
                     ' UPDATE below writes to the database.
-                    _importDataView(_index).Item("aAlt") = strCve
+                    davImp(_index).Item("aAlt") = strCve
                     strImp = "UPDATE PdvImp SET PdvImp_Alt = " & PreparaStr(strCve) & " WHERE PdvImp_Cve = " & PreparaStr(strCve)
-                    _importAdapter.UpdateCommand = New SqlClient.SqlCommand(strImp, _importConnection)
+                    dapImp.UpdateCommand = New SqlClient.SqlCommand(strImp, cnnBDImp)
                     strDatos = strImp
                     Actualiza_datos2()
                 Next
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
 
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 ' Adds sale type 6 ahead of the renaming loop below, which reaches keys 1 to 6.
                 ' The UPDATE for key 6 only has a row to change if this insert left one. The
                 ' VALUES list holds two entries, so it relies on PdvTpo having exactly two columns
@@ -83,10 +83,10 @@ Partial Public Class claActBDPdv
                 ' line must stay ahead of the ALTER TABLE PdvTpo ADD statements further down in
                 ' this step.
                 strDatos = "INSERT INTO PdvTpo VALUES (" & PreparaStr(6) & "," & PreparaStr("Uber eats") & ")"
-                _pdvAdapter.UpdateCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                dapPdv.UpdateCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                 Actualiza_datos2()
                 ' _index is a shared field that the For loop above leaves at
-                ' _importDataView.Count, hence the explicit reset to 1.
+                ' davImp.Count, hence the explicit reset to 1.
                 _index = 1
                 ' Sets the description of sale types 1 to 6 in key order; for example, the pass
                 ' with _index 3 writes "Mostrador" to PdvTpo_Cve 3. A key with no row makes its
@@ -107,13 +107,13 @@ Partial Public Class claActBDPdv
                             strDes = "Uber eats"
                     End Select
                     strVersion = "UPDATE PdvTpo SET PdvTpo_Des = " & PreparaStr(strDes) & " WHERE PdvTpo_Cve = " & PreparaStr(_index)
-                    _pdvAdapter.UpdateCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                    dapPdv.UpdateCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                     strDatos = strVersion
                     Actualiza_datos2()
                     _index = _index + 1
                 Loop
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
 
                 'Crear tabla de redundancia PdvRed
                 strVersion = "CREATE TABLE PdvRed (PdvRed_Con int NOT NULL, PdvRed_Num char(4), PdvRed_Hor char(5), PdvRed_Fec date, PdvRed_Pos char(2), PdvRed_Loc char(1), PdvRed_Imp char(3), PdvRed_Alt char(3) PRIMARY KEY (PdvRed_Con))"
@@ -345,13 +345,13 @@ Partial Public Class claActBDPdv
                 'Agregamos el campo de tamaño de letra de los tabs
                 strVersion = "ALTER TABLE PdvTpo ADD PdvTpo_Let int"
                 Actualiza_BDPdv()
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 'Ahora hay que dar de altas los nuevos tipos de ventas si no existen
                 Alta_Tipos()
                 Actualizar_Tamaño()
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
                 'Modificamos la vista
                 strVersion = "DROP VIEW vwTpo"
                 Actualiza_BDPdv()
@@ -380,12 +380,12 @@ Partial Public Class claActBDPdv
                 strVersion = "CREATE VIEW vwRed AS SELECT PdvRed.PdvRed_Num AS aNum, PdvEmp.PdvEmp_NomL AS aNomE, PdvRed.PdvRed_Hor AS aHor, PdvRed.PdvRed_Fec AS aFec, PdvRed.PdvRed_Pos AS aPos, PdvRed.PdvRed_Loc AS aLoc, PdvRed.PdvRed_Imp AS aImp, PdvImp.PdvImp_Des AS aDimp, PdvRed.PdvRed_Alt AS aAlt, '-' AS aDalt FROM   PdvRed INNER JOIN PdvEmp ON PdvRed.PdvRed_Num = PdvEmp.PdvEmp_Cve INNER JOIN PdvImp ON PdvRed.PdvRed_Imp = PdvImp.PdvImp_Cve"
                 Actualiza_BDPdv()
 
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 'Ahora hay que modificar las teclas de Uber eats si existen
                 Actualizar_UberEats()
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
 
                 'Actualizamos el vector de actualizadores
                 Mid(strVector, 4, 1) = "1"
@@ -531,13 +531,13 @@ Partial Public Class claActBDPdv
                 'Crear tabla con los botones base del sistema en nueva tabla
                 strVersion = "CREATE TABLE PdvBas (PdvBas_Tab int, PdvBas_Btn int, PdvBas_Txt char(40), PdvBas_Img char(80), PdvBas_ExhTxt int)"
                 Actualiza_BDPdv()
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 ' Loads the base buttons into the table just created, using the connection opened
                 ' above. The connection is closed again before vwBas is created.
                 Alta_TablerosBase()
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
                 ' The view is ordered by board and then button, under the same TOP (100) PERCENT
                 ' rule as the other ordered views.
                 strVersion = "CREATE VIEW vwBas AS SELECT TOP (100) PERCENT PdvBas_Tab AS aTab, PdvBas_Btn AS aBtn, PdvBas_Txt AS aTxt, PdvBas_Img AS aImg, PdvBas_ExhTxt AS aExhTxt FROM PdvBas ORDER BY aTab, aBtn"
@@ -613,15 +613,15 @@ Partial Public Class claActBDPdv
                 strVersion = "ALTER TABLE PdvPrm ADD PdvPrm_PropPorc decimal(18, 2) "
                 Actualiza_BDPdv()
 
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 ' Both run on the connection opened just above, after Alta_TablerosBase filled
                 ' PdvBas earlier in this step. Modificar_TablerosBase runs before
                 ' Alta_TablerosBase2.
                 Modificar_TablerosBase()
                 Alta_TablerosBase2()
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
 
                 'Actualizamos el vector de actualizadores
                 Mid(strVector, 11, 1) = "1"
@@ -672,8 +672,8 @@ Partial Public Class claActBDPdv
                 strVersion = "CREATE VIEW vwApm AS SELECT PdvApm_Con, PdvApm_Fol, PdvApm_Cta, PdvApm_Pos, PdvApm_Loc, PdvApm_Fec, PdvApm_Hor, PdvApm_Abr, PdvApm_Caj, PdvApm_Gte, PdvApm_Plu1, PdvApm_No1, PdvApm_Plu2, PdvApm_No2, PdvApm_Imp, PdvApm_FolTxt, PdvApm_Per FROM PdvApm"
                 Actualiza_BDPdv()
 
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 ' Points button 8 of board 1 at the new text and image. All four fields are set
                 ' right before Modificar_TabBas runs on the connection opened above.
                 intTab = 1
@@ -685,7 +685,7 @@ Partial Public Class claActBDPdv
                 strImg = Mid(CurDir(), 1, 2) & "\SybeDex\Pdv\Botones\Base\BaseSistema\MasOpciones.png"
                 Modificar_TabBas()
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
 
                 'Agregar campos para el credito en la tabla de clientes, su vista y su consulta (mar 2023)
                 strVersion = "ALTER TABLE PdvCli ADD PdvCli_MaxCreDia decimal(18, 2) "
@@ -1299,8 +1299,8 @@ Partial Public Class claActBDPdv
         If bolError = False Then
             If Mid(strVector, 35, 1) <> "1" Then
                 'Crear las tablas de apoyo (Oct 2025)
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 ' The outer loop sets strSec to "1" through "5". The inner loop sets strAlfa to
                 ' the letter whose place in the alphabet is intAlfa. Crear_Tabla thus runs 5 × 9 =
                 ' 45 times, once for each pair from ("1","A") to ("5","I"). Position 43 covers
@@ -1339,8 +1339,8 @@ Partial Public Class claActBDPdv
                         End Select
                     Next
                 Next
-                _pdvConnection.Close()
-                _pdvConnection.Dispose()
+                cnnBDPdv.Close()
+                cnnBDPdv.Dispose()
 
                 'Actualizamos el vector de actualizadores
                 Mid(strVector, 35, 1) = "1"
@@ -1451,8 +1451,8 @@ Partial Public Class claActBDPdv
                 Actualiza_BDPdv()
 
                 ' All six Alta_ procedures below share the connection opened here.
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
 
                 'Alta de la tabla base del teclado numerico para el tablero de cobro (Mayo 2025)
                 Alta_TecladoNumerico()
@@ -1473,8 +1473,8 @@ Partial Public Class claActBDPdv
                 Alta_BotonPA()
 
                 cmdDatos.Dispose()
-                _pdvConnection.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Dispose()
+                cnnBDPdv.Close()
 
                 'Actualizamos el vector de actualizadores
                 Mid(strVector, 39, 1) = "1"
@@ -1590,8 +1590,8 @@ Partial Public Class claActBDPdv
         If bolError = False Then
             If Mid(strVector, 43, 1) <> "1" Then
                 'Crear las tablas de apoyo restantes (May 2026)
-                _pdvConnection.ConnectionString = _connectionString
-                _pdvConnection.Open()
+                cnnBDPdv.ConnectionString = _connectionString
+                cnnBDPdv.Open()
                 For intSec = 1 To 5
                     strSec = intSec.ToString
                     ' Letters J to Z: intAlfa 10 gives "J" and 26 gives "Z", 17 letters for each
@@ -1661,7 +1661,7 @@ Partial Public Class claActBDPdv
                     ' 39: Tab 8, Btn 2, Txt, Img "Blue", ExhTxt 0, Let 0, TamLet 4, NorNeg 0. A
                     ' positional VALUES list has to change whenever PdvBas gains a column.
                     strPdv = "INSERT INTO PdvBas VALUES (" & PreparaStr(8) & "," & PreparaStr(2) & "," & PreparaStr("") & "," & PreparaStr("Blue") & "," & PreparaStr(0) & "," & PreparaStr(0) & "," & PreparaStr(4) & "," & PreparaStr(0) & ")"
-                    _pdvAdapter.InsertCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                    dapPdv.InsertCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                     strDatos = strPdv
                     Actualiza_datos2()
                 End If
@@ -1673,7 +1673,7 @@ Partial Public Class claActBDPdv
                     ' path set at position 14 takes its drive from the current directory; these
                     ' paths are fixed to drive C:.
                     strPdv = "INSERT INTO PdvBas VALUES (" & PreparaStr(6) & "," & PreparaStr(25) & "," & PreparaStr("Gerente") & "," & PreparaStr("C:\SybeDex\Pdv\Botones\Base\BaseSistema\MimeTia_BotonC20.png") & "," & PreparaStr(0) & "," & PreparaStr(1) & "," & PreparaStr(4) & "," & PreparaStr(0) & ")"
-                    _pdvAdapter.InsertCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                    dapPdv.InsertCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                     strDatos = strPdv
                     Actualiza_datos2()
                 End If
@@ -1685,7 +1685,7 @@ Partial Public Class claActBDPdv
                     ' Board 5, button 13, with the same ExhTxt, Let, TamLet and NorNeg values as
                     ' the button above.
                     strPdv = "INSERT INTO PdvBas VALUES (" & PreparaStr(5) & "," & PreparaStr(13) & "," & PreparaStr("Alta de UPCs/SKUs") & "," & PreparaStr("C:\SybeDex\Pdv\Botones\Base\BaseSistema\MimeTia_BotonC12.png") & "," & PreparaStr(0) & "," & PreparaStr(1) & "," & PreparaStr(4) & "," & PreparaStr(0) & ")"
-                    _pdvAdapter.InsertCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                    dapPdv.InsertCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                     strDatos = strPdv
                     Actualiza_datos2()
 
@@ -1697,13 +1697,13 @@ Partial Public Class claActBDPdv
                     ' Same text and image as board 5 button 13, placed on board 6 as button 26.
                     ' Each board and button pair is looked up on its own.
                     strPdv = "INSERT INTO PdvBas VALUES (" & PreparaStr(6) & "," & PreparaStr(26) & "," & PreparaStr("Alta de UPCs/SKUs") & "," & PreparaStr("C:\SybeDex\Pdv\Botones\Base\BaseSistema\MimeTia_BotonC12.png") & "," & PreparaStr(0) & "," & PreparaStr(1) & "," & PreparaStr(4) & "," & PreparaStr(0) & ")"
-                    _pdvAdapter.InsertCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                    dapPdv.InsertCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                     strDatos = strPdv
                     Actualiza_datos2()
 
                 End If
                 cmdDatos.Dispose()
-                _pdvConnection.Close()
+                cnnBDPdv.Close()
                 'Actualizamos el vector de actualizadores
                 Mid(strVector, 43, 1) = "1"
                 strVersion = "UPDATE PdvVersion SET PdvVersion_Vector = " & PreparaStr(strVector)

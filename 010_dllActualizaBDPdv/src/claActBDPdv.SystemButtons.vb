@@ -641,10 +641,10 @@ Partial Public Class claActBDPdv
         ' Key 6 in PdvTpo moves to tab 1, and PdvTpo_Let becomes 10, the same value given to the
         ' new types in Alta_Tipos. If no row has key 6, nothing changes.
         strImp = "UPDATE PdvTpo SET PdvTpo_Tab = " & PreparaStr(1) & " ,PdvTpo_Let = " & PreparaStr(10) & " WHERE PdvTpo_Cve = " & PreparaStr(6)
-        ' Assigning UpdateCommand dereferences _importAdapter, so it must be created before this
+        ' Assigning UpdateCommand dereferences dapImp, so it must be created before this
         ' runs or a NullReferenceException is thrown. The same text is then copied into strDatos
         ' and passed through Actualiza_datos2 like every other statement here.
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
         Actualiza_datos2()
 

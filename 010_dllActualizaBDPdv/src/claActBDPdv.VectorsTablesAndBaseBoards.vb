@@ -39,11 +39,11 @@ Partial Public Class claActBDPdv
         Try
 
             bolExiste = False
-            _pdvCommand = New SqlCommand(strPdv, _pdvConnection)
-            _pdvAdapter.SelectCommand = New SqlCommand(strPdv, _pdvConnection)
-            _pdvReader = _pdvCommand.ExecuteReader
-            If _pdvReader.HasRows Then
-                If _pdvReader.Read() Then
+            cmdPdv = New SqlCommand(strPdv, cnnBDPdv)
+            dapPdv.SelectCommand = New SqlCommand(strPdv, cnnBDPdv)
+            darPdv = cmdPdv.ExecuteReader
+            If darPdv.HasRows Then
+                If darPdv.Read() Then
                     bolExiste = True
                 End If
             End If
@@ -52,9 +52,9 @@ Partial Public Class claActBDPdv
         Finally
             ' The adapter is disposed here as well, so its SelectCommand does not carry over to
             ' the next call.
-            _pdvCommand.Dispose()
-            _pdvAdapter.Dispose()
-            If Not _pdvReader Is Nothing Then _pdvReader.Close()
+            cmdPdv.Dispose()
+            dapPdv.Dispose()
+            If Not darPdv Is Nothing Then darPdv.Close()
         End Try
     End Sub
 
@@ -62,8 +62,8 @@ Partial Public Class claActBDPdv
 
         'EVALUA ARTICULOS CON CORTURA DE TIPO VECTOR EN BASE 200
         Cargar_Pos()
-        _pdvConnection.ConnectionString = _connectionString
-        _pdvConnection.Open()
+        cnnBDPdv.ConnectionString = _connectionString
+        cnnBDPdv.Open()
         For _index = 0 To davPos.Count - 1
 
             Try
@@ -84,14 +84,14 @@ Partial Public Class claActBDPdv
             If strPos <> "" Then
                 strCta = "UPDATE PdvPos SET PdvPos_Vec = " & PreparaStr(strVec) & _
                     " WHERE PdvPos_Cve = " & PreparaStr(strPos)
-                _accountAdapter.UpdateCommand = New SqlClient.SqlCommand(strCta, _accountConnection)
+                dapCta.UpdateCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
                 strDatos = strCta
                 Actualiza_datos2()
             End If
 
         Next
-        _pdvConnection.Close()
-        _pdvConnection.Dispose()
+        cnnBDPdv.Close()
+        cnnBDPdv.Dispose()
     End Sub
     Private Sub Cargar_Pos()
 
@@ -126,17 +126,17 @@ Partial Public Class claActBDPdv
 
         'EVALUA ARTICULOS CON CORTURA DE TIPO VECTOR EN BASE 200
         Cargar_Plu()
-        _pdvConnection.ConnectionString = _connectionString
-        _pdvConnection.Open()
-        For _index = 0 To _pluView.Count - 1
+        cnnBDPdv.ConnectionString = _connectionString
+        cnnBDPdv.Open()
+        For _index = 0 To davPlu.Count - 1
 
             Try
-                strPlu = _pluView.Item(_index)("aCve")
+                strPlu = davPlu.Item(_index)("aCve")
             Catch ex As Exception
                 strPlu = ""
             End Try
             Try
-                strVec = _pluView.Item(_index)("aVec").TrimEnd
+                strVec = davPlu.Item(_index)("aVec").TrimEnd
                 ' Same padding as in Actualizar_PdvPos: a short vector is filled with zeros up to
                 ' 200, and one longer than 200 or null becomes 200 zeros.
                 strVec = strVec & StrDup(200 - (Len(strVec)), "0")
@@ -146,40 +146,40 @@ Partial Public Class claActBDPdv
             If strPlu <> "" Then
                 strCta = "UPDATE PdvPlu SET PdvPlu_Vec = " & PreparaStr(strVec) & _
                     " WHERE PdvPlu_Cve = " & PreparaStr(strPlu)
-                _accountAdapter.UpdateCommand = New SqlClient.SqlCommand(strCta, _accountConnection)
+                dapCta.UpdateCommand = New SqlClient.SqlCommand(strCta, cnnBDCta)
                 strDatos = strCta
                 Actualiza_datos2()
             End If
 
         Next
-        _pdvConnection.Close()
-        _pdvConnection.Dispose()
+        cnnBDPdv.Close()
+        cnnBDPdv.Dispose()
     End Sub
 
     Private Sub Cargar_Plu()
 
-        ' Errors are swallowed here. A failed query leaves _pluView empty, as davPos above.
+        ' Errors are swallowed here. A failed query leaves davPlu empty, as davPos above.
         Try
 
-            _pluConnection.ConnectionString = _connectionString
-            _pluConnection.Open()
+            cnnBDPlu.ConnectionString = _connectionString
+            cnnBDPlu.Open()
             strPlu = "SELECT * FROM vwPlu "
-            _pluAdapter.SelectCommand = New SqlClient.SqlCommand(strPlu, _pluConnection)
-            _pluDataSet = New DataSet
-            _pluAdapter.Fill(_pluDataSet, "tabPlu")
-            _pluTable = _pluDataSet.Tables("tabPlu")
-            If Not _pluDataSet Is Nothing Then
-                _pluView = New DataView
-                _pluView = _pluDataSet.Tables("tabPlu").DefaultView
+            dapPlu.SelectCommand = New SqlClient.SqlCommand(strPlu, cnnBDPlu)
+            dasPlu = New DataSet
+            dapPlu.Fill(dasPlu, "tabPlu")
+            datPlu = dasPlu.Tables("tabPlu")
+            If Not dasPlu Is Nothing Then
+                davPlu = New DataView
+                davPlu = dasPlu.Tables("tabPlu").DefaultView
             End If
 
         Catch ex As Exception
-            _pluView = New DataView
+            davPlu = New DataView
         Finally
-            _pluAdapter.Dispose()
-            _pluDataSet.Dispose()
-            _pluConnection.Close()
-            _pluConnection.Dispose()
+            dapPlu.Dispose()
+            dasPlu.Dispose()
+            cnnBDPlu.Close()
+            cnnBDPlu.Dispose()
         End Try
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class claActBDPdv
                 PreparaStr(strMesa) & "," & _
                 PreparaStr(0) & "," & _
                 PreparaStr(0) & ")"
-                _pdvAdapter.InsertCommand = New SqlClient.SqlCommand(strPdv, _pdvConnection)
+                dapPdv.InsertCommand = New SqlClient.SqlCommand(strPdv, cnnBDPdv)
                 strDatos = strPdv
                 Actualiza_datos2()
             Catch ex As Exception

@@ -6,39 +6,39 @@ Partial Public Class claActBDPdv
         ' Integer arguments are converted to text before quoting, so this gives SET PdvTpo_Let =
         ' '14' WHERE PdvTpo_Cve = '1'. The same value is applied to keys 1 to 5.
         strImp = "UPDATE PdvTpo SET PdvTpo_Let = " & PreparaStr(14) & " WHERE PdvTpo_Cve = " & PreparaStr(1)
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
-        ' The statement runs through Actualiza_datos2 on _pdvConnection, so that connection must
+        ' The statement runs through Actualiza_datos2 on cnnBDPdv, so that connection must
         ' already be open. A failed key is ignored and the next one still runs.
         Actualiza_datos2()
 
         strImp = "UPDATE PdvTpo SET PdvTpo_Let = " & PreparaStr(14) & " WHERE PdvTpo_Cve = " & PreparaStr(2)
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
         Actualiza_datos2()
 
         strImp = "UPDATE PdvTpo SET PdvTpo_Let = " & PreparaStr(14) & " WHERE PdvTpo_Cve = " & PreparaStr(3)
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
         Actualiza_datos2()
 
         strImp = "UPDATE PdvTpo SET PdvTpo_Let = " & PreparaStr(14) & " WHERE PdvTpo_Cve = " & PreparaStr(4)
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
         Actualiza_datos2()
 
         strImp = "UPDATE PdvTpo SET PdvTpo_Let = " & PreparaStr(14) & " WHERE PdvTpo_Cve = " & PreparaStr(5)
-        _importAdapter.UpdateCommand = New SqlCommand(strImp, _importConnection)
+        dapImp.UpdateCommand = New SqlCommand(strImp, cnnBDImp)
         strDatos = strImp
         Actualiza_datos2()
     End Sub
     Private Sub Leer_TablaVersion()
         Try
-            _pdvConnection.ConnectionString = _connectionString
-            _pdvConnection.Open()
+            cnnBDPdv.ConnectionString = _connectionString
+            cnnBDPdv.Open()
 
             strVersion = "SELECT * FROM PdvVersion"
-            cmdVersion = New SqlCommand(strVersion, _pdvConnection)
+            cmdVersion = New SqlCommand(strVersion, cnnBDPdv)
             darVersion = cmdVersion.ExecuteReader
 
             If darVersion.HasRows() Then
@@ -55,8 +55,8 @@ Partial Public Class claActBDPdv
             bolError = True
         Finally
             cmdVersion.Dispose()
-            _pdvConnection.Close()
-            _pdvConnection.Dispose()
+            cnnBDPdv.Close()
+            cnnBDPdv.Dispose()
         End Try
     End Sub
 
@@ -66,11 +66,11 @@ Partial Public Class claActBDPdv
     ''' </summary>
     Private Sub Actualiza_BDPdv()
         Try
-            _pdvConnection.ConnectionString = _connectionString
-            _pdvConnection.Open()
-            cmdVersion = New SqlCommand(strVersion, _pdvConnection)
+            cnnBDPdv.ConnectionString = _connectionString
+            cnnBDPdv.Open()
+            cmdVersion = New SqlCommand(strVersion, cnnBDPdv)
 
-            dapVersion.InsertCommand = New SqlCommand(strVersion, _pdvConnection)
+            dapVersion.InsertCommand = New SqlCommand(strVersion, cnnBDPdv)
 
             cmdVersion.ExecuteNonQuery()
             bolError = False
@@ -79,37 +79,37 @@ Partial Public Class claActBDPdv
         Finally
             dapVersion.Dispose()
             cmdVersion.Dispose()
-            _pdvConnection.Close()
-            _pdvConnection.Dispose()
+            cnnBDPdv.Close()
+            cnnBDPdv.Dispose()
         End Try
     End Sub
     ''' <summary>
-    ''' Any failure is swallowed. It leaves _importDataView empty, so the caller's loop does not
+    ''' Any failure is swallowed. It leaves davImp empty, so the caller's loop does not
     ''' run on the rows of an earlier call.
     ''' </summary>
     Private Sub Leer_imp()
         Try
-            _importConnection.ConnectionString = _connectionString
-            _importConnection.Open()
+            cnnBDImp.ConnectionString = _connectionString
+            cnnBDImp.Open()
 
             strImp = "SELECT * FROM vwImp "
-            _importAdapter.SelectCommand = New SqlCommand(strImp, _importConnection)
+            dapImp.SelectCommand = New SqlCommand(strImp, cnnBDImp)
 
-            _importDataSet = New DataSet
-            _importAdapter.Fill(_importDataSet, "tabImp")
-            _importTable = _importDataSet.Tables("tabImp")
+            dasImp = New DataSet
+            dapImp.Fill(dasImp, "tabImp")
+            datImp = dasImp.Tables("tabImp")
 
-            If Not (_importDataSet Is Nothing) Then
-                _importDataView = New DataView
-                _importDataView = _importDataSet.Tables("tabImp").DefaultView
+            If Not (dasImp Is Nothing) Then
+                davImp = New DataView
+                davImp = dasImp.Tables("tabImp").DefaultView
             End If
         Catch ex As Exception
-            _importDataView = New DataView
+            davImp = New DataView
         Finally
-            _importAdapter.Dispose()
-            _importDataSet.Dispose()
-            _importConnection.Close()
-            _importConnection.Dispose()
+            dapImp.Dispose()
+            dasImp.Dispose()
+            cnnBDImp.Close()
+            cnnBDImp.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -117,7 +117,7 @@ Partial Public Class claActBDPdv
     ''' </summary>
     Private Sub Actualiza_datos2()
         Try
-            cmdDatos = New SqlCommand(strDatos, _pdvConnection)
+            cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
 

@@ -1,11 +1,11 @@
 Partial Public Class claActBDPdv
 
-    Dim _pdvConnection As New SqlClient.SqlConnection                       'Conexión BD PDV
-    Dim _importConnection As New SqlClient.SqlConnection                    'Conexión BD Impuestos
+    Dim cnnBDPdv As New SqlClient.SqlConnection                             'Conexión BD PDV
+    Dim cnnBDImp As New SqlClient.SqlConnection                             'Conexión BD Impuestos
     Dim cnnBDSum As New SqlClient.SqlConnection                             'Conexión BD Sucursales Maestro
-    Dim _accountConnection As New SqlClient.SqlConnection                   'Conexión BD Catálogo
+    Dim cnnBDCta As New SqlClient.SqlConnection                             'Conexión BD Catálogo
     Dim cnnBDPos As New SqlClient.SqlConnection                             'Conexión BD Pdvsnew
-    Dim _pluConnection As New SqlClient.SqlConnection                       'Conexión BD Plus
+    Dim cnnBDPlu As New SqlClient.SqlConnection                             'Conexión BD Plus
 
     Dim dapVersion As New SqlClient.SqlDataAdapter                          'Adaptador BD
     Dim dasVersion As New DataSet                                           'DataSet BD
@@ -16,18 +16,18 @@ Partial Public Class claActBDPdv
     Dim darVersion As SqlClient.SqlDataReader                               'DataReader BD
     Dim strVersion As String                                                'Cadena Estructura/Tabla
 
-    Dim _pdvAdapter As New SqlClient.SqlDataAdapter                         'Adaptador BD
-    Dim _pdvCommand As New SqlClient.SqlCommand                             'Comando BD
-    Dim _pdvReader As SqlClient.SqlDataReader                               'DataReader BD
+    Dim dapPdv As New SqlClient.SqlDataAdapter                              'Adaptador BD
+    Dim cmdPdv As New SqlClient.SqlCommand                                  'Comando BD
+    Dim darPdv As SqlClient.SqlDataReader                                   'DataReader BD
     Dim dasPdv As New DataSet                                               'DataSet BD
     Dim strPdv As String                                                    'Cadena Estructura/Tabla
 
-    Dim _importAdapter As New SqlClient.SqlDataAdapter                      'Adaptador BD
+    Dim dapImp As New SqlClient.SqlDataAdapter                              'Adaptador BD
     Dim cmdImp As New SqlClient.SqlCommand                                  'Comando BD
     Dim darImp As SqlClient.SqlDataReader                                   'DataReader BD
-    Dim _importDataSet As New DataSet                                       'DataSet BD
-    Dim _importDataView As New DataView                                     'DataView BD
-    Dim _importTable As New DataTable                                       'DataTable BD
+    Dim dasImp As New DataSet                                               'DataSet BD
+    Dim davImp As New DataView                                              'DataView BD
+    Dim datImp As New DataTable                                             'DataTable BD
     Dim strImp As String                                                    'Cadena Estructura/Tabla
 
     Dim dapPos As New SqlClient.SqlDataAdapter                              'Adaptador BD
@@ -38,15 +38,15 @@ Partial Public Class claActBDPdv
     Dim datPos As New DataTable                                             'DataTable BD
     Dim strPos As String                                                    'Cadena Estructura/Tabla
 
-    Dim _pluAdapter As New SqlClient.SqlDataAdapter                         'Adaptador BD
+    Dim dapPlu As New SqlClient.SqlDataAdapter                              'Adaptador BD
     Dim cmdPlu As New SqlClient.SqlCommand                                  'Comando BD
     Dim darPlu As SqlClient.SqlDataReader                                   'DataReader BD
-    Dim _pluDataSet As New DataSet                                          'DataSet BD
-    Dim _pluView As New DataView                                            'DataView BD
-    Dim _pluTable As New DataTable                                          'DataTable BD
+    Dim dasPlu As New DataSet                                               'DataSet BD
+    Dim davPlu As New DataView                                              'DataView BD
+    Dim datPlu As New DataTable                                             'DataTable BD
     Dim strPlu As String                                                    'Cadena Estructura/Tabla
 
-    Dim _accountAdapter As New SqlClient.SqlDataAdapter                     'Adaptador BD
+    Dim dapCta As New SqlClient.SqlDataAdapter                              'Adaptador BD
     Dim cmdCta As New SqlClient.SqlCommand                                  'Comando BD
     Dim darCta As SqlClient.SqlDataReader                                   'DataReader BD
     Dim dasCta As New DataSet                                               'DataSet BD

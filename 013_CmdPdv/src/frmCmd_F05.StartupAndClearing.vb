@@ -166,9 +166,8 @@ Partial Public Class frmCmd_F05
         ' The debug log is written only when this marker file exists on the drive of the current
         ' directory. Mid(CurDir(), 1, 2) keeps the drive letter and colon, e.g. "C:".
         If File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            Const iStores As Integer = 5
             ' PadLeft(2, "0") writes 5 as "05".
-            strMsgLog = "Iniciando comanda electronica " & iStores.ToString.PadLeft(2, "0") & " cuentas."
+            strMsgLog = "Iniciando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas."
             Grabar_ErrLog(strMsgLog)
         End If
 
@@ -321,8 +320,7 @@ Partial Public Class frmCmd_F05
         End If
 
         If File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            Const iStores As Integer = 5
-            strMsgLog = "Cerrando comanda electronica " & iStores.ToString.PadLeft(2, "0") & " cuentas."
+            strMsgLog = "Cerrando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas."
             Grabar_ErrLog(strMsgLog)
         End If
 

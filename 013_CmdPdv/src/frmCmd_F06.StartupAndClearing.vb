@@ -101,7 +101,7 @@ Partial Public Class frmCmd_F06
         ' The debug log is written only while this marker file exists on the drive of the current
         ' directory. Mid(...,1,2) keeps just the drive, e.g. "C:".
         If IO.File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            strMsgLog = "Iniciando comanda electronica " & 6.ToString.PadLeft(2, "0") & " cuentas." : Grabar_ErrLog(strMsgLog)
+            strMsgLog = "Iniciando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas." : Grabar_ErrLog(strMsgLog)
         End If
         mWidthRatio = 1
         mHeightRatio = 1
@@ -463,7 +463,7 @@ Partial Public Class frmCmd_F06
             Timer0.Enabled = False
         End If
         If IO.File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            strMsgLog = "Cerrando comanda electronica " & 6.ToString.PadLeft(2, "0") & " cuentas." : Grabar_ErrLog(strMsgLog)
+            strMsgLog = "Cerrando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas." : Grabar_ErrLog(strMsgLog)
         End If
     End Sub
 

@@ -214,8 +214,8 @@ Partial Public Class frmCmd_F08
         Me.KeyPreview = True
         'Log avance proceso pdv
         If File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            ' (8).ToString.PadLeft(2, "0") writes "08".
-            strMsgLog = "Iniciando comanda electronica " & (8).ToString.PadLeft(2, "0") & " cuentas."
+            ' numCtas.ToString.PadLeft(2, "0") writes "08".
+            strMsgLog = "Iniciando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas."
             Grabar_ErrLog(strMsgLog)
         End If
 
@@ -362,7 +362,7 @@ Partial Public Class frmCmd_F08
         End If
         'Log avance pdv
         If File.Exists(Mid(CurDir(), 1, 2) & "\SierraDocs\Pdv\Debug_CmdEle.dat") Then
-            strMsgLog = "Cerrando comanda electronica " & (8).ToString.PadLeft(2, "0") & " cuentas."
+            strMsgLog = "Cerrando comanda electronica " & numCtas.ToString.PadLeft(2, "0") & " cuentas."
             Grabar_ErrLog(strMsgLog)
         End If
     End Sub

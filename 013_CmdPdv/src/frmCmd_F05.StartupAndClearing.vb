@@ -154,12 +154,12 @@ Partial Public Class frmCmd_F05
         AddHandler _rawinput.KeyPressed, AddressOf OnKeyPressed
     End Sub
 
-    Private Sub frmCmd_F10_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmCmd_F05_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Detached on closing so that key presses stop reaching this form.
         RemoveHandler _rawinput.KeyPressed, AddressOf OnKeyPressed
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCmd_F05_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bolLoad = False
         KeyPreview = True
 
@@ -312,7 +312,7 @@ Partial Public Class frmCmd_F05
 
     End Sub
 
-    Private Sub frmCmd_F10_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmCmd_F05_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Timer1.Enabled = False
         'programar verificacion de estado de impresoras
         If Mid(mVecImp, 5, 1) = "1" Then

@@ -10,7 +10,7 @@ Partial Public Class frmCmd_F06
         AddHandler _rawinput.KeyPressed, AddressOf OnKeyPressed
     End Sub
 
-    Private Sub frmCmd_F10_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmCmd_F06_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Detaches the keyboard handler registered in New, so no raw key events reach the form
         ' while it closes.
         RemoveHandler _rawinput.KeyPressed, AddressOf OnKeyPressed
@@ -94,7 +94,7 @@ Partial Public Class frmCmd_F06
 
 #Region "Inicio"
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCmd_F06_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' bolLoad stays False until every grid is formatted at the end of load.
         bolLoad = False
         KeyPreview = True
@@ -457,7 +457,7 @@ Partial Public Class frmCmd_F06
 #End Region
 
 
-    Private Sub frmCmd_F10_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmCmd_F06_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Timer1.Enabled = False
         If Mid(mVecImp, 5, 1) = "1" Then
             Timer0.Enabled = False

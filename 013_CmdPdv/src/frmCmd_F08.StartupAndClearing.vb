@@ -199,14 +199,14 @@ Partial Public Class frmCmd_F08
         AddHandler _rawinput.KeyPressed, New RawInput_dll.RawKeyboard.DeviceEventHandler(AddressOf OnKeyPressed)
     End Sub
 
-    Private Sub frmCmd_F10_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmCmd_F08_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         ' Cleanup (unhook main window):
         ' Removes our delegate from the KeyPressed event.
         RemoveHandler _rawinput.KeyPressed, New RawInput_dll.RawKeyboard.DeviceEventHandler(AddressOf OnKeyPressed)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCmd_F08_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Set True only at the end of Load, after the grids are formatted and styled.
         bolLoad = False
@@ -355,7 +355,7 @@ Partial Public Class frmCmd_F08
         End If
     End Sub
 
-    Private Sub frmCmd_F10_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCmd_F08_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Timer1.Enabled = False
         If Mid(mVecImp, 5, 1) = "1" Then
             Timer0.Enabled = False

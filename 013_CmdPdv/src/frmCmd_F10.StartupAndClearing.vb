@@ -231,7 +231,7 @@ Partial Public Class frmCmd_F10
     End Sub
 #End Region
 #Region "Load"
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCmd_F10_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bolLoad = False
 
 

@@ -177,7 +177,7 @@ Partial Public Class frmCmd_F20
         AddHandler _rawinput.KeyPressed, AddressOf OnKeyPressed
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCmd_F20_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Captura de datos desde codigos de barras, uso de kew down
         Me.KeyPreview = True
         ' The debug log is written only when the marker file exists under \SybeDex\Pdv on the

@@ -312,15 +312,14 @@ Partial Public Class frmCmd_F08
     End Sub
 
     Sub ProcesaComando(comando As String)
-        Dim strMateriaPrimaToUpper As String = mImp
         ' The text before the first ";" must equal mImp exactly. Only then is a second field read,
         ' and a matching command without a ";" is ignored.
-        Dim strMateriaPrima As String = comando.Split(";")(0)
+        Dim strImpCmd As String = comando.Split(";")(0)
 
-        If strMateriaPrimaToUpper = strMateriaPrima AndAlso comando.Split(";").Length >= 2 Then
+        If mImp = strImpCmd AndAlso comando.Split(";").Length >= 2 Then
             ' The action is lowercased, so "D" and "d" both move down.
-            Dim strMateriaAccion As String = comando.Split(";")(1).ToLower()
-            Select Case strMateriaAccion
+            Dim strAccion As String = comando.Split(";")(1).ToLower()
+            Select Case strAccion
                 ' Digit n selects grid n+1, for example "{…;0}" selects grid 1.
                 Case "0"
                     Sel_Dgv(1)

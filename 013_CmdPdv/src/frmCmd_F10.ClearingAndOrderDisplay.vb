@@ -561,7 +561,7 @@ Partial Public Class frmCmd_F10
                         Dim datFechaC As Date = dav(dgvId)(dav(dgvId).Count - 1).Item(4)
                         Dim dif As TimeSpan = DateTime.Now - datFechaC
                         Dim lsTiempo As String = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(dif.TotalHours)), dif.Minutes, dif.Seconds)
-                        strMsgLog = " Muestra comanda clave: " + dav(dgvId)(0).Item(0).ToString.PadLeft(numCtas, " ") +
+                        strMsgLog = " Muestra comanda clave: " + dav(dgvId)(0).Item(0).ToString.PadLeft(10, " ") +
                                     " cuenta: " + dav(dgvId)(0).Item(1).ToString.PadLeft(6, "0") +
                                     " pos: " + dav(dgvId)(0).Item(2).ToString +
                                     " plus: " + dav(dgvId).Count.ToString.PadLeft(3, " ") +

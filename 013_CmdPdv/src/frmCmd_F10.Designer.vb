@@ -290,7 +290,7 @@ Partial Class frmCmd_F10
         Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button1.Font = New System.Drawing.Font("Roboto", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button1.ForeColor = System.Drawing.Color.White
-        Me.Button1.Location = New System.Drawing.Point(numCtas, 294)
+        Me.Button1.Location = New System.Drawing.Point(10, 294)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(190, 30)
         Me.Button1.TabIndex = 60
@@ -366,7 +366,7 @@ Partial Class frmCmd_F10
         Me.Button6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button6.Font = New System.Drawing.Font("Roboto", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button6.ForeColor = System.Drawing.Color.White
-        Me.Button6.Location = New System.Drawing.Point(numCtas, 614)
+        Me.Button6.Location = New System.Drawing.Point(10, 614)
         Me.Button6.Name = "Button6"
         Me.Button6.Size = New System.Drawing.Size(190, 30)
         Me.Button6.TabIndex = 72

@@ -494,7 +494,7 @@ Partial Public Class frmCmd_F10
                 ' The key is padded to numCtas characters and the order number to six digits, e.g.
                 ' 42 gives "000042". An order with no lines makes davNot(0) throw, and that is
                 ' logged as an error.
-                strMsgLog = "Consulta clave: " & davNot(0)(0).ToString.PadLeft(numCtas, " ") & " nota: " & davNot(0)(1).ToString.PadLeft(6, "0")
+                strMsgLog = "Consulta clave: " & davNot(0)(0).ToString.PadLeft(10, " ") & " nota: " & davNot(0)(1).ToString.PadLeft(6, "0")
                 'Graba a file
                 Grabar_ErrLog(strMsgLog)
             End If

@@ -480,7 +480,7 @@ Partial Public Class frmCmd_F10
 
                         ' The account is zero-padded to six digits (42 becomes "000042"); the grid
                         ' and page numbers to two.
-                        strMsgLog = "Borrando comanda clave: " & dav(intGrd)(0)(0).ToString.PadLeft(numCtas, " "c) & " cuenta: " & dav(intGrd)(0)(1).ToString.PadLeft(6, "0"c) & " pos: " & dav(intGrd)(0)(2).ToString & " plus: " & dav(intGrd).Count.ToString.PadLeft(3, " "c) & " fecha: " & dReg.ToString("yyyy/MM/dd HH:mm:ss") & " tiempo: " & sDiff & " dgv: " & intGrd.ToString.PadLeft(2, "0"c) & " pagina: " & page.ToString.PadLeft(2, "0"c)
+                        strMsgLog = "Borrando comanda clave: " & dav(intGrd)(0)(0).ToString.PadLeft(10, " "c) & " cuenta: " & dav(intGrd)(0)(1).ToString.PadLeft(6, "0"c) & " pos: " & dav(intGrd)(0)(2).ToString & " plus: " & dav(intGrd).Count.ToString.PadLeft(3, " "c) & " fecha: " & dReg.ToString("yyyy/MM/dd HH:mm:ss") & " tiempo: " & sDiff & " dgv: " & intGrd.ToString.PadLeft(2, "0"c) & " pagina: " & page.ToString.PadLeft(2, "0"c)
                         Grabar_ErrLog(strMsgLog)
                     End If
                 End If

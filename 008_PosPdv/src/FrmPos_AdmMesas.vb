@@ -187,7 +187,7 @@ Partial Public Class FrmPos_AdmMesas
 
 #Region "Form Activated"
 
-    Private Sub frmPdv_AdmMesas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPos_AdmMesas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Carga de registros
         intTrf = 0
         intPtr = 0

@@ -10,7 +10,7 @@ Public Class FrmPos_AsignarCanc
  Dim strTip As String
  Dim intI As Integer
 
- Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+ Private Sub FrmPos_AsignarCanc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
   ' Reset so the caller sees 0 unless an action button is pressed.
   mOpc = 0
   If mRes = 1 Then

@@ -61,7 +61,7 @@ Public Class FrmPos_AsignarPago
     Private intB7(1) As Button
     Private intLet As Integer
 
-    Private Sub frmLis_AsignarPropina_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPos_AsignarPago_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT

@@ -53,7 +53,7 @@ Public Class frmNotas
     Dim strImgX As String
     Dim strColor As System.Drawing.Color
 
-    Private Sub frmPdv_MotivosCanc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNotas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mediaImpEnUna As Boolean = True
 
         ' Case mediaImpEnUna is always True, so this acts as a plain True/False switch. The access

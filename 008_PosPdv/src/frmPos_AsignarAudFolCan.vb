@@ -36,7 +36,7 @@ Public Class frmPos_AsignarAudFolCan
 #Region "Formularios"
 
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarAudFolCan_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Reset first, so a close without any button press reports 0 (exit) in mOpc; mSel is not
         ' reset here and keeps its earlier value.

@@ -59,7 +59,7 @@ Public Class frmPos_AsignarCajero
     Private dtFingers As New DataTable
     '--------fingerprinter  --------
 
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPos_AsignarCajero_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT
@@ -350,7 +350,7 @@ Public Class frmPos_AsignarCajero
 
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPos_AsignarCajero_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim key = AscW(e.KeyChar)
         ' KeyPreview runs this before the text box sees the key. Marking it handled stops the box
         ' from inserting the character itself, so the text is always rebuilt from strCve.

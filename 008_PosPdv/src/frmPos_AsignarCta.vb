@@ -32,7 +32,7 @@ Public Class frmPos_AsignarCta
     Dim strTxt, strAdj, strImx, strImgX As String
     Dim strColor As System.Drawing.Color
     Dim intI, intTamLet, intNorNeg, intTam, intNegBla, intPan, intBtn, intExhTxt, intTab As Integer
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT
@@ -144,7 +144,7 @@ Public Class frmPos_AsignarCta
         End If
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPos_AsignarCta_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Enter, Tab and Escape are swallowed here. Any other character that is neither a digit
         ' nor a control character is dropped below.
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then

@@ -40,7 +40,7 @@ Public Class frmPos_AsignarEst
     Dim strColor As Color
     Dim imgB7 As Image
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarEst_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mOpc defaults to the exit code 0, so closing without a choice reads as exit. Codes: 1
         ' statistics, 2 comparison, 3 executive report, 4 weekly chart, 5 monthly chart.
         mOpc = 0

@@ -48,7 +48,7 @@ Public Class frmPos_AsignarFolio
     Dim intBtn As Integer
     Dim intExhTxt As Integer
     Dim intTab As Integer
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarFolio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT
@@ -155,7 +155,7 @@ Public Class frmPos_AsignarFolio
         End If
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmPos_AsignarFolio_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
         Else

@@ -43,7 +43,7 @@ Public Class frmPos_AsignarImporte
     Dim intExhTxt As Integer
     Dim intTab As Integer
 
-    Private Sub frmLis_AsignarPropina_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarImporte_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Must run before Left and Top are set.
         Verificar_Posicion()

@@ -132,7 +132,7 @@ Public Class frmPos_AsignarMemo
     Dim intMaxRep As Integer = 31
 
     'Cargar
-    Private Sub frmPos_PluAbierto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPos_AsignarMemo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Cargar_Letras()
         Cargar_Numeros()
         Cargar_TextBox()

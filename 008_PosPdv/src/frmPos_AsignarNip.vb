@@ -46,7 +46,7 @@ Public Class frmPos_AsignarNip
     Private strColor As Color
     Private intI, intTamLet, intNorNeg, intTam, intNegBla, intPan, intBtn, intExhTxt, intTab As Integer
 
-    Private Sub frmPos_AsignarPin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarNip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT
@@ -170,7 +170,7 @@ Public Class frmPos_AsignarNip
         Cursor_AlFinal()
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPos_AsignarNip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Verificación que solo se reciben números del teclado numérico 'True = No se aceptan.
         If e.KeyChar = Chr(Keys.Return) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then e.Handled = True
         ' Only digits and control characters go on; Return, Tab and Escape were already marked

@@ -23,7 +23,7 @@ Public Class frmPos_AsignarOpcion
     Dim intLet As Integer, strTxt As String, strAdj As String
     Dim strImgX As String, strColor As Color
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarOpcion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mOpc tells the caller what was chosen: 0 leave, 1 btnAbi, 2 btnCob, 3 btnTod. Resetting
         ' it to 0 first means closing without a button press reads as leaving. Customisation runs
         ' only when character 61 of mVecPos is "1" and mExisteBotPer is True.

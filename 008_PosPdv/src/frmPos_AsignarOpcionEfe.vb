@@ -32,7 +32,7 @@ Public Class frmPos_AsignarOpcionEfe
 #End Region
 
 #Region "Formularios"
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarOpcionEfe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mOpc = 0
         ' Character 61 of mVecPos must be "1" and mExisteBotPer true for stored button settings to
         ' apply.

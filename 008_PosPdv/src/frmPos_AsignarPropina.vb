@@ -67,7 +67,7 @@ Public Class frmPos_AsignarPropina
     Dim intLet As Integer
     Dim intMaxRep As Integer = 1
 
-    Private Sub frmLis_AsignarPropina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarPropina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Obtener la resolución de la pantalla y corregir posicion
         Verificar_Posicion()
 

@@ -38,7 +38,7 @@ Public Class frmPos_AsignarRepCor
     Private strImgX As String
     Private strColor As Color
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarRepCor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Defaults to 0 so that closing without a choice reports no report.
         mOpc = 0

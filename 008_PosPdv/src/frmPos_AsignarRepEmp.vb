@@ -29,7 +29,7 @@ Public Class frmPos_AsignarRepEmp
     Dim strTxt, strAdj As String
     Dim strImgX As String
     Dim strColor As Color
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarRepEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mOpc stays 0 unless a report is chosen, so closing by any other route reports no choice.
         mOpc = 0
         ' Custom styling applies only when position 61 of mVecPos is "1" and mExisteBotPer is

@@ -40,7 +40,7 @@ Public Class frmPos_AsignarRepExi
     Dim strImgX As String
     Dim strColor As Color
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarRepExi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Closing without a choice must read as exit (0). The caller takes 1 to 5 from the report
         ' buttons.
         mOpc = 0

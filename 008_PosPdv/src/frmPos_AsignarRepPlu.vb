@@ -33,7 +33,7 @@ Public Class frmPos_AsignarRepPlu
     Dim strAdj As String
     Dim strImgX As String
     Dim strColor As Color
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarRepPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The default is 0, so closing without picking a report hands back 0, the same as the exit
         ' button.

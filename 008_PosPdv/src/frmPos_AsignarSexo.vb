@@ -53,7 +53,7 @@ Public Class frmPos_AsignarSexo
     ''' Runs once per load. Verificar_Posicion scales intL and intT in place, so a second call would
     ''' scale the already-scaled values again.
     ''' </summary>
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarSexo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT

@@ -49,7 +49,7 @@ Public Class frmPos_AsignarSilla
     Dim intBtn As Integer
     Dim intExhTxt As Integer
     Dim intTab As Integer
-    Private Sub frmLis_Usuario_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarSilla_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Must run before Left and Top are set, since it rescales intL and intT, which replace the
         ' designer location.
         Call Verificar_Posicion()
@@ -166,7 +166,7 @@ Public Class frmPos_AsignarSilla
         End If
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmPos_AsignarSilla_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         ' Enter, Tab and Escape are swallowed here, so the Select below never sees Chr(13).
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then

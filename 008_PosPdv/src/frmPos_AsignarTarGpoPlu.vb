@@ -41,7 +41,7 @@ Public Class frmPos_AsignarTarGpoPlu
     ''' <summary>
     ''' Resets the caller's choice to 0 (cancel), so it stays 0 unless a report button is pressed.
     ''' </summary>
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarTarGpoPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mOpc = 0
         ' Character 61 of the terminal settings string turns on database styling of the buttons.
         If Mid(mVecPos, 61, 1) = "1" Then

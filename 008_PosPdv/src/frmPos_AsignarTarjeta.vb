@@ -76,7 +76,7 @@ Public Class frmPos_AsignarTarjeta
     Dim strAdj2 As String
     Dim strNumTarjeta As String
     Dim strColor As Color
-    Private Sub frmPos_TarjetaCredito_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarTarjeta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 0 means a card was accepted. btnSalir and a failed Cargar_Certificado set it to 1 to
         ' signal a cancel.
         mintBtnRes = 0

@@ -23,7 +23,7 @@ Public Class frmPos_AsignarTel
     Dim strColor As Color
     Dim intI, intTamLet, intNorNeg, intTam, intNegBla, intPan, intBtn, intExhTxt, intTab As Integer
 
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarTel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Si la resolución es 1024 x 768, se debe cambiar la posición de los formularios.
         Verificar_Posicion()
         ' Verificar_Posicion must run first because it rescales intL and intT by the screen size.
@@ -153,7 +153,7 @@ Public Class frmPos_AsignarTel
         End If
     End Sub
 
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmPos_AsignarTel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Enter, Tab and Escape are swallowed here. Digits and control characters pass; other
         ' printable characters are dropped.
         If e.KeyChar = Chr(Keys.Enter) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then

@@ -55,7 +55,7 @@ Public Class frmPos_AsignarTiempo
     Dim intExhTxt As Integer
     Dim intTab As Integer
     '___________________________________________________________________
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_AsignarTiempo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Must run before Left and Top are set, because it rescales intL and intT.
         Verificar_Posicion()

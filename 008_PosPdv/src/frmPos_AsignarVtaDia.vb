@@ -33,7 +33,7 @@ Public Class frmPos_AsignarVtaDia
     Dim strImgX As String
     Dim strColor As System.Drawing.Color
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPos_AsignarVtaDia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' mOpc tells the caller what was chosen: 0 exit, 1 account audit, 2 cancelled receipts.
         mOpc = 0
         ' Custom buttons are applied only when character 61 of mVecPos is "1" and mExisteBotPer is

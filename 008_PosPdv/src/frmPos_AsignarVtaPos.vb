@@ -29,7 +29,7 @@ Public Class frmPos_AsignarVtaPos
   Private strImgX As String
   Private strColor As Color
 
-  Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmPos_AsignarVtaPos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' mOpc is what the caller reads back. It stays 0 (exit) unless a report button sets 1 or 2.
     mOpc = 0
 

@@ -65,7 +65,7 @@ Public Class frmPos_Certificado
     Private strAdj2 As String
     Private strColor As System.Drawing.Color
 
-    Private Sub frmPos_TarjetaCredito_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Certificado_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 0 means the form was not cancelled; btnSalir and a failed report load set 1.
         mintBtnRes = 0
         ' Modes 0 and 1 differ only in colour and header image. Mode 2 is balance mode, where

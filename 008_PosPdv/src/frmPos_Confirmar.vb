@@ -29,7 +29,7 @@ Public Class frmPos_Confirmar
     Dim strImgX As String
     Dim strColor As System.Drawing.Color
 
-    Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Confirmar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             ' This overwrites mMsg1 itself, not only the label, so later readers see at most 36

@@ -28,7 +28,7 @@ Public Class frmPos_ConfirmarPago
     Dim strTxt, strAdj, strImgX As String
     Dim strColor As Color
     
-    Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConfirmarPago_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Cap the message at 36 characters so the amount fits the fixed-size label.
             If Len(mMsg1) > 36 Then

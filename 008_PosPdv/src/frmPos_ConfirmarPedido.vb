@@ -44,7 +44,7 @@ Public Class frmPos_ConfirmarPedido
     ''' Verificar_Posicion runs before Left/Top are set so the position applies scaled values. When
     ''' mRes is 1, CenterToScreen below replaces that position.
     ''' </summary>
-    Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConfirmarPedido_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Verificar_Posicion()
 
         Me.Left = intL

@@ -43,7 +43,7 @@ Public Class frmPos_ConsultarAlm
     '**************************************************************************
     ' Al iniciar forma limpia campos y crea conexion con base default
     '**************************************************************************
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConsultarAlm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         bLoad = False
 

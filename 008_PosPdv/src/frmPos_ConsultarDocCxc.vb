@@ -55,7 +55,7 @@ Public Class frmPos_ConsultarDocCxc
     Dim decSaldo As Decimal
     Dim decPag As Decimal
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConsultarDocCxc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoad = False
         Exhibe_Docs()
         Calcular_saldos()

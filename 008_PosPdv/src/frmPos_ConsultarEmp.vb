@@ -64,7 +64,7 @@ Public Class frmPos_ConsultarEmp
     ''' indexes btn(1) to btn(intMaxRep).
     ''' </summary>
     Dim intMaxRep As Integer = 28 'Entero Maximo de repartidores
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConsultarEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' bLoad is cleared before anything else. From here on, every change to txtCve re-filters
         ' the grid.
         bLoad = False

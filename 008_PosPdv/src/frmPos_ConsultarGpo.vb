@@ -38,7 +38,7 @@ Public Class frmPos_ConsultarGpo
     Dim strColor As Color
 
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConsultarGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         bLoad = False
         ' Starts as 1. Only a confirmed row click in grdPlu_CellClick sets it to 0, so every other

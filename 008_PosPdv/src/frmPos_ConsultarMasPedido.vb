@@ -76,7 +76,7 @@ Public Class frmPos_ConsultarMasPedido
     ''' Must equal the upper bound of btn, because the Load loop indexes btn from 1 to this value.
     ''' </summary>
     Dim intMaxRep As Integer = 28
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ConsultarMasPedido_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoad = False
         lblAno.Text = Today.Year.ToString
         mTipCli = 1

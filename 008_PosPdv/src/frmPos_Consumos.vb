@@ -52,7 +52,7 @@ Public Class frmPos_Consumos
     Dim strImgX As String
     Dim strColor As System.Drawing.Color
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Consumos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' strPF is the Program Files root holding the watermark image. On AMD64 the (x86) folder
         ' is used.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

@@ -57,7 +57,7 @@ Public Class frmPos_Consumos2
     Dim strAno As String
     Dim strColor As Color
     Dim BolAnoAnt As Boolean = True
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Consumos2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 64-bit process sees AMD64 here and takes the x86 program folder. strPF is only used
         ' for the watermark image path.
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture") : If strPF = "AMD64" Then strPF = System.Environment.GetEnvironmentVariable("programfiles(x86)") Else strPF = System.Environment.GetEnvironmentVariable("programfiles")

@@ -195,7 +195,7 @@ Public Class frmPos_DuplicadoNotas
     Private strImgX As String
     Private strColor As Color
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_DuplicadoNotas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Para saber en qué SO estamos
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
         ' Uses the 32-bit Program Files folder when the process reports AMD64. strPF is the root
@@ -712,7 +712,7 @@ Public Class frmPos_DuplicadoNotas
     End Sub
 
     ''' <summary>
-    ''' Adds 2000 to 2099, so index = year − 2000; Form1_Load depends on this.
+    ''' Adds 2000 to 2099, so index = year − 2000; frmPos_DuplicadoNotas_Load depends on this.
     ''' </summary>
     Private Sub Carga_anos()
         intI = 0

@@ -75,7 +75,7 @@ Public Class frmPos_HorarioSemana
     Dim strImgX As String
     Dim strColor As System.Drawing.Color
 
-    Private Sub frmPdv_HorarioSemana_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPos_HorarioSemana_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Fills davCdx here because printing later copies its rows.
         Cargar_Cdx()
 

@@ -141,7 +141,7 @@ Public Class frmPos_ImpComanda
     ''' <summary>
     ''' Only mode 2 creates a report, and errors while closing it are ignored.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmPos_ImpComanda_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
             Select Case modRep
                 Case 2

@@ -23,7 +23,7 @@ Public Class frmPos_ImpNotaCobro2
     Dim intDig, intSta97, intSum, intK, intSup As Integer
     Dim decPunUtil As Decimal
 
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ImpNotaCobro2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 32-bit process on 64-bit Windows reads "x86" here, and its programfiles already points
         ' at the (x86) folder, so on 64-bit Windows both branches lead to the same folder.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
@@ -150,7 +150,7 @@ Public Class frmPos_ImpNotaCobro2
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmPos_ImpNotaCobro2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' Only modRep 3 builds cyrReporte3. In the print path it is already disposed before
         ' Me.Close, and the Try absorbs anything that raises here.
         Try

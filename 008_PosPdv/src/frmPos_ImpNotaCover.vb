@@ -19,7 +19,7 @@ Public Class frmPos_ImpNotaCover
     Dim strPdf1, strPdf2, strMarcaAgua, strMsgDlls As String
     Dim strTipCam As String
 
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ImpNotaCover_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' A 32-bit process on 64-bit Windows sees x86 here, and programfiles then already names
         ' the x86 folder. Either branch leads to the folder that holds the .rpt files and images.
@@ -144,7 +144,7 @@ Public Class frmPos_ImpNotaCover
     ''' Only report type 3 loads a report, so only that case closes and disposes it. Errors on close
     ''' are ignored.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmPos_ImpNotaCover_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         Try
             Select Case modRep

@@ -28,7 +28,7 @@ Public Class frmPos_ImpNotaDebe
     Dim strTipCam As String
     Dim strExhRep As String
 
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ImpNotaDebe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' On a process reporting AMD64, ProgramFiles points at the 64-bit folder, so the layouts
         ' are looked up under Program Files (x86).
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
@@ -157,7 +157,7 @@ Public Class frmPos_ImpNotaDebe
     ''' Mode 1 and the audit note load a report, so it is released here in every mode. Errors
     ''' while closing are ignored.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmPos_ImpNotaDebe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
             Select Case modRep
                 Case 1  'facturas

@@ -121,7 +121,7 @@ Partial Public Class frmPos_ImpReportes
     ''' mVecPdv and mVecPos. Mid returns an empty string past the end, so a short settings string
     ''' leaves a flag off.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' When the variable reads AMD64, the x86 Program Files folder is used; any other value,
         ' including a missing one, takes the plain Program Files folder.
@@ -259,7 +259,7 @@ Partial Public Class frmPos_ImpReportes
     ''' Only the report for the current modRep is closed and disposed. Cases with no body release
     ''' nothing here. Any error is swallowed so that closing the form never fails.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmPos_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
             Select Case modRep
                 Case 1

@@ -53,7 +53,7 @@ Public Class frmPos_Kiosco
     Private sizPantalla As System.Drawing.Size
     Private claResize As New claseResizeForm
 
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Kiosco_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim clRes As New claseLeerResolucion
 

@@ -45,7 +45,7 @@ Public Class frmPos_MasOpcCta : Inherits System.Windows.Forms.Form
     Dim strA As String
     Dim strSvr As String
     Dim Respuesta
-    Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_MasOpcCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mCnx is forced to 1, so the server name is always parsed and the image-update button is
         ' always shown.
         mCnx = 1

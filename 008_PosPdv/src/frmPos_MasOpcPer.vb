@@ -66,7 +66,7 @@ Public Class frmPos_MasOpcPer
     ''' current mPer, so keypad presses append to it: "2" then 3 gives "23". The colour list must be
     ''' filled before any button styling reads a colour name from it.
     ''' </summary>
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_MasOpcPer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT

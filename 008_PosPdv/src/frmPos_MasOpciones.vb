@@ -61,7 +61,7 @@ Public Class frmPos_MasOpciones
   Dim lstImgBtn As New System.Collections.Generic.List(Of Image)
   Dim strPf As String
 
-  Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmPos_MasOpciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' When the variable reads AMD64 the launcher path uses the x86 Program Files folder; otherwise
     ' it uses the plain one.
     strPf = System.Environment.GetEnvironmentVariable("processor_architecture")

@@ -32,7 +32,7 @@ Public Class frmPos_MsgNoCnx
 
     End Sub
 
-    Private Sub frmPos_Mensaje_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_MsgNoCnx_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Beep()
 

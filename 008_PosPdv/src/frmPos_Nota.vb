@@ -27,7 +27,7 @@ Public Class frmPos_Nota
     Dim intB3(13) As System.Windows.Forms.Button, strTxt As String, strAdj As String, strImx As String, strImgX As String
     Dim strColor As System.Drawing.Color, intTamLet As Integer, intNorNeg As Integer, intTam As Integer, intNegBla As Integer
     Dim intPan As Integer, intBtn As Integer, intExhTxt As Integer, intTab As Integer
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Nota_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This value becomes the aTab filter in Leer_BtnTeclado.
         intTab = 3 'Los botones de nota se localizan en el tab 3
         ' Shows the configured count, for example "4n".
@@ -50,7 +50,7 @@ Public Class frmPos_Nota
             Me.CenterToScreen() 'CENTRAR FORMA EN LA PANTALLA
         End If
     End Sub
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPos_Nota_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         For intK As Integer = 0 To intB3.Length - 1
             If intB3(intK) IsNot Nothing AndAlso intB3(intK).BackgroundImage IsNot Nothing Then
                 Dim imgBtn As System.Drawing.Image = intB3(intK).BackgroundImage

@@ -69,7 +69,7 @@ Public Class frmPos_Notas
     Private strImgX As String
     Private strColor As System.Drawing.Color
 
-    Private Sub frmPdv_MenuPrincipal_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmPos_Notas_Load(sender As Object, e As EventArgs) Handles Me.Load
         Timer1.Enabled = True
         lblHora.Text = TimeOfDay.ToLongTimeString
         lblFecha.Text = Now.Date.ToShortDateString
@@ -128,7 +128,7 @@ Public Class frmPos_Notas
     ''' <summary>
     ''' Stops the clock on every close path, including the close issued from Load.
     ''' </summary>
-    Private Sub frmPdv_MenuPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPos_Notas_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Timer1.Enabled = False
     End Sub
 

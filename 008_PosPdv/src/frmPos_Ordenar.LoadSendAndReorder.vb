@@ -3824,7 +3824,7 @@ Salir:
     ''' Each Mid(mVecPos, n, 1) test reads one character of a 1-based flag string, so "1" in
     ''' position 81 is the 81st character. (The order screen's Load, from its kiosk twin's.)
     ''' </summary>
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Ordenar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Crear_Objetos()
 
         ' (the kiosk also frees its BackSpace lock here, intStatus; the order screen has none)
@@ -4137,7 +4137,7 @@ Salir:
         ' cancel images and its pay/confirm buttons; the order screen has none of them.
 
     End Sub
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPos_Ordenar_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
     ''' <summary>

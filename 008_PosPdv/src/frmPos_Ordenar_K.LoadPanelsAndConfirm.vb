@@ -8,7 +8,7 @@ Partial Public Class frmPos_Ordenar_K
     ''' position 81 is the 81st character. The flag string mVecPos is changed at position 61 before
     ''' anything else runs.
     ''' </summary>
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Ordenar_K_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         intStatus = 0 'Libera la tecla BackSpace
         intK = 0 'Inicializa Variables de control
@@ -363,7 +363,7 @@ Partial Public Class frmPos_Ordenar_K
 
     End Sub
 
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPos_Ordenar_K_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
 #End Region

@@ -28,7 +28,7 @@ Public Class frmPos_Password
     Dim strColor As Color
     Dim intI, intTamLet, intNorNeg, intTam, intNegBla, intPan, intBtn, intExhTxt, intTab As Integer
 
-    Private Sub frmLis_AsignarPropina_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Password_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT

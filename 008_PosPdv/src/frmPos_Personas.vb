@@ -42,7 +42,7 @@ Public Class frmPos_Personas
     Private intB3(13) As Button
     Private strColor As Color
 
-    Private Sub frmPdv_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Personas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Timer1.Enabled = True
         ' Timer1 first ticks after its 1000 ms interval, so the clock labels are filled here to
@@ -84,7 +84,7 @@ Public Class frmPos_Personas
 
     End Sub
 
-    Private Sub frmPdv_MenuPrincipal_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmPos_Personas_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Timer1.Enabled = False
 

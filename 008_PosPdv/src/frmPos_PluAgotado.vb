@@ -92,7 +92,7 @@ Public Class frmPos_PluAgotado
     ''' position 61 of mVecPos is "1" and mExisteBotPer is True. Resizing happens only when mRes is
     ''' 1.
     ''' </summary>
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_PluAgotado_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoad = False
 
         Exhibe_grid()

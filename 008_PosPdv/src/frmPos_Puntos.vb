@@ -63,7 +63,7 @@ Public Class frmPos_Puntos
     Dim intSel As Integer
     Dim intCan As Integer
 
-    Private Sub frmPos_TarjetaCredito_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Puntos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mintBtnRes starts at 0. Salir and a failed Cargar_Puntos set it to 1 before closing.
         mintBtnRes = 0
         ' mintPunPag selects the layout: 0 point of sale, 1 certificate, 2 balance. Only mode 2

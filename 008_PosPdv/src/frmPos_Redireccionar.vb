@@ -60,7 +60,7 @@ Public Class frmPos_Redireccionar
     Dim strColor As Color
     Dim bErrDatos As Boolean
 
-    Private Sub frmPdv_ActualizarTablas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Redireccionar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Exhibe_Grid()
         Cargar_Combos()
         ' At least one printer row is needed; with empty lists, setting index 0 throws.

@@ -64,7 +64,7 @@ Public Class frmPos_ReportesPosAnt
     Private strImgX As String
     Private strColor As Color
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_ReportesPosAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' A 64-bit process reports AMD64 and gets the x86 Program Files folder. Otherwise the
         ' plain Program Files variable is used.
@@ -389,7 +389,7 @@ Public Class frmPos_ReportesPosAnt
 
     Private Sub Verificar_Carpeta()
 
-        ' Called from Form1_Load before any date is picked, so strAno is still empty here and the
+        ' Called from frmPos_ReportesPosAnt_Load before any date is picked, so strAno is still empty here and the
         ' year segment is missing. It leaves strPath on RepsAnt.
         strPath = Mid(CurDir(), 1, 2) + "\ContosoDocs\Pdv\Pdf\Notas\" & strAno & "\"
         If Directory.Exists(strPath) = False Then

@@ -102,7 +102,7 @@ Partial Public Class frmPos_Reservaciones
     Private intTab As Integer
     Private intLet As Integer
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Reservaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Keypad rows are read from vwBas with aTab = 3 (see Leer_BtnTeclado).
         intTab = 3 'Menú inicial
@@ -565,7 +565,7 @@ Partial Public Class frmPos_Reservaciones
         txtCve.Text = strCve : Cursor_AlFinal()
     End Sub
 
-    Private Sub frmPos_Inventario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPos_Reservaciones_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         e.Handled = True
 

@@ -56,7 +56,7 @@ Public Class frmPos_Reservas
     Private strImgX As String
     Private strColor As System.Drawing.Color
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Reservas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strPf = Environment.GetEnvironmentVariable("processor_architecture")
         If strPf = "AMD64" Then
             strPf = Environment.GetEnvironmentVariable("programfiles(x86)")

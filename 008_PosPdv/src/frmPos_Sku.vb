@@ -78,7 +78,7 @@ Public Class frmPos_Sku
     Dim intMaxRep As Integer = 33
 
 
-    Private Sub frmPos_PluAbierto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Sku_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Cargar_Letras()
         Cargar_Numeros()
@@ -599,7 +599,7 @@ Public Class frmPos_Sku
     ''' Handled is set first so the text box never inserts the key itself. strNom is the only buffer
     ''' and txtSku just mirrors it. Physical keys are appended whatever intSel holds.
     ''' </summary>
-    Private Sub frmPos_PluAbierto_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPos_Sku_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         e.Handled = True
 
         Select Case e.KeyChar

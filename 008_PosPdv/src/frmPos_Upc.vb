@@ -48,7 +48,7 @@ Public Class frmPos_Upc
     Dim intTab As Integer
     Dim intLet As Integer
 
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Upc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Verificar_Posicion()
         Me.Left = intL
         Me.Top = intT
@@ -159,7 +159,7 @@ Public Class frmPos_Upc
     ''' KeyPreview sends every key here before txtCve. Enter, Tab and Escape are swallowed; Enter
     ''' confirms through txtCve_KeyDown instead.
     ''' </summary>
-    Private Sub frmPos_Usuario_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmPos_Upc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         If (e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter)) Or _
           (e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Tab)) Or _
           (e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Escape)) Then

@@ -25,7 +25,7 @@ Public Class frmPos_Usuario
     Dim strTxt, strAdj, strImx, strImgX As String
     Dim strColor As Color
     Dim intI, intTamLet, intNorNeg, intTam, intNegBla, intPan, intBtn, intExhTxt, intTab As Integer
-    Private Sub frmLis_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPos_Usuario_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         intTab = 3
         Verificar_Posicion()
         Me.Left = intL

@@ -31,7 +31,7 @@ Public Class frmImp_ImpComanda
         InitializeComponent()
     End Sub
 
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImp_ImpComanda_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then
             strPF = Environment.GetEnvironmentVariable("programfiles(x86)")
@@ -123,7 +123,7 @@ finCta:
     ''' <summary>
     ''' Only mode 2 creates a report, so only mode 2 releases it.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmImp_ImpComanda_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Select Case modRep
             Case 2
                 cyrReporte2.Close()

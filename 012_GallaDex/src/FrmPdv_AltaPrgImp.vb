@@ -194,7 +194,7 @@ Public Class frmPdv_AltaPrgImp
     Private ctrlMenu(intMaxOpc) As ToolStripMenuItem
     Private lblEp(7, 5, 3) As Label
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaPrgImp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Inicializar_Campos()
 

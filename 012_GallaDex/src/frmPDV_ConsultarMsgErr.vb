@@ -22,7 +22,7 @@ Public Class frmPdv_ConsultarMsgErr
     Private intZ As Integer
     Private intI As Integer
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarMsgErr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mCvePlu = ""
         Inicializar_filtros()
         bLoad = False

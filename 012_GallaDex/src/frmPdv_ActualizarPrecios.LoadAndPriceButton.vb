@@ -11,7 +11,7 @@ Partial Public Class frmPdv_ActualizarPrecios
     ''' Resolves the Program Files folder, loads the branch list, applies permissions, and sets the
     ''' logo, icon and exchange rate.
     ''' </summary>
-    Private Sub frmPdv_AltaLocaliaciones_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ActualizarPrecios_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' On a 64-bit process the variable reads "AMD64" and the 32-bit folder is taken from
         ' programfiles(x86); otherwise programfiles is used.
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")

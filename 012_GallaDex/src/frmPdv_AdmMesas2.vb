@@ -117,7 +117,7 @@ Partial Public Class frmPdv_AdmMesas2
     Dim claResize As New claseResizeForm
 
 
-    Private Sub frmPdv_AdmMesas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AdmMesas2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         'Asigno colores a las secciones

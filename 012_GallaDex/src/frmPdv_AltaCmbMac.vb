@@ -105,7 +105,7 @@ Public Class frmPdv_AltaCmbMac
     Private strCve As String
     Private strVec As String
 #Region "Load"
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaCmbMac_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim claLogo As claseLogoSierra
         Dim claForm As claseResizeForm
 
@@ -187,7 +187,7 @@ Public Class frmPdv_AltaCmbMac
         End If
         txtCve.Focus()
     End Sub
-    Private Sub frmPdv_AltaCmbMacCan_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmPdv_AltaCmbMac_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Writes the list back in the view's current order, which is by aPtr after every save or
         ' delete. An empty grid leaves mForCmb as "". The ";" separator must match the 4-character
         ' stride the Load handler reads.

@@ -124,7 +124,7 @@ Public Class frmPdv_AltaCmbMacCan
     ''' <summary>
     ''' Loads the empty list first, then rebuilds its rows from mForCmb.
     ''' </summary>
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaCmbMacCan_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objLogoSierra As claseLogoSierra
 
         Label5.Text = mDesCmb

@@ -120,7 +120,7 @@ Public Class frmPdv_AltaCmbMacPaq
     Dim strCve As String
     Dim strVec As String
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaCmbMacPaq_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label5.Text = mDesCmb
         Inicializar_Campos()
         ' Exhibe_Grd must run before the stored codes are added, since it creates the empty davTab
@@ -210,7 +210,7 @@ Public Class frmPdv_AltaCmbMacPaq
 
     End Sub
 
-    Private Sub frmPdv_AltaCmbMacCan_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPdv_AltaCmbMacPaq_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Rebuilds mForCmb from the grid in its current view order, with the codes joined by ";".
         ' An empty grid gives "". A row whose code can't be read as text adds an empty segment, so
         ' the entries after it keep their places.

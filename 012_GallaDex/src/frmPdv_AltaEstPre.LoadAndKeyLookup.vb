@@ -11,7 +11,7 @@ Partial Public Class frmPdv_AltaEstPre
     ''' Load order matters: labels and fields are set up and the grid shown while bLoad still blocks
     ''' txtCve_TextChanged, and only then are controls, options and buttons configured.
     ''' </summary>
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaEstPre_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Cargar_Label()
         Me.Inicializar_Campos()

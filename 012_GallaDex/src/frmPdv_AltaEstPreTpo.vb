@@ -148,7 +148,7 @@ Public Class frmPdv_AltaEstPreTpo
     ''' <summary>
     ''' Carga_controles must run before Autoriza_Opciones, because the latter reads ctrlMenu.
     ''' </summary>
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaEstPreTpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bolNvo = True
         Cargar_combo()
         Exhibe_grid()

@@ -187,7 +187,7 @@ Public Class frmPdv_AltaEstPun
     Private ctrlMenu(1) As System.Windows.Forms.ToolStripMenuItem 'Tantos botones como submenús haya
     Private lblEp(7, 5, 3) As Label
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaEstPun_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Order matters here. Exhibe_Pos fills davPos, Carga_CmbPos builds the combo from it, and
         ' selecting the first item loads the week.
         Inicializar_Campos()

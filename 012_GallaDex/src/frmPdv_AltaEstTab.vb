@@ -125,7 +125,7 @@ Public Class frmPdv_AltaEstTab
     Private ctrlMenu(1) As ToolStripMenuItem
     Private lblEp(7, 5, 3) As Label
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaEstTab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bolNvo = True
         cmbSel.SelectedIndex = 0
         Exhibe_grid()

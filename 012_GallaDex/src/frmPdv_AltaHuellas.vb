@@ -20,7 +20,7 @@ Public Class frmPdv_AltaHuellas
     Private intFinger As Integer
     Private ii As Integer = 0
 
-    Private Sub frmPos_AltaHuellas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaHuellas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Overrides the designer value of 1 so that all ten fingers can be enrolled.
         EnrollmentControl.MaxEnrollFingerCount = 10
         ' Stays disabled until an employee is picked in the grid.

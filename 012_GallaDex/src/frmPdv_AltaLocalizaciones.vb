@@ -62,7 +62,7 @@ Public Class frmPdv_AltaLocalizaciones
     ''' Fields are cleared and the grid filled before bLoad is turned off, so no lookup fires on the
     ''' empty key.
     ''' </summary>
-    Private Sub frmPdv_AltaLocaliaciones_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaLocalizaciones_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Inicializar_Campos()
         Exhibe_Loc()

@@ -108,7 +108,7 @@ Public Class frmPdv_AltaMensaje
     Private bolErrDup As Boolean
 #End Region
 
-    Private Sub frmCnt_CrearBalGrlC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaMensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Cargar combo
         Call Cargar_Combo()

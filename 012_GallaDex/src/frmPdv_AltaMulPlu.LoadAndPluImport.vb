@@ -6,7 +6,7 @@ Partial Public Class frmPdv_AltaMulPlu
 
 
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaMulPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 32-bit process reports "x86" here even on 64-bit Windows, and its programfiles already
         ' points at the x86 folder. Only a 64-bit process needs the explicit (x86) variable.
         strPf = Environment.GetEnvironmentVariable("processor_architecture")

@@ -14,7 +14,7 @@ Imports System.Data.SqlClient.SqlClientPermission
 Partial Public Class frmPdv_AltaPlu
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Obtiene la configuración de la carpeta program files desde variables de ambiente
         strPf = Environment.GetEnvironmentVariable("processor_architecture")
         ' When the process reports AMD64, the "programfiles(x86)" folder is used; any other value,

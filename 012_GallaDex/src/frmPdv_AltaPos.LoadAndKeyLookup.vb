@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_AltaPos
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaPos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Inicializar_Campos()
 

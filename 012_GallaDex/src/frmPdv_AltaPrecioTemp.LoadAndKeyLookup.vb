@@ -3,7 +3,7 @@ Partial Public Class frmPdv_AltaPrecioTemp
     Inherits System.Windows.Forms.Form
 
 #Region "Load"
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaPrecioTemp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         chkAut.Checked = False
         Exhibe_Plu()

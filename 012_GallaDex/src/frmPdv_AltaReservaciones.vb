@@ -107,7 +107,7 @@ Public Class frmPdv_AltaReservaciones
     Dim strNum As String
     Dim strCveCiu As String
 
-    Private Sub frmPdv_AltaLocaliaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaReservaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Cargar_ComboHora()
         Inicializar_Campos()

@@ -103,7 +103,7 @@ Public Class frmPdv_AltaReservaciones2
     Dim strCve As String
     Dim strNum As String
     Dim strCveCiu As String
-    Private Sub frmPdv_AltaLocaliaciones_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPdv_AltaReservaciones2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Cargar_ComboHora()
         Inicializar_Campos()
         Exhibe_Rsv()

@@ -23,7 +23,7 @@ Partial Public Class frmPdv_AltaSku
 
 #Region " load... "
 
-    Private Sub frmPdv_AltaTableros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaSku_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Only the value AMD64 selects the x86 Program Files folder; any other value, including an
         ' unset variable, falls back to programfiles.

@@ -50,7 +50,7 @@ Public Class frmPdv_AltaSuc
 
 #End Region
 
-    Private Sub frmPdv_AltaLocaliaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaSuc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Inicializar_Campos()
         Exhibe_Suc()

@@ -92,7 +92,7 @@ Public Class frmPdv_AltaTabPre
     ''' Inicializar_Campos runs while bLoad is still True, so clearing the printer field does not
     ''' start a printer lookup.
     ''' </summary>
-    Private Sub frmPdv_AltaMotivosCanc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaTabPre_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         bLoad = False
 

@@ -49,7 +49,7 @@ Public Class frmPdv_AltaTablaIeps
     Dim bLoad As Boolean = True
     Dim decPor As Decimal
 
-    Private Sub frmPdv_AltaTablaIva_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AltaTablaIeps_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Tabla de ieps
         Inicializar_Campos()

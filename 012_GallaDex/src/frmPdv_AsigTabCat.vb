@@ -22,7 +22,7 @@ Public Class frmPdv_AsigTabCat
     Private bLoad As Boolean = True, Respuesta As Object, intAut, intJ As Integer, intMaxOpc As Integer = 1, ctrlMenu(1) As ToolStripMenuItem
     Private bolExiste, bolErr, bolStaErr, bolExistePlu, bolErrDatos As Boolean
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsigTabCat_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The 32-bit tools folder is under "programfiles(x86)" when the process reports AMD64.
         ' Otherwise the plain Program Files variable is used.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

@@ -14,7 +14,7 @@ Public Class frmPdv_AsignarCtaAbieCer
     Private strTip As String
     Dim intI As Integer
     '
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarCtaAbieCer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     'exhibir el formulario amplificado
     '
     mOpc = 0   'se quedan en esta forma

@@ -13,7 +13,7 @@ Public Class frmPdv_AsignarEst
     Dim strTip As String
     Dim intI As Integer
     '
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarEst_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Reset first, so closing the window by any path other than a report button leaves 0,
         ' meaning no report chosen.

@@ -14,7 +14,7 @@ Public Class frmPdv_AsignarOpcion
     Dim datTip As New DataTable
     Dim strTip As String
     Dim intI As Integer
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarOpcion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Reset so the caller reads 0 (leave) unless a button sets 1 (open), 2 (collect) or 3
         ' (all).
         mOpc = 0

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Public Class frmPdv_AsignarOpcionEfe
     Dim intI As Integer
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarOpcionEfe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mOpc = 0
         If mRes = 1 Then
             Dim objResizeForm As New claseResizeForm 'Ajustar el formulario

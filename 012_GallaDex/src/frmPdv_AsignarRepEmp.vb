@@ -15,7 +15,7 @@ Public Class frmPdv_AsignarRepEmp
     Dim strTip As String
     Dim intI As Integer
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarRepEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Reset on load so a value left by an earlier dialog never reads as a choice.
         mOpc = 0
         'Resolucion de Pantalla

@@ -16,7 +16,7 @@ Public Class frmPdv_AsignarRepExi
     Dim strTip As String
     Dim intI As Integer
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarRepExi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Reset on every open, so a close that sets no other value reads as cancelled (0) rather
         ' than as the previous choice.

@@ -15,7 +15,7 @@ Public Class frmPdv_AsignarTarGpoPlu
     Dim strTip As String
     Dim intI As Integer
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarTarGpoPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared first so a value from an earlier use is not read as a choice.
         mOpc = 0
         If mRes = 1 Then

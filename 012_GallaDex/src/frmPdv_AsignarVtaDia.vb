@@ -12,7 +12,7 @@ Public Class frmPdv_AsignarVtaDia
     Dim strTip As String
     Dim intI As Integer
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarVtaDia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Reset first so closing without a report button leaves 0, meaning no choice.
         mOpc = 0
         If mRes = 1 Then

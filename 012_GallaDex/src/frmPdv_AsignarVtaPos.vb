@@ -12,7 +12,7 @@ Public Class frmPdv_AsignarVtaPos
     Dim strTip As String
     Dim intI As Integer
 
-    Private Sub frmPos_AsignarTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AsignarVtaPos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Reset first so leaving without a sales button reports 0, meaning no choice.
         mOpc = 0
         If mRes = 1 Then

@@ -6,7 +6,7 @@ Partial Public Class frmPdv_AuditoriaCuentasAbie
 #End Region
 
 
-    Private Sub frmPos_CuentasCerradas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AuditoriaCuentasAbie_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Para saber las características de la computadora que se está utilizando
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
         ' AMD64 means a 64-bit process; there the x86 Program Files folder is taken, otherwise the

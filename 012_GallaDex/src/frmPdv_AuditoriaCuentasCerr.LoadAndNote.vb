@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmPdv_AuditoriaCuentasCerr
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPos_CuentasCerradas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_AuditoriaCuentasCerr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' A 64-bit process reports AMD64 and is pointed at the 32-bit Program Files folder. Any
         ' other value uses the plain Program Files path.

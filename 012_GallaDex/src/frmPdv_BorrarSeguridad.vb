@@ -48,7 +48,7 @@ Public Class frmPdv_BorrarSeguridad
         InitializeComponent()
     End Sub
 
-    Private Sub frmCom_BorrarSeguridad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_BorrarSeguridad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' With a maximum of 1, the single PerformStep after the delete fills the bar.
         intMax = 1
         Parametros_ProgressBar()

@@ -38,7 +38,7 @@ Public Class frmPdv_Certificado
     Dim strBuscar As String
     Dim strResultado As Integer
 
-    Private Sub frmPos_TarjetaCredito_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_Certificado_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Starts at 0. Only Salir and the connection failures set 1, which lets the caller tell a
         ' cancel from a read.

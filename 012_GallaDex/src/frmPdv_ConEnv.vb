@@ -67,7 +67,7 @@ Public Class frmPdv_ConEnv
     Dim strGpoDes, strSelDes, strZonDes As String
     Dim strMsg As String
     '
-    Private Sub frmMail_ConPrv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConEnv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Inicializar
         bLoad = True
         ' Inicializa el filtro

@@ -4,7 +4,7 @@ Public Class frmPdv_Confirmar
 
 #Region "Load y Cerrar Form"
 
-    Private Sub frmPos_Mensaje_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_Confirmar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Cuts the message to 36 characters to fit the label; a 40-character message loses its
             ' last 4.

@@ -49,7 +49,7 @@ Public Class frmPdv_ConsPrueba
     Dim datFec2 As Date
     Dim intI As Integer
 
-    Private Sub frmCnt_ConsultarTab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsPrueba_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strFec = Format(Now, "yyyyMMdd HH:mm:ss").ToString
         ' Today has no time part, so the hour in strFec always comes out as 00:00:00.
         strFec = Format(Today, "yyyyMMdd HH:mm:ss").ToString

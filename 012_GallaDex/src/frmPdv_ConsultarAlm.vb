@@ -39,7 +39,7 @@ Public Class frmPdv_ConsultarAlm
 
     Private strColor As Color
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarAlm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoad = False
         ' mSalir = 1 tells the caller that nothing was chosen. Only a confirmed row click sets it
         ' to 0.

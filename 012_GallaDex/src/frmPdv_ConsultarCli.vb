@@ -20,7 +20,7 @@ Public Class frmPdv_ConsultarCli
     ''' </summary>
     Dim bLoad As Boolean = True
 
-    Private Sub frmCnt_ConsultarCli_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarCli_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared so the caller gets an empty code when the form closes without a selection.
         mCveCli = ""
         Inicializar_filtros()

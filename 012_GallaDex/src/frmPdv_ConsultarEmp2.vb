@@ -33,7 +33,7 @@ Public Class frmPdv_ConsultarEmp2
         InitializeComponent()
     End Sub
 
-    Private Sub frmCnt_ConsultarCli_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarEmp2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' bLoad is still True here, so the CheckedChanged and TextChanged events raised while
         ' setting the defaults do not filter before the view is loaded.
         mCveCli = ""

@@ -20,7 +20,7 @@ Public Class frmPdv_ConsultarGpo
     Dim strImg As String
 
     Dim bLoad As Boolean = True
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoad = False
         ' mSalir stays 1 (no selection) unless the cashier confirms a group in grdPlu_CellClick,
         ' which sets it to 0.

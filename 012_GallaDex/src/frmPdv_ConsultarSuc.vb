@@ -17,7 +17,7 @@ Public Class frmPdv_ConsultarSuc
 	Dim strFiltro As String
 	Dim strFilNombre As String
 
-	Private Sub frmCnt_ConsultarLoc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmPdv_ConsultarSuc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		mCveLoc = ""
 		Inicializar_filtros()
 		Exhibe_grid()

@@ -32,7 +32,7 @@ Partial Public Class frmPdv_ConsultarTab
 
 #Region " Métodos "
 
-    Private Sub frmCnt_ConsultarTab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ConsultarTab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared so the caller gets an empty code when the window closes without a choice.
         mCveTab = ""
         ' Inicializar filtros

@@ -70,7 +70,7 @@ Public Class frmPdv_DupTabPre
     Dim intTabT As Integer      'Tabla temporal
     Dim intTabA As Integer      'Tabla a Actualizar
 
-    Private Sub frmPdv_ActualizarTablas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_DupTabPre_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cargar_Plus()
         nudPre.Value = 1
         nudTem.Value = 1

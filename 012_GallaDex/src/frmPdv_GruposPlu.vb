@@ -71,7 +71,7 @@ Public Class frmPdv_GruposPlu
     Dim bLoad As Boolean = True
     Dim bolGrabado As Boolean
 
-    Private Sub frmPdv_AltaMotivosCanc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_GruposPlu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         Exhibe_grid()
         Exhibe_Cat()

@@ -72,7 +72,7 @@ Public Class frmPdv_GruposPos
     Dim intCRI As Integer
     Dim bLoad As Boolean = True
 
-    Private Sub frmPdv_AltaMotivosCanc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_GruposPos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         Exhibe_grid()
         Exhibe_Cat()

@@ -65,7 +65,7 @@ Public Class frmPdv_ImpReportes
         End Select
     End Function
 
-    Private Sub frmPdv_ImpReportes_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub cyrListado_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
         Try
             cyrReporte = Crear_Reporte()
@@ -132,7 +132,7 @@ Public Class frmPdv_ImpReportes
         Try : cyrReporte.Subreports(strNom).SetDataSource(dav.ToTable) : Catch ex As Exception : End Try
     End Sub
 
-    Private Sub frmPdv_ImpReportes_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub cyrListado_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         Try
             If cyrReporte IsNot Nothing Then cyrReporte.Close() : cyrReporte.Dispose()
         Catch ex As Exception

@@ -53,7 +53,7 @@ Public Class frmPdv_MasOpcCta
     Dim strDirPdv As String = "\Sistemas VALTORIA\Punto de Venta\Imagenes\"
     Dim proProc As New System.Diagnostics.Process()
 
-    Private Sub frmPdv_TabNumerico_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_MasOpcCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then

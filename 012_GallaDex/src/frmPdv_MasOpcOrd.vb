@@ -31,7 +31,7 @@ Public Class frmPdv_MasOpcOrd
     Dim strDirPdv As String = "\Sistemas SIERRA\Punto de Venta\Imagenes\"
     Dim proProc As New Process
 
-    Private Sub frmPdv_TabNumerico_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_MasOpcOrd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then
             strPF = Environment.GetEnvironmentVariable("programfiles(x86)")

@@ -56,7 +56,7 @@ Public Class frmPdv_ModifPrecios
     Dim ctrlMenu(1) As ToolStripMenuItem  'Maximo de opciones en menús
     Dim Respuesta
 
-    Private Sub frmCnt_ConsultarPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ModifPrecios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar()
         Carga_controles()
         Autoriza_Opciones()

@@ -11,7 +11,7 @@ Partial Public Class frmPdv_OtrosBotones
     ''' The order matters here: buttons and default images load first, then saved settings from the
     ''' database are applied on top, and the editing controls are reset to their defaults last.
     ''' </summary>
-    Private Sub frmPdv_TabNumerico_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_OtrosBotones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' On 64-bit Windows both branches end at the 32-bit Program Files folder, because a 32-bit
         ' process sees "x86" here and gets "programfiles" redirected.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")

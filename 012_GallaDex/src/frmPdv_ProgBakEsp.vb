@@ -28,7 +28,7 @@ Public Class frmPdv_ProgBakEsp
     Private strDatos As String
 
 
-    Private Sub frmPdv_ProgAudVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ProgBakEsp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 64-bit process reports AMD64 here, and the program folder sits under the x86 Program
         ' Files. A 32-bit process gets that same folder from programfiles.
         strPf = Environment.GetEnvironmentVariable("processor_architecture")

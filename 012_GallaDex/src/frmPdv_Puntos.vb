@@ -34,7 +34,7 @@ Public Class frmPdv_Puntos
     ''' mintBtnRes starts at 0 here and only becomes 1 on exit or failure. In mode 2 both print
     ''' buttons stay disabled until a valid card has been read.
     ''' </summary>
-    Private Sub frmPos_TarjetaCredito_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_Puntos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         mintBtnRes = 0
         Select Case CInt(mintPunPag)

@@ -5,7 +5,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
     '-----------------------------------------------------
     '-----------------------------------------------------
     '-----------------------------------------------------
-    Private Sub frmPos_CuentasCerradas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_ReimprimirCtasCerr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Detectar 64b - Detect 64b
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         ' A 32-bit process on 64-bit Windows reports x86 here, not AMD64, and its "programfiles"

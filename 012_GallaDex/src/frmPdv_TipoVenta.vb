@@ -46,7 +46,7 @@ Public Class frmPdv_TipoVenta
     Dim strColor As System.Drawing.Color
     Dim strDirPdv As String = "\Sistemas SIERRA\Punto de Venta\Imagenes\"
     Dim proProc As New Process
-    Private Sub frmPdv_TabNumerico_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPdv_TipoVenta_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
         ' On a 64-bit processor the 32-bit Program Files folder is used.
         If strPF = "AMD64" Then

@@ -74,7 +74,7 @@ Public Class frmPdv_VentasAnoAnt
 	''' Order matters. The values must be read before they are displayed, and the resize runs only
 	''' when mRes is 1.
 	''' </summary>
-	Private Sub frmPdv_AsignarInstancia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmPdv_VentasAnoAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Leer_Parametros()
 		Exhibe_parametros()
 		txtUltDia.Focus()

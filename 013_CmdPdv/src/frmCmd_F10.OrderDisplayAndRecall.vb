@@ -491,7 +491,7 @@ Partial Public Class frmCmd_F10
                 DataGrid12.DataSource = davNot
             End If
             If File.Exists(Mid(CurDir(), 1, 2) & "\MiradorDocs\Pdv\Debug_CmdEle.dat") = True Then
-                ' The key is padded to numCtas characters and the order number to six digits, e.g.
+                ' The key is padded to 10 characters and the order number to six digits, e.g.
                 ' 42 gives "000042". An order with no lines makes davNot(0) throw, and that is
                 ' logged as an error.
                 strMsgLog = "Consulta clave: " & davNot(0)(0).ToString.PadLeft(10, " ") & " nota: " & davNot(0)(1).ToString.PadLeft(6, "0")

@@ -30,10 +30,6 @@ Public Class claseImpNotCob
     Dim strTipCam As String
     Dim strMsgLog As String
     Dim bolCarTc As Boolean = False
-    ' The order screens call the ticket print a() (pieces of two versions).
-    Public Sub a()
-        Imprimir()
-    End Sub
     Public Sub Imprimir()
         ' Templates are looked up under Program Files (x86) when this variable reports AMD64,
         ' otherwise under Program Files.

@@ -38,11 +38,8 @@ Public Class claseImpNotDeb
     Dim strMsgDlls As String
     Dim strTipCam As String
 
-    ' The callers name the pre-bill print b(), ImprimeReposteria() and, for the audit ticket (mNotAud = 1),
+    ' The callers also name the pre-bill print ImprimeReposteria() and, for the audit ticket (mNotAud = 1),
     ' Ini_Class() (pieces of two versions).
-    Public Sub b()
-        Reporte()
-    End Sub
     Public Sub ImprimeReposteria()
         Reporte()
     End Sub

@@ -1638,7 +1638,7 @@ Sigue01:
                             Else
                                 Dim frmx As New claseImpNotCob
                                 Verifica_PlusCobro()
-                                frmx.a() 'Cobro
+                                frmx.Imprimir() 'Cobro
                             End If
 
                             stw3.Stop()
@@ -1688,7 +1688,7 @@ Sigue01:
                             Else
                                 Dim frmx As New claseImpNotCob
                                 Verifica_PlusCobro()
-                                frmx.a() 'Cobro
+                                frmx.Imprimir() 'Cobro
                             End If
                         End If
                     End If

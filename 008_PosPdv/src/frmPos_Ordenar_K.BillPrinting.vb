@@ -597,7 +597,7 @@ saltoPropina:
                             Select Case mOpcImpAm
                                 Case 0
                                     Dim clsImpND As New claseImpNotDeb
-                                    clsImpND.b()
+                                    clsImpND.Reporte()
                                 Case 1
                                     Dim FImpND As New frmPos_ImpNotaDebe
                                     FImpND.ShowDialog()

@@ -1533,7 +1533,7 @@ Partial Public Class frmPos_Ordenar_K
 
                                     Dim oclaseImpNotCob As New claseImpNotCob
 
-                                    oclaseImpNotCob.a()
+                                    oclaseImpNotCob.Imprimir()
                                 End If
                                 stw3.Stop()
                                 intStw3 = stw3.ElapsedMilliseconds
@@ -1591,7 +1591,7 @@ Partial Public Class frmPos_Ordenar_K
 
                                     Dim oclaseImpNotCob As New claseImpNotCob
 
-                                    oclaseImpNotCob.a()
+                                    oclaseImpNotCob.Imprimir()
                                 End If
                             End If
 

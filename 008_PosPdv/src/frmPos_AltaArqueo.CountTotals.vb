@@ -1,5 +1,5 @@
 ' The routines frmPos_AltaArqueo (the cash count) calls and no piece held: the sums from
-' frmPos_ReportesPos.17, PreparaStr from .21, Actualizar_Emp and Asignar_txtCve from frmPos_MenuPrincipal.
+' frmPos_ReportesPos.CashAuditAndStock, PreparaStr from .CustomButtonsAndDateChange, Actualizar_Emp and Asignar_txtCve from frmPos_MenuPrincipal.
 Partial Public Class frmPos_AltaArqueo
 
     Private davPes, davDls, davDoc, davEse As New DataView

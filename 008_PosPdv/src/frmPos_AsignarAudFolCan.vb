@@ -1,4 +1,4 @@
-' Written for 008 from 012's twin frmPdv_AsignarAudFolCan: frmPos_ReportesPos.8 opens it and reads mOpc.
+' Written for 008 from 012's twin frmPdv_AsignarAudFolCan: frmPos_ReportesPos.Reports12To14 opens it and reads mOpc.
 #Region " Importaciones "
 
 Imports System

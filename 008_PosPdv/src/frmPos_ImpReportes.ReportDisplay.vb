@@ -94,7 +94,7 @@ Partial Public Class frmPos_ImpReportes
         Try
             datTabla = modDataView.ToTable
             rpt.SetDataSource(datTabla)
-            ' The cash count (Rep_41, ReportesPos.16) leaves its pesos in modDataView and its dollars, documents,
+            ' The cash count (Rep_41, ReportesPos.Reports41To54) leaves its pesos in modDataView and its dollars, documents,
             ' cash difference and cash in/out in views 2 to 5.
             If modRep = 31 Then
                 rpt.Subreports("Dolares").SetDataSource(modDataView2.ToTable)

@@ -4142,7 +4142,7 @@ Salir:
 
     ''' <summary>
     ''' The objects the order screen's fields are declared for and never given (its twin creates them in
-    ''' its field initializers, frmPos_Ordenar_K.2): connections, adapters, data sets and views, commands,
+    ''' its field initializers, frmPos_Ordenar_K.FieldsAndConstructor): connections, adapters, data sets and views, commands,
     ''' the button arrays. Load runs it first.
     ''' </summary>
     Private Sub Crear_Objetos()

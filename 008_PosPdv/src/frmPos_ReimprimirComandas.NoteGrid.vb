@@ -1,5 +1,5 @@
 ' The routines frmPos_ReimprimirComandas calls and no piece held, from its twin
-' frmPos_ReimprimirCtasCerr.10, with the decimal constants its pieces name.
+' frmPos_ReimprimirCtasCerr.NoteLinesAndPayments, with the decimal constants its pieces name.
 Partial Public Class frmPos_ReimprimirComandas
 
     Private ReadOnly decCero As Decimal = 0D

@@ -183,7 +183,7 @@ Module Module1
             End If
         Next
     End Sub
-    Public modDataViewEys, modDataViewEsEfe, modDataViewCan As New DataView, mdecVtaTot As Decimal ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb), typed as 008's.
+    Public modDataViewEys, modDataViewEsEfe, modDataViewCan As New DataView, mdecVtaTot As Decimal ' Reports 15 to 19 (frmPdv_ReportesPos.Reports15To19.vb), typed as 008's.
     ' The grid claseResizeForm.ResizeGrid resizes: 013's own module global, set here.
     Public Property mGrd As DataGrid
         Get
@@ -196,7 +196,7 @@ Module Module1
 
     ' The tax tables Leer_Parametros matches mPorIva against (left empty, as in the forms it served: mTabIvaG stays "0").
     Private davIva As New DataView
-    ' From its twin in frmPos_MenuPrincipal.5.vb; the one copy frmPdv_MenuPrincipal and frmPdv_ManParametros both call.
+    ' From its twin in frmPos_MenuPrincipal.ParameterSettings.vb; the one copy frmPdv_MenuPrincipal and frmPdv_ManParametros both call.
     ''' <summary>
     ''' Loads the single parameter record into the module-wide settings. Every field falls back to a
     ''' default of its own, so one bad column never blocks the others. Returns whether the record was

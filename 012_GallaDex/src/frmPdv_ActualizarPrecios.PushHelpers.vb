@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_ActualizarPrecios
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPdv_ManParametros.6.vb.
+    ' From its twin in frmPdv_ManParametros.ConnectionChecks.vb.
     Function PruebaConexion_BDOpe(Optional ByVal UserName As String = "", Optional ByVal Password As String = "", Optional ByVal DataSource As String = "") As String
         Dim strError As String, errX As Exception
         Try
@@ -38,7 +38,7 @@ Partial Public Class frmPdv_ActualizarPrecios
     End Function
 
 
-    ' From its twin in frmPdv_AltaSku.5.vb.
+    ' From its twin in frmPdv_AltaSku.DeleteMenusAndSecurity.vb.
     ''' <summary>
     ''' This is the same as PreparaStr, but it keeps surrounding spaces on non-blank input: " O'Hara
     ''' " becomes ' O''Hara '.

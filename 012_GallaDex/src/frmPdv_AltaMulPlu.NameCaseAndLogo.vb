@@ -21,7 +21,7 @@ Partial Public Class frmPdv_AltaMulPlu
         Next
     End Sub
 
-    ' From its twin in frmPdv_AltaPlu.20.vb: the same toolbar button opens and closes GroupBox10 (btnOk and its options).
+    ' From its twin in frmPdv_AltaPlu.ToolbarAndImport.vb: the same toolbar button opens and closes GroupBox10 (btnOk and its options).
     Private Sub SustituirToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SustituirToolStripButton1.Click
         If Not GroupBox10.Enabled Then
             GroupBox10.Enabled = True
@@ -30,7 +30,7 @@ Partial Public Class frmPdv_AltaMulPlu
         End If
     End Sub
 
-    ' In the shape of AltaPlu's btnOk_Click (frmPdv_AltaPlu.17.vb): the text of the base buttons (radBas) or of the
+    ' In the shape of AltaPlu's btnOk_Click (frmPdv_AltaPlu.NameCaseAndPlatforms.vb): the text of the base buttons (radBas) or of the
     ' board buttons (radTab) to upper (radMay) or lower case (radMin), after a confirmation.
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Beep()
@@ -76,7 +76,7 @@ Partial Public Class frmPdv_AltaMulPlu
         End If
     End Sub
 
-    ' From its twin in frmPdv_AltaPlu.20.vb (strPsw and stmRuta, declared here and used by nothing else, are its fields).
+    ' From its twin in frmPdv_AltaPlu.ToolbarAndImport.vb (strPsw and stmRuta, declared here and used by nothing else, are its fields).
     Private Sub PicLogo_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click
         'PASSWORD
         strPsw = InputBox("Para uso exclusivo de Norvex...", "Clave de acceso...")

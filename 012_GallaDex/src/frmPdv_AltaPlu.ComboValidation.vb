@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_AltaPlu
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPdv_AltaMulPlu.6.vb.
+    ' From its twin in frmPdv_AltaMulPlu.GridEntryAndPermissions.vb.
     ''' <summary>
     ''' This checks txtNomL as a combo macro. On return, bolStaCmbMac = True means the text was
     ''' rejected and strMsg holds the reason. Empty text gives zero groups, so it passes with

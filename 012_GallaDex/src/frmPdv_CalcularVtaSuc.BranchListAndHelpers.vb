@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_CalcularVtaSuc
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPdv_ActualizarPrecios.4.vb.
+    ' From its twin in frmPdv_ActualizarPrecios.PluAndBoardReads.vb.
     Private Sub Exhibe_Suc()
         Try
             cnnBDLoc.ConnectionString = modstrcnnBDPdv
@@ -30,7 +30,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         lblReg.Text = davLoc.Count.ToString
     End Sub
 
-    ' From its twin in frmPdv_ActualizarPrecios.5.vb.
+    ' From its twin in frmPdv_ActualizarPrecios.HelpersAndPermissions.vb.
     Private Sub Actualizar_Linea()
         ' Only the error from Print is swallowed; the log must already be open as file number 1.
         Try
@@ -40,7 +40,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         PrintLine(1)
     End Sub
 
-    ' From its twin in frmPdv_ActualizarPrecios.3.vb.
+    ' From its twin in frmPdv_ActualizarPrecios.PricePushProcess.vb.
     Private Sub Exhibe_Errores()
         Try
             proLoc = New Process()
@@ -56,7 +56,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
         End Try
     End Sub
 
-    ' From its twin in frmPdv_ActualizarPrecios.5.vb.
+    ' From its twin in frmPdv_ActualizarPrecios.HelpersAndPermissions.vb.
     Private Sub Parametros_ProgressBar()
         PBar.Visible = True
         PBar.Minimum = 0
@@ -68,7 +68,7 @@ Partial Public Class frmPdv_CalcularVtaSuc
     End Sub
 
 
-    ' From its twin in frmPdv_MenuPrincipal.2.vb.
+    ' From its twin in frmPdv_MenuPrincipal.ConnectionTestsAndDailyClose.vb.
     Public Function PruebaConexion_BDPdv(Optional ByVal UserName As String = "", Optional ByVal Password As String = "", Optional ByVal DataSource As String = "") As String
         ' Each PruebaConexion_* owns one position of mVecCnx: 1 Pdv, 2 Ope, 3 Cxp, 4 Cxc, 5 Anv, 6
         ' Avt, 7 Cer, 8 Vip, 9 Cnt, 10 Nom, 11 Rfc, 12 Web, 13 PdvC. A position becomes "1" only

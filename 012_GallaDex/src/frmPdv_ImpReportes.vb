@@ -39,7 +39,7 @@ Public Class frmPdv_ImpReportes
     Friend Shared Function Crear_Reporte() As ReportDocument
         Select Case modRep
             Case 3 : Return New cyrVtaPlu
-            ' Reports 15 to 19 (frmPdv_ReportesPos.Rep15.vb) by the till's typed layouts, as its viewer maps them.
+            ' Reports 15 to 19 (frmPdv_ReportesPos.Reports15To19.vb) by the till's typed layouts, as its viewer maps them.
             Case 8 : Return New PosPdv.cyrFinTur
             Case 9 : Return New PosPdv.cyrAudDsc
             Case 10 : Return New PosPdv.cyrAudCan

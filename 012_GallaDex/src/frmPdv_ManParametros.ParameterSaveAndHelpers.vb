@@ -23,7 +23,7 @@ Partial Public Class frmPdv_ManParametros
     End Sub
 
 
-    ' From its twin in frmPdv_MenuPrincipal.7.vb.
+    ' From its twin in frmPdv_MenuPrincipal.ReadsAndHousekeeping.vb.
     Private Sub Cargar_Pos()
         Try
             cnnBDPos.ConnectionString = modstrcnnBDPdv
@@ -48,7 +48,7 @@ Partial Public Class frmPdv_ManParametros
     End Sub
 
 
-    ' From its twin in frmPdv_MenuPrincipal.3.vb.
+    ' From its twin in frmPdv_MenuPrincipal.DataClearingAndOptions.vb.
    Private Sub Actualiza_datos2()
       Try
          ' Uses the shared cnnBDPdv, which must already be open; any error is swallowed and the
@@ -62,13 +62,13 @@ Partial Public Class frmPdv_ManParametros
    End Sub
 
 
-    ' Leer_Parametros: the one copy in Module1 (twin of frmPos_MenuPrincipal.5.vb) reads PdvPrm.
+    ' Leer_Parametros: the one copy in Module1 (twin of frmPos_MenuPrincipal.ParameterSettings.vb) reads PdvPrm.
     Private Sub Leer_Parametros()
         bolExiste = Module1.Leer_Parametros(strVersionSvr)
     End Sub
 
 
-    ' From its twin in frmPdv_MenuPrincipal.2.vb.
+    ' From its twin in frmPdv_MenuPrincipal.ConnectionTestsAndDailyClose.vb.
     Public Function PruebaConexion_BDCer(Optional ByVal UserName As String = "", Optional ByVal Password As String = "", Optional ByVal DataSource As String = "") As String
         Mid(mVecCnx, 7, 1) = "0"
         If cnnBDCer.State <> ConnectionState.Open Then

@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_MasOpcCta
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPdv_MenuPrincipal.3.vb.
+    ' From its twin in frmPdv_MenuPrincipal.DataClearingAndOptions.vb.
    Private Sub Actualiza_datos2()
       Try
          ' Uses the shared cnnBDPdv, which must already be open; any error is swallowed and the

@@ -4,7 +4,7 @@ Partial Public Class frmPdv_MenuPrincipal
     ' Working fields of the twins below.
     Private strDesC, strVecLic, strVecPlu As String
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Grand totals behind the percentage columns. They use the same exclusions as the per-row
     ''' queries: voided lines, the four PLU prefixes and aFwdCdx 'f'. Quantity again counts only the
@@ -50,7 +50,7 @@ Partial Public Class frmPdv_MenuPrincipal
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Looks up strCve in PdvPlu on cnnBDPlu, which the caller must have opened; this method never
     ''' opens or closes it. bolExiste is True only when a row was read. Any error leaves it False.
@@ -200,7 +200,7 @@ Partial Public Class frmPdv_MenuPrincipal
     End Sub
 
 
-    ' From its twin in frmPos_MenuPrincipal.11.vb.
+    ' From its twin in frmPos_MenuPrincipal.ShiftEndAndBackupServer.vb.
     Private Sub Liberar_Concurrencia()
         cnnBDPdv.ConnectionString = modstrcnnBDPdv
         cnnBDPdv.Open()
@@ -226,7 +226,7 @@ Partial Public Class frmPdv_MenuPrincipal
         cnnBDPdv.Dispose()
     End Sub
 
-    ' Leer_Parametros: the one copy in Module1 (twin of frmPos_MenuPrincipal.5.vb) reads PdvPrm.
+    ' Leer_Parametros: the one copy in Module1 (twin of frmPos_MenuPrincipal.ParameterSettings.vb) reads PdvPrm.
     Private Sub Leer_Parametros()
         bolExiste = Module1.Leer_Parametros(strVersionSvr)
     End Sub

@@ -11,7 +11,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         ImpTickList = 50
     End Enum
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     ''' <summary>
     ''' Rows whose PLU starts with "94" get the computed discount. For example, decTotDscCalc = 50
     ''' sets aImp to 50 and aExt to -50. A null PLU is treated as empty and the row is left alone.
@@ -37,7 +37,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
 
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     ''' <summary>
     ''' Five suggested-tip percentages come from two-character fields at positions 13, 15, 17, 19
     ''' and 21 of mVecPdv. A field that is blank or not numeric becomes 0.
@@ -123,7 +123,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
 
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     ''' <summary>
     ''' Only mOpc 5 builds a query here. For any other value, strCta keeps whatever it held before
     ''' Exhibe_Ctas runs.
@@ -184,7 +184,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
 
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Exhibe_Nota()
 
         If davCta.Count > 0 Then
@@ -392,7 +392,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End If
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     Private Sub Exhibir_NotaDsc()
         Try
 
@@ -417,7 +417,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     Private Sub Leer_PropSugerida()
         Try
 
@@ -445,7 +445,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
     End Sub
 
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     Private Sub Asignar_PropSug()
         Dim drvTem As DataRowView
 
@@ -464,7 +464,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Exhibe_Ctas()
         Try
             cnnBDCta.ConnectionString = modstrcnnBDPdv
@@ -489,7 +489,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         lblReg.Text = davCta.Count.ToString
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Ordenar_ColumnasCta()
         'Declaración de la variable del control
         Dim Grd As System.Windows.Forms.DataGridView
@@ -513,7 +513,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Grd = Nothing
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Asignar_PrmGrdCta()
         'Asigna los colores alternos
         Dim C As System.Windows.Forms.DataGridViewCellStyle
@@ -537,7 +537,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         grdCta.AllowUserToAddRows = False
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Exhibe_Cdx()
 
         'Obtiene Y exhibe Orden
@@ -563,7 +563,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Ordenar_ColumnasCdx()
         'Declaración de la variable del control
         Dim Grd As System.Windows.Forms.DataGridView
@@ -584,7 +584,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Grd = Nothing
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Asignar_PrmGrdCdx()
         'Asigna los colores alternos
         Dim C As System.Windows.Forms.DataGridViewCellStyle
@@ -608,7 +608,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         grdCdx.AllowUserToAddRows = False
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Calcular_Nota()
         'GENERALIZADAS EN EL PROCEDIMIENTO
         cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -678,7 +678,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         cnnBDSum.Dispose()
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Exhibe_Pag()
         Try
             cnnBDPag.ConnectionString = modstrcnnBDPdv
@@ -702,7 +702,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Ordenar_ColumnasPag()
         'Declaración de la variable del control
         Dim Grd As System.Windows.Forms.DataGridView
@@ -723,7 +723,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
         Grd = Nothing
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.5.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.TipsDiscountsAndAccountList.vb.
     Private Sub Asignar_PrmGrdPag()
         Dim style2 As New System.Windows.Forms.DataGridViewCellStyle()
 
@@ -744,7 +744,7 @@ Partial Public Class frmPdv_ReimprimirCtasCerr
 
     End Sub
 
-    ' From its twin in frmPos_ReimprimirCtasCerr.4.vb.
+    ' From its twin in frmPos_ReimprimirCtasCerr.AccountGridsAndTotals.vb.
     Private Sub Calcular_Pagos()
         'GENERALIZADAS AL PROCEDIMIENTO--------------------------------------------
         cnnBDSum.ConnectionString = modstrcnnBDPdv

@@ -1,7 +1,7 @@
 Partial Public Class frmPdv_ReportesPos
     Inherits System.Windows.Forms.Form
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Exhibe_Ctas()
         Try
             cnnBDCdx.ConnectionString = modstrcnnBDPdv
@@ -26,7 +26,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     Private Sub Exhibir_Mensaje()
 
         ' The wait cursor is shown until the modal message form is closed and disposed.
@@ -40,7 +40,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_Grid()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -104,7 +104,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Opens and closes its own connection, unlike Leer_Plu. mNomCaj, strVecEmp and strAut come
     ''' from columns 1, 5 and 4 of PdvEmp. Errors are swallowed and leave bolExiste False.
@@ -158,7 +158,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Exhibe_Ctas2()
         Try
             cnnBDCdx2.ConnectionString = modstrcnnBDPdv
@@ -180,7 +180,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     Private Sub Leer_Pag()
 
         Try
@@ -208,7 +208,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Same lookup pattern for PdvGpo. This is the only lookup that shows the error text to the
     ''' user.
@@ -250,7 +250,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridTipo()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -341,7 +341,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.3.vb.
+    ' From its twin in frmPos_ReportesPos.PaymentTotals.vb.
     ''' <summary>
     ''' Fills the form's fields with the closing totals: per-tender sums and counts, cash in and
     ''' out, advances, certificates, tips, change, aPro, sales, tax, and the averages per bill and
@@ -1084,7 +1084,7 @@ Partial Public Class frmPdv_ReportesPos
         cnnBDSum.Dispose()
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.20.vb.
+    ' From its twin in frmPos_ReportesPos.SalesAnalysis.vb.
     Private Sub Leer_Pag2()
         Try
             ' Clearing first keeps rows added through Asignar_vista2 from mixing with the reloaded
@@ -1104,7 +1104,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Location name lookup on PdvLoc. Errors are swallowed and leave mNomLoc empty.
     ''' </summary>
@@ -1144,7 +1144,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.20.vb.
+    ' From its twin in frmPos_ReportesPos.SalesAnalysis.vb.
     Private Sub Leer_Anv()
         Try
             ' Clearing first keeps rows added through Asignar_Anv from mixing with the reloaded
@@ -1164,7 +1164,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.20.vb.
+    ' From its twin in frmPos_ReportesPos.SalesAnalysis.vb.
     Private Sub Exhibe_Tipos()
         Try
             cnnBDTip.ConnectionString = modstrcnnBDPdv
@@ -1187,7 +1187,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     Private Sub Cargar_GridTpo()
 
         ' With no rows in the view, nothing is queried and the connections are never opened.
@@ -1278,7 +1278,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridSel()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -1319,7 +1319,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridPromotor()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -1361,7 +1361,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridEmp()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -1401,7 +1401,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.21.vb.
+    ' From its twin in frmPos_ReportesPos.CustomButtonsAndDateChange.vb.
     Private Sub Calcular_TiempoPromedio()
         ' aHorTot and aMinEsp are "-" placeholders; aHorTot is overwritten for every row in the
         ' loop below. The query has no WHERE, so every check in PdvCta is timed.
@@ -1507,7 +1507,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Same pattern as Leer_Plu for PdvSku, reading only the description. Uses cnnBDPlu, which the
     ''' caller must have opened.
@@ -1544,7 +1544,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Uses its own connection field, cnnBDPos, and opens and disposes it on every call.
     ''' </summary>
@@ -1584,7 +1584,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Looks up strCve in PdvPlu on cnnBDPlu, which the caller must have opened; this method never
     ''' opens or closes it. bolExiste is True only when a row was read. Any error leaves it False.
@@ -1640,7 +1640,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     Private Sub Leer_PagDls()
 
         Try
@@ -1681,7 +1681,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.6.vb.
+    ' From its twin in frmPos_ReportesPos.Reports01To06.vb.
     Private Sub Leer_ForPag()
         Try
 
@@ -1706,7 +1706,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.12.vb.
+    ' From its twin in frmPos_ReportesPos.CashMovesAndTenders.vb.
     Private Sub Leer_Ese()
         Try
             dasEse.Clear()
@@ -1729,7 +1729,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Exhibe_Cms()
         Try
             cnnBDCms.ConnectionString = modstrcnnBDPdv
@@ -1752,7 +1752,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.20.vb.
+    ' From its twin in frmPos_ReportesPos.SalesAnalysis.vb.
     Private Sub Exhibe_Cla()
         Try
             cnnBDCla.ConnectionString = modstrcnnBDPdv
@@ -1775,7 +1775,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridSku()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -1822,7 +1822,7 @@ Partial Public Class frmPdv_ReportesPos
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     Private Sub Cargar_GridHora()
 
         If davCdx.Count > 0 Then
@@ -1902,7 +1902,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' SKU totals drop voided lines and lines without an aSku. The PLU-prefix exclusions used
     ''' elsewhere are not applied. Expects cnnBDSum to be open.
@@ -1935,7 +1935,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_DecPes()
         ' Totals are reset so a second call does not add onto the last result.
         decDecPes = 0
@@ -1958,7 +1958,7 @@ Partial Public Class frmPdv_ReportesPos
         Next
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_DecESe()
         decDecEse = 0
         intCanEs = 0
@@ -1979,7 +1979,7 @@ Partial Public Class frmPdv_ReportesPos
         Next
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_DecDoc()
         decDecDoc = 0
         intCanDoc = 0
@@ -2000,7 +2000,7 @@ Partial Public Class frmPdv_ReportesPos
         Next
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_DecDls()
         decDecDls = 0
         intCanDl = 0
@@ -2021,7 +2021,7 @@ Partial Public Class frmPdv_ReportesPos
         Next
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_Cobrado()
         'Pesos ===============================================
         Calcular_CobPes()
@@ -2031,7 +2031,7 @@ Partial Public Class frmPdv_ReportesPos
         Calcular_CobDoc()
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     ''' <summary>
     ''' Uses cnnBDSum without opening it, so the caller must have it open.
     ''' </summary>
@@ -2079,7 +2079,7 @@ Partial Public Class frmPdv_ReportesPos
         decCobPes = decCobPes + decCam - decPro
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     ''' <summary>
     ''' Adds each document group to decCobDoc, so it is reset here first and the groups can run in
     ''' any order.
@@ -2116,7 +2116,7 @@ Partial Public Class frmPdv_ReportesPos
         Calcular_decCobDoX()
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     Private Sub Calcular_CobDls()
         strSum = "SELECT SUM(aImp) FROM vwPag WHERE aPlu = " & PreparaStr("91102") & " AND aCaj = " & PreparaStr(mCaj)
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
@@ -2137,7 +2137,7 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
 
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Calcular_CanPromotor()
         ' This counts open accounts for the promoter whose key is in strCve, on cnnBDSum. The
         ' caller must have set strCve and opened the connection.
@@ -2151,7 +2151,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Calcular_TotalPromotores()
         ' Only report types 14 and 15 set the query. Any other value reuses whatever strSum last
         ' held.
@@ -2171,7 +2171,7 @@ Partial Public Class frmPdv_ReportesPos
         End Try
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Grand totals behind the percentage columns. They use the same exclusions as the per-row
     ''' queries: voided lines, the four PLU prefixes and aFwdCdx 'f'. Quantity again counts only the
@@ -2217,7 +2217,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.5.vb.
+    ' From its twin in frmPos_ReportesPos.TotalsAndLookups.vb.
     ''' <summary>
     ''' Totals for one selection. mSta 1 filters by cashier (aAbr = mCaj), 2 by terminal (aPos =
     ''' mNumPos), 3 by location (aLoc = mNumLoc). Any other value leaves decTotCan and decTotVta as
@@ -2336,7 +2336,7 @@ Partial Public Class frmPdv_ReportesPos
 
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.17.vb.
+    ' From its twin in frmPos_ReportesPos.CashAuditAndStock.vb.
     ''' <summary>
     ''' A group with no payments returns DBNull, the assignment to Decimal fails and the group adds
     ''' 0.
@@ -2351,7 +2351,7 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
 
 
-    ' From its twin in frmPos_ReportesPos.11.vb.
+    ' From its twin in frmPos_ReportesPos.Reports20To22.vb.
     ''' <summary>
     ''' For each summary row, detail rows for that aAbr are re-queried. Only rows that
     ''' Asignar_ComisionHorario marks in commission hours are summed.
@@ -2427,7 +2427,7 @@ Partial Public Class frmPdv_ReportesPos
     End Sub
 
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_23()
         ' 23 Bonos: each waiter's bonus (quantity x PLU bonus aPre9) over the day, as Rep_21 lists
         ' commissions.
@@ -2450,7 +2450,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_24()
         ' 24 Bonos por vendedor: one waiter's lines with their bonus, as Rep_22 lists commissions.
         Cursor.Current = Cursors.WaitCursor
@@ -2491,7 +2491,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_25()
         ' 25 Cuentas abiertas: the accounts still open.
         Cursor.Current = Cursors.WaitCursor
@@ -2505,7 +2505,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_26()
         ' 26 Ventas por Tipo: PLU sales by sale type (PdvCta_Tip, named in PdvTpo).
         Cursor.Current = Cursors.WaitCursor
@@ -2525,7 +2525,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_28()
         ' 28 Auditoría de Pagos: one cashier's payments (vwPag), asked with the card flag mbolTarj
         ' the button sets.
@@ -2549,7 +2549,7 @@ Partial Public Class frmPdv_ReportesPos
         Cursor.Current = Cursors.Default
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.23.vb.
+    ' From its twin in frmPos_ReportesPos.Reports23To30.vb.
     Private Sub Rep_29()
         ' 29 Auditoría Impresión cuentas solicitadas > 1: accounts whose bill was printed more than once.
         Cursor.Current = Cursors.WaitCursor

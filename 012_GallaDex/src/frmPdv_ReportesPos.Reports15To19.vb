@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Reports 15 to 19 of the POS reports (buttons "15  Corte de Cajero", "16  Cortesías y Descuentos",
 ''' "17  Cancelaciones", "18  Transferencias", "19  Propinas"), which no piece of 012 holds: from their twins in
-''' 008's FrmPos_ReportesPos.10.vb (with the helpers they call and 012 lacks: Calcular_Corte, Leer_Eys,
+''' 008's frmPos_ReportesPos.Reports15To19.vb (with the helpers they call and 012 lacks: Calcular_Corte, Leer_Eys,
 ''' Cargar_GridPro, Calcular_Pagos27B), the till's dialogs and viewer read as 012's (frmPdv_*).
 ''' </summary>
 Partial Public Class frmPdv_ReportesPos
@@ -608,7 +608,7 @@ jmpsalir:
 #End Region
 
 
-    ' From its twin in frmPos_ReportesPos.12.vb.
+    ' From its twin in frmPos_ReportesPos.CashMovesAndTenders.vb.
     Private Sub Calcular_Corte()
         ' Cleared first, so an empty employee, a base of zero or less, or a zero result all leave
         ' no text.
@@ -632,7 +632,7 @@ jmpsalir:
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.6.vb.
+    ' From its twin in frmPos_ReportesPos.Reports01To06.vb.
     Private Sub Leer_Eys()
         Try
 
@@ -654,7 +654,7 @@ jmpsalir:
         End Try
     End Sub
 
-    ' From its twin in frmPOS_ReportesPOS.4.vb.
+    ' From its twin in frmPos_ReportesPos.GridHelpers.vb.
     Private Sub Cargar_GridPro()
         If davCdx.Count > 0 Then
             cnnBDSum.ConnectionString = modstrcnnBDPdv
@@ -712,7 +712,7 @@ jmpsalir:
         End If
     End Sub
 
-    ' From its twin in frmPos_ReportesPos.13.vb.
+    ' From its twin in frmPos_ReportesPos.Report27BTotals.vb.
     ''' <summary>
     ''' Runs its queries on cnnBDSum without opening it, so cnnBDSum must already be open when this
     ''' is called.

@@ -64,7 +64,7 @@ Public Class AutVerPdvTests
             Dim cnn = db.ConnectionString("BDPdv")
             Assert.Equal("False", New dllActualizaBDPdv.claActBDPdv().AutVerPdv(cnn))
 
-            ' The ordinal reads 008 does after SELECT * FROM PdvPrm (frmPos_MenuPrincipal.5.vb).
+            ' The ordinal reads 008 does after SELECT * FROM PdvPrm (frmPos_MenuPrincipal.ParameterSettings.vb).
             Using c As New SqlConnection(cnn)
                 c.Open()
                 Using r = New SqlCommand("SELECT * FROM PdvPrm WHERE PdvPrm_Cve = '0001'", c).ExecuteReader()

@@ -1,7 +1,7 @@
 Partial Public Class claActBDPdv
     ''' <summary>
     ''' Rewrites the existing buttons on boards 0, 1 and 2, which have 5, 17 and 25 positions.
-    ''' _buttonSize is never assigned in this routine, so it keeps whatever value an earlier Alta_
+    ''' intTamLet is never assigned in this routine, so it keeps whatever value an earlier Alta_
     ''' routine left in the field.
     ''' </summary>
     Private Sub Modificar_TablerosBase()
@@ -262,7 +262,7 @@ Partial Public Class claActBDPdv
     ''' Its images use the "n" suffix, such as 0n.png, not the 0.png of board 2.
     ''' </summary>
     Private Sub Alta_TecladoNumerico()
-        _buttonSize = 22
+        intTamLet = 22
         intTab = 3
         intBtn = 1
         strTxt = "0"
@@ -320,21 +320,21 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
         ' Corregir uses size 5 and Enter uses 18, while every other keypad key uses 22. Each
         ' change stays in effect until the next assignment.
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 3
         intBtn = 12
         strTxt = "Corregir"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Corregir.png"
         Alta_TabBas()
-        _buttonSize = 18
+        intTamLet = 18
         intTab = 3
         intBtn = 13
         strTxt = "Enter"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Entern.png"
         Alta_TabBas()
-        ' The "." key must set 22 again because _buttonSize persists between calls. Without this
+        ' The "." key must set 22 again because intTamLet persists between calls. Without this
         ' line it would take Enter's size of 18.
-        _buttonSize = 22
+        intTamLet = 22
         intTab = 3
         intBtn = 14
         strTxt = "."
@@ -348,37 +348,37 @@ Partial Public Class claActBDPdv
     ''' neighbours get.
     ''' </summary>
     Private Sub Alta_TipoVenta()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 1
         strTxt = "Comedor"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Comedor.png"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 2
         strTxt = "Para llevar"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\ParaLLevar.png"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 3
         strTxt = "A domicilio"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Adomicilio.png"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 4
         strTxt = "Mostrador"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Mostrador.png"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 5
         strTxt = "En Auto"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\EnAuto.png"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 6
         ' Delivery-platform buttons take .jpg logos from Imagenes\Logo, not .png files from
@@ -386,19 +386,19 @@ Partial Public Class claActBDPdv
         strTxt = "Uber Eats"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Imagenes\Logo\UberEats.jpg"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 7
         strTxt = "Sin Delantal"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Imagenes\Logo\SinDelantal.jpg"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 8
         strTxt = "Rappi"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Imagenes\Logo\Rappi.jpg"
         Alta_TabBas()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 4
         intBtn = 9
         strTxt = "Didi Food"
@@ -410,73 +410,73 @@ Partial Public Class claActBDPdv
     ''' position 12.
     ''' </summary>
     Private Sub Alta_MasOpcCta()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 1
         strTxt = "Facturar"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\Facturar.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 2
         strTxt = "Consultar recetas"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\ConsultarRecetas.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 3
         strTxt = "Re-direccionar impresor"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\RedireccionarImpresor.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 4
         strTxt = "Alta de huellas"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\AltadeHuellas.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 5
         strTxt = "Salida a empleados"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\SalidaaEmpleados.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 6
         strTxt = "Abrir caja"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\AbrirCaja.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 7
         strTxt = "Reservar mesas"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\ReservarMesa.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 8
         strTxt = "Consultar reservaciones"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\ConsultarReservaciones.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 9
         strTxt = "Alta de reservaciones"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\AltaDeReservaciones.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 10
         strTxt = "Actualizar imagenes"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\ActivarCuenta.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 11
         strTxt = "Cancelar comandas"
         strImg = Mid(CurDir(), 1, 2) + "\ZentrixDocs\Pdv\Botones\Base\BaseSistema\CancelarComandas.png"
         Alta_TabBas()
-        _buttonSize = 5
+        intTamLet = 5
         intTab = 5
         intBtn = 12
         strTxt = "Salir"

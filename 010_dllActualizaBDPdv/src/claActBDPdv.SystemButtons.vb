@@ -9,7 +9,7 @@ Partial Public Class claActBDPdv
     ''' </summary>
     Private Sub Alta_OtrosBotones()
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 1
         strTxt = "Autorizar Memo"
@@ -20,7 +20,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 2
         strTxt = "Aceptar"
@@ -28,7 +28,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 3
         strTxt = "Auditoría de Tiempos"
@@ -36,7 +36,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 4
         strTxt = "A domicilio"
@@ -46,7 +46,7 @@ Partial Public Class claActBDPdv
 
         ' Slots 5, 55 and 65 stay occupied with an empty caption and a plain image, which keeps
         ' the slot numbering continuous.
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 5
         strTxt = ""
@@ -54,7 +54,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 6
         strTxt = "Activar Todo"
@@ -62,7 +62,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 7
         strTxt = "Activar Plu"
@@ -70,7 +70,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 8
         strTxt = "Actualizar"
@@ -78,7 +78,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 9
         strTxt = "Auditoría de Cuentas"
@@ -86,7 +86,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 10
         strTxt = "Asignar Crédito"
@@ -94,7 +94,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 11
         strTxt = "Abiertas"
@@ -102,7 +102,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 12
         strTxt = "Asignar Nota"
@@ -110,7 +110,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 13
         strTxt = "Borrar"
@@ -118,7 +118,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 14
         strTxt = "Cancelar Asignación"
@@ -126,7 +126,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 15
         strTxt = "Cancelar"
@@ -134,7 +134,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 16
         strTxt = "Cobradas"
@@ -142,7 +142,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 17
         strTxt = "Continuar"
@@ -150,7 +150,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 18
         strTxt = "Cancelar Crédito"
@@ -158,7 +158,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 19
         strTxt = "Cancelar Folio"
@@ -166,7 +166,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 20
         strTxt = "Consumos"
@@ -174,7 +174,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 21
         strTxt = "Consultar Clientes"
@@ -182,7 +182,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 22
         strTxt = "Comedor"
@@ -190,7 +190,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 23
         strTxt = "Consultar Teléfono"
@@ -198,7 +198,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 24
         strTxt = "Cancelar Pedido"
@@ -206,7 +206,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 25
         strTxt = "Consultar"
@@ -214,7 +214,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 26
         strTxt = "Detalle"
@@ -222,7 +222,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 27
         strTxt = "Entradas y Salidas"
@@ -230,7 +230,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 28
         strTxt = "Enviar Correo"
@@ -238,7 +238,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 29
         strTxt = "Estado de Cuenta"
@@ -246,7 +246,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 30
         strTxt = "Folios Cancelados"
@@ -254,7 +254,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 31
         strTxt = "Folios"
@@ -262,7 +262,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 32
         strTxt = "Folios Modificados"
@@ -270,7 +270,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 33
         strTxt = "Folio"
@@ -278,7 +278,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 34
         strTxt = "Hombres"
@@ -286,7 +286,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 35
         strTxt = "Imprimir"
@@ -294,7 +294,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 36
         strTxt = "Cobrar en una nota"
@@ -302,7 +302,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 37
         strTxt = "Imprimir y enviar correo"
@@ -310,7 +310,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 38
         strTxt = "Imprimir en una nota"
@@ -318,7 +318,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 39
         strTxt = "Ingresar Datos"
@@ -326,7 +326,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 40
         strTxt = "Imprimir Todas"
@@ -334,7 +334,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 41
         strTxt = "Instalar Fecha"
@@ -344,7 +344,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 42
         strTxt = "Mujeres"
@@ -352,7 +352,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 43
         strTxt = "Nueva Transferencia"
@@ -360,7 +360,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 44
         strTxt = "No"
@@ -368,7 +368,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 45
         strTxt = "Plu Agotado"
@@ -376,7 +376,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 46
         strTxt = "Para Llevar"
@@ -384,7 +384,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 47
         strTxt = "Pago en Dólares"
@@ -392,7 +392,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 48
         strTxt = "Por Tarjeta"
@@ -400,7 +400,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 49
         strTxt = "Reservar"
@@ -408,7 +408,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 50
         strTxt = "Reservar Mesas"
@@ -416,7 +416,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 51
         strTxt = "Reporte de Días Anteriores"
@@ -424,7 +424,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 52
         strTxt = "Reintentar"
@@ -432,7 +432,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 53
         strTxt = "Si"
@@ -440,7 +440,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 54
         strTxt = "Sólo Salidas"
@@ -448,7 +448,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 55
         strTxt = ""
@@ -456,7 +456,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 56
         strTxt = "Sólo Imprimir"
@@ -464,7 +464,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 57
         strTxt = "Sólo Efectivo"
@@ -472,7 +472,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 58
         strTxt = "Salir"
@@ -480,7 +480,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 59
         strTxt = "Sólo Entradas"
@@ -488,7 +488,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 60
         strTxt = "Todas"
@@ -496,7 +496,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 61
         strTxt = "Total"
@@ -504,7 +504,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 62
         strTxt = "Una sola nota"
@@ -512,7 +512,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 63
         strTxt = "Ventas Por Empleado"
@@ -520,7 +520,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 64
         strTxt = "Venta Total"
@@ -528,7 +528,7 @@ Partial Public Class claActBDPdv
         Alta_TabBas()
 
 
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 7
         intBtn = 65
         strTxt = ""
@@ -543,7 +543,7 @@ Partial Public Class claActBDPdv
     ''' holds a colour name here, not a file path as in tab 7.
     ''' </summary>
     Private Sub Alta_BotonPA()
-        _buttonSize = 6
+        intTamLet = 6
         intTab = 8
         intBtn = 1
         strTxt = ""
@@ -560,7 +560,7 @@ Partial Public Class claActBDPdv
     ''' </summary>
     Private Sub Asignar_Valores1()
 
-        _buttonSize = 8
+        intTamLet = 8
         intNegBla = 1
         _fontSize = 8
         intNorNeg = 0
@@ -571,7 +571,7 @@ Partial Public Class claActBDPdv
 
     Private Sub Asignar_Valores2()
 
-        _buttonSize = 8
+        intTamLet = 8
         intNegBla = 0
         _fontSize = 8
         intNorNeg = 0
@@ -582,7 +582,7 @@ Partial Public Class claActBDPdv
 
     Private Sub Asignar_Valores3()
 
-        _buttonSize = 10
+        intTamLet = 10
         intNegBla = 1
         _fontSize = 10
         intNorNeg = 1
@@ -593,7 +593,7 @@ Partial Public Class claActBDPdv
 
     Private Sub Asignar_Valores4()
 
-        _buttonSize = 5
+        intTamLet = 5
         intNegBla = 0
         _fontSize = 5
         intNorNeg = 0
@@ -604,7 +604,7 @@ Partial Public Class claActBDPdv
 
     ''' <summary>
     ''' Writes one button row from the current values of intTab, intBtn, strTxt, strImg and
-    ''' _buttonSize. It takes no parameters, so every caller must assign all five first, or values
+    ''' intTamLet. It takes no parameters, so every caller must assign all five first, or values
     ''' left over from the previous button end up in the new row.
     ''' </summary>
     Private Sub Alta_TabBas()
@@ -614,7 +614,7 @@ Partial Public Class claActBDPdv
         ' a column in the table breaks every call here or puts values into the wrong columns.
         strDatos = "INSERT INTO PdvBas VALUES (" &
                      PreparaStr(intTab) & "," & PreparaStr(intBtn) & "," & PreparaStr(strTxt) & "," &
-                     PreparaStr(strImg) & "," & PreparaStr(1) & "," & PreparaStr(1) & "," & PreparaStr(_buttonSize) & "," &
+                     PreparaStr(strImg) & "," & PreparaStr(1) & "," & PreparaStr(1) & "," & PreparaStr(intTamLet) & "," &
                      PreparaStr(0) & ")"
         Actualiza_datos2()
 

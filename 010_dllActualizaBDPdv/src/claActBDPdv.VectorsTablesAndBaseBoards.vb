@@ -220,7 +220,7 @@ Partial Public Class claActBDPdv
     ''' Alta_TablerosBase creates (16 and 24).
     ''' </summary>
     Private Sub Alta_TablerosBase2()
-        _buttonSize = 4
+        intTamLet = 4
         intTab = 1
         intBtn = 17
         strTxt = "Exhibir Teclado"
@@ -237,14 +237,14 @@ Partial Public Class claActBDPdv
     End Sub
 
     ''' <summary>
-    ''' Every Alta_TabBas call reads intTab, intBtn, strTxt, strImg and _buttonSize from the fields,
-    ''' so all of them must be set before each call. _buttonSize is set once and applies to every
+    ''' Every Alta_TabBas call reads intTab, intBtn, strTxt, strImg and intTamLet from the fields,
+    ''' so all of them must be set before each call. intTamLet is set once and applies to every
     ''' button below.
     ''' </summary>
     Private Sub Alta_TablerosBase()
 
         'TABLERO 1 TAB 1
-        _buttonSize = 4
+        intTamLet = 4
         ' Tab 0 gets buttons 1 to 5, tab 1 gets 1 to 16, and tab 2 gets 1 to 24.
         intTab = 0
         intBtn = 1

@@ -94,7 +94,7 @@ Partial Public Class claActBDPdv
     Dim intSec As Integer
     Dim intAlfa As Integer
     Dim intMesa As Integer
-    Dim _buttonSize As Integer
+    Dim intTamLet As Integer
     Dim intExhTxt As Integer
 
     ''' <summary>

@@ -308,7 +308,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub btSec4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSec4.Click
+    Private Sub btnSec4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSec4.Click
         intSel = 4
 
         Cursor.Current = Cursors.WaitCursor

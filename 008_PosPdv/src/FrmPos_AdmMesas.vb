@@ -641,7 +641,7 @@ Partial Public Class FrmPos_AdmMesas
         Cursor.Current = Cursors.Default 'DEVUELVE PUNTERO DEL MOUSE
     End Sub
 
-    Private Sub btSec4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSec4.Click
+    Private Sub btnSec4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSec4.Click
         Cursor.Current = Cursors.WaitCursor 'PONE RELOJ DE ESPERA
         If mRes = 1 Then
             Me.Visible = False

@@ -495,7 +495,7 @@ Partial Public Class frmPos_Ordenar
         txtSku.Focus()
     End Sub
 
-    Private Sub btnConNorSep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConNotSep.Click
+    Private Sub btnConNotSep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConNotSep.Click
         Cursor.Current = Cursors.WaitCursor
         mBolCobNS = False
         With New frmPos_SepararNotas2

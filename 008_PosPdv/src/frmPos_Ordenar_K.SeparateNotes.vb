@@ -47,7 +47,7 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
 
 
-    Private Sub btnConNorSep_Click(sender As System.Object, e As System.EventArgs) Handles btnConNotSep.Click
+    Private Sub btnConNotSep_Click(sender As System.Object, e As System.EventArgs) Handles btnConNotSep.Click
 
 
         Cursor.Current = Cursors.WaitCursor

@@ -356,7 +356,7 @@ Partial Public Class frmPdv_AdmMesas2
 
 
     End Sub
-    Private Sub btSec4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSec4.Click
+    Private Sub btnSec4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSec4.Click
         Cursor.Current = Cursors.WaitCursor
 
 

@@ -162,7 +162,7 @@ Public Class frmPdv_AsignarMesas
             e.Handled = True
         End If
     End Sub
-    Private Sub grdTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMot.Click
+    Private Sub grdMot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMot.Click
         If grdMot.CurrentRowIndex = -1 Then
             Exit Sub
         End If

@@ -367,7 +367,7 @@ Partial Public Class frmCmd_F08
 
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles NudRefresh.ValueChanged
+    Private Sub NudRefresh_ValueChanged(sender As Object, e As EventArgs) Handles NudRefresh.ValueChanged
         Cambiar_Intervalo_Act()
 
     End Sub
@@ -416,7 +416,7 @@ Partial Public Class frmCmd_F08
     End Sub
 
 
-    Private Sub NumericUpDown3_ValueChanged(sender As Object, e As EventArgs) Handles NudPage.ValueChanged
+    Private Sub NudPage_ValueChanged(sender As Object, e As EventArgs) Handles NudPage.ValueChanged
         Cambiar_Intervalo_Pagina1()
 
     End Sub
@@ -483,7 +483,7 @@ Partial Public Class frmCmd_F08
 
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NudFont.ValueChanged
+    Private Sub NudFont_ValueChanged(sender As Object, e As EventArgs) Handles NudFont.ValueChanged
 
         Cambiar_Tamaño_Letra()
 

@@ -578,7 +578,7 @@ Partial Public Class frmCmd_F10
 
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles NudRefresh.ValueChanged
+    Private Sub NudRefresh_ValueChanged(sender As Object, e As EventArgs) Handles NudRefresh.ValueChanged
         Cambiar_Intervalo_Act()
     End Sub
 
@@ -624,7 +624,7 @@ Partial Public Class frmCmd_F10
         Sel_Dgv(1)
     End Sub
 
-    Private Sub NumericUpDown3_ValueChanged(sender As Object, e As EventArgs) Handles NudPage.ValueChanged
+    Private Sub NudPage_ValueChanged(sender As Object, e As EventArgs) Handles NudPage.ValueChanged
         Cambiar_Intervalo_Pagina1()
     End Sub
 
@@ -688,7 +688,7 @@ Partial Public Class frmCmd_F10
 
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NudFont.ValueChanged
+    Private Sub NudFont_ValueChanged(sender As Object, e As EventArgs) Handles NudFont.ValueChanged
         Cambiar_Tamaño_Letra()
     End Sub
 

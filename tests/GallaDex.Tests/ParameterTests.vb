@@ -386,7 +386,7 @@ Public Class ParameterChildTests
                                                                    Dim grd = Member(Of DataGrid)(frm, "grdMot")
                                                                    Dim dav = CType(grd.DataSource, DataView)
                                                                    grd.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aCve")).Trim() = "07")
-                                                                   CallPrivate(frm, "grdTab_Click", grd, EventArgs.Empty)
+                                                                   CallPrivate(frm, "grdMot_Click", grd, EventArgs.Empty)
                                                                    For Each mesa In {"12", "14", "12"}
                                                                        Member(Of TextBox)(frm, "txtMesa").Text = mesa
                                                                        Key(frm, "txtMesa", Keys.Enter)

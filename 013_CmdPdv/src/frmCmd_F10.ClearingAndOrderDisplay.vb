@@ -50,12 +50,8 @@ Partial Public Class frmCmd_F10
         ' If an image cannot be loaded, the colours set above stay as the fallback and the bump
         ' button is not marked yellow.
         Try
-            Dim imgCmdAnt As Image = btnCmd(intBtn).BackgroundImage
-            btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
-            If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
-            Dim imgBumpAnt As Image = btnBump(intBtn).BackgroundImage
-            btnBump(intBtn).BackgroundImage = Image.FromFile(strAdj_Bump)
-            If imgBumpAnt IsNot Nothing Then imgBumpAnt.Dispose()
+            Asignar_Imagen_Boton(btnCmd(intBtn), Image.FromFile(strAdj))
+            Asignar_Imagen_Boton(btnBump(intBtn), Image.FromFile(strAdj_Bump))
             btnBumpYellow(intBtn) = False
         Catch ex As Exception
             btnCmd(intBtn).BackgroundImage = Nothing
@@ -676,9 +672,7 @@ Partial Public Class frmCmd_F10
         If intMinutos(intBtn) >= mintMin Then
             strAdj = Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\SierraD300_BotonC20.png"
             Try
-                Dim imgCmdAnt As Image = btnCmd(intBtn).BackgroundImage
-                btnCmd(intBtn).BackgroundImage = Image.FromFile(strAdj)
-                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
+                Asignar_Imagen_Boton(btnCmd(intBtn), Image.FromFile(strAdj))
             Catch ex As Exception
                 btnCmd(intBtn).BackgroundImage = Nothing
             End Try

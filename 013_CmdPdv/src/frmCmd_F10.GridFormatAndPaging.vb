@@ -215,13 +215,13 @@ Partial Public Class frmCmd_F10
 
             ' The first two characters of the current directory are used as the drive, for example
             ' "C:". If the fallback image is also missing, the error is logged.
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
+            Asignar_Imagen_Boton(btnPag, Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
 
             btnPag.ForeColor = Color.Black
         Catch ex As Exception
 
             Try
-                Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+                Asignar_Imagen_Boton(btnPag, Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
             Catch ex2 As Exception
                 strMsgLog = "ERROR F10 Imagen Boton Pagina - " + ex2.Message.ToString
                 Grabar_ErrLog(strMsgLog)
@@ -236,14 +236,14 @@ Partial Public Class frmCmd_F10
         End If
 
         Try
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
+            Asignar_Imagen_Boton(btnPag, Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC10.png"))
 
             btnPag.ForeColor = Color.Black
 
         Catch ex As Exception
 
             Try
-                Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+                Asignar_Imagen_Boton(btnPag, Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
             Catch ex2 As Exception
                 strMsgLog = "ERROR F10 Imagen Boton Pagina - " + ex2.Message.ToString
                 Grabar_ErrLog(strMsgLog)
@@ -291,7 +291,7 @@ Partial Public Class frmCmd_F10
         bolExtraCmd = False
         btnPag.Text = "Pag " & page
         Try
-            Asignar_Imagen_BtnPag(Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
+            Asignar_Imagen_Boton(btnPag, Image.FromFile((Mid(CurDir(), 1, 2) + "\SierraDocs\Pdv\Botones\Base\") & "SierraD300_BotonC17.png"))
 
             btnPag.ForeColor = Color.White
         Catch ex As Exception
@@ -318,9 +318,9 @@ Partial Public Class frmCmd_F10
         Next
     End Sub
 
-    Private Sub Asignar_Imagen_BtnPag(ByVal img As Image)
-        Dim imgAnterior As Image = btnPag.BackgroundImage
-        btnPag.BackgroundImage = img
+    Private Sub Asignar_Imagen_Boton(ByVal btn As Button, ByVal img As Image)
+        Dim imgAnterior As Image = btn.BackgroundImage
+        btn.BackgroundImage = img
         If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot img Then imgAnterior.Dispose()
     End Sub
 

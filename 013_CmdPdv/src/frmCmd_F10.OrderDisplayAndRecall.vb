@@ -116,9 +116,7 @@ Partial Public Class frmCmd_F10
             ' If the image file is missing or can't be read, the button is left with no image
             ' instead of failing.
             Try
-                Dim imgCmdAnt As Image = btnCmd(intCmd).BackgroundImage
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
+                Asignar_Imagen_Boton(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try
@@ -133,9 +131,7 @@ Partial Public Class frmCmd_F10
             ' All button images are read from that drive.
             strAdj = Mid(CurDir(), 1, 2) & "\MiradorDocs\Pdv\Botones\Base\MiradorD300_BotonC20.png"
             Try
-                Dim imgCmdAnt As Image = btnCmd(intCmd).BackgroundImage
-                btnCmd(intCmd).BackgroundImage = Image.FromFile(strAdj)
-                If imgCmdAnt IsNot Nothing Then imgCmdAnt.Dispose()
+                Asignar_Imagen_Boton(btnCmd(intCmd), Image.FromFile(strAdj))
             Catch ex As Exception
                 btnCmd(intCmd).BackgroundImage = Nothing
             End Try

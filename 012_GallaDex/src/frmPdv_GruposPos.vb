@@ -50,7 +50,7 @@ Public Class frmPdv_GruposPos
     Dim cmdDatos As New SqlCommand
     Dim Respuesta As Object
     Dim bolExiste As Boolean
-    Dim bolError As Boolean
+    Dim bolGrabado As Boolean
     Dim intI As Integer
     Dim intK As Integer
     Dim intSum As Integer
@@ -322,7 +322,7 @@ Public Class frmPdv_GruposPos
                     'Historia y Seguridad
                     strTipo = "M"
                     strActividad = "Modificación grupo:  " & strMsg
-                    If Not bolError Then Registra_seguridad()
+                    If bolGrabado Then Registra_seguridad()
                     Beep()
                 Else
                     ' Marks the group as existing, so another save before a reset would update the
@@ -336,7 +336,7 @@ Public Class frmPdv_GruposPos
                     'Historia y Seguridad
                     strTipo = "A"
                     strActividad = "Alta grupo:  " & strMsg
-                    If Not bolError Then Registra_seguridad()
+                    If bolGrabado Then Registra_seguridad()
                     Beep()
                 End If
             Catch myerror As Exception
@@ -365,7 +365,7 @@ Public Class frmPdv_GruposPos
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
             Actualiza_datos()
-            If Not bolError Then
+            If bolGrabado Then
             strGpo = "DELETE PdvGpp WHERE PdvGpp_Gpo = " & PreparaStr(txtCve.Text)
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
             strDatos = strGpo
@@ -383,18 +383,18 @@ Public Class frmPdv_GruposPos
     End Sub
 
     ''' <summary>
-    ''' Runs strDatos on cnnBDGpo. Errors are shown here and not rethrown; bolError tells callers
-    ''' whether to write their security log entry.
+    ''' Runs strDatos on cnnBDGpo. Errors are shown here and not rethrown; bolGrabado tells callers
+    ''' whether the statement ran, and so whether to write their security log entry.
     ''' </summary>
     Private Sub Actualiza_datos()
-        bolError = False
+        bolGrabado = False
         Try
             cnnBDGpo.ConnectionString = modstrcnnBDPdv
             cnnBDGpo.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDGpo)
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
         Catch myerror As Exception
-            bolError = True
             MessageBox.Show(myerror.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -478,7 +478,7 @@ Public Class frmPdv_GruposPos
         'Historia y Seguridad
         strTipo = "B"
         strActividad = "Borra Pos:  " & strMsg
-        If Not bolError Then Registra_seguridad()
+        If bolGrabado Then Registra_seguridad()
         Beep()
         If strCveGpo <> "" Then
             Exhibe_Pos()
@@ -518,7 +518,7 @@ Public Class frmPdv_GruposPos
                 'Historia y Seguridad
                 strTipo = "A"
                 strActividad = "Asignar Pos:  " & strMsg
-                If Not bolError Then Registra_seguridad()
+                If bolGrabado Then Registra_seguridad()
                 If strCveGpo <> "" Then
                     Exhibe_Pos()
                 End If

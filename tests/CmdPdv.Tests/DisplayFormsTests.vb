@@ -18,8 +18,12 @@ Public Class DisplayFormsTests
 
     ''' <summary>As Queue, with the sale type (PdvCmc_Tip: 1 dining room; 6 to 9 the kinds the display shows green).</summary>
     Private Function QueueOfType(tip As Integer, station As String, cta As String, pos As String, ParamArray items As String()) As Integer
+        Return QueueAt(fx, tip, station, cta, pos, DateTime.Now.AddMinutes(-3), items)
+    End Function
+
+    ''' <summary>As QueueOfType, with the time the order was taken (fec).</summary>
+    Friend Shared Function QueueAt(fx As StandInFixture, tip As Integer, station As String, cta As String, pos As String, fec As DateTime, items As String()) As Integer
         Dim cve = Interlocked.Increment(_nextCve)
-        Dim fec = DateTime.Now.AddMinutes(-3)
         Exec(fx.Db, "INSERT INTO PdvCmc (PdvCmc_Cve, PdvCmc_Cta, PdvCmc_Pos, PdvCmc_Imp, PdvCmc_Fec, PdvCmc_FecBor, PdvCmc_Sta, PdvCmc_Hor, PdvCmc_Tip, PdvCmc_Son1) " &
              "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
              cve, cta, pos, station, fec, fec, "0", fec.ToString("HH:mm:ss"), tip, 0)
@@ -36,7 +40,7 @@ Public Class DisplayFormsTests
         Return CStr(Value(fx.Db, "SELECT PdvCmc_Sta FROM PdvCmc WHERE PdvCmc_Cve = @p0", cve)).Trim()
     End Function
 
-    Private Shared Function Open(format As Integer) As Form
+    Friend Shared Function Open(format As Integer) As Form
         ' As Form1 does by PdvImp_Fmt: 0 F05, 1 F06, 2 F08, 3 F10, 4 F20.
         Select Case format
             Case 0 : Return New CmdPdv.frmCmd_F05
@@ -47,7 +51,7 @@ Public Class DisplayFormsTests
         End Select
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
+    Friend Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
         Return DirectCast(f.Controls.Find(name, True).Single(), T)
     End Function
 

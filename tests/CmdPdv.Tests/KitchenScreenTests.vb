@@ -7,40 +7,14 @@
 Public Class KitchenScreenTests
 
     Private ReadOnly fx As StandInFixture
-    Private Shared _nextCve As Integer = 9000
 
     Public Sub New(fixture As StandInFixture)
         fx = fixture
     End Sub
 
-    ''' <summary>Queues an order as the till writes it (PdvCmc header, status 0, and its PdvCmx lines), taken at fec.</summary>
+    ''' <summary>Queues a dining-room order of terminal 1 as the till writes it, taken at fec.</summary>
     Private Function Queue(station As String, cta As String, fec As DateTime, ParamArray items As String()) As Integer
-        Dim cve = Interlocked.Increment(_nextCve)
-        Exec(fx.Db, "INSERT INTO PdvCmc (PdvCmc_Cve, PdvCmc_Cta, PdvCmc_Pos, PdvCmc_Imp, PdvCmc_Fec, PdvCmc_FecBor, PdvCmc_Sta, PdvCmc_Hor, PdvCmc_Tip, PdvCmc_Son1) " &
-             "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
-             cve, cta, "1", station, fec, fec, "0", fec.ToString("HH:mm:ss"), 1, 0)
-        Dim plu = 100
-        For Each item In items
-            plu += 1
-            Exec(fx.Db, "INSERT INTO PdvCmx (PdvCmx_Cve, PdvCmx_Plu, PdvCmx_Can, PdvCmx_NomL) VALUES (@p0, @p1, @p2, @p3)",
-                 cve, plu.ToString(), 1, item)
-        Next
-        Return cve
-    End Function
-
-    Private Shared Function Open(format As Integer) As Form
-        ' As Form1 does by PdvImp_Fmt: 0 F05, 1 F06, 2 F08, 3 F10, 4 F20.
-        Select Case format
-            Case 0 : Return New CmdPdv.frmCmd_F05
-            Case 1 : Return New CmdPdv.frmCmd_F06
-            Case 2 : Return New CmdPdv.frmCmd_F08
-            Case 3 : Return New CmdPdv.frmCmd_F10
-            Case Else : Return New CmdPdv.frmCmd_F20
-        End Select
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
-        Return DirectCast(f.Controls.Find(name, True).Single(), T)
+        Return DisplayFormsTests.QueueAt(fx, 1, station, cta, "1", fec, items)
     End Function
 
     <Theory>
@@ -54,14 +28,14 @@ Public Class KitchenScreenTests
         SetStation(fx, station)
 
         OnUiThread(Sub()
-                       Using f = Open(format)
+                       Using f = DisplayFormsTests.Open(format)
                            f.Show()
                            Pump()
-                           Ctl(Of Button)(f, "btnConsultar").PerformClick()
+                           DisplayFormsTests.Ctl(Of Button)(f, "btnConsultar").PerformClick()
                            Pump()
-                           Assert.Equal(0, DirectCast(Ctl(Of DataGrid)(f, "DataGrid11").DataSource, DataView).Count)
+                           Assert.Equal(0, DirectCast(DisplayFormsTests.Ctl(Of DataGrid)(f, "DataGrid11").DataSource, DataView).Count)
                            ' The lines grid must not show the pending order's lines as if it had been bumped.
-                           Dim lines = DirectCast(Ctl(Of DataGrid)(f, "DataGrid12").DataSource, DataView)
+                           Dim lines = DirectCast(DisplayFormsTests.Ctl(Of DataGrid)(f, "DataGrid12").DataSource, DataView)
                            Assert.Equal(0, lines.Count)
                            f.Close()
                        End Using
@@ -78,7 +52,7 @@ Public Class KitchenScreenTests
 
         ' A frame cut short ("{<station>}") is ignored; the next frames still select and bump.
         OnUiThread(Sub()
-                       Using f = Open(format)
+                       Using f = DisplayFormsTests.Open(format)
                            RunTyping(f, "{" & station & "}", "{" & station & ";0}", "{" & station & ";b}")
                        End Using
                    End Sub)
@@ -127,9 +101,9 @@ Public Class KitchenScreenTests
         CmdPdv.Module1.mVecImp = "00001" & StrDup(95, "0")
 
         OnUiThread(Sub()
-                       Using f = Open(format)
+                       Using f = DisplayFormsTests.Open(format)
                            f.Show()
-                           Dim button1 = Ctl(Of Button)(f, "Button1")
+                           Dim button1 = DisplayFormsTests.Ctl(Of Button)(f, "Button1")
                            Dim seenRed = False
                            Dim until = DateTime.Now.AddSeconds(3)
                            Do
@@ -157,12 +131,12 @@ Public Class KitchenScreenTests
         Using away = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC10.png"),
               home = StartImage(fx, "SierraDocs\Pdv\Botones\Base\SierraD300_BotonC17.png")
             OnUiThread(Sub()
-                           Using f = Open(format)
+                           Using f = DisplayFormsTests.Open(format)
                                f.Show()
                                Pump()
-                               Ctl(Of Button)(f, "btnPag").PerformClick()
+                               DisplayFormsTests.Ctl(Of Button)(f, "btnPag").PerformClick()
                                Pump()
-                               Dim grids = Enumerable.Range(1, perPage).Select(Function(i) Ctl(Of DataGridView)(f, "DataGridView" & i)).ToList()
+                               Dim grids = Enumerable.Range(1, perPage).Select(Function(i) DisplayFormsTests.Ctl(Of DataGridView)(f, "DataGridView" & i)).ToList()
                                Dim shown = Function() grids.SelectMany(Function(g) GridText(g)).Where(Function(r) r.Contains("GUISO")).Select(Function(r) r.Substring(r.IndexOf("GUISO"))).ToList()
                                Assert.Equal(2, shown().Count)
                                ' One of the two orders on this page is served from another screen; the next refresh

@@ -133,6 +133,7 @@ Public Class claCierreDiario
         'Tomar archivo BK y separar BD, es decir una copia de las 2 bases que hay que procesar, sumarizar y borrar en original 
         'y actualizar fecha
         Proceso_CierreDiario()
+        bolError = Not bolCierreDia
         Return bolError
     End Function
     Sub Proceso_CierreDiario()

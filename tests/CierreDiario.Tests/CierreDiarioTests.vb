@@ -30,12 +30,12 @@ Public Class CierreDiarioTests
         End If
     End Sub
 
-    ''' <summary>The README's example call, from the drive folder.</summary>
-    Private Sub Cerrar()
+    ''' <summary>The README's example call, from the drive folder; "True" when the close did not happen.</summary>
+    Private Function Cerrar() As String
         Directory.SetCurrentDirectory(Drive)
         Dim cierre As New dllCierreDiario.claCierreDiario()
-        cierre.CierreDiario(fx.Db.ConnectionString("BDPdv"), FecVta.ToShortDateString(), fx.Db.Server, "0001", "Gerente")
-    End Sub
+        Return cierre.CierreDiario(fx.Db.ConnectionString("BDPdv"), FecVta.ToShortDateString(), fx.Db.Server, "0001", "Gerente")
+    End Function
 
     Private ReadOnly Property Zip As String
         Get
@@ -53,7 +53,7 @@ Public Class CierreDiarioTests
         Cuenta("000007", "0", 80D)
         Cuenta("000008", "1", 120D)
 
-        Cerrar()
+        Assert.Equal("False", Cerrar())
 
         ' The day's database, as it was before the close, is in \BkPdv\Bk\BK<sales date>.zip.
         Assert.True(File.Exists(Zip), "no " & Zip)
@@ -109,7 +109,7 @@ Public Class CierreDiarioTests
         Cuenta("000008", "1", 120D)
         File.WriteAllText(Zip, "the zip of an earlier close")
 
-        Cerrar()
+        Assert.Equal("True", Cerrar())
 
         Assert.Equal("the zip of an earlier close", File.ReadAllText(Zip))
         Assert.Equal(1, CInt(fx.Value("SELECT COUNT(*) FROM PdvCta")))
@@ -123,7 +123,7 @@ Public Class CierreDiarioTests
         Using till As New SqlConnection(fx.Db.ConnectionString("BDPdv"))
             till.Open()
 
-            Cerrar()
+            Assert.Equal("True", Cerrar())
         End Using
 
         ' sp_detach_db is refused, so there is no zip and the day is untouched.

@@ -180,6 +180,7 @@ Public Class claCierreDiario
             'Copiar Base de datos a respaldo , crear BKDDDDDD.zip y mover a /Pdv/Bk/
             Copiar_BaseDatos()
             If bolCierreDia = False Then
+                Adjuntar_BD()
                 Exit Sub
             End If
         End If

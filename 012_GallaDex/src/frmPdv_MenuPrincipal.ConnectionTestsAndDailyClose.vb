@@ -424,6 +424,7 @@ Partial Public Class frmPdv_MenuPrincipal
         pbar1.PerformStep()
         Copiar_BaseDatos()
         If bolCierreDia = False Then
+            Adjuntar_BD()
             Exit Sub
         End If
 

@@ -132,6 +132,18 @@ Public Class CierreDiarioTests
         Assert.Equal(FecVta, CDate(fx.Value("SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
     End Sub
 
+    <Fact>
+    Public Sub CierreDiario_WithNoBackupFolder_AttachesTheDatabaseAgain()
+        Cuenta("000008", "1", 120D)
+        Directory.Delete(Drive & "/BkPdv/Bk")
+
+        Assert.Equal("True", Cerrar())
+
+        ' The copy to \BkPdv\Bk fails after the detach: BDPdv is attached again, its day untouched.
+        Assert.Equal(1, CInt(fx.Value("SELECT COUNT(*) FROM PdvCta")))
+        Assert.Equal(FecVta, CDate(fx.Value("SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub

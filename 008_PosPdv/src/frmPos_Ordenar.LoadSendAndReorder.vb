@@ -3996,8 +3996,8 @@ Salir:
 
             strLinea1 = ""
             ' The total is right-aligned in 9 characters, e.g. "$0.00" has length 5 and gets 4
-            ' leading spaces.
-            strLinea2 = "TOTAL Debe " & StrDup(9 - Len(lblTot.Text), " ") & lblTot.Text
+            ' leading spaces; a longer total gets none.
+            strLinea2 = "TOTAL Debe " & StrDup(Math.Max(9 - Len(lblTot.Text), 0), " ") & lblTot.Text
 
             If mBolPanPre = True Then
 

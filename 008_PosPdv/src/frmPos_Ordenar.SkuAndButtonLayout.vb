@@ -211,8 +211,8 @@ Partial Public Class frmPos_Ordenar
             strNomTp = strNomTp & StrDup((12 - Len(strNomTp)), " ")
         End If
 
-        strLinea1 = strNomTp & " " & StrDup((7 - Len(strPreTp)), " ") & strPreTp        'PANTALLA CLIENTE
-        strLinea2 = "TOTAL Debe " & StrDup((9 - Len(lblTot.Text)), " ") & lblTot.Text   'PANTALLA CLIENTE
+        strLinea1 = strNomTp & " " & StrDup(Math.Max(7 - Len(strPreTp), 0), " ") & strPreTp        'PANTALLA CLIENTE
+        strLinea2 = "TOTAL Debe " & StrDup(Math.Max(9 - Len(lblTot.Text), 0), " ") & lblTot.Text   'PANTALLA CLIENTE
 
         ' The lines are always built, but they are only sent when mBolPanPre is set.
         If mBolPanPre Then

@@ -536,8 +536,8 @@ Partial Public Class frmPos_Ordenar_K
             Else
                 strNomTp = strNomTp & StrDup((12 - Len(strNomTp)), " ")
             End If
-            strLinea1 = strNomTp & " " & StrDup((7 - Len(strPreTp)), " ") & strPreTp
-            strLinea2 = "TOTAL Debe " & StrDup((9 - Len(lblTot.Text)), " ") & lblTot.Text
+            strLinea1 = strNomTp & " " & StrDup(Math.Max(7 - Len(strPreTp), 0), " ") & strPreTp
+            strLinea2 = "TOTAL Debe " & StrDup(Math.Max(9 - Len(lblTot.Text), 0), " ") & lblTot.Text
             If mBolPanPre Then
                 ExhibirPanPre(strLinea1, strLinea2)
             End If

@@ -244,7 +244,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         For intSuc = 0 To davLoc.Count - 1
             ' This step counts branches reached, including one that then aborts the run.
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             Try
                 strSuc = davLoc(intSuc).Item("aCve").ToString.Trim
             Catch ex As Exception
@@ -265,7 +265,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch ex As Exception
                 strLicBD = ""
             End Try
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes : Actualizar_Linea()
             ' A branch with no server URL also aborts the run rather than skipping to the next
             ' branch.
@@ -314,7 +314,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                         Cargar_GpoS()
                         intMax = davPrvS.Count
                         For intPrv = 0 To davPrv.Count - 1
-                            PBar.PerformStep()
+                            Controles(Sub() PBar.PerformStep())
                             Leer_Gpo()
                             Existe_GpoEnSuc()
                             Select Case bolExistePrv
@@ -348,7 +348,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                                     Actualiza_datosPrv()
                             End Select
                         Next
-                        PBar.Visible = False
+                        Controles(Sub() PBar.Visible = False)
                         cnnBDPrvS.Close()
                         cnnBDPrvS.Dispose()
                         cnnBDPluS.Close()
@@ -372,7 +372,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 Actualizar_Agrupaciones()
             End If
         Next
-        pBar1.Visible = False
+        Controles(Sub() pBar1.Visible = False)
         cnnBDPlu.Close()
         cnnBDPlu.Dispose()
         cnnBDIns.Close()

@@ -26,7 +26,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         cnnBDEmp.Open()
         For intSuc = 0 To davLoc.Count - 1                            'RECORRE EL CATALOGO DE SUCURSALES DE PDV...
             ' pBar1 advances once per branch and PBar once per employee within the branch.
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             Try
                 ' A branch with no readable key still continues, using an empty key in its
                 ' messages.
@@ -44,7 +44,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch ex As Exception
                 strUrl = ""
             End Try
-            lblMsg.Text = "Actualizando...  " + strSuc + "  " + strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " + strSuc + "  " + strDes)
             strLinea = "   SUCURSAL  " + strSuc + "  " + strDes
             Actualizar_Linea()
             ' A branch without an instance is logged and counted as an error, and no connection is
@@ -63,12 +63,12 @@ Partial Public Class frmPdv_ActualizarPrecios
                 ' not processed, and no totals message or audit entry is produced.
                 If mSvrPdv = strUrl Then
                     FileClose(1)
-                    lblMsg.Text = ""
+                    Controles(Sub() lblMsg.Text = "")
                     cnnBDEmp.Close()
                     cnnBDEmp.Dispose()
                     Beep()
-                    PBar.Visible = False
-                    pBar1.Visible = False
+                    Controles(Sub() PBar.Visible = False)
+                    Controles(Sub() pBar1.Visible = False)
                     Habilitar_Botones()
                     Exit Sub
                 Else
@@ -89,7 +89,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                             Cargar_FgrSuc()
                         End If
                         For intEmp = 0 To davEmp.Count - 1
-                            PBar.PerformStep()
+                            Controles(Sub() PBar.PerformStep())
                             Leer_Emp()
                             Try
                                 ' A non-numeric or empty key becomes 0. The fingerprint commands
@@ -277,12 +277,12 @@ Partial Public Class frmPdv_ActualizarPrecios
             End If
         Next
         FileClose(1)
-        lblMsg.Text = ""
+        Controles(Sub() lblMsg.Text = "")
         cnnBDEmp.Close()           'libera la conexion con la base de datos
         cnnBDEmp.Dispose()         'libera los recuersos asignados
         Beep()
-        PBar.Visible = False
-        pBar1.Visible = False
+        Controles(Sub() PBar.Visible = False)
+        Controles(Sub() pBar1.Visible = False)
         If intErr > 0 Then
             ' The total is branches times employees, for example 4 branches * 250 employees =
             ' 1000. Branches skipped because of errors are still counted.

@@ -103,6 +103,10 @@ Partial Public Class frmPdv_ActualizarPrecios
 
     'Inicializa valores de ProgressBar
     Private Sub Parametros_ProgressBar()
+        If InvokeRequired Then
+            Invoke(New Action(AddressOf Parametros_ProgressBar))
+            Exit Sub
+        End If
         PBar.Visible = True
         PBar.Minimum = 0
         ' The maximum is 0 when the list is empty.
@@ -114,6 +118,10 @@ Partial Public Class frmPdv_ActualizarPrecios
 
     'Inicializa valores de ProgressBar1
     Private Sub Parametros_ProgressBar1()
+        If InvokeRequired Then
+            Invoke(New Action(AddressOf Parametros_ProgressBar1))
+            Exit Sub
+        End If
         pBar1.Visible = True
         pBar1.Minimum = 0
         pBar1.Maximum = intMax

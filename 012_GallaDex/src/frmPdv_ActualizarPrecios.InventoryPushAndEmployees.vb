@@ -295,7 +295,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         Cursor.Current = Cursors.Default
         For intSuc = 0 To davLoc.Count - 1
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             Try
                 ' Each column read falls back to "" on error. An empty aUrl then routes the branch
                 ' to the "no instance" error.
@@ -318,7 +318,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch exc As Exception
                 strLicBD = ""
             End Try
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
 
@@ -361,7 +361,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                         intMax = davIns.Count
                         Parametros_ProgressBar()
                         For intPlu = 0 To davIns.Count - 1
-                            PBar.PerformStep()
+                            Controles(Sub() PBar.PerformStep())
                             Leer_Ins()
 
                             'Verifica si el insumo exite en todas las sucursales.
@@ -452,7 +452,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 intMax = davBas.Count
                 Parametros_ProgressBar()
                 For intPlu = 0 To davBas.Count - 1
-                    PBar.PerformStep()
+                    Controles(Sub() PBar.PerformStep())
                     Leer_Bas()
 
                     Existe_BasEnSuc()
@@ -511,7 +511,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 intMax = davRec.Count
                 Parametros_ProgressBar()
                 For intPlu = 0 To davRec.Count - 1
-                    PBar.PerformStep()
+                    Controles(Sub() PBar.PerformStep())
                     Leer_Rec()
 
                     Existe_RecEnSuc()
@@ -579,7 +579,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 intMax = davCdx.Count
                 Parametros_ProgressBar()
                 For intPlu = 0 To davCdx.Count - 1
-                    PBar.PerformStep()
+                    Controles(Sub() PBar.PerformStep())
                     Leer_Cdx()
 
                     Existe_RecEnCdx()
@@ -630,7 +630,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         Next intSuc
 
         FileClose(2)
-        pBar1.Visible = False
+        Controles(Sub() pBar1.Visible = False)
 
         cnnBDPlu.Close()
         cnnBDPlu.Dispose()

@@ -33,8 +33,8 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         Autoriza_botones()
 
-        ' The price run updates labels and progress bars from a worker thread; this turns off the
-        ' check that would otherwise raise InvalidOperationException there.
+        ' This turns the check off for every form (the setting is shared); the pushes' threads
+        ' change the label and the bars through Controles, on this form's thread.
         CheckForIllegalCrossThreadCalls = False
 
         If mRes = 1 Then

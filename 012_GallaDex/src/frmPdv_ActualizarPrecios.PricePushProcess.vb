@@ -16,7 +16,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         cnnBDPlu.Open()
         For intSuc = 0 To davLoc.Count - 1
             ' The outer bar advances once per branch. PBar tracks the items within a branch.
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             Try
                 ' A missing or unreadable column gives an empty string instead of stopping the
                 ' run.
@@ -34,7 +34,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch ex As Exception
                 strUrl = ""
             End Try
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
             If strUrl <> "" Then
@@ -69,7 +69,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     intMax = davPlu.Count
                     Parametros_ProgressBar()
                     For intPlu = 0 To davPlu.Count - 1
-                        PBar.PerformStep()
+                        Controles(Sub() PBar.PerformStep())
                         Leer_Plu()
                         Existe_PluEnSuc()
                         Select Case bolExistePlu
@@ -189,7 +189,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     Next
                     ' The item connection is closed per branch, because the next branch reassigns
                     ' its connection string.
-                    PBar.Visible = False
+                    Controles(Sub() PBar.Visible = False)
                     cnnBDPluS.Close()
                     cnnBDPluS.Dispose()
                 Else
@@ -223,7 +223,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 intMax = davTbtCed.Count
                 Parametros_ProgressBar()
                 For intTab = 0 To davTbtCed.Count - 1
-                    PBar.PerformStep()
+                    Controles(Sub() PBar.PerformStep())
                     Leer_TbtCed()
                     strTbt = "INSERT INTO PdvTbt VALUES (" _
                     & PreparaStr(strCve) & "," _
@@ -234,7 +234,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     dapTbt.InsertCommand = New SqlCommand(strTbt, cnnBDTbtSuc)
                     Actualiza_TbtSuc()
                 Next
-                PBar.Visible = False
+                Controles(Sub() PBar.Visible = False)
                 Actualizar_Tbc()
             Else
                 ' Per-board path: a board that also exists at the branch is deleted together with
@@ -249,7 +249,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 cnnBDPdv.ConnectionString = modstrcnnBDPdv
                 cnnBDPdv.Open()
                 For intTab = 0 To davTbtCed.Count - 1
-                    PBar.PerformStep()
+                    Controles(Sub() PBar.PerformStep())
                     Leer_TbtCed()
                     Existe_TbtEnSuc()
                     If bolExisteTab = True Then
@@ -275,7 +275,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 cnnBDTab.Dispose()
                 cnnBDPdv.Close()
                 cnnBDPdv.Dispose()
-                PBar.Visible = False
+                Controles(Sub() PBar.Visible = False)
             End If
         End If
         Next
@@ -303,7 +303,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         intMax = davTbcCed.Count
         Parametros_ProgressBar()
         For intTab = 0 To davTbcCed.Count - 1
-            PBar.PerformStep()
+            Controles(Sub() PBar.PerformStep())
             Leer_TbcCed()
             strTbt = "INSERT INTO PdvTbc VALUES (" _
             & PreparaStr(strCve) & "," _
@@ -321,7 +321,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             strDatos = strTbt
             Actualiza_TbtSuc()
         Next
-        pBar1.Visible = False
+        Controles(Sub() pBar1.Visible = False)
     End Sub
     Private Sub Borrar_TableroSuc()
         Try
@@ -390,9 +390,9 @@ Partial Public Class frmPdv_ActualizarPrecios
     Private Sub Finalizar_Proceso()
         ' The log is closed before Exhibe_Errores so the editor opens the complete, flushed file.
         FileClose(1)
-        PBar.Visible = False
-        pBar1.Visible = False
-        lblMsg.Text = ""
+        Controles(Sub() PBar.Visible = False)
+        Controles(Sub() pBar1.Visible = False)
+        Controles(Sub() lblMsg.Text = "")
         cnnBDPlu.Close()
         cnnBDPlu.Dispose()
         cnnBDIns.Close()

@@ -75,6 +75,15 @@ Partial Public Class frmPdv_ActualizarPrecios
         Next
     End Sub
 
+    ''' <summary>The pushes' threads change the label and the bars through this, on the form's own thread.</summary>
+    Private Sub Controles(ByVal accion As Action)
+        If InvokeRequired Then
+            Invoke(accion)
+        Else
+            accion()
+        End If
+    End Sub
+
     ''' <summary>The central groupings (vwStk of BDOpe) into davAgr, as Cargar_AgrS loads a branch's.</summary>
     Private Sub Cargar_Agrupaciones()
         davAgr = Cargar_Vista(modstrcnnBDOpe, "SELECT * FROM vwStk")

@@ -31,7 +31,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         ' Branches are visited in davLoc order; pBar1 steps once per branch whether or not that
         ' branch succeeds.
         For intSuc = 0 To davLoc.Count - 1
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             'Validar que el nombre no electrónico no venga en blanco o nulo
             Try
                 ' A DBNull value becomes "" through ToString. A missing column throws and is
@@ -56,7 +56,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 strUrl = ""
             End Try
 
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
 
@@ -94,7 +94,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                         cnnBDPluS.Close()
                         cnnBDPluS.Dispose()
-                        PBar.Visible = False
+                        Controles(Sub() PBar.Visible = False)
 
                     Else
                         strLinea = "      Error: No hay conexión a Base de Datos  " & strSuc & " " & strDes
@@ -351,7 +351,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         Dim errLic As Exception
 
         For intSuc = 0 To davLoc.Count - 1
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             'Validar que el nombre no electrónico no venga en blanco o nulo
             Try
                 strSuc = davLoc(intSuc).Item("aCve").ToString.Trim
@@ -381,7 +381,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 strLicBD = ""
             End Try
 
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
 
@@ -416,7 +416,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                         ' The loop runs over head-office suppliers, so branch suppliers missing
                         ' from the head office are left untouched.
                         For intPrv = 0 To davPrv.Count - 1
-                            PBar.PerformStep()
+                            Controles(Sub() PBar.PerformStep())
                             'Buscar el proveedor en cada sucursal
                             Leer_Prv()
                             Existe_PrvEnSuc()
@@ -511,7 +511,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                         Next intPrv
 
-                        PBar.Visible = False
+                        Controles(Sub() PBar.Visible = False)
                         cnnBDPrvS.Close()
                         cnnBDPrvS.Dispose()
 
@@ -535,7 +535,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
         Next intSuc
 
-        pBar1.Visible = False
+        Controles(Sub() pBar1.Visible = False)
         cnnBDPlu.Close()
         cnnBDPlu.Dispose()
         cnnBDIns.Close()

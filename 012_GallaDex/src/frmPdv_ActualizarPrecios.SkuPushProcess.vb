@@ -21,14 +21,14 @@ Partial Public Class frmPdv_ActualizarPrecios
         cnnBDPlu.Open()
 
         For intSuc = 0 To davLoc.Count - 1
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             ' If a column is missing the value falls back to "". An empty strUrl sends the branch
             ' to the error path.
             Try : strSuc = davLoc(intSuc).Item("aCve").ToString.Trim : Catch ex1 : strSuc = "" : End Try
             Try : strDes = davLoc(intSuc).Item("aDes").ToString.Trim : Catch ex2 : strDes = "" : End Try
             Try : strUrl = davLoc(intSuc).Item("aUrl").ToString.Trim : Catch ex3 : strUrl = "" : End Try
 
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
 
@@ -68,7 +68,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     ' The central item list in davPlu must already be loaded before this loop
                     ' runs, because its count drives the loop.
                     For intPlu = 0 To davPlu.Count - 1
-                        PBar.PerformStep()
+                        Controles(Sub() PBar.PerformStep())
 
                         Leer_Sku()
                         Existe_SkuEnSuc()
@@ -165,7 +165,7 @@ vs1:
                     Next
                     cnnBDPluS.Close()
                     cnnBDPluS.Dispose()
-                    PBar.Visible = False
+                    Controles(Sub() PBar.Visible = False)
                 Else
                     ' A failed connection stops the run at this branch after logging it and
                     ' counting one error.

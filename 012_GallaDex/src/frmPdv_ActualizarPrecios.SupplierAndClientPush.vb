@@ -283,7 +283,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         For intSuc = 0 To davLoc.Count - 1
             ' Steps before the branch is read, so skipped or failed branches still advance the
             ' bar.
-            pBar1.PerformStep()
+            Controles(Sub() pBar1.PerformStep())
             Try
                 strSuc = davLoc(intSuc).Item("aCve").ToString.Trim
             Catch ex As Exception
@@ -299,7 +299,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             Catch ex As Exception
                 strUrl = ""
             End Try
-            lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes
+            Controles(Sub() lblMsg.Text = "Actualizando...  " & strSuc & "  " & strDes)
             strLinea = "   SUCURSAL  " & strSuc & "  " & strDes
             Actualizar_Linea()
             'Va a obtener los datos de la sucursal 
@@ -313,9 +313,9 @@ Partial Public Class frmPdv_ActualizarPrecios
                     cnnBDPluS.Close()
                     cnnBDPluS.Dispose()
                     FileClose(1)
-                    PBar.Visible = False
-                    pBar1.Visible = False
-                    lblMsg.Text = ""
+                    Controles(Sub() PBar.Visible = False)
+                    Controles(Sub() pBar1.Visible = False)
+                    Controles(Sub() lblMsg.Text = "")
                     cnnBDPlu.Close()
                     cnnBDPlu.Dispose()
                     Habilitar_Botones()
@@ -332,7 +332,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     Parametros_ProgressBar()
                     ' Walks the head-office customers and pushes each one to the current branch.
                     For intPlu = 0 To davPlu.Count - 1
-                        PBar.PerformStep()
+                        Controles(Sub() PBar.PerformStep())
                         Leer_Cli()
                         Existe_CliEnSuc()
                         ' Eight digits, year first. Only the insert uses it, so an update keeps
@@ -371,7 +371,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                     ' point it at a new server.
                     cnnBDPluS.Close()
                     cnnBDPluS.Dispose()
-                    PBar.Visible = False
+                    Controles(Sub() PBar.Visible = False)
                 Else
                     strLinea = "      Error: No hay conexión a Base de Datos  " & strSuc & " " & strDes
                     Actualizar_Linea()

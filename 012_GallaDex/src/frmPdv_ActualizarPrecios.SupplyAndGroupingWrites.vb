@@ -16,9 +16,9 @@ Partial Public Class frmPdv_ActualizarPrecios
         MessageBox.Show("El URL indicado es del mismo servidor." & vbCr & strUrl, "No autorizado.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         '+++++Para actualizacion general
         FileClose(1) 'cierra archivo de log
-        PBar.Visible = False
-        pBar1.Visible = False
-        lblMsg.Text = ""
+        Controles(Sub() PBar.Visible = False)
+        Controles(Sub() pBar1.Visible = False)
+        Controles(Sub() lblMsg.Text = "")
         If chkActTab.Checked = True Then
             cnnBDTbtSuc.Close()
             cnnBDTbtSuc.Dispose()
@@ -166,7 +166,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         Parametros_ProgressBar()
 
         For intAgr = 0 To davAgr.Count - 1 'lee dataview con agrupaciones de matriz
-            PBar.PerformStep()
+            Controles(Sub() PBar.PerformStep())
             Leer_Agr() 'lee insumo por insumo
             Existe_AgrEnSuc() 'determina si existe el insumo en sucursal
 
@@ -185,7 +185,7 @@ Partial Public Class frmPdv_ActualizarPrecios
                 Actualiza_datosAgr()
             End If
         Next
-        PBar.Visible = False
+        Controles(Sub() PBar.Visible = False)
         cnnBDAgrS.Close()
         cnnBDAgrS.Dispose()
     End Sub

@@ -349,8 +349,45 @@ Public Class BranchPushTests
         End Using
     End Sub
 
-    ''' <summary>Opens the screen from /i, ticks the box named, clicks the push button and waits for its "Fin de proceso...".</summary>
-    Private Shared Sub Push(seen As List(Of String), button As String, check As String)
+    <Theory>
+    <InlineData("btnAct")>
+    <InlineData("btnActPrv")>
+    <InlineData("btnActGpo")>
+    Public Sub A_push_shows_its_progress_on_the_screens_own_thread(button As String)
+        SetStart(fx)
+        SetGlobal("mSvrPdv", fx.Db.Server)
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+        SetGlobal("modOpciones", StrDup(100, "1"))
+        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
+        Directory.CreateDirectory("/i/SybeDex/Bitacoras/Pdv")
+        Using suc = TestSupport.SqlStandIn.Start("BDPdv"), ope = TestSupport.SqlStandIn.Start("BDOpe_")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
+            SetGlobal("modstrcnnBDOpe", ope.ConnectionString("BDOpe_"))
+            Exec(fx.Db, "DELETE PdvSuc")
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0002', 'SUCURSAL NORTE', @p0, '')", suc.Server)
+            Dim seen As New List(Of String), offThread As New List(Of String)
+            ' The screen's label and bars note each change made to them from a thread other than the screen's.
+            Push(seen, button, Nothing, Sub(frm)
+                                            Dim ui = Thread.CurrentThread
+                                            Dim note As EventHandler = Sub(o, e)
+                                                                           If Thread.CurrentThread IsNot ui Then offThread.Add(CType(o, Control).Name)
+                                                                       End Sub
+                                            AddHandler Member(Of Label)(frm, "lblMsg").TextChanged, note
+                                            AddHandler Member(Of ProgressBar)(frm, "PBar").VisibleChanged, note
+                                            AddHandler Member(Of ProgressBar)(frm, "pBar1").VisibleChanged, note
+                                        End Sub)
+
+            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
+            Assert.True(offThread.Count = 0, "changed from the push's thread: " & String.Join(", ", offThread.Distinct()))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens the screen from /i, hands it to <paramref name="shown"/>, ticks the box named, clicks the push button and
+    ''' waits for its "Fin de proceso...".
+    ''' </summary>
+    Private Shared Sub Push(seen As List(Of String), button As String, check As String, Optional shown As Action(Of Form) = Nothing)
         Dim oldDir = Directory.GetCurrentDirectory()
         Try
             Directory.SetCurrentDirectory("/i")
@@ -359,6 +396,7 @@ Public Class BranchPushTests
                            Dim frm As New GallaDex.frmPdv_ActualizarPrecios
                            frm.Show()
                            Application.DoEvents()
+                           If shown IsNot Nothing Then shown(frm)
                            If check IsNot Nothing Then Member(Of CheckBox)(frm, check).Checked = True
                            Member(Of Button)(frm, button).PerformClick()
                            Dim until = DateTime.Now.AddSeconds(60)

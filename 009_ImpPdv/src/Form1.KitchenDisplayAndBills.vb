@@ -561,8 +561,8 @@ Partial Public Class Form1
         If mCli <> "" Then
             Call Asignar_EstoyDeAcuerdo()
         Else
-            ' strPluX is assigned only in Verificar_ComandaElectronica, so this tests the PLU last
-            ' read there, not a line of this note.
+            ' Leer_CtaNota clears strPluX for each note, so a kitchen order's PLU left by
+            ' Verificar_ComandaElectronica does not count here.
             If Mid(strPluX, 1, 2) = "93" Then
                 Call Asignar_EstoyDeAcuerdo()
             End If

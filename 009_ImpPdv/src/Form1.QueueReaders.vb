@@ -102,7 +102,7 @@ Partial Public Class Form1
         Finally
             dapCta.Dispose()
         End Try
-        mCta = "" : mPer = "1" : mCli = "" : mstrFolio = "" : mTip = 1 : mNomCta = "" : mdecPro = 0
+        mCta = "" : mPer = "1" : mCli = "" : mstrFolio = "" : mTip = 1 : mNomCta = "" : mdecPro = 0 : strPluX = ""
         mTitPro = "" : mPropInc = "" : mCodBar = "" : mMsgDup = "" : mMsgCopCli = ""
         mFecImp = Format(Today, "dd/MM/yyyy").ToString
         mHorImp = Format(Now, "HH:mm").ToString

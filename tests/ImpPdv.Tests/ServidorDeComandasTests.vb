@@ -239,4 +239,23 @@ Public Class ServidorDeComandasTests
         Assert.Contains("Cuenta  D4", caja(0))
         Assert.Contains("(CIEN PESOS 00/100 M.N.)", caja(0))
     End Sub
+
+    <Fact>
+    Public Sub A_bill_without_a_customer_takes_no_agreement_from_another_order_on_the_display()
+        ' PLU 93010 is routed to the electronic display; its order goes out in the same pass as a bill
+        ' to collect, without a customer, of another account.
+        fx.Exec("INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3, @p4)", "93010", "CREDITO CASA", "CREDITO", "0", 0D)
+        fx.Exec("INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Imp2, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", 3, "01", "93010", "02", "", "1")
+        QueueOrder(530, "G7", "93010", 1, "CREDITO CASA", ".")
+        Dim ptr = OpenAccount("H8")
+        fx.Exec("INSERT INTO PdvImpTabC (PdvImpTabC_Ptr, PdvImpTabC_Pos, PdvImpTabC_Emp, PdvImpTabC_Sta, PdvImpTabC_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", ptr, "01", "0001", "0", "1")
+        Dim before = fx.Printed("CAJA").Count
+
+        UnaPasada()
+
+        Dim caja = fx.Printed("CAJA").Skip(before).ToList()
+        Assert.Single(caja)
+        Assert.Contains("H8", caja(0))
+        Assert.DoesNotContain("Estoy de acuerdo", caja(0))
+    End Sub
 End Class

@@ -174,8 +174,10 @@ Partial Public Class frmPdv_ManParametros
             cnnBDPdv.ConnectionString = modstrcnnBDPdv
             cnnBDPdv.Open()
             pbar1.PerformStep()
+            ' Year, month, then day in each table: the day moves inside the month already set, so
+            ' the 31st chosen for a row of February or April does not run into the next month.
             '1a transacción
-            strPdv = "UPDATE PdvCta SET PdvCta_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvCta_Fec)),PdvCta_Fec)"
+            strPdv = "UPDATE PdvCta SET PdvCta_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvCta_Fec)),PdvCta_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()
@@ -187,7 +189,7 @@ Partial Public Class frmPdv_ManParametros
             Actualiza_datos2()
             pbar1.PerformStep()
             '3a transacción
-            strPdv = "UPDATE PdvCta SET PdvCta_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvCta_Fec)),PdvCta_Fec)"
+            strPdv = "UPDATE PdvCta SET PdvCta_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvCta_Fec)),PdvCta_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()
@@ -199,7 +201,7 @@ Partial Public Class frmPdv_ManParametros
             Actualiza_datos2()
             pbar1.PerformStep()
             '5a transacción
-            strPdv = "UPDATE PdvCdx SET PdvCdx_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvCdx_Fec)),PdvCdx_Fec)"
+            strPdv = "UPDATE PdvCdx SET PdvCdx_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvCdx_Fec)),PdvCdx_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()
@@ -211,13 +213,13 @@ Partial Public Class frmPdv_ManParametros
             Actualiza_datos2()
             pbar1.PerformStep()
             '7a transacción
-            strPdv = "UPDATE PdvCdx SET PdvCdx_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvCdx_Fec)),PdvCdx_Fec)"
+            strPdv = "UPDATE PdvCdx SET PdvCdx_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvCdx_Fec)),PdvCdx_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()
             pbar1.PerformStep()
             '8a transacción
-            strPdv = "UPDATE PdvPag SET PdvPag_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvPag_Fec)),PdvPag_Fec)"
+            strPdv = "UPDATE PdvPag SET PdvPag_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvPag_Fec)),PdvPag_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()
@@ -229,7 +231,7 @@ Partial Public Class frmPdv_ManParametros
             Actualiza_datos2()
             pbar1.PerformStep()
             '10a transacción
-            strPdv = "UPDATE PdvPag SET PdvPag_Fec = DATEADD(YEAR,(" & (intAno).ToString & "-YEAR(PdvPag_Fec)),PdvPag_Fec)"
+            strPdv = "UPDATE PdvPag SET PdvPag_Fec = DATEADD(DAY,(" & (intDia).ToString & "-DAY(PdvPag_Fec)),PdvPag_Fec)"
             dapPdv.UpdateCommand = New SqlCommand(strPdv, cnnBDPdv)
             strDatos = strPdv
             Actualiza_datos2()

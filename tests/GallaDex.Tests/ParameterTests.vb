@@ -216,6 +216,35 @@ Public Class ParameterScreenTests
         Assert.Equal(1, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvSeguridad WHERE PdvSeguridad_Act LIKE 'Modificación personalización de ticket%'")))
         Assert.Empty(seen)
     End Sub
+    <Fact>
+    Public Sub The_database_date_set_to_the_31st_moves_rows_of_February_and_April_to_that_day()
+        ' The date change rewrites every account, line and payment: a database of its own.
+        Using db = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(db.ConnectionString("BDPdv"))
+            For Each fec In {New Date(2026, 2, 10, 13, 0, 0), New Date(2026, 4, 10, 13, 0, 0)}
+                Exec(db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Sub, PdvCta_Iva, PdvCta_StaAbi, PdvCta_Tip, PdvCta_Fwd) VALUES ('13:00', @p0, '01', '000911', 100, 0, '0', 1, 't')", fec)
+                Exec(db, "INSERT INTO PdvCdx (PdvCdx_Fec, PdvCdx_Ptr, PdvCdx_Pos, PdvCdx_Plu, PdvCdx_Can, PdvCdx_Uni) VALUES (@p0, 1, '01', '10001', 1, 100)", fec)
+                Exec(db, "INSERT INTO PdvPag (PdvPag_Fec, PdvPag_Ptr, PdvPag_Pos, PdvPag_Plu, PdvPag_Imp) VALUES (@p0, 1, '01', '91000', 100)", fec)
+            Next
+            Dim seen As New List(Of String)
+            SetGlobal("modstrcnnBDPdv", db.ConnectionString("BDPdv"))
+            Try
+                ' "Actualizar Fecha en la BD" shows behind PicLogo's password, as it shows it; Yes to the confirmation.
+                WithScreen(seen, {True}, Sub(frm)
+                                             Member(Of GroupBox)(frm, "GroupBox14").Visible = True
+                                             Member(Of DateTimePicker)(frm, "dtpFec").Value = New Date(2026, 3, 31)
+                                             Member(Of Button)(frm, "btnAct").PerformClick()
+                                         End Sub)
+            Finally
+                SetStart(fx)
+            End Try
+            Assert.True(seen.Any(Function(s) s.StartsWith("Fin de proceso...")), String.Join(" | ", seen))
+            For Each t In {"PdvCta", "PdvCdx", "PdvPag"}
+                Assert.Equal({"2026-03-31 13:00", "2026-03-31 13:00"}, db.Table("BDPdv", "SELECT " & t & "_Fec FROM " & t).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("yyyy-MM-dd HH:mm")).ToList())
+            Next
+            Assert.Equal(2, CInt(Scalar(db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Dia = 31")))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Mantenimiento > Borrar seguridad, Liberar concurrencia (frmPdv_MenuPrincipal's menu).</summary>

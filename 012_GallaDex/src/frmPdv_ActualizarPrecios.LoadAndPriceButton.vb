@@ -157,9 +157,10 @@ Partial Public Class frmPdv_ActualizarPrecios
 
     ''' <summary>
     ''' Each click removes the selected branch from davLoc, whose count drives the confirmation text
-    ''' and the second progress bar; CurrentRowIndex is -1 when no row is selected.
+    ''' and the second progress bar; CurrentRowIndex is -1 when no row is selected. A double click
+    ''' raises Click once, so it removes one branch.
     ''' </summary>
-    Private Sub grdLoc_Click(sender As System.Object, e As System.EventArgs) Handles grdLoc.Click, grdLoc.DoubleClick
+    Private Sub grdLoc_Click(sender As System.Object, e As System.EventArgs) Handles grdLoc.Click
         If Me.grdLoc.CurrentRowIndex <> -1 Then
             Try
                 davLoc.Delete(grdLoc.CurrentRowIndex)

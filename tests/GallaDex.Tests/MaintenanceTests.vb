@@ -383,6 +383,27 @@ Public Class BranchPushTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub A_double_click_on_a_branch_leaves_it_out_of_the_push_and_no_other()
+        Exec(fx.Db, "DELETE PdvSuc")
+        For Each cve In {"0004", "0005", "0006"}
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw, PdvSuc_Lic) VALUES (@p0, @p1, '', '', @p0)", cve, "SUCURSAL " & cve)
+        Next
+        Dim left As List(Of String) = Nothing
+        Dim shown As String = Nothing
+        Dim seen = OnScreen(Of GallaDex.frmPdv_ActualizarPrecios)(fx, Sub(frm)
+                                                                        ' A double click on the first branch: the grid raises Click, then DoubleClick.
+                                                                        Dim grd = Member(Of DataGrid)(frm, "grdLoc")
+                                                                        CallPrivate(grd, "OnClick", EventArgs.Empty)
+                                                                        CallPrivate(grd, "OnDoubleClick", EventArgs.Empty)
+                                                                        left = CType(grd.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("aCve").ToString().Trim()).ToList()
+                                                                        shown = Member(Of Label)(frm, "lblReg").Text
+                                                                    End Sub)
+        Assert.Equal({"0005", "0006"}, left)
+        Assert.Equal("2", shown)
+        Assert.Empty(seen)
+    End Sub
+
     ''' <summary>
     ''' Opens the screen from /i, hands it to <paramref name="shown"/>, ticks the box named, clicks the push button and
     ''' waits for its "Fin de proceso...".

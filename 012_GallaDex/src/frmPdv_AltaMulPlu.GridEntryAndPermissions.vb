@@ -84,6 +84,9 @@ Partial Public Class frmPdv_AltaMulPlu
             ' "015022018" has length 9, which gives Fix(9 / 3) = 3 keys: "015", "022" and "018".
             ' Extra characters that do not fill a whole key are ignored.
             strCveTab = Mid$(strVec, 3 * (intI - 1) + 1, 3)
+            strTabX = strCveTab
+            Leer_Tablero()
+            bolExisteTab = bolExiste
             If bolExisteTab = False Then
                 strMsg = "No existe el tablero " & strCveTab
                 bolStaCmbMac = True

@@ -404,6 +404,23 @@ Public Class CatalogueTests
         Assert.Equal(35D, CDec(t.Rows(0)(3)))
     End Sub
 
+    <Fact>
+    Public Sub The_bulk_plu_screen_refuses_a_combo_macro_only_for_a_board_that_does_not_exist()
+        Exec(fx.Db, "DELETE PdvTbt WHERE PdvTbt_Cve IN ('094','095','096')")
+        Exec(fx.Db, "INSERT INTO PdvTbt (PdvTbt_Cve, PdvTbt_Des) VALUES ('094', 'ENTRADAS'), ('095', 'BEBIDAS')")
+        Dim found As New List(Of String)
+        Dim seen = OnScreen(Of GallaDex.frmPdv_AltaMulPlu)(fx,
+            Sub(frm)
+                ' The long name as a combo macro (board keys joined by ";"), checked by Validar_ComboMacro.
+                For Each strVec In {"094;095", "094;096"}
+                    Typed(frm, "txtNomL", strVec)
+                    Run(frm, "Validar_ComboMacro")
+                    found.Add(If(Member(Of Boolean)(frm, "bolStaCmbMac"), Member(Of String)(frm, "strMsg"), "ok"))
+                Next
+            End Sub)
+        Assert.True(found.SequenceEqual({"ok", "No existe el tablero 096"}), "checks: " & String.Join(" | ", found) & "; messages: " & String.Join(" | ", seen))
+    End Sub
+
     ''' <summary>Calls a routine of a screen, keeping the stack of what it threw.</summary>
     Private Shared Sub Run(target As Object, name As String)
         Dim m = target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)

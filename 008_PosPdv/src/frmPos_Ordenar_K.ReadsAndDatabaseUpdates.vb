@@ -554,10 +554,12 @@ Partial Public Class frmPos_Ordenar_K
     End Sub
     Private Sub Actualiza_datosWeb()
         Try
-            ' cnnBDWeb must already be open. Errors are swallowed.
+            ' cnnBDWeb must already be open. A failure is written to the error log.
             cmdDatos = New SqlCommand(strDatos, cnnBDWeb)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosWeb: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
         End Try

@@ -98,8 +98,8 @@ Partial Public Class frmPos_Ordenar_K
 
             dapDatos.InsertCommand = New SqlClient.SqlCommand(strDatos, cnnBDWeb)
 
-            ' Any exception from building or running the insert stops here and never reaches the
-            ' caller.
+            ' A failed insert is written to the error log by Actualiza_datosWeb, and the line is
+            ' not written.
             Actualiza_datosWeb()
 
         Catch ex As Exception

@@ -193,7 +193,7 @@ Public Class frmPos_ImpNotaCobro2
                             End If
 
                         Case bolStaNR
-                            If File.Exists(strRep) Then
+                            If File.Exists(strRep) AndAlso File.Exists(strPF + strDirZalvirio + strDirPdv + "\cyrNotaCN" + mForNot + ".rpt") Then
                                 strRep = strPF + strDirZalvirio + strDirPdv + "\cyrNotaCN" + mForNot + ".rpt"
                             Else
                                 strRep = strPF + strDirZalvirio + strDirPdv + "\cyrNotaCN000.rpt"

@@ -600,6 +600,7 @@ Public Class claseImpNotCob
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Return
             End Try
             Try
                 Kill(strPdf1)

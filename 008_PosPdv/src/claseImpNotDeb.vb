@@ -420,8 +420,8 @@ Public Class claseImpNotDeb
             mstrFolio = ""
         End Try
             ' Rename fails when the target exists, so the original is deleted before the stamped
-            ' copy takes its name. Each step ignores its own failure, so later steps run even when
-            ' stamping failed.
+            ' copy takes its name. A failed stamp keeps the original; the other steps ignore their
+            ' own failure.
             strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
             strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
             If File.Exists(strPdf1) Then
@@ -436,6 +436,7 @@ Public Class claseImpNotDeb
                 Try
                     AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
                 Catch ex As Exception
+                    Exit Sub
                 End Try
                 Try
                     Kill(strPdf1)

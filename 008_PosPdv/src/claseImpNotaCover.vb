@@ -390,6 +390,7 @@ Public Class claseImpNotaCover
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Exit Sub
             End Try
 
             Try

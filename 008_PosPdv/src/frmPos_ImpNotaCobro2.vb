@@ -619,6 +619,7 @@ Public Class frmPos_ImpNotaCobro2
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Return
             End Try
             Try
                 Kill(strPdf1)
@@ -697,7 +698,8 @@ Public Class frmPos_ImpNotaCobro2
             stamper.Close()
             reader.Close()
         Catch ex As Exception
-            ' Failures reach the caller, and every caller here ignores them.
+            ' Failures reach the caller: Agregar_Pagado then keeps the original, Proceso_Imprimir
+            ' ignores them.
             If stamper IsNot Nothing Then
                 Try
                     stamper.Close()

@@ -420,6 +420,7 @@ Public Class frmPos_ImpNotaCover
             Try
                 AddWatermarkImage(strPdf1, strPdf2, strMarcaAgua)
             Catch ex As Exception
+                Exit Sub
             End Try
 
             Try

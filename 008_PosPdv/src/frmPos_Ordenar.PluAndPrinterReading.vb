@@ -358,7 +358,7 @@ Partial Public Class frmPos_Ordenar
 					Catch ex As Exception
 						strImp2 = ""
 					End Try
-					davCdx.Item(int2).Item("aImp") = strImpTip
+					davCdx.Item(int2).Item("aImp") = strImpX
 					Exit For
 				End If
 			Next

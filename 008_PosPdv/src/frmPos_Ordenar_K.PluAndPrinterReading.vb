@@ -476,9 +476,9 @@ Partial Public Class frmPos_Ordenar_K
                     Catch ex As Exception
                         strImp2 = ""
                     End Try
-                    ' Every line whose PLU is in davRef gets aImp set to strImpTip, which this
-                    ' method sets to "". Lines with no match are left unchanged.
-                    davCdx(int2).Item("aImp") = strImpTip
+                    ' Every line whose PLU is in davRef gets aImp set to its routed printer.
+                    ' Lines with no match are left unchanged.
+                    davCdx(int2).Item("aImp") = strImpX
                     Exit For
                 End If
             Next

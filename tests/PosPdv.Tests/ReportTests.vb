@@ -141,6 +141,39 @@ Public Class ReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Report_36_says_so_when_its_account_queries_fail()
+        ' Report 36 (consumption per account) reads the accounts twice, through Exhibe_Ctas and Exhibe_Ctas2. It runs
+        ' once, then again after the connection is lost (a database the server does not have): each failed query is
+        ' shown, instead of the second run printing the first run's view as its own.
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       SetTerminal(fx)
+                       SetGlobal("mNomImpNot", "NOTAS36")
+                       SetGlobal("mVecEmp", ReportButtons(36))
+                       Dim tmr As New System.Windows.Forms.Timer With {.Interval = 250}
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    If f.GetType().Name = "MessageBoxForm" Then seen.Add(f.Text) : f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                                                Next
+                                            End Sub
+                       tmr.Start()
+                       Try
+                           Using frm As New PosPdv.frmPos_ReportesPos
+                               frm.Show()
+                               Application.DoEvents()
+                               CType(frm.Controls.Find("btn36", True)(0), Button).PerformClick()
+                               SetGlobal("modstrcnnBDPdv", fx.Db.ConnectionString("BDPdvPerdida"))
+                               CType(frm.Controls.Find("btn36", True)(0), Button).PerformClick()
+                           End Using
+                       Finally
+                           tmr.Stop()
+                           SetTerminal(fx)
+                       End Try
+                   End Sub)
+        Assert.Equal({"Error", "Error"}, seen)
+    End Sub
+
     ''' <summary>The employee flags that enable report button n of frmPos_ReportesPos (Load reads 11 to 49, then 100 to 109).</summary>
     Private Shared Function ReportButtons(ParamArray buttons As Integer()) As String
         Dim vec = StrDup(200, "0").ToCharArray()

@@ -425,8 +425,8 @@ Partial Public Class frmPos_CuentasCerradas
         ' instead of breaking PreparaStr or the column types.
         Verificar_Cta()
 
-        ' Any exception here is swallowed, so Borrar_Cuenta goes on to delete the account even if
-        ' this copy was not written.
+        ' Any exception here is thrown on, as Actualiza_datos does, so Borrar_Cuenta stops before
+        ' it deletes an account whose copy was not written.
         Try
 
             ' A positional INSERT with no column list. The 43 values must follow PdvCtaCer's
@@ -483,7 +483,7 @@ Partial Public Class frmPos_CuentasCerradas
             Actualiza_datos()
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

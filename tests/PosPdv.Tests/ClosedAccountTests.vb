@@ -13,12 +13,13 @@ Public Class ClosedAccountTests
     End Sub
 
     ''' <summary>A closed, paid account of terminal 01: one line of two items and its cash payment.</summary>
-    Private Function ClosedAccount(cta As String, folio As Integer, plu As String, item As String) As Integer
-        Exec(fx.Db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_Iva, PdvCta_Cam, PdvCta_Pro, PdvCta_Caj, PdvCta_Fol, PdvCta_FolTxt, PdvCta_StaAbi, PdvCta_Tip, PdvCta_NumImp, PdvCta_91, PdvCta_Loc) VALUES ('14:00', GETDATE(), '01', @p0, 2, 1, '1001', 100.00, 0, 0, 0, '1001', @p1, @p2, '1', 1, 1, 100.00, '1')", cta, folio, folio.ToString("00000000"))
-        Dim ptr = CInt(Scalar(fx.Db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", cta))
-        Exec(fx.Db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p1, '0', 50.00)", plu, item)
-        Exec(fx.Db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, 2, 50.00, 100.00, '0', @p2, 0, '1001', '1001', '1', @p3, @p3, '1')", ptr, cta, plu, item)
-        Exec(fx.Db, "INSERT INTO PdvPag (PdvPag_Ptr, PdvPag_Hor, PdvPag_Fec, PdvPag_Pos, PdvPag_Cta, PdvPag_Not, PdvPag_Abr, PdvPag_Ord, PdvPag_Loc, PdvPag_Plu, PdvPag_NomL, PdvPag_NomC, PdvPag_Imp, PdvPag_Pro, PdvPag_Ext) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, '1001', '1001', '1', '91101', 'EFECTIVO', 'EFECTIVO', 100.00, 0, '100.00')", ptr, cta)
+    Private Function ClosedAccount(cta As String, folio As Integer, plu As String, item As String, Optional db As TestSupport.SqlStandIn = Nothing) As Integer
+        If db Is Nothing Then db = fx.Db
+        Exec(db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Per, PdvCta_Not, PdvCta_Abr, PdvCta_Sub, PdvCta_Iva, PdvCta_Cam, PdvCta_Pro, PdvCta_Caj, PdvCta_Fol, PdvCta_FolTxt, PdvCta_StaAbi, PdvCta_Tip, PdvCta_NumImp, PdvCta_91, PdvCta_Loc) VALUES ('14:00', GETDATE(), '01', @p0, 2, 1, '1001', 100.00, 0, 0, 0, '1001', @p1, @p2, '1', 1, 1, 100.00, '1')", cta, folio, folio.ToString("00000000"))
+        Dim ptr = CInt(Scalar(db, "SELECT MAX(PdvCta_Con) FROM PdvCta WHERE PdvCta_Cta = @p0", cta))
+        Exec(db, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p1, '0', 50.00)", plu, item)
+        Exec(db, "INSERT INTO PdvCdx (PdvCdx_Ptr, PdvCdx_Hor, PdvCdx_Fec, PdvCdx_Pos, PdvCdx_Cta, PdvCdx_Not, PdvCdx_Can, PdvCdx_Uni, PdvCdx_Sub, PdvCdx_Vod, PdvCdx_Plu, PdvCdx_Iva, PdvCdx_Abr, PdvCdx_Ord, PdvCdx_Loc, PdvCdx_NomL, PdvCdx_NomC, PdvCdx_StaAbi) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, 2, 50.00, 100.00, '0', @p2, 0, '1001', '1001', '1', @p3, @p3, '1')", ptr, cta, plu, item)
+        Exec(db, "INSERT INTO PdvPag (PdvPag_Ptr, PdvPag_Hor, PdvPag_Fec, PdvPag_Pos, PdvPag_Cta, PdvPag_Not, PdvPag_Abr, PdvPag_Ord, PdvPag_Loc, PdvPag_Plu, PdvPag_NomL, PdvPag_NomC, PdvPag_Imp, PdvPag_Pro, PdvPag_Ext) VALUES (@p0, '14:00', GETDATE(), '01', @p1, 1, '1001', '1001', '1', '91101', 'EFECTIVO', 'EFECTIVO', 100.00, 0, '100.00')", ptr, cta)
         Return ptr
     End Function
 
@@ -260,4 +261,52 @@ Public Class ClosedAccountTests
             If pdf IsNot Nothing Then File.Delete(pdf)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_ticket_whose_archive_copy_fails_is_not_deleted()
+        ' A branch (its own server here) whose closed-accounts table PdvCtaCer does not match the account's copy:
+        ' the copy's INSERT fails, and the cancellation stops before the account, its lines and its payment are
+        ' deleted.
+        Using own = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(own.ConnectionString("BDPdv"))
+            own.Execute("BDPdv", "DROP TABLE PdvCtaCer")
+            own.Execute("BDPdv", "CREATE TABLE PdvCtaCer (PdvCta_Con int IDENTITY(1,1) NOT NULL, PdvCta_Hor char(5), PdvCta_Fec datetime)")
+            Dim ptr = ClosedAccount("000619", 619, "10619", "CALDO SIN ARCHIVO", own)
+            Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+            Dim seen As New List(Of String)
+            Dim raised As Exception = Nothing
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("modstrcnnBDPdv", own.ConnectionString("BDPdv"))
+                           SetGlobal("mNomImpNot", "NOTASCAN")
+                           Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(98) = "1"c
+                           SetGlobal("mVecEmp", New String(vecEmp))
+                           SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
+                           Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                           Using frm As New PosPdv.frmPos_CuentasCerradas
+                               frm.Show()
+                               Application.DoEvents()
+                               Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                               Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000619")
+                               grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                               grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
+                               Try
+                                   CType(frm.Controls.Find("btnCanc", True)(0), Button).PerformClick()
+                               Catch ex As Exception
+                                   raised = ex
+                               End Try
+                               frm.Close()
+                           End Using
+                           t1.Stop() : t2.Stop()
+                           SetTerminal(fx)
+                       End Sub)
+            Assert.Equal(1, CInt(Scalar(own, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Con = @p0", ptr)))
+            Assert.Equal(1, CInt(Scalar(own, "SELECT COUNT(*) FROM PdvCdx WHERE PdvCdx_Ptr = @p0", ptr)))
+            Assert.Equal(1, CInt(Scalar(own, "SELECT COUNT(*) FROM PdvPag WHERE PdvPag_Ptr = @p0", ptr)))
+            ' The failed copy's error reaches the user, and no "FOLIO  CANCELADO" follows the confirmation.
+            Assert.IsType(Of SqlException)(raised)
+            Assert.Equal({"IMPORTANTE:  Cancelar folio."}, seen)
+        End Using
+    End Sub
+
 End Class

@@ -321,6 +321,10 @@ Partial Public Class frmPos_CuentasCerradas
 
                         End If
                     Catch ex As Exception
+                        cnnBDCta.Close()
+                        cnnBDCta.Dispose()
+                        MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
                     cnnBDCta.Close()
                     cnnBDCta.Dispose()

@@ -309,4 +309,77 @@ Public Class ClosedAccountTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub A_closed_tickets_payment_changed_to_a_card_is_saved_or_its_failure_shown(reloadFails As Boolean)
+        ' A closed ticket paid 100.00 in cash (91101) has its payment changed, on its own server, to the card (92101)
+        ' picked in the payment forms' look-up, right after the start (no order taken, so nothing else named a PLU).
+        ' When the account's reload after the change fails (its view vwCta gone once the screen loaded), the error
+        ' is shown and the grid keeps the old payment; "Grabar" stays to save it again.
+        Using own = TestSupport.SqlStandIn.Start("BDPdv")
+            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(own.ConnectionString("BDPdv"))
+            Dim ptr = ClosedAccount("000620", 620, "10620", "SOPA PAGO CAMBIADO", own)
+            Exec(own, "INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES ('92101', 'TARJETA', 'TARJETA', '0', 0)")
+            Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+            Dim seen As New List(Of String)
+            Dim shown As String = Nothing, grabar As Boolean
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("modstrcnnBDPdv", own.ConnectionString("BDPdv"))
+                           SetGlobal("mNomPlu", Nothing)
+                           Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(112) = "1"c
+                           SetGlobal("mVecEmp", New String(vecEmp))
+                           SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
+                           Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                           AddHandler t1.Tick, Sub()
+                                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                       If f.GetType().Name = "frmPos_ConsultarFormasPago" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
+                                                           f.Tag = "answered"
+                                                           Dim look = f.Controls.OfType(Of DataGridView)().First()
+                                                           Dim card = look.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("aCve").Value).Trim = "92101")
+                                                           f.BeginInvoke(New Action(Sub()
+                                                                                        look.CurrentCell = card.Cells("aCve")
+                                                                                        look.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(look, New Object() {New DataGridViewCellEventArgs(card.Cells("aCve").ColumnIndex, card.Index)})
+                                                                                    End Sub))
+                                                       End If
+                                                   Next
+                                               End Sub
+                           Using frm As New PosPdv.frmPos_CuentasCerradas
+                               frm.Show()
+                               Application.DoEvents()
+                               Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                               Dim row = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000620")
+                               grd.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                               grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
+                               ' The payment line, then the label that opens the look-up.
+                               Dim pag = CType(frm.Controls.Find("grdPag", True)(0), DataGridView)
+                               pag.CurrentCell = pag.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                               pag.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pag, New Object() {EventArgs.Empty})
+                               Dim lbl = frm.Controls.Find("lblPluPag", True)(0)
+                               lbl.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, New Object() {EventArgs.Empty})
+                               If reloadFails Then Exec(own, "DROP VIEW vwCta")
+                               Dim btn = CType(frm.Controls.Find("btnGrabar", True)(0), Button)
+                               btn.PerformClick()
+                               shown = CStr(pag.Rows(0).Cells("PluPag").Value).Trim
+                               grabar = btn.Visible
+                               frm.Close()
+                           End Using
+                           t1.Stop() : t2.Stop()
+                           SetTerminal(fx)
+                       End Sub)
+            If reloadFails Then
+                Assert.Equal({"IMPORTANTE:  Modificar forma de pago.", "Error"}, seen)
+                Assert.Equal("91101", shown)
+                Assert.True(grabar)
+            Else
+                Assert.Equal({"IMPORTANTE:  Modificar forma de pago."}, seen)
+                Assert.Equal("92101", shown)
+                Assert.Equal("TARJETA", CStr(Scalar(own, "SELECT PdvPag_NomL FROM PdvPag WHERE PdvPag_Ptr = @p0", ptr)).Trim)
+                ' The balance moves from cash to card.
+                Assert.Equal(0D, CDec(Scalar(own, "SELECT PdvCta_91 FROM PdvCta WHERE PdvCta_Con = @p0", ptr)))
+                Assert.Equal(100D, CDec(Scalar(own, "SELECT PdvCta_92 FROM PdvCta WHERE PdvCta_Con = @p0", ptr)))
+            End If
+        End Using
+    End Sub
 End Class

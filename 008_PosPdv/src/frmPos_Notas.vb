@@ -206,8 +206,7 @@ Public Class frmPos_Notas
 
     ''' <summary>
     ''' Callers must set strDatos before calling. The command that runs is built here from strDatos,
-    ''' not from the adapter command the caller assigned. Exceptions are swallowed, so a failed
-    ''' write leaves no trace.
+    ''' not from the adapter command the caller assigned. A failed write is shown in a message.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray parValores() As SqlClient.SqlParameter)
         Try
@@ -219,6 +218,7 @@ Public Class frmPos_Notas
             cmdDatos.Parameters.AddRange(parValores)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDCta.Close()

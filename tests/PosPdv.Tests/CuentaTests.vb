@@ -428,4 +428,38 @@ Public Class CuentaTests
         Assert.NotEqual("000046/01", orders(1))
         Assert.Equal(1, rows)
     End Sub
+
+    <Fact>
+    Public Sub A_bill_count_that_cannot_be_saved_is_reported()
+        ' The notes screen (frmPos_Notas, asked after the guests) writes the bill count to the account; with the
+        ' connection lost (a database the server does not have), the failed write is shown, not dropped.
+        Dim seen As New List(Of String)
+        OnUiThread(Sub()
+                       Terminal()
+                       SetGlobal("mPtr", 0) : SetGlobal("mNot", "1")
+                       SetGlobal("modstrcnnBDPdv", fx.Db.ConnectionString("BDPdvPerdida"))
+                       Dim tmr As New System.Windows.Forms.Timer With {.Interval = 250}
+                       AddHandler tmr.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                    Select Case f.GetType().Name
+                                                        Case "frmPos_Notas"
+                                                            If f.Visible AndAlso f.Tag Is Nothing Then f.Tag = "answered" : f.BeginInvoke(New Action(AddressOf CType(f.Controls.Find("btn2", True)(0), Button).PerformClick))
+                                                        Case "MessageBoxForm"
+                                                            seen.Add(f.Text)
+                                                            f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                                                    End Select
+                                                Next
+                                            End Sub
+                       tmr.Start()
+                       Try
+                           Using frm As New PosPdv.frmPos_Notas
+                               frm.ShowDialog()
+                           End Using
+                       Finally
+                           tmr.Stop()
+                           SetTerminal(fx)
+                       End Try
+                   End Sub)
+        Assert.Equal({"Error"}, seen)
+    End Sub
 End Class

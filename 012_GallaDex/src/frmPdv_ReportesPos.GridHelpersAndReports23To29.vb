@@ -8,8 +8,8 @@ Partial Public Class frmPdv_ReportesPos
             cnnBDCdx.Open()
             dapCdx.SelectCommand = New SqlClient.SqlCommand(strCdx, cnnBDCdx)
             dasCdx = New DataSet
-            ' A failed query is swallowed silently here, unlike Exhibe_Cms, and davCdx keeps
-            ' whatever view it held before.
+            ' A failed query is shown, as in Exhibe_Cms, and davCdx keeps whatever view it held
+            ' before.
             dapCdx.Fill(dasCdx, "tabCdx")
             datCdx = dasCdx.Tables("tabCdx")
             If Not dasCdx Is Nothing Then
@@ -18,6 +18,7 @@ Partial Public Class frmPdv_ReportesPos
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
             End If
         Catch ExcepError As Exception
+            MessageBox.Show(ExcepError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -172,6 +173,7 @@ Partial Public Class frmPdv_ReportesPos
                 davCdx2 = dasCdx2.Tables("tabCdx2").DefaultView
             End If
         Catch ExcepError As Exception
+            MessageBox.Show(ExcepError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()

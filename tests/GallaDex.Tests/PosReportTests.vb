@@ -5,7 +5,8 @@
 ' (a past day's BKyyyymmdd.zip restored, reported on and detached again), the points card's holder edited
 ' from button 40 (frmPdv_Puntos > frmPdv_AsignarRecompensa), and the reprint of a closed account through the
 ' payment note (frmPdv_ReimprimirCtasCerr > frmPdv_ImpNotaCobro) and its return to today when another day's
-' backup is missing, and a short swiped card read by buttons 39 and 40 (certificate, points). Drive folder /c.
+' backup is missing, a short swiped card read by buttons 39 and 40 (certificate, points), and report 36's
+' word when its account queries fail. Drive folder /c.
 
 <Collection("galladex")>
 Public Class PosReportTests
@@ -547,6 +548,26 @@ Public Class PosReportTests
         Assert.Equal("LAURA PEREZ GIL", CStr(row(0)).Trim)
         Assert.Equal("laura.gil@example.com", CStr(row(1)).Trim)
         Assert.Equal("5550001", CStr(row(2)).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub Report_36_says_so_when_its_account_queries_fail()
+        ' Report 36 (consumption per account) reads the accounts twice, through Exhibe_Ctas and Exhibe_Ctas2. It runs
+        ' once, then again after the connection is lost (a database the server does not have): each failed query is
+        ' shown, instead of the second run printing the first run's view as its own.
+        Seed()
+        Dim seen As New List(Of String)
+        Try
+            Run(seen, "", Sub(frm)
+                              Member(Of Button)(frm, "btn36").PerformClick()
+                              SetGlobal("modstrcnnBDPdv", fx.Db.ConnectionString("BDPdvPerdida"))
+                              Member(Of Button)(frm, "btn36").PerformClick()
+                          End Sub)
+        Finally
+            SetStart(fx)
+        End Try
+        Assert.Equal(2, seen.Where(Function(s) s.StartsWith("viewer:")).Count())
+        Assert.Equal({"MessageBox: Error", "MessageBox: Error"}, seen.Where(Function(s) s.StartsWith("MessageBox:")))
     End Sub
 
     ''' <summary>Creates a database's tables and views from its script in sql/ (batches split at GO).</summary>

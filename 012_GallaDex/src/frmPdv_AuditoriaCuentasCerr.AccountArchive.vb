@@ -474,6 +474,7 @@ Partial Public Class frmPdv_AuditoriaCuentasCerr
                         ' through the same connection; only a change that was saved is logged.
                         If blnPagoOk Then Grabar_AudApm()
                     Catch exc As Exception
+                        MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                     cnnBDCta.Close()
                     cnnBDCta.Dispose()

@@ -450,9 +450,9 @@ Partial Public Class frmPdv_MenuPrincipal
          EstrategiaDePreciosToolStripMenuItem.Enabled = False
       End If
       If Mid(strVectorOpciones, 13, 1) = "1" Then 'IMPRESORAS
-         ImpresorasToolStripMenuItem.Enabled = True
+         AltaDeImpresorasToolStripMenuItem.Enabled = True
       Else
-         ImpresorasToolStripMenuItem.Enabled = False
+         AltaDeImpresorasToolStripMenuItem.Enabled = False
       End If
       If Mid(strVectorOpciones, 14, 1) = "1" Then 'ENRUTAMIENTOS
          EnrutamientoToolStripMenuItem1.Enabled = True
@@ -509,8 +509,6 @@ Partial Public Class frmPdv_MenuPrincipal
       Else
          TerminalesPosToolStripMenuItem2.Enabled = False
       End If
-      ' Positions 13 and 25 both drive ImpresorasToolStripMenuItem; this later check decides its
-      ' final state.
       If Mid(strVectorOpciones, 25, 1) = "1" Then 'IMPRESORAS
          ImpresorasToolStripMenuItem.Enabled = True
       Else

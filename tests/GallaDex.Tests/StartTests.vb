@@ -53,8 +53,9 @@ Public Class StartTests
         SetStart(fx)
         Exec(fx.Db, "IF OBJECT_ID('SegOpciones') IS NULL CREATE TABLE SegOpciones (SegOpciones_ClaveUsuarioSistema char(4), SegOpciones_Nombre char(40), SegOpciones_VectorOpciones char(100))")
         Exec(fx.Db, "DELETE SegOpciones WHERE SegOpciones_ClaveUsuarioSistema = @p0", "0007")
-        ' Options: 1 (alta de plus) allowed, 2 (alta múltiple) not, 3 (precios temporales) allowed.
-        Exec(fx.Db, "INSERT INTO SegOpciones VALUES (@p0, @p1, @p2)", "0007", "CAJERO SIETE", "101" & StrDup(97, "0"))
+        ' Options: 1 (alta de plus) allowed, 2 (alta múltiple) not, 3 (precios temporales) allowed,
+        ' 13 (alta de impresoras) not, 25 (consulta de impresoras) allowed.
+        Exec(fx.Db, "INSERT INTO SegOpciones VALUES (@p0, @p1, @p2)", "0007", "CAJERO SIETE", "101" & StrDup(21, "0") & "1" & StrDup(75, "0"))
         Dim seen As New List(Of String)
         OnUiThread(Sub()
                        Dim tmr = CloseDialogs(seen)
@@ -72,6 +73,8 @@ Public Class StartTests
                        Assert.False(Member(Of ToolStripMenuItem)(frm, "AltamúltipleDePlusToolStripMenuItem").Enabled)
                        Assert.True(Member(Of ToolStripMenuItem)(frm, "AltaDePreciostemporalesToolStripMenuItem").Enabled)
                        Assert.False(Member(Of ToolStripMenuItem)(frm, "AltaDeupcskusToolStripMenuItem").Enabled)
+                       Assert.False(Member(Of ToolStripMenuItem)(frm, "AltaDeImpresorasToolStripMenuItem").Enabled)
+                       Assert.True(Member(Of ToolStripMenuItem)(frm, "ImpresorasToolStripMenuItem").Enabled)
                        frm.Dispose()
                    End Sub)
         Assert.Empty(seen)

@@ -589,8 +589,8 @@ Public Class claseImpNotCob
             mstrFolio = ""
         End Try
         ' Stamping goes to a "P" file that then replaces the original under the same name.
-        strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
-        strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
+        strPdf1 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & ".pdf"
+        strPdf2 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & "P.pdf"
         If File.Exists(strPdf1) Then
             Try
                 Kill(strPdf2)

@@ -422,8 +422,8 @@ Public Class claseImpNotDeb
             ' Rename fails when the target exists, so the original is deleted before the stamped
             ' copy takes its name. A failed stamp keeps the original; the other steps ignore their
             ' own failure.
-            strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
-            strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
+            strPdf1 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & ".pdf"
+            strPdf2 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & "P.pdf"
             If File.Exists(strPdf1) Then
                 Try
                     Kill(strPdf2)

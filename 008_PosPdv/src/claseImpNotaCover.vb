@@ -375,8 +375,8 @@ Public Class claseImpNotaCover
             mstrFolio = ""
         End Try
 
-        strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
-        strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
+        strPdf1 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & ".pdf"
+        strPdf2 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & "P.pdf"
 
         If System.IO.File.Exists(strPdf1) Then
 

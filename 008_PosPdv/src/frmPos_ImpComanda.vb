@@ -328,8 +328,8 @@ Public Class frmPos_ImpComanda
         Catch EX As Exception
             mstrFolio = ""
         End Try
-        strPdf1 = mPathPdf + "Notas\" + mstrFolio + ".pdf"
-        strPdf2 = mPathPdf + "Notas\" + mstrFolio + "P.pdf"
+        strPdf1 = mPathPdf + "Notas\" + Now.Year.ToString + "\" + mstrFolio + ".pdf"
+        strPdf2 = mPathPdf + "Notas\" + Now.Year.ToString + "\" + mstrFolio + "P.pdf"
         ' Order: drop the leftover "P" copy, stamp into it, delete the original, then rename the
         ' copy to the original name. A failed stamp stops here and keeps the original; the other
         ' steps ignore their own error and the next step still runs.

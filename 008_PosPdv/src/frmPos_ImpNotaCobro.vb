@@ -566,10 +566,10 @@ Public Class frmPos_ImpNotaCobro
             mstrFolio = ""
         End Try
         '
-        strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
+        strPdf1 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & ".pdf"
         ' The stamp is written to a second file because the reader is still reading the source.
         ' The source is then deleted and the stamped copy takes its name.
-        strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
+        strPdf2 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & "P.pdf"
         If File.Exists(strPdf1) Then
             Try
                 Kill(strPdf2)

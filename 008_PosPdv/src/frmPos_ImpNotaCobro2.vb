@@ -607,8 +607,8 @@ Public Class frmPos_ImpNotaCobro2
 
         ' The stamped copy goes to a second file, then the original is deleted and the copy
         ' renamed into its place.
-        strPdf1 = mPathPdf + "Notas\" + mstrFolio + ".pdf"
-        strPdf2 = mPathPdf + "Notas\" + mstrFolio + "P.pdf"
+        strPdf1 = mPathPdf + "Notas\" + mdatFecVta.Year.ToString + "\" + mstrFolio + ".pdf"
+        strPdf2 = mPathPdf + "Notas\" + mdatFecVta.Year.ToString + "\" + mstrFolio + "P.pdf"
 
         If File.Exists(strPdf1) Then
             Try

@@ -444,8 +444,8 @@ Public Class frmPos_ImpNotaDebe
         Catch ex As Exception
             mstrFolio = ""
         End Try
-        strPdf1 = mPathPdf & "Notas\" & mstrFolio & ".pdf"
-        strPdf2 = mPathPdf & "Notas\" & mstrFolio & "P.pdf"
+        strPdf1 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & ".pdf"
+        strPdf2 = mPathPdf & "Notas\" & Now.Year.ToString & "\" & mstrFolio & "P.pdf"
         ' The stamp is written to a separate "P" copy, then the original is deleted and the copy
         ' takes its name. The stamped note therefore ends up at the same path the note had before.
         If File.Exists(strPdf1) Then

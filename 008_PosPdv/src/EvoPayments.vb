@@ -2263,15 +2263,18 @@ Module EvoPayments
         ' Evaluar el InputMode de la transacción
         Select Case trnInputMode
             ' Reprint and cancellation are checked before input mode. Mode 7 gives the chip text
-            ' only with trnFe 1. Modes 1 and 2, unknown modes, and mode 7 without trnFe 1 all give
-            ' the normal text.
+            ' only with trnFe 1. Modes 1 and 2, unknown modes, mode 5 above cvmLimit and mode 7
+            ' without trnFe 1 all give the normal text.
             Case 1, 2
                 ' Manual o Particular
                 Return firmaNrma
 
             Case 5
-                ' CTLS
-                Return firmaCtls
+                ' CTLS: sin firma solo hasta el límite configurado
+                If amount <= cvmLimit Then
+                    Return firmaCtls
+                End If
+                Return firmaNrma
 
             Case 7
                 ' Chip: con fondeo FE=1 se usa la firma electrónica,

@@ -174,6 +174,14 @@ Public Class DeviceTests
         Assert.True(CInt(t.Rows(0)(1)) > 0, "no folio")
     End Sub
 
+    <Fact>
+    Public Sub A_contactless_sale_above_the_no_signature_limit_asks_for_a_signature()
+        Dim sig = GetType(PosPdv.frmPos_MenuPrincipal).Assembly.GetType("PosPdv.EvoPayments").GetMethod("GetSignatureText")
+        ' Input mode 5 (contactless), limit 250.00: 120.00 goes without signature, 300.00 asks for one.
+        Assert.Equal("SIN FIRMA", sig.Invoke(Nothing, {5, 0, 120D, False, False, 250D, "", "SIN FIRMA", "FIRMA:___"}))
+        Assert.Equal("FIRMA:___", sig.Invoke(Nothing, {5, 0, 300D, False, False, 250D, "", "SIN FIRMA", "FIRMA:___"}))
+    End Sub
+
     ''' <summary>The pinpad's tables as EvoPayments creates them and terminal 01's row pointing at the stand-in,
     ''' with its user; the start then reads the credentials (Leer_Credenciales).</summary>
     Private Function PinpadAt(port As Integer) As Action(Of Form)

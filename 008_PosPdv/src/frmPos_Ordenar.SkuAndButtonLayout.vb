@@ -101,15 +101,16 @@ Partial Public Class frmPos_Ordenar
         End If
 
         ' Tiers are tested from the highest threshold down, so the largest threshold reached wins.
-        ' With Ep1=1, Ep2=10, Ep3=50, a quantity of 12 takes decPreEp2. If nothing matches, decPre
-        ' keeps its previous value. Weighed items always test with quantity 1.
+        ' With Ep1=1, Ep2=10, Ep3=50, a quantity of 12 takes decPreEp2. A threshold of 0 is not set
+        ' and never matches. If nothing matches, decPre keeps its previous value. Weighed items
+        ' always test with quantity 1.
         If decCanEp1 = 0 And decCanEp2 = 0 And decCanEp3 = 0 Then
         Else
-            If intCan >= decCanEp3 Then
+            If decCanEp3 > 0 And intCan >= decCanEp3 Then
                 decPre = decPreEp3
-            ElseIf intCan >= decCanEp2 Then
+            ElseIf decCanEp2 > 0 And intCan >= decCanEp2 Then
                 decPre = decPreEp2
-            ElseIf intCan >= decCanEp1 Then
+            ElseIf decCanEp1 > 0 And intCan >= decCanEp1 Then
                 decPre = decPreEp1
             End If
         End If

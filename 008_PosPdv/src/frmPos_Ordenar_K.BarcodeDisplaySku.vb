@@ -441,15 +441,15 @@ Partial Public Class frmPos_Ordenar_K
             ' No hacer nada
         Else
             ' Tiers are tested highest first, so the largest tier reached wins. For example, with
-            ' tier 2 at 6 and tier 3 at 12, a quantity of 8 takes decPreEp2. If no tier is
-            ' reached, decPre stays unchanged.
-            If intCan >= decCanEp3 Then
+            ' tier 2 at 6 and tier 3 at 12, a quantity of 8 takes decPreEp2. A tier whose quantity
+            ' is 0 is not set and never applies. If no tier is reached, decPre stays unchanged.
+            If decCanEp3 > 0 And intCan >= decCanEp3 Then
                 decPre = decPreEp3
             Else
-                If intCan >= decCanEp2 Then
+                If decCanEp2 > 0 And intCan >= decCanEp2 Then
                     decPre = decPreEp2
                 Else
-                    If intCan >= decCanEp1 Then
+                    If decCanEp1 > 0 And intCan >= decCanEp1 Then
                         decPre = decPreEp1
                     End If
                 End If

@@ -509,7 +509,7 @@ Partial Public Class frmPos_ReimprimirComandas
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs)
 
         Try
-            System.Diagnostics.Process.Start("C:\SybeDex\Pdv\Pdf\Notas\2023\" & strFolTxt & ".pdf")
+            System.Diagnostics.Process.Start("C:\SybeDex\Pdv\Pdf\Notas\" & mdatFecVta.Year.ToString & "\" & strFolTxt & ".pdf")
         Catch ex As Exception
 
         End Try

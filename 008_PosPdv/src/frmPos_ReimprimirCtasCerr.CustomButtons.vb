@@ -261,7 +261,7 @@ Partial Public Class frmPos_ReimprimirCtasCerr
         Try
             ' An empty strFolTxt gives a file named ".pdf"; a missing file or viewer is silently
             ' ignored.
-            System.Diagnostics.Process.Start("C:\SierraDocs\Pdv\Pdf\Notas\2023\" & strFolTxt & ".pdf")
+            System.Diagnostics.Process.Start("C:\SierraDocs\Pdv\Pdf\Notas\" & StrAno & "\" & strFolTxt & ".pdf")
         Catch
         End Try
     End Sub

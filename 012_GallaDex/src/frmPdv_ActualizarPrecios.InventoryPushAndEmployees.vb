@@ -405,7 +405,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                         Next intPlu
 
-                        pBar.Visible = False
+                        Controles(Sub() pBar.Visible = False)
                         cnnBDPluS.Close()
                         cnnBDPluS.Dispose()
 
@@ -498,7 +498,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                 Next intPlu
 
-                pBar.Visible = False
+                Controles(Sub() pBar.Visible = False)
 
                 'Carga el arreglo de RECETAS de la Sucursal
                 If Mid(mVecPdv, 137, 1) = "1" Then
@@ -567,7 +567,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                 Next intPlu
 
-                pBar.Visible = False
+                Controles(Sub() pBar.Visible = False)
 
                 'Carga el arreglo de Cardex de la Sucursal
                 If Mid(mVecPdv, 137, 1) = "1" Then
@@ -616,7 +616,7 @@ Partial Public Class frmPdv_ActualizarPrecios
 
                 Next intPlu
 
-                pBar.Visible = False
+                Controles(Sub() pBar.Visible = False)
                 cnnBDPluS.Close()
                 cnnBDPluS.Dispose()
 

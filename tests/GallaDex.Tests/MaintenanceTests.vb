@@ -353,6 +353,7 @@ Public Class BranchPushTests
     <InlineData("btnAct")>
     <InlineData("btnActPrv")>
     <InlineData("btnActGpo")>
+    <InlineData("btnActIns")>
     Public Sub A_push_shows_its_progress_on_the_screens_own_thread(button As String)
         SetStart(fx)
         SetGlobal("mSvrPdv", fx.Db.Server)
@@ -361,11 +362,15 @@ Public Class BranchPushTests
         SetGlobal("modOpciones", StrDup(100, "1"))
         Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
         Directory.CreateDirectory("/i/SybeDex/Bitacoras/Pdv")
-        Using suc = TestSupport.SqlStandIn.Start("BDPdv"), ope = TestSupport.SqlStandIn.Start("BDOpe_")
+        SetGlobal("modClaveLicencia", "0001")
+        SetGlobal("modAno", "2026")
+        ' The head office's operations database (BDOpe_<licence>_<year>) on mSvrOpe, the branch's on its own server.
+        Using suc = TestSupport.SqlStandIn.Start("BDPdv", "BDOpe_0002_2026"), ope = TestSupport.SqlStandIn.Start("BDOpe_0001_2026")
             Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
-            SetGlobal("modstrcnnBDOpe", ope.ConnectionString("BDOpe_"))
+            SetGlobal("modstrcnnBDOpe", ope.ConnectionString("BDOpe_0001_2026"))
+            SetGlobal("mSvrOpe", ope.Server)
             Exec(fx.Db, "DELETE PdvSuc")
-            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw) VALUES ('0002', 'SUCURSAL NORTE', @p0, '')", suc.Server)
+            Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw, PdvSuc_Lic) VALUES ('0002', 'SUCURSAL NORTE', @p0, '', '0002')", suc.Server)
             Dim seen As New List(Of String), offThread As New List(Of String)
             ' The screen's label and bars note each change made to them from a thread other than the screen's.
             Push(seen, button, Nothing, Sub(frm)

@@ -214,9 +214,14 @@ Partial Public Class frmPdv_ActualizarPrecios
 
             End Try
             ' Central groups and groupings are loaded before the worker starts, because
-            ' davPrv.Count sizes the progress bar.
+            ' davPrv.Count sizes the progress bar. A failed load starts no run.
+            Try
             Cargar_Gpo()
             Cargar_Agrupaciones()
+            Catch ex As Exception
+                Habilitar_Botones()
+                Exit Sub
+            End Try
             ' Both progress-bar routines read intMax, so it must be set just before each call.
             intMax = davPrv.Count
             Parametros_ProgressBar()
@@ -399,8 +404,8 @@ Partial Public Class frmPdv_ActualizarPrecios
     End Sub
 
     ''' <summary>
-    ''' An error is shown in a message and leaves davPrv empty, not as an earlier load left it. The
-    ''' connection is always closed in Finally.
+    ''' An error is shown in a message, leaves davPrv empty and is passed on to the caller, so no run
+    ''' starts on a failed load. The connection is always closed in Finally.
     ''' </summary>
     Private Sub Cargar_Gpo()
         Try
@@ -418,6 +423,7 @@ Partial Public Class frmPdv_ActualizarPrecios
         Catch ex As Exception
             davPrv = New DataView
             MessageBox.Show(ex.Message, "Error al leer grupos...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapPrv.Dispose()
             dasPrv.Dispose()

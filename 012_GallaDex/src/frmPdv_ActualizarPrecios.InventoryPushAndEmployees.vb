@@ -245,11 +245,17 @@ Partial Public Class frmPdv_ActualizarPrecios
             'Carga insumos y recetas de las sucursales.
             Cargar_Insumos()
             ' Basic ingredients, recipes and stock card are loaded from the central side only when
-            ' recipes were requested. The recipe section below relies on these views.
+            ' recipes were requested. The recipe section below relies on these views, so a failed
+            ' load starts no run.
             If chkActRec.Checked = True Then
+                Try
                 Cargar_Basicos()
                 Cargar_Recetas()
                 Cargar_Cardex()
+                Catch ex As Exception
+                    Habilitar_Botones()
+                    Exit Sub
+                End Try
             End If
 
             'Carga itinerario.

@@ -100,6 +100,7 @@ Partial Public Class frmPdv_ActualizarPrecios
             dap.Fill(dat)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cnnBD.Close() : cnnBD.Dispose()
         End Try

@@ -355,36 +355,60 @@ Public Class BranchPushTests
     <InlineData("btnActGpo")>
     <InlineData("btnActIns")>
     Public Sub A_push_shows_its_progress_on_the_screens_own_thread(button As String)
+        WithBranch(Sub(suc, ope)
+                       Dim seen As New List(Of String), offThread As New List(Of String)
+                       ' The screen's label and bars note each change made to them from a thread other than the screen's.
+                       Push(seen, button, Nothing, Sub(frm)
+                                                       Dim ui = Thread.CurrentThread
+                                                       Dim note As EventHandler = Sub(o, e)
+                                                                                      If Thread.CurrentThread IsNot ui Then offThread.Add(CType(o, Control).Name)
+                                                                                  End Sub
+                                                       AddHandler Member(Of Label)(frm, "lblMsg").TextChanged, note
+                                                       AddHandler Member(Of ProgressBar)(frm, "PBar").VisibleChanged, note
+                                                       AddHandler Member(Of ProgressBar)(frm, "pBar1").VisibleChanged, note
+                                                   End Sub)
+
+                       Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
+                       Assert.True(offThread.Count = 0, "changed from the push's thread: " & String.Join(", ", offThread.Distinct()))
+                   End Sub)
+    End Sub
+
+    ''' <summary>With full replacement (options vector position 144 for groups, 137 for recipes) a head office list
+    ''' that fails to load starts no push, so the branch's table is not emptied.</summary>
+    <Theory>
+    <InlineData("btnActGpo", Nothing, 144, "DROP VIEW vwGpo", "OpeGpo (OpeGpo_Clave, OpeGpo_Desc) VALUES ('001', 'BEBIDAS')")>
+    <InlineData("btnActIns", "chkActRec", 137, "DROP TABLE OpeBas", "OpeBas (OpeBas_Cve, OpeBas_Des) VALUES ('B001', 'SALSA')")>
+    Public Sub A_full_push_whose_head_office_list_fails_to_load_leaves_the_branch_as_it_was(button As String, check As String, pos As Integer, drop As String, row As String)
+        WithBranch(Sub(suc, ope)
+                       Dim vec = StrDup(250, "0") : Mid(vec, pos, 1) = "1"
+                       SetGlobal("mVecPdv", vec)
+                       ope.Execute("BDOpe_0001_2026", drop)
+                       suc.Execute("BDOpe_0002_2026", "INSERT INTO " & row)
+                       Dim seen As New List(Of String)
+                       Push(seen, button, check)
+                       Assert.Equal(1, CInt(suc.Scalar("BDOpe_0002_2026", "SELECT COUNT(*) FROM " & row.Split(" "c)(0))))
+                       Assert.DoesNotContain("MessageBox: Fin de proceso...", seen)
+                   End Sub)
+    End Sub
+
+    ''' <summary>The one branch has its own server (BDPdv, BDOpe_0002_2026); the head office's BDOpe_0001_2026 is on mSvrOpe.</summary>
+    Private Sub WithBranch(act As Action(Of TestSupport.SqlStandIn, TestSupport.SqlStandIn))
         SetStart(fx)
         SetGlobal("mSvrPdv", fx.Db.Server)
         SetGlobal("modClaveUsuarioAcceso", "0001")
         SetGlobal("modNombreUsuarioAcceso", "GERENTE")
         SetGlobal("modOpciones", StrDup(100, "1"))
-        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
-        Directory.CreateDirectory("/i/SybeDex/Bitacoras/Pdv")
         SetGlobal("modClaveLicencia", "0001")
         SetGlobal("modAno", "2026")
-        ' The head office's operations database (BDOpe_<licence>_<year>) on mSvrOpe, the branch's on its own server.
+        Directory.CreateDirectory("/i/SierraDocs/Bitacoras/Pdv")
+        Directory.CreateDirectory("/i/SybeDex/Bitacoras/Pdv")
         Using suc = TestSupport.SqlStandIn.Start("BDPdv", "BDOpe_0002_2026"), ope = TestSupport.SqlStandIn.Start("BDOpe_0001_2026")
             Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(suc.ConnectionString("BDPdv"))
             SetGlobal("modstrcnnBDOpe", ope.ConnectionString("BDOpe_0001_2026"))
             SetGlobal("mSvrOpe", ope.Server)
             Exec(fx.Db, "DELETE PdvSuc")
             Exec(fx.Db, "INSERT INTO PdvSuc (PdvSuc_Cve, PdvSuc_Des, PdvSuc_Url, PdvSuc_Psw, PdvSuc_Lic) VALUES ('0002', 'SUCURSAL NORTE', @p0, '', '0002')", suc.Server)
-            Dim seen As New List(Of String), offThread As New List(Of String)
-            ' The screen's label and bars note each change made to them from a thread other than the screen's.
-            Push(seen, button, Nothing, Sub(frm)
-                                            Dim ui = Thread.CurrentThread
-                                            Dim note As EventHandler = Sub(o, e)
-                                                                           If Thread.CurrentThread IsNot ui Then offThread.Add(CType(o, Control).Name)
-                                                                       End Sub
-                                            AddHandler Member(Of Label)(frm, "lblMsg").TextChanged, note
-                                            AddHandler Member(Of ProgressBar)(frm, "PBar").VisibleChanged, note
-                                            AddHandler Member(Of ProgressBar)(frm, "pBar1").VisibleChanged, note
-                                        End Sub)
-
-            Assert.True(seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")), "the push did not end; seen: " & String.Join(" | ", seen))
-            Assert.True(offThread.Count = 0, "changed from the push's thread: " & String.Join(", ", offThread.Distinct()))
+            act(suc, ope)
         End Using
     End Sub
 
@@ -411,7 +435,7 @@ Public Class BranchPushTests
 
     ''' <summary>
     ''' Opens the screen from /i, hands it to <paramref name="shown"/>, ticks the box named, clicks the push button and
-    ''' waits for its "Fin de proceso...".
+    ''' waits until the button is enabled again.
     ''' </summary>
     Private Shared Sub Push(seen As List(Of String), button As String, check As String, Optional shown As Action(Of Form) = Nothing)
         Dim oldDir = Directory.GetCurrentDirectory()
@@ -424,9 +448,11 @@ Public Class BranchPushTests
                            Application.DoEvents()
                            If shown IsNot Nothing Then shown(frm)
                            If check IsNot Nothing Then Member(Of CheckBox)(frm, check).Checked = True
-                           Member(Of Button)(frm, button).PerformClick()
+                           Dim btn = Member(Of Button)(frm, button)
+                           btn.PerformClick()
                            Dim until = DateTime.Now.AddSeconds(60)
-                           While Not seen.Any(Function(s) s.StartsWith("MessageBox: Fin de proceso")) AndAlso DateTime.Now < until
+                           ' A push that ends (after its "Fin de proceso...") or does not start gives its buttons back.
+                           While Not btn.Enabled AndAlso DateTime.Now < until
                                Application.DoEvents()
                                Thread.Sleep(50)
                            End While

@@ -188,13 +188,22 @@ Public Class claCierreDiario
         Asignar_conexion()
         'adjunta la última BD y la renombramos a BDPdv
         Adjuntar_BD()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         'Borrar tablas de información de la base de datos con la última fecha
         'Excepto las tablas de seguridad, usuarios y folios
         Borrar_InfoBD()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         'Se actualiza fecha
         Actualizar_Fecha()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
         Beep()
         ' mdatFecVta was already advanced by Actualizar_Fecha, so this message carries the next
         ' sales date, while strBKaaaammdd below still names the day that was closed.
@@ -282,6 +291,9 @@ Public Class claCierreDiario
         strBDLdf = strBDPdv & "_Log.LDF"
         'Crear el paquete Zip con el BK
         Compacta_Bk()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
         'Mover BK a carpeta /Pdv/BK
         Try
             ' Copy first, delete after: if the delete fails the run still counts as backed up, and
@@ -348,9 +360,10 @@ Public Class claCierreDiario
             ZipForge.AddFiles(strBDLdf)
         Catch ex As Exception
             MsgBox(ex.ToString)
+            bolCierreDia = False
         Finally
-            ' Closing in Finally releases the archive file even when AddFiles throws; errors only
-            ' reach a message box and never change bolCierreDia.
+            ' Closing in Finally releases the archive file even when AddFiles throws; an error sets
+            ' bolCierreDia False, so the unfinished zip is not copied as the backup.
             ZipForge.CloseArchive()
         End Try
     End Sub
@@ -362,17 +375,20 @@ Public Class claCierreDiario
         cnnBDSum.ConnectionString = modstrcnnBDPdv 'BDPdv 
         cnnBDSum.Open()
         ' Rows with PdvCta_StaAbi '0' are kept and rows with '1' are deleted below. If this count
-        ' fails, intCta is 0 and the Else branch truncates PdvCta and PdvCdx entirely.
+        ' fails, bolCierreDia is False and no table is cleared.
         strSum = "SELECT COUNT(PdvCta_Cta) FROM PdvCta  WHERE PdvCta_StaAbi = " & PreparaStr("0")
         cmdSum = New SqlCommand(strSum, cnnBDSum)
         Try
             ' Option Strict Off converts the Object returned by ExecuteScalar to Integer.
             intCta = cmdSum.ExecuteScalar
         Catch ex As Exception
-            intCta = 0
+            bolCierreDia = False
         End Try
         cnnBDSum.Close()
         cnnBDSum.Dispose()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         'Borrado de tablas
         cnnBDPdv.ConnectionString = modstrcnnBDPdv 'BDPdv 
@@ -525,6 +541,7 @@ Public Class claCierreDiario
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPdv2)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolCierreDia = False
         Finally
             cmdDatos.Dispose()
             cnnBDPdv2.Close()

@@ -433,16 +433,25 @@ Partial Public Class frmPdv_MenuPrincipal
         pbar1.PerformStep()
         Asignar_conexion()
         Adjuntar_BD()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         '------------ Limpiar la Informacion
 
         pbar1.PerformStep()
         Borrar_InfoBD()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         '------- Cambiar la fecha del dia
 
         pbar1.PerformStep()
         Actualizar_Fecha()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
         Beep()
 
         MessageBox.Show("Cierre diario completado. " & vbCr, "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -522,6 +531,7 @@ Partial Public Class frmPdv_MenuPrincipal
             cmdDatos.ExecuteNonQuery()
         Catch exError As Exception
             MessageBox.Show("Error al adjuntar la Base de Datos: " & vbCr & exError.Message.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCierreDia = False
         Finally
             cmdDatos.Dispose()
         End Try
@@ -546,13 +556,17 @@ Partial Public Class frmPdv_MenuPrincipal
         End If
 
         ' These names use the fixed "BDPdv" while attach and detach use modstrBDPdv. The zip only
-        ' holds the detached files when both names are the same.
+        ' holds the detached files when both names are the same, so Instancia_Local puts
+        ' modstrBDPdv back to "BDPdv" after a screen that restored another day.
         strBDData = strBDPdv & "_Data.MDF"
         strBDLdf = strBDPdv & "_Log.LDF"
 
         'Comprimir base de datos backup
 
         Compacta_Bk()
+        If bolCierreDia = False Then
+            Exit Sub
+        End If
 
         'Copiar el archivo backup de .zip
 
@@ -581,7 +595,8 @@ Partial Public Class frmPdv_MenuPrincipal
     ''' ChDir is needed because FileName is relative. The archive is created in modPathBD\Pdv, where
     ''' Copiar_BaseDatos expects it. FileMode.Create overwrites a leftover zip of the same name.
     ''' BaseDir makes the entries use names relative to that folder. CloseArchive sits in Finally so
-    ''' the file is released even when adding fails.
+    ''' the file is released even when adding fails; a failure sets bolCierreDia False, so the
+    ''' unfinished zip is not copied as the backup.
     ''' </summary>
     Private Sub Compacta_Bk()
         ChDir(modPathBD & "\Pdv")
@@ -593,6 +608,7 @@ Partial Public Class frmPdv_MenuPrincipal
             ZipForge.AddFiles(strBDLdf)
         Catch ex As Exception
             MsgBox(ex.ToString)
+            bolCierreDia = False
         Finally
             ZipForge.CloseArchive()
         End Try

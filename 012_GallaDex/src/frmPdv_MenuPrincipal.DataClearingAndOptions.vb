@@ -25,10 +25,11 @@ Partial Public Class frmPdv_MenuPrincipal
       cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
       Try
          ' If the count fails, the error is shown and the process stops before any table is
-         ' cleared.
+         ' cleared, and the sales date is not moved on.
          intCta = cmdSum.ExecuteScalar()
       Catch ex As Exception
          MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         bolCierreDia = False
          cnnBDSum.Close()
          cnnBDSum.Dispose()
          Exit Sub

@@ -235,7 +235,8 @@ Partial Public Class frmPdv_MenuPrincipal
     ' From its twin in 001's claCierreDiario (the same daily close as Proceso_CierreDiario, its one caller).
     ''' <summary>
     ''' Runs strDatos on a connection of its own (cnnBDPdv2), because cnnBDPdv was closed and disposed
-    ''' at the end of Borrar_InfoBD. Errors are swallowed, as in 001.
+    ''' at the end of Borrar_InfoBD. An error is shown and sets bolCierreDia False, so the close is not
+    ''' reported as done.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -244,6 +245,8 @@ Partial Public Class frmPdv_MenuPrincipal
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv2)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCierreDia = False
         Finally
             If Not cmdDatos Is Nothing Then cmdDatos.Dispose()
             cnnBDPdv2.Close()

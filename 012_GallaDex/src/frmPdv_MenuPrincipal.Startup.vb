@@ -273,7 +273,7 @@ Partial Public Class frmPdv_MenuPrincipal
     ''' <summary>
     ''' Puts the local SQL instance back in view after a screen closes: reads the instance file
     ''' (as the till's Leer_InstLoc does) into mInstLoc and txtInstLoc, and restores the live
-    ''' database's connection in case a screen pointed it at another day's database.
+    ''' database's connection and name in case a screen pointed them at another day's database.
     ''' </summary>
     Private Sub Instancia_Local()
         Try
@@ -289,6 +289,7 @@ Partial Public Class frmPdv_MenuPrincipal
         End Try
         txtInstLoc.Text = mInstLoc
         If modstrcnnBDPdvOri <> "" Then modstrcnnBDPdv = modstrcnnBDPdvOri
+        modstrBDPdv = "BDPdv"
     End Sub
 
     ''' <summary>The queries print through the report engine: True when it can be created.</summary>

@@ -144,6 +144,42 @@ Public Class CierreDiarioTests
         Assert.Equal(FecVta, CDate(fx.Value("SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
     End Sub
 
+    <Fact>
+    Public Sub CierreDiario_WithTheLogFileInUse_AttachesTheDatabaseAgain()
+        Cuenta("000008", "1", 120D)
+        Dim done = False
+        Dim closer As New Threading.Thread(Sub()
+                                               ' The message box with the zip's error is closed as its user would.
+                                               Do Until done
+                                                   For Each t In TestSupport.X11.WindowTitles().Where(Function(w) w.StartsWith("dllCierreDiario"))
+                                                       TestSupport.X11.Close(t)
+                                                   Next
+                                                   Threading.Thread.Sleep(300)
+                                               Loop
+                                           End Sub)
+        closer.Start()
+        ' Another program holds the log file, so it cannot be zipped.
+        Using log As New FileStream(Drive & "/SierraBD/Pdv/BDPdv_Log.ldf", FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Assert.Equal("True", Cerrar())
+        End Using
+        done = True
+
+        ' No zip stands as the day's backup; BDPdv is attached again, its day untouched.
+        Assert.False(File.Exists(Zip))
+        Assert.Equal(1, CInt(fx.Value("SELECT COUNT(*) FROM PdvCta")))
+        Assert.Equal(FecVta, CDate(fx.Value("SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
+    End Sub
+
+    <Fact>
+    Public Sub CierreDiario_OfADatabaseKeptElsewhere_IsReportedAsNotDone()
+        ' BDPdv's files are not in \SierraBD\Pdv, where the close attaches it from after the backup.
+        fx.Db.Execute("master", "BACKUP DATABASE BDPdv TO DISK = '" & Drive & "/o.bak' WITH COPY_ONLY")
+        fx.Db.Execute("master", "RESTORE DATABASE BDPdv FROM DISK = '" & Drive & "/o.bak' WITH REPLACE, MOVE 'BDPdv' TO '" & Drive & "/Otro/BDPdv_Data.mdf'")
+        File.Delete(Drive & "/SierraBD/Pdv/BDPdv_Data.mdf")
+
+        Assert.Equal("True", Cerrar())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub

@@ -130,54 +130,16 @@ End Class
 Public Class DailyCloseTests
 
     Private Const Drive As String = "/i"
+    Private ReadOnly fecVta As New Date(2026, 3, 5)
 
-    <Fact>
-    Public Sub The_manual_close_leaves_the_zip_of_the_day_and_the_next_sales_date()
-        Dim fecVta As New Date(2026, 3, 5)
-        Dim oldDir = Directory.GetCurrentDirectory()
-        If Directory.Exists(Drive & "/SierraBD") Then Directory.Delete(Drive & "/SierraBD", True)
-        If Directory.Exists(Drive & "/BkPdv") Then Directory.Delete(Drive & "/BkPdv", True)
-        For Each folder In {"/SierraBD/Pdv", "/BkPdv/Bk", "/SierraDocs/Pdv"}
-            Directory.CreateDirectory(Drive & folder)
-        Next
-        Using db = TestSupport.SqlStandIn.Start("BDPdv")
-            Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(db.ConnectionString("BDPdv"))
-            ' BDPdv's files where an installation has them, the way a backup is put back.
-            db.Execute("master", "BACKUP DATABASE BDPdv TO DISK = '" & Drive & "/setup.bak' WITH COPY_ONLY")
-            db.Execute("master", "RESTORE DATABASE BDPdv FROM DISK = '" & Drive & "/setup.bak' WITH REPLACE, " &
-                       "MOVE 'BDPdv' TO '" & Drive & "/SierraBD/Pdv/BDPdv_Data.mdf', MOVE 'BDPdv_log' TO '" & Drive & "/SierraBD/Pdv/BDPdv_Log.ldf'")
-            File.Delete(Drive & "/setup.bak")
-            Exec(db, "UPDATE PdvPrm SET PdvPrm_FecVta = @p0, PdvPrm_CtaAut = 500 WHERE PdvPrm_Cve = '0001'", fecVta)
-            ' An account still open (goes on to the next day) and one closed (the day's sale).
-            For Each cta In {New With {.Cta = "000007", .Sta = "0"}, New With {.Cta = "000008", .Sta = "1"}}
-                Exec(db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Sub, PdvCta_Iva, PdvCta_StaAbi, PdvCta_Tip, PdvCta_Fwd) " &
-                     "VALUES ('13:00', @p0, '01', @p1, 100, 0, @p2, 1, 't')", fecVta, cta.Cta, cta.Sta)
-            Next
-
-            SetGlobal("modSvrSql", db.Server)
-            SetGlobal("modstrBDPdv", "BDPdv")
-            SetGlobal("modstrcnnBDPdv", db.ConnectionString("BDPdv"))
-            SetGlobal("modstrcnnBDPdvOri", db.ConnectionString("BDPdv"))
-            SetGlobal("modstrcnnBDSeg", db.ConnectionString("BDPdv"))
-            SetGlobal("mRes", 0)
-            SetGlobal("modPathBD", Drive & "\SierraBD")
-            SetGlobal("modClaveUsuarioAcceso", "0001")
-            SetGlobal("modNombreUsuarioAcceso", "GERENTE")
-            Dim seen As New List(Of String)
-            Try
-                Directory.SetCurrentDirectory(Drive)
-                ' The calendar is accepted as the user would; the messages are closed.
-                OnUiThread(Sub()
-                               Dim tmr = AcceptCalendar(seen)
-                               Dim frm As New GallaDex.frmPdv_MenuPrincipal
-                               Assert.True(CBool(CallPrivate(frm, "Iniciar_Menu")), "BDPdv did not answer")
-                               Member(Of ToolStripMenuItem)(frm, "CierreManualToolStripMenuItem").PerformClick()
-                               tmr.Stop()
-                               frm.Dispose()
-                           End Sub)
-            Finally
-                Directory.SetCurrentDirectory(oldDir)
-            End Try
+    ''' <param name="restoredDay">The name the reports screen leaves in modstrBDPdv once it restored a past day ("" for
+    ''' none); the user leaves that screen (Reportes, Punto de venta) with Salir before the close.</param>
+    <Theory>
+    <InlineData("")>
+    <InlineData("BDPdv20260304")>
+    Public Sub The_manual_close_leaves_the_zip_of_the_day_and_the_next_sales_date(restoredDay As String)
+        Using db = Prepare("/SierraBD/Pdv")
+            Dim seen = CloseTheDay(restoredDay)
 
             Dim zip = Drive & "/BkPdv/Bk/BK20260305.zip"
             Assert.True(File.Exists(zip), "no " & zip & "; seen: " & String.Join(" | ", seen))
@@ -193,6 +155,90 @@ Public Class DailyCloseTests
             Assert.Contains(seen, Function(s) s.StartsWith("MessageBox: Fin de proceso"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The log file is held by another program, so it cannot be zipped; or BDPdv's files are kept elsewhere, so it
+    ''' cannot be attached again from \SierraBD\Pdv. The error is shown and the day is left as it was.
+    ''' </summary>
+    <Theory>
+    <InlineData("/SierraBD/Pdv")>
+    <InlineData("/Otro")>
+    Public Sub A_manual_close_that_cannot_zip_or_attach_BDPdv_leaves_its_day(dataFolder As String)
+        Using db = Prepare(dataFolder)
+            Dim seen As List(Of String)
+            Using log As FileStream = If(dataFolder = "/Otro", Nothing, New FileStream(Drive & dataFolder & "/BDPdv_Log.ldf", FileMode.Open, FileAccess.ReadWrite, FileShare.None))
+                seen = CloseTheDay("")
+            End Using
+
+            Assert.Contains(seen, Function(s) s.StartsWith("MessageBox:"))
+            Assert.DoesNotContain(seen, Function(s) s.StartsWith("MessageBox: Fin de proceso"))
+            If dataFolder = "/Otro" Then
+                db.Execute("master", "EXEC sp_attach_db 'BDPdv', '" & Drive & "/Otro/BDPdv_Data.mdf'")
+            Else
+                Assert.False(File.Exists(Drive & "/BkPdv/Bk/BK20260305.zip"))
+            End If
+            Assert.Equal(fecVta, CDate(Scalar(db, "SELECT PdvPrm_FecVta FROM PdvPrm WHERE PdvPrm_Cve = '0001'")))
+            Assert.Equal(2, CInt(Scalar(db, "SELECT COUNT(*) FROM PdvCta")))
+        End Using
+    End Sub
+
+    ''' <summary>A stand-in with BDPdv's files in the drive's <paramref name="dataFolder"/>, an open and a closed account, and the start's globals.</summary>
+    Private Function Prepare(dataFolder As String) As TestSupport.SqlStandIn
+        If Directory.Exists(Drive & "/SierraBD") Then Directory.Delete(Drive & "/SierraBD", True)
+        If Directory.Exists(Drive & "/BkPdv") Then Directory.Delete(Drive & "/BkPdv", True)
+        If Directory.Exists(Drive & "/Otro") Then Directory.Delete(Drive & "/Otro", True)
+        For Each folder In {"/SierraBD/Pdv", "/BkPdv/Bk", "/SierraDocs/Pdv", dataFolder}
+            Directory.CreateDirectory(Drive & folder)
+        Next
+        Dim db = TestSupport.SqlStandIn.Start("BDPdv")
+        Call New dllActualizaBDPdv.claActBDPdv().AutVerPdv(db.ConnectionString("BDPdv"))
+        ' BDPdv's files where an installation has them, the way a backup is put back.
+        db.Execute("master", "BACKUP DATABASE BDPdv TO DISK = '" & Drive & "/setup.bak' WITH COPY_ONLY")
+        db.Execute("master", "RESTORE DATABASE BDPdv FROM DISK = '" & Drive & "/setup.bak' WITH REPLACE, " &
+                   "MOVE 'BDPdv' TO '" & Drive & dataFolder & "/BDPdv_Data.mdf', MOVE 'BDPdv_log' TO '" & Drive & dataFolder & "/BDPdv_Log.ldf'")
+        File.Delete(Drive & "/setup.bak")
+        Exec(db, "UPDATE PdvPrm SET PdvPrm_FecVta = @p0, PdvPrm_CtaAut = 500 WHERE PdvPrm_Cve = '0001'", fecVta)
+        ' An account still open (goes on to the next day) and one closed (the day's sale).
+        For Each cta In {New With {.Cta = "000007", .Sta = "0"}, New With {.Cta = "000008", .Sta = "1"}}
+            Exec(db, "INSERT INTO PdvCta (PdvCta_Hor, PdvCta_Fec, PdvCta_Pos, PdvCta_Cta, PdvCta_Sub, PdvCta_Iva, PdvCta_StaAbi, PdvCta_Tip, PdvCta_Fwd) " &
+                 "VALUES ('13:00', @p0, '01', @p1, 100, 0, @p2, 1, 't')", fecVta, cta.Cta, cta.Sta)
+        Next
+
+        SetGlobal("modSvrSql", db.Server)
+        SetGlobal("modstrBDPdv", "BDPdv")
+        SetGlobal("modstrcnnBDPdv", db.ConnectionString("BDPdv"))
+        SetGlobal("modstrcnnBDPdvOri", db.ConnectionString("BDPdv"))
+        SetGlobal("modstrcnnBDSeg", db.ConnectionString("BDPdv"))
+        SetGlobal("mRes", 0)
+        SetGlobal("modPathBD", Drive & "\SierraBD")
+        SetGlobal("modClaveUsuarioAcceso", "0001")
+        SetGlobal("modNombreUsuarioAcceso", "GERENTE")
+        Return db
+    End Function
+
+    ''' <summary>From the drive folder: the reports screen opened and left first when a past day was restored there, then Cierre manual.</summary>
+    Private Function CloseTheDay(restoredDay As String) As List(Of String)
+        If restoredDay <> "" Then SetGlobal("modstrBDPdv", restoredDay)
+        Dim seen As New List(Of String)
+        Dim oldDir = Directory.GetCurrentDirectory()
+        Try
+            Directory.SetCurrentDirectory(Drive)
+            ' The calendar is accepted as the user would; the messages are closed.
+            OnUiThread(Sub()
+                           Dim tmr = AcceptCalendar(seen)
+                           Dim frm As New GallaDex.frmPdv_MenuPrincipal
+                           Assert.True(CBool(CallPrivate(frm, "Iniciar_Menu")), "BDPdv did not answer")
+                           If restoredDay <> "" Then Member(Of ToolStripMenuItem)(frm, "PuntoDeventaToolStripMenuItem").PerformClick()
+                           Member(Of ToolStripMenuItem)(frm, "CierreManualToolStripMenuItem").PerformClick()
+                           tmr.Stop()
+                           frm.Dispose()
+                       End Sub)
+        Finally
+            Directory.SetCurrentDirectory(oldDir)
+        End Try
+        Return seen
+    End Function
+
     ''' <summary>Accepts the calendar (btnAceptar) as the user would and closes the messages, noting them.</summary>
     Private Shared Function AcceptCalendar(seen As List(Of String)) As System.Windows.Forms.Timer
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 300}
@@ -206,6 +252,9 @@ Public Class DailyCloseTests
             If f.GetType().Name = "frmPdv_Calendario" AndAlso f.Visible Then
                 seen.Add("calendar")
                 Member(Of Button)(f, "btnAceptar").PerformClick()
+            ElseIf f.GetType().Name = "frmPdv_ReportesPos" AndAlso f.Visible Then
+                seen.Add("reports")
+                Member(Of Button)(f, "btnSalir").PerformClick()
             ElseIf f.GetType().Name.Contains("MessageBox") Then
                 seen.Add("MessageBox: " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
                 f.Close()

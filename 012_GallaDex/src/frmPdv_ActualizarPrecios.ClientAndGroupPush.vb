@@ -216,8 +216,8 @@ Partial Public Class frmPdv_ActualizarPrecios
             ' Central groups and groupings are loaded before the worker starts, because
             ' davPrv.Count sizes the progress bar. A failed load starts no run.
             Try
-            Cargar_Gpo()
-            Cargar_Agrupaciones()
+                Cargar_Gpo()
+                Cargar_Agrupaciones()
             Catch ex As Exception
                 Habilitar_Botones()
                 Exit Sub

@@ -249,9 +249,9 @@ Partial Public Class frmPdv_ActualizarPrecios
             ' load starts no run.
             If chkActRec.Checked = True Then
                 Try
-                Cargar_Basicos()
-                Cargar_Recetas()
-                Cargar_Cardex()
+                    Cargar_Basicos()
+                    Cargar_Recetas()
+                    Cargar_Cardex()
                 Catch ex As Exception
                     Habilitar_Botones()
                     Exit Sub

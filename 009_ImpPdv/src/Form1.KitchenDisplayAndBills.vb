@@ -574,6 +574,11 @@ Partial Public Class Form1
         ' ShowDialog blocks until the form closes, so notes print one at a time and in order.
         Dim frmImp_ImpNotaCobro2 As New frmImp_ImpNotaCobro2()
         frmImp_ImpNotaCobro2.ShowDialog()
+        ' The note is already marked printed: a bill the printer refused is logged, not lost unseen.
+        If frmImp_ImpNotaCobro2.strMsgErr <> "" Then
+            strMsgLog = "ERROR al imprimir nota - " & mCta.Trim & " - " & mNomImpNot & " - " & frmImp_ImpNotaCobro2.strMsgErr
+            Grabar_ErrLog()
+        End If
         frmImp_ImpNotaCobro2.Dispose()
 
     End Sub

@@ -693,6 +693,11 @@ Partial Public Class Form1
         mintComp = 0
         Dim x As New frmImp_ImpComanda
         x.ShowDialog()
+        ' The order is already marked sent: a ticket the printer refused is logged, not lost unseen.
+        If x.strMsgErr <> "" Then
+            strMsgLog = "ERROR al imprimir comanda - " & mCta.Trim & " - " & mNomImpCom & " - " & x.strMsgErr
+            Grabar_ErrLog()
+        End If
         x.Dispose()
     End Sub
 

@@ -25,6 +25,8 @@ Public Class frmImp_ImpComanda
     Dim strMarcaAgua As String
     Dim strMsgDlls As String
     Dim strTipCam As String
+    ' The error of a failed PrintToPrinter, "" when it printed: the caller logs it.
+    Friend strMsgErr As String = ""
 
     Public Sub New()
         MyBase.New()
@@ -215,7 +217,7 @@ finCta:
                                     ' pages.
                                     cyrReporte2.PrintToPrinter(1, False, 0, 0)
                                 Catch ex As Exception
-
+                                    strMsgErr = ex.Message
                                 End Try
 
                                 ' The form closes whether or not printing succeeded. Because this
@@ -268,7 +270,7 @@ finCta:
                                     cyrReporte2.PrintOptions.PrinterName = mNomImpNot
                                     cyrReporte2.PrintToPrinter(1, False, 0, 0)
                                 Catch ex As Exception
-
+                                    strMsgErr = ex.Message
                                 End Try
 
                                 Me.Close()

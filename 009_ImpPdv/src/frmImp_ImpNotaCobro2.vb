@@ -22,6 +22,8 @@ Public Class frmImp_ImpNotaCobro2
     Dim strFoln, strFecn, strCodBar, bolImpCB, bolStacert, strCven, strSuma, strFol, strPath As String
     Dim intDig, intSta97, intSum, intK, intSup As Integer
     Dim decPunUtil As Decimal
+    ' The error of a failed PrintToPrinter, "" when it printed: the caller logs it.
+    Friend strMsgErr As String = ""
 
     Private Sub frmImp_ImpNotaCobro2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 32-bit process on 64-bit Windows reads "x86" here, and its programfiles already points
@@ -392,6 +394,7 @@ Public Class frmImp_ImpNotaCobro2
                             End Try
                             cyrReporte3.Dispose()
                         Catch ex As Exception
+                            strMsgErr = ex.Message
                         End Try
                         Me.Close()
                     End If

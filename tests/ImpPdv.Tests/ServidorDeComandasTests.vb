@@ -225,6 +225,29 @@ Public Class ServidorDeComandasTests
     End Sub
 
     <Fact>
+    Public Sub A_kitchen_ticket_or_bill_the_printer_refuses_is_logged()
+        ' The spool folders of printer 03 and of till 02 are taken by files, so the stand-in cannot print there (printers offline).
+        fx.Exec("INSERT INTO PdvImp (PdvImp_Cve, PdvImp_Des, PdvImp_Url, PdvImp_Vec, PdvImp_TipImp, PdvImp_Alt) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", "03", "BARRA", "BARRA", StrDup(50, "0"), 0, "03")
+        fx.Exec("INSERT INTO PdvPlu (PdvPlu_Cve, PdvPlu_NomL, PdvPlu_NomC, PdvPlu_Mod, PdvPlu_Pre1) VALUES (@p0, @p1, @p2, @p3, @p4)", "10003", "CAFE DE OLLA", "CAFE", "0", 20D)
+        fx.Exec("INSERT INTO PdvRef (PdvRef_Cve, PdvRef_Pos, PdvRef_Plu, PdvRef_Imp, PdvRef_Imp2, PdvRef_Sta) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", 4, "01", "10003", "03", "", "1")
+        fx.Exec("INSERT INTO PdvPos (PdvPos_Cve, PdvPos_Des, PdvPos_Url) VALUES (@p0, @p1, @p2)", "02", "CAJA 2", "PAGO")
+        File.WriteAllText(Path.Combine(fx.Spool, "BARRA"), "")
+        File.WriteAllText(Path.Combine(fx.Spool, "PAGO"), "")
+        Dim log = Directory.GetCurrentDirectory().Substring(0, 2) & "/SierraDocs/Bitacoras/Pdv"
+        Directory.CreateDirectory(log)
+        log &= "/Bitacora_ImpPdv.log"
+        Dim before = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
+        QueueOrder(540, "K9", "10003", 1, "CAFE DE OLLA", ".")
+        fx.Exec("INSERT INTO PdvImpTab (PdvImpTab_Ptr, PdvImpTab_Pos, PdvImpTab_Emp, PdvImpTab_Sta, PdvImpTab_Not) VALUES (@p0, @p1, @p2, @p3, @p4)", OpenAccount("M1"), "02", "0001", "0", "1")
+
+        UnaPasada()
+
+        Dim lines = File.ReadAllLines(log).Skip(before)
+        Assert.Contains(lines, Function(l) l.Contains("ERROR al imprimir comanda - K9 - BARRA"))
+        Assert.Contains(lines, Function(l) l.Contains("ERROR al imprimir nota - M1 - PAGO"))
+    End Sub
+
+    <Fact>
     Public Sub Bill_queued_after_payment_is_printed_and_marked()
         ' Queued by the till's Grabar_ImpTab (PdvImpTab) instead of opening its print form.
         Dim ptr = OpenAccount("D4")

@@ -729,7 +729,9 @@ Partial Public Class frmPos_Ordenar
                         Inventario_EnLinea()
 
                         ' Stock is subtracted here, before the zero-price, limit and modifier
-                        ' checks further down.
+                        ' checks further down; each of them that refuses the item gives it back
+                        ' (Sumar_Inventario), unless an 8895 code has since been replaced by
+                        ' the day's code.
                         If intInv >= intCan Then
                             strInv = "EXEC dbo.sp_RestarInv " + PreparaStr(intCan) + "," + PreparaStr(strPluX)
                             Inventario_EnLinea()
@@ -874,6 +876,7 @@ Partial Public Class frmPos_Ordenar
                                 End If
                                 Me.ActiveControl = txtSku
                                 txtSku.Focus()
+                                If bol8895 = False Then Sumar_Inventario()
                                 Exit Sub
 
                             End If
@@ -890,6 +893,7 @@ Partial Public Class frmPos_Ordenar
                             If Mid(mVecPlu, 26, 1) <> "1" AndAlso strModX = "0" AndAlso Mid(mVecPlu, 24, 1) <> "1" AndAlso strPluX <> "88996" Then
                                 'Precio cero no permitido
                                 Exhibir_MsgPrecioCero()
+                                If bol8895 = False Then Sumar_Inventario()
                                 Exit Sub
 
                             End If
@@ -901,6 +905,7 @@ Partial Public Class frmPos_Ordenar
                                 If decPre1 = 0 AndAlso Mid(mVecPlu, 26, 1) <> "1" AndAlso strModX = "0" AndAlso Mid(mVecPlu, 24, 1) <> "1" AndAlso strPluX <> "88992" AndAlso strPluX <> "88996" Then
                                     'Precio cero no permitido
                                     Exhibir_MsgPrecioCero()
+                                    If bol8895 = False Then Sumar_Inventario()
                                     Exit Sub
 
                                 End If
@@ -981,6 +986,7 @@ Partial Public Class frmPos_Ordenar
 
                                 Me.ActiveControl = txtSku
                                 txtSku.Focus()
+                                If bol8895 = False Then Sumar_Inventario()
                                 Exit Sub
 
                             End If
@@ -994,6 +1000,7 @@ Partial Public Class frmPos_Ordenar
                             If mintBtnRes = 0 Then
                                 Me.ActiveControl = txtSku
                                 txtSku.Focus()
+                                If bol8895 = False Then Sumar_Inventario()
                                 Exit Sub
 
                             End If
@@ -1070,6 +1077,7 @@ Partial Public Class frmPos_Ordenar
                         If mintBtnRes = 0 Then
                             Me.ActiveControl = txtSku
                             txtSku.Focus()
+                            If bol8895 = False Then Sumar_Inventario()
                             Exit Sub
 
                         End If
@@ -1102,6 +1110,7 @@ Partial Public Class frmPos_Ordenar
 
                             Me.ActiveControl = txtSku
                             txtSku.Focus()
+                            If bol8895 = False Then Sumar_Inventario()
                             Exit Sub
 
                         End If

@@ -568,6 +568,9 @@ Partial Public Class frmPos_Ordenar_K
                         Inventario_EnLinea()
                         ' Stock equal to the quantity is enough. With 3 on hand, an order of 3
                         ' passes and an order of 4 is refused with "Sólo hay 3".
+                        ' The checks below that then refuse the item give the stock back
+                        ' (Sumar_Inventario), unless an 8895 code has since been replaced by the
+                        ' day's code.
                         If intInv >= intCan Then
                             strInv = "EXEC dbo.sp_RestarInv " & PreparaStr(intCan) & "," & PreparaStr(strPluX)
                             Inventario_EnLinea()
@@ -687,6 +690,7 @@ Partial Public Class frmPos_Ordenar_K
                                 End If
                                 ActiveControl = txtSku
                                 txtSku.Focus()
+                                If bol8895 = False Then Sumar_Inventario()
                                 GoTo Fin
                             End If
                     End Select
@@ -702,6 +706,7 @@ Partial Public Class frmPos_Ordenar_K
                                     If Not Mid(mVecPlu, 24, 1) = "1" Then
                                         If Not strPluX = "88996" Then
                                             Exhibir_MsgPrecioCero()
+                                            If bol8895 = False Then Sumar_Inventario()
                                             GoTo Fin
                                         End If
                                     End If
@@ -718,6 +723,7 @@ Partial Public Class frmPos_Ordenar_K
                                                 If Not strPluX = "88992" Then
                                                     If Not strPluX = "88996" Then
                                                         Exhibir_MsgPrecioCero()
+                                                        If bol8895 = False Then Sumar_Inventario()
                                                         GoTo Fin
                                                     End If
                                                 End If
@@ -783,6 +789,7 @@ Partial Public Class frmPos_Ordenar_K
                             Exhibir_Mensaje()
                             ActiveControl = txtSku
                             txtSku.Focus()
+                            If bol8895 = False Then Sumar_Inventario()
                             GoTo Fin
                         End If
 
@@ -795,6 +802,7 @@ Partial Public Class frmPos_Ordenar_K
                             If mintBtnRes = 0 Then
                                 ActiveControl = txtSku
                                 txtSku.Focus()
+                                If bol8895 = False Then Sumar_Inventario()
                                 GoTo Fin
                             End If
                             strNomLX = mModAbi
@@ -862,6 +870,7 @@ Partial Public Class frmPos_Ordenar_K
                         If mintBtnRes = 0 Then
                             ActiveControl = txtSku
                             txtSku.Focus()
+                            If bol8895 = False Then Sumar_Inventario()
                             GoTo Fin
                         Else
                             decCanX = mdecPluAbiCan
@@ -886,6 +895,7 @@ Partial Public Class frmPos_Ordenar_K
                             Exhibir_Mensaje()
                             ActiveControl = txtSku
                             txtSku.Focus()
+                            If bol8895 = False Then Sumar_Inventario()
                             GoTo Fin
                         End If
                     End If

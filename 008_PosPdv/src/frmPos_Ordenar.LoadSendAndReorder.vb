@@ -4143,7 +4143,8 @@ Salir:
     ''' <summary>
     ''' The objects the order screen's fields are declared for and never given (its twin creates them in
     ''' its field initializers, frmPos_Ordenar_K.FieldsAndConstructor): connections, adapters, data sets and views, commands,
-    ''' the button arrays. Load runs it first.
+    ''' the button arrays; also the Cdx4 connection, adapter and data set, which only this screen has (the
+    ''' customer's PLU history when an account with a customer is paid, the paid tips). Load runs it first.
     ''' </summary>
     Private Sub Crear_Objetos()
         Bascula = New dllBascula.PesoBascula
@@ -4200,6 +4201,7 @@ Salir:
         cnnBDCdx = New System.Data.SqlClient.SqlConnection
         cnnBDCdx2 = New System.Data.SqlClient.SqlConnection
         cnnBDCdx3 = New System.Data.SqlClient.SqlConnection
+        cnnBDCdx4 = New System.Data.SqlClient.SqlConnection
         cnnBDCdxC = New System.Data.SqlClient.SqlConnection
         cnnBDCdxN = New System.Data.SqlClient.SqlConnection
         cnnBDCdxO = New System.Data.SqlClient.SqlConnection
@@ -4239,6 +4241,7 @@ Salir:
         dapCdx = New System.Data.SqlClient.SqlDataAdapter
         dapCdx2 = New System.Data.SqlClient.SqlDataAdapter
         dapCdx3 = New System.Data.SqlClient.SqlDataAdapter
+        dapCdx4 = New System.Data.SqlClient.SqlDataAdapter
         dapCdxC = New System.Data.SqlClient.SqlDataAdapter
         dapCdxN = New System.Data.SqlClient.SqlDataAdapter
         dapCdxO = New System.Data.SqlClient.SqlDataAdapter
@@ -4282,6 +4285,7 @@ Salir:
         dasCdx = New System.Data.DataSet
         dasCdx2 = New System.Data.DataSet
         dasCdx3 = New System.Data.DataSet
+        dasCdx4 = New System.Data.DataSet
         dasCdxC = New System.Data.DataSet
         dasCdxN = New System.Data.DataSet
         dasCdxO = New System.Data.DataSet

@@ -411,6 +411,8 @@ intFolio}) 'Actualiza tablas sql
             cmdDatos = New SqlCommand(strDatos, cnnBDCxc)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCxc: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
 
@@ -424,6 +426,8 @@ intFolio}) 'Actualiza tablas sql
             Next
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            strMsgLog = "Actualiza_datosCxc: " & strDatos & " - " & ex.ToString
+            Grabar_ErrLog()
         Finally
             cmdDatos.Dispose()
 

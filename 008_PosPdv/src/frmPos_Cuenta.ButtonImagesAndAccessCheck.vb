@@ -22,10 +22,11 @@ Partial Public Class frmPos_Cuenta
 
         Try
 
+            intFolio = -1
             cnnBDFol.ConnectionString = modstrcnnBDPdv
             cnnBDFol.Open()
             cmdFol = New SqlCommand(strFol, cnnBDFol)
-            ' Any failure is swallowed and leaves intFolio unchanged.
+            ' Any failure is swallowed and leaves intFolio at -1, so no account is created then.
             intFolio = cmdFol.ExecuteScalar
 
         Catch ex As Exception

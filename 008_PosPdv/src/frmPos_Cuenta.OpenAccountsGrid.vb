@@ -27,6 +27,11 @@ Partial Public Class frmPos_Cuenta
 LeerCta:
                 strFol = "EXEC dbo.sp_FolioCta"
                 Genera_Folio()
+                If intFolio < 0 Then
+                    Beep()
+                    Me.Close()
+                    Exit Sub
+                End If
                 intKont = intKont + 1
                 ' SIRVE PARA REMPLAZAR LOS CEROS A LA IZQUIERDA }ª}
                 Try

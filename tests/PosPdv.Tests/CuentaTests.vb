@@ -462,4 +462,36 @@ Public Class CuentaTests
                    End Sub)
         Assert.Equal({"Error"}, seen)
     End Sub
+
+    <Fact>
+    Public Sub When_the_account_folio_cannot_be_drawn_no_account_is_opened()
+        AccountsBoard(fx) : Waiter("1111", "1")
+        Exec(fx.Db, "DELETE FROM PdvCta WHERE PdvCta_Cta = '000000'")
+        ' The folio procedure fails: it reads a table this database does not have.
+        Exec(fx.Db, "ALTER PROCEDURE sp_FolioCta AS SELECT PdvFol_FolCta FROM PdvFolPerdida")
+        Dim seen As New List(Of String), orders As New List(Of String)
+        Try
+            OnUiThread(Sub()
+                           Terminal()
+                           Dim tmr = Answer(seen, "5", orders)
+                           ' Flags 2 and 76: cash in/out takes an automatic account.
+                           LogIn("1111", "1")
+                           Dim v = CStr(GetGlobal("mVecEmp")).ToCharArray() : v(1) = "1"c : v(75) = "1"c
+                           SetGlobal("mVecEmp", New String(v))
+                           Using frm As New PosPdv.frmPos_Cuenta
+                               frm.Show()
+                               Application.DoEvents()
+                               CType(frm.Controls.Find("btnESefectivo", True)(0), Button).PerformClick()
+                               Application.DoEvents()
+                           End Using
+                           tmr.Stop()
+                       End Sub)
+        Finally
+            Exec(fx.Db, String.Join(vbLf, "ALTER PROCEDURE sp_FolioCta AS", "SET TRANSACTION ISOLATION LEVEL SERIALIZABLE", "BEGIN TRANSACTION",
+                 "UPDATE PdvFol SET PdvFol_FolCta = PdvFol_FolCta + 1 WHERE PdvFol_Cve = '0001'", "SELECT PdvFol_FolCta FROM PdvFol WHERE PdvFol_Cve = '0001'", "COMMIT TRANSACTION"))
+        End Try
+        ' No order screen, and no account numbered from a folio that was never drawn.
+        Assert.Empty(orders)
+        Assert.Equal(0, CInt(Scalar(fx.Db, "SELECT COUNT(*) FROM PdvCta WHERE PdvCta_Cta = '000000'")))
+    End Sub
 End Class

@@ -210,6 +210,7 @@ Partial Public Class frmPos_CuentasCerradas
             cmdDatos = New SqlCommand(strDatos, cnnBDCxc)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try

@@ -309,6 +309,43 @@ Public Class ClosedAccountTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub A_cancelled_tickets_refused_receivables_delete_is_shown()
+        ' A ticket on credit to customer 20101, cancelled against a receivables database (BDCxc) with no CxcDoc:
+        ' the document's delete fails and its error is shown before "FOLIO  CANCELADO".
+        Using cxc = TestSupport.SqlStandIn.Start("BDCxc_01")
+            cxc.Execute("BDCxc_01", "DROP TABLE CxcDoc")
+            ClosedAccount("000621", 621, "10621", "TAMAL CON CREDITO")
+            Exec(fx.Db, "UPDATE PdvCta SET PdvCta_Cli = '20101' WHERE PdvCta_Cta = '000621'")
+            Template("\Vendora Soft\Punto de Venta\Reps", "cyrNotaC000.rpt")
+            Dim seen As New List(Of String)
+            OnUiThread(Sub()
+                           SetTerminal(fx)
+                           SetGlobal("mNomImpNot", "NOTASCAN")
+                           Dim vecEmp = StrDup(200, "0").ToCharArray() : vecEmp(98) = "1"c
+                           SetGlobal("mVecEmp", New String(vecEmp))
+                           SetGlobal("mEmp", "1001") : SetGlobal("modClaveUsuarioAcceso", "1001") : SetGlobal("modNombreUsuarioAcceso", "CAJERO UNO")
+                           SetGlobal("mCnxBdCxc", 1) : SetGlobal("modstrBDCxc", "BDCxc_01") : SetGlobal("modstrcnnBDCxc", cxc.ConnectionString("BDCxc_01"))
+                           Dim t1 = AnswerDialogs(seen), t2 = AnswerMessageBoxes(seen)
+                           Try
+                               Using frm As New PosPdv.frmPos_CuentasCerradas
+                                   frm.Show()
+                                   Application.DoEvents()
+                                   Dim grd = CType(frm.Controls.Find("grdCta", True)(0), DataGridView)
+                                   grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("aCta")).Trim = "000621").Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                                   grd.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grd, New Object() {EventArgs.Empty})
+                                   CType(frm.Controls.Find("btnCanc", True)(0), Button).PerformClick()
+                                   frm.Close()
+                               End Using
+                           Finally
+                               t1.Stop() : t2.Stop()
+                               SetGlobal("mCnxBdCxc", 0) : SetGlobal("modstrcnnBDCxc", "")
+                           End Try
+                       End Sub)
+            Assert.Equal({"IMPORTANTE:  Cancelar folio.", "Error", "FOLIO  CANCELADO"}, seen)
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
